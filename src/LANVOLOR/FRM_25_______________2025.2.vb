@@ -1,0 +1,260 @@
+Imports System.Data.SqlClient
+Imports Bootstrap
+Imports DataAccess.Connections
+Imports Monitoring
+
+Namespace LANVOLOR
+Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
+    Inherits Form
+
+    Private _registeredCardTable As DataTable
+    Private _registeredCardAdapter As SqlDataAdapter
+
+
+    Public Sub 카드충전_상점자료_읽어오기_20250302()
+        Dim SDR As SqlDataReader = Nothing
+        Dim SqlCon As New SqlConnection
+
+
+        Dim Ssql As String
+
+        Ssql = "SELECT iSequence,sCardNumber,sValidDateYY,sValidDateMM, "
+        Ssql += "dbo.fn_PointOneCardGetPassword(sCardNumber) as sPassword "
+        Ssql += ""
+        Ssql += ""
+        Ssql += ""
+        Ssql += ""
+        Ssql += ""
+        Ssql += "  From  TR_ST_PointPay_CardRegist "
+        ' Single quotes are doubled so a quote inside a code value stays within its SQL literal.
+        Ssql = Ssql & " Where sCode = '" & Replace(SessionState.Title, "'", "''") & "'    and sPaySubCode = '" & Replace(SessionState.ShopSubCode, "'", "''") & "' "
+        ' Sorting by iSequence keeps row n, and so picture n, on the same card each time the list
+        ' is read.
+        Ssql += " Order by iSequence "
+        If SqlConnections.Database.GetDatatable(Ssql, _registeredCardAdapter, _registeredCardTable) Then
+            GetHistoryGrid().DataSource = _registeredCardTable
+        End If
+
+        If GetHistoryGrid().RowCount > 0 Then
+            GetCardGroupBox().Visible = True
+            ' Each further card shows one more picture button. A count above four matches no case
+            ' and leaves the buttons as they were.
+            Select Case GetHistoryGrid().RowCount
+                Case 1
+                    GetFirstCardPicture().Visible = True
+                    GetBackButton().Visible = False
+                    GetConfirmButton2().Visible = False
+                    GetCancelButton().Visible = False
+                Case 2
+                    GetFirstCardPicture().Visible = True
+                    GetBackButton().Visible = True
+                    GetConfirmButton2().Visible = False
+                    GetCancelButton().Visible = False
+                Case 3
+                    GetFirstCardPicture().Visible = True
+                    GetBackButton().Visible = True
+                    GetConfirmButton2().Visible = True
+                    GetCancelButton().Visible = False
+                Case 4
+                    GetFirstCardPicture().Visible = True
+                    GetBackButton().Visible = True
+                    GetConfirmButton2().Visible = False '이 그림에서 문제가 있음 : 실제 값이 3보다 크면 로딩을 안함 2024.12.10
+                    GetCancelButton().Visible = False
+            End Select
+            ' The first card is selected by default. SeventhCount holds its 1-based row position,
+            ' the same number passed to 카드내역표시하기, and SixteenthText holds that row's iSequence.
+            Initializer.SixthCount = 1
+            Initializer.ThirteenthText = GetHistoryGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+            Initializer.FourteenthText = GetHistoryGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+            Initializer.FifteenthText = GetHistoryGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
+            Initializer.SeventhCount = 1
+            Initializer.SixteenthText = GetHistoryGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+            카드내역표시하기(1)
+
+        Else
+            ' With no cards, the shared values are emptied so nothing from an earlier read stays
+            ' selected.
+            Initializer.SixthCount = 0
+            Initializer.ThirteenthText = ""
+            Initializer.FourteenthText = ""
+            Initializer.FifteenthText = ""
+            Initializer.SeventhCount = 0
+            Initializer.SixteenthText = ""
+            카드내역표시하기(1)
+            GetCardGroupBox().Visible = False
+        End If
+    End Sub
+
+
+    Public Sub 카드충전_상점자료_기록하기(ByVal s카드번호 As String, _
+                                  ByVal S_유효기간년 As String, _
+                                 ByVal S_유효기간월 As String)
+
+        ' Numbers shorter than 15 characters return without saving and without any message to the
+        ' user.
+        If s카드번호.Length < 15 Then
+            Exit Sub
+        End If
+
+        SessionState.queryText = ""
+
+        SessionState.queryText = "INSERT INTO dbo.TR_ST_PointPay_CardRegist (  "
+        SessionState.queryText += "sCode,  "
+        SessionState.queryText += "sPaySubCode,  "
+        SessionState.queryText += "sCardNumber,  "
+        SessionState.queryText += "sValidDateYY,  "
+        SessionState.queryText += "sValidDateMM  "
+        SessionState.queryText += ") VALUES ("
+        SessionState.queryText = SessionState.queryText & "'" & Replace(SessionState.Title, "'", "''") & "',  "
+        SessionState.queryText = SessionState.queryText & "'" & Replace(SessionState.ShopSubCode, "'", "''") & "',  "
+        SessionState.queryText = SessionState.queryText & "'" & Replace(SessionState.ShopSubCode, "'", "''") & "',  "
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText = SessionState.queryText & "'" & Replace(s카드번호.Trim, "'", "''") & "',  "
+        SessionState.queryText = SessionState.queryText & "'" & Replace(S_유효기간년, "'", "''") & "',  "
+        SessionState.queryText = SessionState.queryText & "'" & Replace(S_유효기간월, "'", "''") & "'  "
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText = SessionState.queryText & "'" & Replace(SessionState.OperatorCode, "'", "''") & "',  "
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText += ""
+        SessionState.queryText = SessionState.queryText & "'" & Replace(SessionState.TerminalCode, "'", "''") & "',  "
+        SessionState.queryText += ""
+        SessionState.queryText += " )"
+
+        ' Only a result of -1 counts as failure. The message then blames the card number whatever
+        ' the cause, and the form stays open.
+        If SqlConnections.Database.ExecuteSQL(SessionState.queryText) <> -1 Then
+            MsgBox("카드가 등록되었습니다.")
+            Me.Close()
+        Else
+            MsgBox("카드번호가 잘못 되었습니다.", MsgBoxStyle.Critical)
+        End If
+
+    End Sub
+
+
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+
+        ' These are cleared before the read, which sets them again when the shop has cards.
+        ' SixthCount and FourteenthText are not cleared here because both branches of the read
+        ' assign them.
+        Initializer.ThirteenthText = ""
+        Initializer.FifteenthText = ""
+        Initializer.SeventhCount = 0
+        Initializer.SixteenthText = ""
+        카드충전_상점자료_읽어오기_20250302()
+        ' The boxes are emptied first, and the selected card is written into them afterwards, so
+        ' this order must stay.
+        GetFooterLabel().Text = ""
+        GetConfirmButton().Text = "현금영수증 등록"
+        GetPrintButton().Text = ""
+        GetStatusLabel().Text = "사용가능 포인트 : 0"
+        GetKeypadPanel().Visible = True
+        GetRemarkBox().Text = ""
+        GetReceiptBox().Text = ""
+        GetCardNumberBox1().Text = ""
+        GetPointInputBox().Text = ""
+        GetChargeAmountBox().Text = ""
+        GetPasswordBox().Text = ""
+        GetAmountInput().Text = ""
+        GetCardTypeCombo().Text = ""
+        GetSaveButton().Text = ""
+        ' Only a card number longer than 14 characters is split into the four boxes, the same
+        ' 15-character minimum the save routine requires.
+        If Initializer.SixthCount > 0 And Initializer.ThirteenthText.Trim.Length > 14 Then
+            ' Twelve spaces are padded on so each 4-character Mid below always has text to read. A
+            ' 16-digit "1234567812345678" splits into 1234 / 5678 / 1234 / 5678, and a 15-digit
+            ' number leaves three digits and a space in the last box.
+            Initializer.ThirteenthText = Initializer.ThirteenthText + "            "
+            GetCardNumberBox1().Text = Mid(Initializer.ThirteenthText, 1, 4)
+            GetPointInputBox().Text = Mid(Initializer.ThirteenthText, 5, 4)
+            GetChargeAmountBox().Text = Mid(Initializer.ThirteenthText, 9, 4)
+            GetPasswordBox().Text = Mid(Initializer.ThirteenthText, 13, 4)
+            GetRemarkBox().Text = Initializer.FourteenthText
+            GetReceiptBox().Text = Initializer.FifteenthText
+        End If
+        상점포인트_카드_자동충전여부_읽어오기20250302()
+    End Sub
+
+
+    Private Sub OnFirstRowSelected(sender As Object, e As EventArgs)
+        ' This does nothing unless the list has at least one row. Each picture handler reads row
+        ' n-1 and stores n as SeventhCount.
+        If GetHistoryGrid().RowCount < 1 Then
+            Exit Sub
+        End If
+        Initializer.SixthCount = 1
+        Initializer.ThirteenthText = GetHistoryGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetHistoryGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetHistoryGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
+        Initializer.SeventhCount = 1
+        Initializer.SixteenthText = GetHistoryGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+        카드내역표시하기(1)
+    End Sub
+
+    Private Sub OnSecondRowSelected(sender As Object, e As EventArgs)
+        If GetHistoryGrid().RowCount < 2 Then
+            Exit Sub
+        End If
+        Initializer.SixthCount = 1
+        Initializer.ThirteenthText = GetHistoryGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetHistoryGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetHistoryGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
+        Initializer.SeventhCount = 2
+        Initializer.SixteenthText = GetHistoryGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
+        카드내역표시하기(2)
+    End Sub
+
+    Private Sub OnThirdRowSelected(sender As Object, e As EventArgs)
+
+        ' This guard keeps a click on a picture whose card is not in the list from reading past
+        ' the last row.
+        If GetHistoryGrid().RowCount < 3 Then
+            Exit Sub
+        End If
+        Initializer.SixthCount = 1
+        Initializer.ThirteenthText = GetHistoryGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetHistoryGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetHistoryGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
+        Initializer.SeventhCount = 3
+        Initializer.SixteenthText = GetHistoryGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
+        카드내역표시하기(3)
+    End Sub
+
+    Private Sub OnFourthRowSelected(sender As Object, e As EventArgs)
+        If GetHistoryGrid().RowCount < 4 Then
+            Exit Sub
+        End If
+        Initializer.SixthCount = 1
+        Initializer.ThirteenthText = GetHistoryGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetHistoryGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetHistoryGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
+        Initializer.SeventhCount = 4
+        Initializer.SixteenthText = GetHistoryGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
+        카드내역표시하기(4)
+    End Sub
+
+    Private Sub OnResetClick(sender As Object, e As EventArgs)
+        ' Only the selected card's iSequence is cleared. The other shared card values stay until
+        ' another card is picked or the form loads again.
+        Initializer.SixteenthText = ""
+        GetCardInfoPanel().Visible = False
+        GetRemarkBox().Text = ""
+        GetReceiptBox().Text = ""
+        GetCardNumberBox1().Text = ""
+        GetPointInputBox().Text = ""
+        GetChargeAmountBox().Text = ""
+        GetPasswordBox().Text = ""
+    End Sub
+
+
+End Class
+End Namespace

@@ -1,0 +1,213 @@
+Namespace LANVOLOR
+Partial Public Class SerialMonitorSupportInternal
+
+    ''' <summary>
+    ''' Returns a fixed text when the start marker is missing; otherwise builds the detailed report
+    ''' and records it as the last result.
+    ''' </summary>
+    Private Function BuildDetailedStatus(ByVal e As Integer, ByVal g As String) As String
+
+        Dim strTx As String = ""
+        Dim str1 As String = ""
+        Dim str2 As String = ""
+        Dim str3 As String = ""
+        Dim strT As String = ""
+        Dim index7 As Integer = 0
+
+        index7 = g.IndexOf(ChrW(12012))
+        If index7 < 0 Then Return ChrW(12028)
+        ' Later searches only see text from the marker onward, so delimiters before it are
+        ' ignored.
+        g = g.Substring(index7)
+        TryExtractBetween(g, ChrW(12060), ChrW(12076), strTx)
+        strTx = SanitizeResponse(strTx)
+        strTx = TrimUnwantedEdges(strTx)
+        strTx = CollapseRepeats(strTx)
+
+        TryExtractBetween(g, ChrW(12092), ChrW(12108), str1)
+        ' The second delimiter pair is tried only when the first pair leaves the field empty.
+        If str1.Equals("") Then TryExtractBetween(g, ChrW(12134), ChrW(12152), str1)
+        str1 = SanitizeResponse(str1)
+        str1 = CollapseRepeats(str1)
+        str1 = TrimResponsePrefix(str1)
+
+        TryExtractBetween(g, ChrW(12182), ChrW(12196), str2)
+        If str2.Equals("") Then TryExtractBetween(g, ChrW(12200), ChrW(12222), str2)
+        str2 = SanitizeResponse(str2)
+        str2 = TrimUnwantedEdges(str2)
+        str2 = CollapseRepeats(str2).Trim()
+        If str2.Equals(ChrW(12238)) Then str3 = ChrW(12244) Else str3 = ChrW(12250)
+
+        strT = ""
+        strT = strT & ChrW(12340) & e & ChrW(12346) & strTx & ChrW(12352) & e & ChrW(12358)
+        strT = strT & ChrW(12364) & e & ChrW(12372) & str1 & ChrW(12380) & e & ChrW(12398)
+        strT = strT & ChrW(12404) & e & ChrW(12408) & str2 & ChrW(12414) & e & ChrW(12418)
+        strT = strT & ChrW(12420)
+        ' Set only after the report is built, so the early return above keeps the previous value.
+        Monitoring.SessionState.LastResult = ChrW(12466)
+        Return strT
+
+    End Function
+
+    ''' <summary>
+    ''' Returns a fixed text when neither transmit nor time data is found.
+    ''' </summary>
+    Private Function BuildSummaryStatus(ByVal e As Integer, ByVal g As String) As String
+        Dim timing As String = ""
+        Dim status As String = ""
+        Dim strTx As String = ""
+        Dim str As String = ""
+        Dim time As String = ""
+        Dim result As String = ""
+        Dim strS As String = ""
+        Dim strT As String = ""
+
+        strS = g
+        If (strS.IndexOf(ChrW(12478)) >= 0) Then
+            status = ChrW(12486)
+        ElseIf (strS.IndexOf(ChrW(12492)) >= 0) Then
+            status = ChrW(12500)
+        Else
+            status = ChrW(12506)
+        End If
+
+        If (strS.IndexOf(ChrW(12512)) >= 0) Or (strS.IndexOf(ChrW(12528)) >= 0) Then
+            timing = ChrW(12536)
+        Else
+            timing = ChrW(12544)
+        End If
+
+
+        ' This check runs after the first status choice, so a match here overrides it.
+        If (strS.IndexOf(ChrW(12552)) >= 0) Or (strS.IndexOf(ChrW(12578)) >= 0) Then
+            status = ChrW(12608)
+        End If
+
+        time = ""
+        ' Both markers must be present before the delimited time is extracted.
+        If (strS.IndexOf(ChrW(12616)) >= 0) And (strS.IndexOf(ChrW(12634)) >= 0) Then
+            TryExtractBetween(strS, ChrW(12646), ChrW(12662), time)
+            If (time.Equals("") = False) Then
+                time = time.Replace(ChrW(12678), "").Replace(ChrW(12688), "")
+                time = SanitizeResponse(time)
+                time = CollapseRepeats(time)
+            End If
+        End If
+        ' From here on, searches run on the input with repeats collapsed, not the raw input used
+        ' above.
+        strS = CollapseRepeats(g)
+        ' Segment extraction is a fallback used only when the delimited time produced nothing.
+        If time.Equals("") Then
+            If (strS.IndexOf(ChrW(12714)) >= 0) Or (strS.IndexOf(ChrW(12722)) >= 0) Then
+                time = ExtractSegment(strS, ChrW(12732))
+            End If
+            time = time.Replace(ChrW(12742), "")
+        End If
+        time = TrimResponsePrefix(time)
+
+        ' The substitution must come before the segment searches below, which look for the
+        ' substituted text.
+        strS = strS.Replace(ChrW(12748), ChrW(12760))
+        If (strS.IndexOf(ChrW(12768)) >= 0) Or (strS.IndexOf(ChrW(12776)) >= 0) Then
+            strTx = ExtractSegment(strS, ChrW(12786))
+            strTx = TrimUnwantedEdges(strTx)
+        ElseIf (strS.IndexOf(ChrW(12796)) >= 0) Or (strS.IndexOf(ChrW(12806)) >= 0) Then
+            strTx = ExtractSegment(strS, ChrW(12820))
+            strTx = TrimUnwantedEdges(strTx)
+        End If
+        strTx = SanitizeResponse(strTx)
+        ' Length above 3 keeps Substring(1, 3) in range; on a match only the first character is
+        ' dropped.
+        If (strTx.Length > 3) Then
+            If (strTx.Substring(1, 3).Equals(ChrW(12834))) Then
+                strTx = strTx.Substring(1)
+            End If
+        End If
+
+        If (strS.IndexOf(ChrW(12844)) >= 0) Or (strS.IndexOf(ChrW(12856)) >= 0) Then
+            str = ExtractSegment(strS, ChrW(12874))
+            str = TrimUnwantedEdges(str)
+        ElseIf (strS.IndexOf(ChrW(12892)) >= 0) Or (strS.IndexOf(ChrW(12900)) >= 0) Then
+            str = ExtractSegment(strS, ChrW(12910))
+            str = TrimUnwantedEdges(str)
+        End If
+        str = SanitizeResponse(str)
+
+        result = ""
+        ' This early exit does not update LastResult.
+        If strTx.Equals("") And time.Equals("") Then
+            result = ChrW(12920)
+            Return result
+        End If
+        strT = ""
+        strT = result & ChrW(12964) & e & ChrW(12970) & timing & ChrW(12976) & e & ChrW(12982)
+        strT = strT & ChrW(12988) & e & ChrW(12994) & strTx & ChrW(13000) & e & ChrW(13006)
+        strT = strT & ChrW(13012) & e & ChrW(13018) & time & ChrW(13024) & e & ChrW(13030)
+        strT = strT & ChrW(13036) & e & ChrW(13042) & str & ChrW(13048) & e & ChrW(13054)
+        strT = strT & ChrW(13060) & e & ChrW(13066) & status & ChrW(13072) & e & ChrW(13078)
+        strT = strT & ChrW(13084)
+        Monitoring.SessionState.LastResult = ChrW(13122)
+        Return strT
+    End Function
+
+
+    ''' <summary>
+    ''' Returns a fixed text only when both transmit and the first field are empty; an empty time
+    ''' still produces a report.
+    ''' </summary>
+    Private Function BuildShortStatus(ByVal e As Integer, ByVal g As String) As String
+        Dim timing As String = ""
+        Dim status As String = ""
+        Dim strTx As String = ""
+        Dim str As String = ""
+        Dim time As String = ""
+        Dim result As String = ""
+        Dim strS As String = ""
+        Dim strT As String = ""
+
+        strS = CollapseRepeats(g)
+        If (strS.IndexOf(ChrW(13132)) >= 0) Or (strS.IndexOf(ChrW(13140)) >= 0) Then
+            str = ExtractSegment(strS, ChrW(13150))
+        End If
+        ' Runs even when nothing was extracted; on an empty string it has no effect.
+        str = str.Replace(ChrW(13160), "")
+
+        strS = strS.Replace(ChrW(13166), ChrW(13178))
+        If (strS.IndexOf(ChrW(13186)) >= 0) Or (strS.IndexOf(ChrW(13194)) >= 0) Then
+            strTx = ExtractSegment(strS, ChrW(13204))
+            strTx = TrimUnwantedEdges(strTx)
+        ElseIf (strS.IndexOf(ChrW(13214)) >= 0) Or (strS.IndexOf(ChrW(13224)) >= 0) Then
+            strTx = ExtractSegment(strS, ChrW(13238))
+            strTx = TrimUnwantedEdges(strTx)
+        End If
+        If (strTx.Length > 3) Then
+            If (strTx.Substring(1, 3).Equals(ChrW(13252))) Then
+                strTx = strTx.Substring(1)
+            End If
+        End If
+
+        If (strS.IndexOf(ChrW(13262)) >= 0) Or (strS.IndexOf(ChrW(13274)) >= 0) Then
+            time = ExtractSegment(strS, ChrW(13292))
+            time = TrimUnwantedEdges(time)
+        ElseIf (strS.IndexOf(ChrW(13310)) >= 0) Or (strS.IndexOf(ChrW(13318)) >= 0) Then
+            time = ExtractSegment(strS, ChrW(13328))
+            time = TrimUnwantedEdges(time)
+        End If
+
+        result = ""
+        If strTx.Equals("") And str.Equals("") Then
+            result = ChrW(13338)
+            Return result
+        End If
+        strT = ""
+        strT = result & ChrW(13382) & e & ChrW(13388) & strTx & ChrW(13394) & e & ChrW(13400)
+        strT = strT & ChrW(13406) & e & ChrW(13412) & str & ChrW(13416) & e & ChrW(13422)
+        strT = strT & ChrW(13428) & e & ChrW(13434) & time & ChrW(13438) & e & ChrW(13444)
+        strT = strT & ChrW(13450)
+        Monitoring.SessionState.LastResult = ChrW(13506)
+        Return strT
+    End Function
+
+
+End Class
+End Namespace

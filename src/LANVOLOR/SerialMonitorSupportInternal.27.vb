@@ -1,0 +1,328 @@
+Imports System.IO.Ports
+
+Namespace LANVOLOR
+Partial Public Class SerialMonitorSupportInternal
+
+    ''' <summary>
+    ''' Returns "neterror" as soon as an expected marker is missing; otherwise returns one table row
+    ''' whose element ids all end in e.
+    ''' </summary>
+    Private Function BuildDetailedRecord(ByVal e As Integer, ByVal g As String) As String
+        Dim st As String = ""
+        Dim s1 As String = ""
+        Dim s2 As String = ""
+        Dim vers As String = ""
+        Dim ate As String = ""
+        Dim ado As String = ""
+        Dim rpacks As String = ""
+        Dim exflash As String = ""
+        Dim sid As String = ""
+
+        Dim g0 As String = ""
+        Dim ind As Integer = 0
+
+        ' Everything up to the first line break is dropped, using CR first and LF only when there
+        ' is no CR.
+        ind = g.IndexOf(Chr(13))
+        If ind < 0 Then
+
+
+            ind = g.IndexOf(Chr(10))
+
+
+            If ind < 0 Then
+                Return "neterror"
+            End If
+
+        End If
+
+        g = g.Substring(ind)
+
+        ' All later searches run only on the text from " telnet" onward.
+        ind = g.IndexOf(" telnet")
+        If ind < 0 Then
+            Return "neterror"
+        End If
+        g = g.Substring(ind)
+
+        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+
+        ' The first marker found wins, in this order: "Tapeout", "tapeout", then "Subver".
+        ind = rpacks.IndexOf("Tapeout")
+
+        If ind < 0 Then
+            ind = rpacks.IndexOf("tapeout")
+
+            If ind < 0 Then
+                ind = rpacks.IndexOf("Subver")
+                If ind < 0 Then
+                    Return "neterror"
+                Else
+                    rpacks = "Subver: " & rpacks
+                End If
+            End If
+        End If
+
+        ' This skips the first three characters of the matched marker. For example, "Tapeout"
+        ' leaves "eout...".
+        rpacks = rpacks.Substring(ind + 3)
+        rpacks = CollapseRepeats(rpacks)
+
+        ' The split is at the first space, or at the last colon when there is no space. Example:
+        ' "abc def" gives vers "abc" and s2 " def", which is trimmed later.
+        ind = rpacks.IndexOf(" ")
+
+        If ind < 0 Then
+            ind = rpacks.LastIndexOf(":")
+            If ind < 0 Then
+                Return "neterror"
+            End If
+        End If
+
+        vers = rpacks.Substring(0, ind)
+        s2 = rpacks.Substring(ind)
+
+        vers = vers.Replace(Chr(13), "").Replace(Chr(10), "")
+
+        vers = SanitizeResponse(vers)
+        vers = CollapseRepeats(vers)
+        vers = vers.Trim
+
+        s2 = SanitizeResponse(s2)
+        s2 = TrimUnwantedEdges(s2)
+        s2 = CollapseRepeats(s2)
+        s2 = s2.Trim
+
+        ' The second version part is the text after "OK: " (found after " Net") up to "Ok". The
+        ' search is case-sensitive, so "OK" and "Ok" are different markers.
+        ind = g.IndexOf(" Net")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        g = g.Substring(ind + 1)
+        ind = g.IndexOf("OK: ")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        g = g.Substring(ind + 1)
+
+        ' Keeps the first-line version before vers is reused for the "OK" segment.
+        s1 = vers
+
+        ind = g.IndexOf("Ok")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        vers = g.Substring(0, ind)
+        vers = vers.Replace(Chr(13), "").Replace(Chr(10), "")
+        vers = vers.Replace("> ", "").Replace("  ", " ").Trim
+
+        vers = SanitizeResponse(vers)
+
+        vers = CollapseRepeats(vers).Trim
+
+        vers = s1 & " " & vers
+        vers = SanitizeResponse(vers)
+        vers = CollapseRepeats(vers).Trim
+
+        ' The project name ends at ")". When nothing is found that way, it is retried on collapsed
+        ' text ending at "Ok".
+        TryExtractBetween(g, "Tapeout", ")", ate)
+        If ate.Equals("") Then
+            g0 = CollapseRepeats(g)
+            TryExtractBetween(g0, "Tapeout", "Ok", ate)
+            ate = SanitizeResponse(ate)
+        End If
+
+        ate = ate.Replace("Tapeout:", "").Replace("Tapeout :", "")
+        ate = SanitizeResponse(ate)
+
+        ' Every space is removed, so the project name never contains spaces.
+        ate = ate.Replace(" ", "").Replace("  ", "").Trim
+        ate = CollapseRepeats(ate).Trim
+
+        If ate.Equals("N/A") Then
+            ado = "Production"
+        Else
+            ado = "Production"
+        End If
+
+        ' "NOP Device" anywhere in the remaining text overrides the device type.
+        If g.IndexOf("NOP Device") >= 0 Then
+            ado = "NOP Device"
+        End If
+
+        exflash = "N/A"
+        ' Only the presence of the marker is checked; no flash value is parsed.
+        If g.IndexOf("Exflash: ") >= 0 Then
+            exflash = "YES"
+        End If
+
+        ind = g.IndexOf("SID")
+
+        If ind >= 0 Then
+            g = g.Substring(ind)
+
+            TryExtractBetween(g, "SID", Chr(13), sid)
+
+            If Not sid.Equals("") Then
+                sid = SanitizeResponse(sid)
+                ' The serial ID is shown inside the version cell, not in a column of its own.
+                vers = vers & " sid: " & sid
+                vers = CollapseRepeats(vers)
+            End If
+        End If
+
+        Dim stW As String = ""
+
+        stW = stW & "<tr id='rrrDevice" & e & "'><td data-title='Device Type'>" & ado & "</td><td data-title='Subver.' id='Subversion0" & e & "'>"
+        stW = stW & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Taq Ver.' id='Version0" & e & "'>"
+        stW = stW & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Project Name' id='ProjectName0" & e & "'>"
+        stW = stW & "<span id='ProjectNameText" & e & "'>" & ate & "</span></td><td data-title='M Exflash' id='Mexflash" & e & "'>"
+        stW = stW & "<span id='MexflashText" & e & "'>" & exflash & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+
+        ' Only this builder also closes the tbody.
+        stW = stW & "</td></tr></tbody>"
+
+        ' LastResult is set only on success; "neterror" returns leave it unchanged.
+        Monitoring.SessionState.LastResult = "Received SID"
+
+        Return stW
+    End Function
+
+    ''' <summary>
+    ''' The version is the text before "Tapeout", and the subversion is the rest, with the flash and
+    ''' chip flags stripped. The columns are in a different order from the detailed row.
+    ''' </summary>
+    Private Function BuildSummaryRecord(ByVal e As Integer, ByVal g As String) As String
+        Dim st As String = ""
+        Dim s1 As String = ""
+        Dim s2 As String = ""
+        Dim vers As String = ""
+        Dim ate As String = ""
+        Dim ado As String = ""
+        Dim rpacks As String = ""
+
+        Dim g0 As String = ""
+        Dim ind As Integer = 0
+
+        ind = g.IndexOf("Angie:")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        g = g.Substring(ind)
+
+        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+
+        ind = rpacks.IndexOf("Tapeout")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        vers = rpacks.Substring(0, ind)
+        s2 = rpacks.Substring(ind)
+
+        s2 = s2.Replace("(NO FLASH)", "").Replace("(NO EXTERNAL OFLASH)", "")
+        s2 = s2.Replace("(DUAL CHIP)", "").Replace("  ", " ").Trim
+        s2 = SanitizeResponse(s2)
+        s2 = CollapseRepeats(s2)
+        s2 = s2.Trim
+
+        vers = SanitizeResponse(vers)
+        vers = CollapseRepeats(vers).Trim
+
+        ' The device number is the text between "Angie:" and "AGATE: ". A value of "N/A" marks the
+        ' unit as "Angie Attic".
+        TryExtractBetween(g, "Angie:", "AGATE: ", ate)
+
+        ate = SanitizeResponse(ate)
+        ate = ate.Replace(Chr(13), "").Replace(Chr(10), "").Trim
+        ate = CollapseRepeats(ate).Trim
+
+        If ate.Equals("N/A") Then
+            ado = "Angie Attic"
+        Else
+            ado = "Angie"
+        End If
+        st = ""
+        st = st & "<tr id='rrrDevice" & e & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & e & "'>"
+        st = st & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & e & "'>"
+        st = st & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & e & "'>"
+        st = st & "<span id='DeviceNoText" & e & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+        st = st & "</td></tr>"
+
+        Monitoring.SessionState.LastResult = "Received SID"
+
+        Return st
+    End Function
+
+    ''' <summary>
+    ''' Same as the summary row, but without anchoring at "Angie:". The device number here runs from
+    ''' "AGATE:" to the next LF.
+    ''' </summary>
+    Private Function BuildCompactRecord(ByVal e As Integer, ByVal g As String) As String
+        Dim st As String = ""
+        Dim s1 As String = ""
+        Dim s2 As String = ""
+        Dim vers As String = ""
+        Dim ate As String = ""
+        Dim ado As String = ""
+        Dim rpacks As String = ""
+
+        Dim g0 As String = ""
+        Dim ind As Integer = 0
+
+        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+
+        ind = rpacks.IndexOf("Tapeout")
+
+        If ind < 0 Then
+            Return "neterror"
+        End If
+
+        vers = rpacks.Substring(0, ind)
+        s2 = rpacks.Substring(ind)
+
+        s2 = s2.Replace("(NO FLASH)", "").Replace("(NO EXTERNAL OFLASH)", "")
+        s2 = s2.Replace("(DUAL CHIP)", "").Replace("  ", " ").Trim
+        s2 = SanitizeResponse(s2)
+        s2 = CollapseRepeats(s2)
+        s2 = s2.Trim
+
+        vers = SanitizeResponse(vers)
+        vers = CollapseRepeats(vers).Trim
+
+        TryExtractBetween(g, "AGATE:", Chr(10), ate)
+
+        ate = SanitizeResponse(ate)
+        ate = ate.Replace(Chr(13), "").Replace(Chr(10), "").Trim
+        ate = CollapseRepeats(ate).Trim
+
+        If ate.Equals("N/A") Then
+            ado = "Angie Attic"
+        Else
+            ado = "Angie"
+        End If
+        st = ""
+        st = st & "<tr id='rrrDevice" & e & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & e & "'>"
+        st = st & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & e & "'>"
+        st = st & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & e & "'>"
+        st = st & "<span id='DeviceNoText" & e & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+        st = st & "</td></tr>"
+
+        Monitoring.SessionState.LastResult = "Received SID"
+
+        Return st
+    End Function
+
+End Class
+End Namespace
