@@ -105,10 +105,6 @@ Partial Module SettingsLoader
         result = DataAccess.Connections.SqlConnections.Database.GetOneValue(sql)
         Return result
     End Function
-    Public Function EscapeSqlText(ByVal text As String) As String
-        ' Every match in the text is replaced, not just the first one.
-        Return text.Replace(StringTable.StringTable.GetString(745042), StringTable.StringTable.GetString(745048))
-    End Function
     ''' <summary>
     ''' Waits up to six tries of one second for the MQTT client, then publishes whether or not it
     ''' has connected.

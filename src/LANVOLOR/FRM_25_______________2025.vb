@@ -12,17 +12,6 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Friend WithEvents Cmb_아이디사용_할부개월 As System.Windows.Forms.ComboBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
 
-    Private _agencyCode As String
-    Private _agencyName As String
-    Private _cardCompany As String
-    Private _cardNumberText As String
-    Private _cardCode As String
-    Private _cardName As String
-    Private _cardFeeText As String
-    Private _feeRate As Integer
-    Private _autoChargeFlag As Integer
-    Private _autoChargeAmount As Integer
-    Private _autoChargeMaximum As Integer
 
     Private Sub OnDigitsOnlyKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         ' Control keys are let through so Backspace and similar keys still work.

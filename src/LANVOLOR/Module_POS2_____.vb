@@ -458,13 +458,6 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles each single quote so a value stays inside the SQL literal it is placed in. For
-    ''' example, O'Neil becomes O''Neil.
-    ''' </summary>
-    Private Function EscapeSqlText(value As String) As String
-        Return Replace(value, "'", "''")
-    End Function
 
 
 End Class

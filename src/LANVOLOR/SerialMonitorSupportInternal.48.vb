@@ -83,6 +83,8 @@ Partial Public Class SerialMonitorSupportInternal
 
     End Function
 
+' Built from piece 38; this second body of the same name stays in the tree, out of the build.
+#If False Then
     ''' <summary>
     ''' PCB
     ''' 2017/11/07
@@ -185,6 +187,7 @@ Partial Public Class SerialMonitorSupportInternal
         Return tmpcd
 
     End Function
+#End If
 
 
     ''' <summary>

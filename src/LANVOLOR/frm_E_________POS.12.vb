@@ -63,8 +63,6 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnBlankEvent3(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnPanelPaint(sender As Object, e As PaintEventArgs)
-    End Sub
 
     Private Sub OnResetClick(sender As Object, e As EventArgs)
         ' Runs before the save and reset calls so the caption's number is in the box when they

@@ -36,11 +36,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' </summary>
     Shared sPolygonXmlStore As String = ""
 
-    Private Shared dbg_동이름비교BF_2020 As cls_동이름비교2020 = Nothing
-    ''' <summary>
-    ''' Dictionary does no locking of its own, and this one is shared by every instance of the form.
-    ''' </summary>
-    Private Shared dbg아파트검색_202005 As Dictionary(Of String, List(Of ClassLibrary1._By_Tuple(Of Double))) = Nothing
+    Friend Shared dbg_동이름비교BF_2020 As cls_동이름비교2020 = Nothing
+    Friend Shared dbg아파트검색_202005 As DataGridView = Nothing
 
 #End Region
 

@@ -281,11 +281,6 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetAutoSaveTimer().Start()
     End Sub
 
-    Private Shared Function SqlText(ByVal sValue As String) As String
-        ' Doubles single quotes so the value stays inside a T-SQL string literal, for example
-        ' O'Hara becomes O''Hara.
-        Return sValue.Replace("'", "''")
-    End Function
 
     Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellEventArgs)
         Dim lCount As Long

@@ -541,13 +541,6 @@ Partial Public Class frm_E상점주문지도포함_POS
         _isReceiving = False
     End Sub
 
-    ''' <summary>
-    ''' Single quotes are doubled so the value can sit inside a SQL string literal. For example,
-    ''' O'Neil becomes O''Neil.
-    ''' </summary>
-    Private Shared Function SqlText(value As String) As String
-        Return Replace(value, "'", "''")
-    End Function
 
 
 End Class

@@ -10,12 +10,6 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _deliveryAreaAdapter As System.Data.SqlClient.SqlDataAdapter
 
     Public Shared cmb배달가능지역_지정요금제_2020 As ComboBox
-    <System.Runtime.InteropServices.DllImport("urlmon.dll")> _
-    <System.Runtime.InteropServices.PreserveSig()> _
-    <System.Security.SuppressUnmanagedCodeSecurity()> _
-    <System.Security.SecurityCritical()> _
-    Public Shared Function CoInternetSetFeatureEnabled(ByVal featureEntry As Integer, <System.Runtime.InteropServices.In()> ByVal dwFlags As Integer, ByVal fEnable As Boolean) As Integer
-    End Function
 
     ''' <summary>
     ''' B_결과 is only ever set to True, so the caller must pass False. Items are compared with their

@@ -25,8 +25,6 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 #Region "고객관리항목초기화"
-    Private Sub OnFormLoadNoOp(ByVal sender As Object, ByVal e As System.EventArgs)
-    End Sub
 
     Private Sub OnCustomerListChangedNoOp(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
@@ -60,13 +58,6 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles each single quote so the value stays inside one SQL string literal, e.g. O'Neil
-    ''' becomes O''Neil.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        Return Replace(value, "'", "''")
-    End Function
 
     Public Sub 수동_입력된전화번호_저장하기()
 

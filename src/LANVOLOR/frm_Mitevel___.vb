@@ -155,14 +155,6 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles every single quote so the value can sit inside a quoted SQL literal, e.g. O'Neil
-    ''' becomes O''Neil. Nothing is returned as is.
-    ''' </summary>
-    Private Shared Function EscapeSqlText(ByVal value As String) As String
-        If value Is Nothing Then Return value
-        Return value.Replace("'", "''")
-    End Function
 
 
     Public Sub 묶음콜접수하기()

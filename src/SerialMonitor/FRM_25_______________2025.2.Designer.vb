@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class FRM_25_상점포인트_페이링_카드충전2025
     Inherits System.Windows.Forms.Form
 
@@ -34,6 +34,5 @@ Partial Class FRM_25_상점포인트_페이링_카드충전2025
     Friend WithEvents buttonConfirm As System.Windows.Forms.Button
     Friend WithEvents buttonSelect As System.Windows.Forms.Button
     Friend WithEvents buttonSelectNone As System.Windows.Forms.Button
-    Friend WithEvents button1 As System.Windows.Forms.Button
 End Class
 End Namespace

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class FRM_25_상점포인트_페이링_카드충전2025
     Inherits System.Windows.Forms.Form
 
@@ -33,6 +33,5 @@ Partial Class FRM_25_상점포인트_페이링_카드충전2025
     Friend WithEvents _labelTwelve As System.Windows.Forms.Label
     Friend WithEvents _labelEleven As System.Windows.Forms.Label
     Friend WithEvents _panelFour As System.Windows.Forms.Panel
-    Friend WithEvents _panelFive As System.Windows.Forms.Panel
 End Class
 End Namespace

@@ -12,7 +12,7 @@ Imports System.Diagnostics
 Imports System.Data.SqlClient
 Imports System.Web
 
-Namespace SerialMonitor
+Namespace LANVOLOR
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Inherits System.Windows.Forms.Form
@@ -104,8 +104,6 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Friend WithEvents Btn_확인 As System.Windows.Forms.Button
     Friend WithEvents btn_선택 As System.Windows.Forms.Button
     Friend WithEvents btn_선택_안함 As System.Windows.Forms.Button
-    Friend WithEvents Cmb_아이디사용_할부개월 As System.Windows.Forms.ComboBox
-    Friend WithEvents Label13 As System.Windows.Forms.Label
 
     ''' <summary>
     ''' Unlike the other string fields, this one starts as a non-empty value. A check for an empty
@@ -132,8 +130,6 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     ''' Both stay Nothing until assigned. Code that uses them must not run before the table and
     ''' adapter are created.
     ''' </summary>
-    Private _registeredCardTable As DataTable
-    Private _registeredCardAdapter As SqlDataAdapter
 
     ''' <summary>
     ''' Every control below stays Nothing until InitializeComponent runs. Any setup that reads or

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -27,13 +27,10 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents PictureBox232 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox24 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox25 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button24 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button43 As System.Windows.Forms.Button
     Friend WithEvents PictureBox26 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox27 As System.Windows.Forms.PictureBox
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents PictureBox28 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox29 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox30 As System.Windows.Forms.PictureBox

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class Frm_25_상점카드충전_페이링_신청작성
     Inherits System.Windows.Forms.Form
 

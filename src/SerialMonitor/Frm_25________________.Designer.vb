@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class Frm_25_상점카드충전_페이링_신청작성
     Inherits System.Windows.Forms.Form
 
@@ -779,9 +779,7 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
     End Sub
 
     Friend WithEvents ContentPanel As System.Windows.Forms.Panel
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents PersonalCardPanel As System.Windows.Forms.Panel
-    Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents ReferenceBox As System.Windows.Forms.TextBox
     Friend WithEvents BusinessNumberPanel As System.Windows.Forms.Panel
     Friend WithEvents PhoneLabel As System.Windows.Forms.Label
@@ -798,14 +796,11 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
     Friend WithEvents DeleteButton As System.Windows.Forms.Button
     Friend WithEvents TitleLabel As System.Windows.Forms.Label
     Friend WithEvents AgreeCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents AddNewButton As System.Windows.Forms.Button
-    Friend WithEvents Label39 As System.Windows.Forms.Label
     Friend WithEvents CardNumber1TextBox As System.Windows.Forms.TextBox
     Friend WithEvents AddressBox As System.Windows.Forms.TextBox
     Friend WithEvents CardPassword2TextBox As System.Windows.Forms.TextBox
     Friend WithEvents EmailBox As System.Windows.Forms.TextBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents CardNumber2TextBox As System.Windows.Forms.TextBox
     Friend WithEvents NoticeLabel As System.Windows.Forms.Label
     Friend WithEvents ExpiryBox As System.Windows.Forms.TextBox
@@ -827,15 +822,10 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
     Friend WithEvents ReceiptLabel As System.Windows.Forms.Label
     Friend WithEvents NameBox As System.Windows.Forms.TextBox
     Friend WithEvents FooterLabel As System.Windows.Forms.Label
-    Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents ItemTextBox As System.Windows.Forms.TextBox
     Friend WithEvents BusinessTypeTextBox As System.Windows.Forms.TextBox
     Friend WithEvents RepresentativeTextBox As System.Windows.Forms.TextBox
     Friend WithEvents CompanyNameTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label5V As System.Windows.Forms.Label
 
 End Class

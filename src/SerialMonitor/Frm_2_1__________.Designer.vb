@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Frm_2_1_문자발송_내역보기
     Inherits System.Windows.Forms.Form

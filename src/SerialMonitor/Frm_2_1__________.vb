@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 
-Namespace SerialMonitor
+Namespace LANVOLOR
 ''' <summary>
 ''' Partial class; the controls and their layout come from InitializeComponent.
 ''' </summary>

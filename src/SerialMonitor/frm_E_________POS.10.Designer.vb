@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -6,21 +6,9 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents Button2 As System.Windows.Forms.PictureBox
     Friend WithEvents Button4 As System.Windows.Forms.PictureBox
     Friend WithEvents Button5 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button6 As System.Windows.Forms.PictureBox
     Friend WithEvents Button7 As System.Windows.Forms.PictureBox
     Friend WithEvents Button8 As System.Windows.Forms.PictureBox
     Friend WithEvents Button9 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button10 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button11 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button12 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button13 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button14 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button15 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button16 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button17 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button18 As System.Windows.Forms.PictureBox
-    Friend WithEvents Button19 As System.Windows.Forms.PictureBox
-    Friend WithEvents ProductGrid As System.Windows.Forms.DataGridView
     Friend WithEvents GridTextColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents GridTextColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

@@ -1,15 +1,12 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents printWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents mainButton As System.Windows.Forms.Button
     Friend WithEvents 주문식별코드등록ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents secondMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 변경ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Panel8 As System.Windows.Forms.Panel
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Btn_발행_HpY As System.Windows.Forms.Button
     Friend WithEvents Label13 As System.Windows.Forms.Label
@@ -19,16 +16,12 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents 해제_Rel As System.Windows.Forms.Button
     Friend WithEvents Panel6 As System.Windows.Forms.Panel
     Friend WithEvents 임시저장_Tmp As System.Windows.Forms.Button
-    Friend WithEvents detailGrid As System.Windows.Forms.DataGridView
     Friend WithEvents DirectorySearcher1 As System.DirectoryServices.DirectorySearcher
     Friend WithEvents VScrollBar1 As System.Windows.Forms.VScrollBar
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents BtnGiftPrint As System.Windows.Forms.Button
     Friend WithEvents NumberInput1 As NumberInputControl.NumberInput
     Friend WithEvents Panel9 As System.Windows.Forms.Panel
-    Friend WithEvents Button25 As System.Windows.Forms.Button
-    Friend WithEvents Button26 As System.Windows.Forms.Button
-    Friend WithEvents Button27 As System.Windows.Forms.Button
     Friend WithEvents actionButton0 As System.Windows.Forms.Button
 End Class
 End Namespace

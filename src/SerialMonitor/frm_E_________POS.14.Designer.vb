@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -22,7 +22,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents gridColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gridColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gridColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents titleLabel As System.Windows.Forms.Label
     Friend WithEvents footerButton As System.Windows.Forms.Button
     Friend WithEvents gridColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gridColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -30,6 +29,5 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents gridColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gridColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gridColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents footerPanel As Panel
 End Class
 End Namespace

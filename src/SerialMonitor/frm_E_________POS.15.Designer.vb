@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -11,7 +11,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents EighthButton2 As System.Windows.Forms.Button
     Friend WithEvents NinthButton As System.Windows.Forms.Button
     Friend WithEvents TenthButton2 As System.Windows.Forms.Button
-    Friend WithEvents RefreshTimer3 As System.Windows.Forms.Timer
     Friend WithEvents StatusLabel7 As System.Windows.Forms.Label
     Friend WithEvents PollTimer As System.Windows.Forms.Timer
     Friend WithEvents FirstTextColumn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -24,7 +24,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents lblLinkBtn As System.Windows.Forms.Label
     Friend WithEvents rtxtComment As System.Windows.Forms.RichTextBox
     Friend WithEvents 주문메모전송 As System.Windows.Forms.Button
-    Friend WithEvents label4 As System.Windows.Forms.Label
     Friend WithEvents rtxtTableOrder As System.Windows.Forms.RichTextBox
     Friend WithEvents 주문테이블적용 As System.Windows.Forms.Button
     Friend WithEvents txtTableNumber As System.Windows.Forms.MaskedTextBox

@@ -1,13 +1,11 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 
 #Region " 2. 선택한 일자의 내역 보기 "
-    Private Const DefaultColumnWidth As Integer = 50
 
     '=======================================================================================================================================
     '선택한 일자의 주문내역을 전체 내역에서 골라 표시하고, 처리상태별로 배경색/글자색을 지정
-    Private _selectedRowIndex As Integer
     Public Sub 선택한_일자_내역보기(ByVal S_선택일자 As String)
 
         ' Empties the display so no rows from the previously chosen day remain.

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -16,7 +16,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents InfoLabel4 As System.Windows.Forms.Label
     Friend WithEvents InfoLabel5 As System.Windows.Forms.Label
     Friend WithEvents OptionCheck1 As System.Windows.Forms.CheckBox
-    Friend WithEvents MapPanel4 As System.Windows.Forms.Panel
     Friend WithEvents InfoLabel6 As System.Windows.Forms.Label
     Friend WithEvents InfoLabel7 As System.Windows.Forms.Label
     Friend WithEvents CompactLayoutButton As System.Windows.Forms.Button

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.Drawing.Printing
 
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -6,14 +6,11 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents maskstockdate As System.Windows.Forms.MaskedTextBox
     Friend WithEvents maskstocknum As System.Windows.Forms.MaskedTextBox
     Friend WithEvents lbl_stockstoreCheck As System.Windows.Forms.Label
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents cb_outstoreGoods1 As System.Windows.Forms.ComboBox
     Friend WithEvents dg_tableOutOrderList As System.Windows.Forms.DataGridView
-    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
     Friend WithEvents dg_rOrderList As System.Windows.Forms.DataGridView
     Friend WithEvents timer_ordernumDate As System.Windows.Forms.Timer
     Friend WithEvents btn_orderConfirm As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents btn_deleteorder As System.Windows.Forms.Button
     Friend WithEvents cb_unitSelect As System.Windows.Forms.ComboBox
     Friend WithEvents btn_addorder As System.Windows.Forms.Button
@@ -21,7 +18,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents dg_orderInputGoods As System.Windows.Forms.DataGridView
     Friend WithEvents txtn_orderNum As TextBoxHint
     Friend WithEvents TabControl_allorder As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
     Friend WithEvents lbl_bacno As System.Windows.Forms.Label
     Friend WithEvents lbl_change As System.Windows.Forms.Label

@@ -1,12 +1,9 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents ZipCodeBox As System.Windows.Forms.MaskedTextBox
     Friend WithEvents CardNumberBox As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents ItemGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents SubtotalLabel As System.Windows.Forms.Label
-    Friend WithEvents ClearButton As System.Windows.Forms.Button
     Friend WithEvents SearchTextBox As System.Windows.Forms.TextBox
     Friend WithEvents NoteTextBox As System.Windows.Forms.TextBox
     Friend WithEvents ReferenceTextBox As System.Windows.Forms.TextBox
@@ -17,21 +14,13 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents PhoneHint As TextBoxHint
     Friend WithEvents AddressHint As TextBoxHint
     Friend WithEvents MapHostPanel As System.Windows.Forms.Panel
-    Friend WithEvents MapBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents MapCaptionLabel As System.Windows.Forms.Label
-    Friend WithEvents SaveButton2 As System.Windows.Forms.Button
     Friend WithEvents OrderGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents MapPanel3 As System.Windows.Forms.Panel
     Friend WithEvents CustomerNameBox As System.Windows.Forms.TextBox
-    Friend WithEvents DateLabel As System.Windows.Forms.Label
     Friend WithEvents StatusLabel4 As System.Windows.Forms.Label
     Friend WithEvents PriceLabel As System.Windows.Forms.Label
-    Friend WithEvents TaxLabel As System.Windows.Forms.Label
-    Friend WithEvents DiscountLabel As System.Windows.Forms.Label
-    Friend WithEvents CustomerLabel2 As System.Windows.Forms.Label
     Friend WithEvents InfoLabel As System.Windows.Forms.Label
     Friend WithEvents PhoneMaskBox As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents AddressTextBox As System.Windows.Forms.TextBox
     Friend WithEvents EmailTextBox As System.Windows.Forms.TextBox
 End Class
 End Namespace

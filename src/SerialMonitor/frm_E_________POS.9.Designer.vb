@@ -1,11 +1,7 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents StatusLabel3 As System.Windows.Forms.Label
-    Friend WithEvents ContentPanel2 As System.Windows.Forms.Panel
-    Friend WithEvents TotalLabel2 As System.Windows.Forms.Label
-    Friend WithEvents QuantityInput2 As NumberInputControl.NumberInput
     Friend WithEvents ProductImage As System.Windows.Forms.PictureBox
     Friend WithEvents LogoImage As System.Windows.Forms.PictureBox
     Friend WithEvents MapImage As System.Windows.Forms.PictureBox

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
@@ -22,7 +22,6 @@ Partial Public Class frm_E상점주문지도포함_POS
     Friend WithEvents ThirdPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents FourthPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents FifthPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents TitleLabel3 As System.Windows.Forms.Label
     Friend WithEvents ThirdRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents ExtraTabPage As System.Windows.Forms.TabPage
     Friend WithEvents MousePanel As System.Windows.Forms.Panel

@@ -1,4 +1,4 @@
-Namespace SerialMonitor
+Namespace LANVOLOR
 Partial Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
@@ -9,12 +9,10 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents saveButton11 As System.Windows.Forms.Button
     Friend WithEvents printButton6 As System.Windows.Forms.Button
     Friend WithEvents clearButton5 As System.Windows.Forms.Button
-    Friend WithEvents cancelButton4 As System.Windows.Forms.Button
     Friend WithEvents confirmButton6 As System.Windows.Forms.Button
     Friend WithEvents returnButton2 As System.Windows.Forms.Button
     Friend WithEvents discountButton As System.Windows.Forms.Button
     Friend WithEvents buttonPanel5 As System.Windows.Forms.Panel
-    Friend WithEvents orderGrid5 As System.Windows.Forms.DataGridView
     Friend WithEvents resetButton As System.Windows.Forms.Button
     Friend WithEvents searchButton6 As System.Windows.Forms.Button
     Friend WithEvents totalLabel5 As System.Windows.Forms.Label
@@ -22,7 +20,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents nextButton As System.Windows.Forms.Button
     Friend WithEvents previousButton As System.Windows.Forms.Button
     Friend WithEvents customerButton As System.Windows.Forms.Button
-    Friend WithEvents taxCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents groupBox As System.Windows.Forms.GroupBox
 
 End Class

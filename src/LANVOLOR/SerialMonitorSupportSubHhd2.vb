@@ -1,0 +1,4 @@
+Namespace LANVOLOR
+Public Class SerialMonitorSupportSubHhd2
+End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace LANVOLOR
+Public Class SerialMonitorSupportSubHhd3
+End Class
+End Namespace

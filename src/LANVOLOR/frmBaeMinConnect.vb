@@ -1,0 +1,4 @@
+Namespace LANVOLOR
+Public Class frmBaeMinConnect
+End Class
+End Namespace
