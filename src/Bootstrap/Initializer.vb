@@ -40,5 +40,30 @@ Module Initializer
 
     Public SeventhCount As Integer = 0 ' id классификатора инструкции
     Public SixteenthText As String = "" ' наименование классификатора, в котором предусмотрена инструкция
+
+    Public AccountNumber As String = ""
+    Public StageId As Integer
+    ''' <summary>
+    ''' The discount in percent (3 means 3 %). The order screens compute the same discount,
+    ''' Int(amount * percent / 100), under three names, so DiscountRate and CommissionRate read and
+    ''' write this one field.
+    ''' </summary>
+    Public DiscountPercent As Integer
+    Public Property DiscountRate As Integer
+        Get
+            Return DiscountPercent
+        End Get
+        Set(value As Integer)
+            DiscountPercent = value
+        End Set
+    End Property
+    Public Property CommissionRate As Integer
+        Get
+            Return DiscountPercent
+        End Get
+        Set(value As Integer)
+            DiscountPercent = value
+        End Set
+    End Property
 End Module
 End Namespace

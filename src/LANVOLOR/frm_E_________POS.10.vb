@@ -211,9 +211,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         변환위치 = 0
 
-        변환위치 = InStr(CStr(CallByName(sender, StringTable.StringTable.GetString(366398), CallType.Get)), StringTable.StringTable.GetString(366410))
+        변환위치 = InStr(CStr(CallByName(sender, StringTable.StringTable.GetString(366398), Microsoft.VisualBasic.CallType.Get)), StringTable.StringTable.GetString(366410))
 
-        메모 = Mid(CStr(CallByName(sender, StringTable.StringTable.GetString(366416), CallType.Get)), 변환위치 + 1, Len(CallByName(sender, StringTable.StringTable.GetString(366428), CallType.Get)) - 변환위치 + 1)
+        메모 = Mid(CStr(CallByName(sender, StringTable.StringTable.GetString(366416), Microsoft.VisualBasic.CallType.Get)), 변환위치 + 1, Len(CallByName(sender, StringTable.StringTable.GetString(366428), Microsoft.VisualBasic.CallType.Get)) - 변환위치 + 1)
 
         Dim 입력된전화번호 As String = ""
 
