@@ -16,8 +16,9 @@ Namespace Media
         Private pendingFile As String = ""
         Private pendingVolume As Long = 0
 
-        <DllImport("winmm.dll", EntryPoint:="mciSendString")>
+        ' winmm.dll can't be loaded here: the call goes through the stand-in in Winmm.vb.
         Public Function mciSendString(command As String, returnString As StringBuilder, returnLength As Integer, callback As IntPtr) As Long
+            Return Winmm.mciSendString(command, returnString, returnLength, callback)
         End Function
 
         Private Declare Auto Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal deviceId As Long, ByVal message As Long, ByVal flags As Long, ByRef params As MciCommandParams) As Long

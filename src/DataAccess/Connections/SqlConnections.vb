@@ -15,5 +15,21 @@ Module SqlConnections
     Public DbConnection5 As New LANVOLOR.DBClass(GetString(703384), 1433)
     Public DbConnection6 As New LANVOLOR.DBClass(GetString(703406), 1433)
     Public DbConnection7 As New LANVOLOR.DBClass(GetString(703428), 1433)
+
+    ''' <summary>
+    ''' The program's main connection, the one ServerSetup.ConnectionSetup.ConfigureConnection sets up;
+    ''' callers that name Database or ScalarQuery mean DbConnection1.
+    ''' </summary>
+    Public ReadOnly Property Database As LANVOLOR.DBClass
+        Get
+            Return DbConnection1
+        End Get
+    End Property
+
+    Public ReadOnly Property ScalarQuery As LANVOLOR.DBClass
+        Get
+            Return DbConnection1
+        End Get
+    End Property
 End Module
 End Namespace

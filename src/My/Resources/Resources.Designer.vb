@@ -438,5 +438,299 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+
+        Friend ReadOnly Property ACK_MSG() As String
+            Get
+                Return ResourceManager.GetString("ACK_MSG", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ATE_RS() As String
+            Get
+                Return ResourceManager.GetString("ATE_RS", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ATE_RS_ERR() As String
+            Get
+                Return ResourceManager.GetString("ATE_RS_ERR", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property BARS_RS() As String
+            Get
+                Return ResourceManager.GetString("BARS_RS", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property BEL_CHR() As String
+            Get
+                Return ResourceManager.GetString("BEL_CHR", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property CRLF_MSG() As String
+            Get
+                Return ResourceManager.GetString("CRLF_MSG", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property CU_MSG() As String
+            Get
+                Return ResourceManager.GetString("CU_MSG", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ETH_CHIP_END1() As String
+            Get
+                Return ResourceManager.GetString("ETH_CHIP_END1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ETH_CHIP_FILTER() As String
+            Get
+                Return ResourceManager.GetString("ETH_CHIP_FILTER", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property ETH_CHIP_REV1() As String
+            Get
+                Return ResourceManager.GetString("ETH_CHIP_REV1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FHDM_SFP28() As String
+            Get
+                Return ResourceManager.GetString("FHDM_SFP28", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FHDM_SFP28_NAME() As String
+            Get
+                Return ResourceManager.GetString("FHDM_SFP28_NAME", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV1() As String
+            Get
+                Return ResourceManager.GetString("FW_REV1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV4_() As String
+            Get
+                Return ResourceManager.GetString("FW_REV4_", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV4_2() As String
+            Get
+                Return ResourceManager.GetString("FW_REV4_2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV4_4() As String
+            Get
+                Return ResourceManager.GetString("FW_REV4_4", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV4_5() As String
+            Get
+                Return ResourceManager.GetString("FW_REV4_5", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV4_8() As String
+            Get
+                Return ResourceManager.GetString("FW_REV4_8", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV6_3() As String
+            Get
+                Return ResourceManager.GetString("FW_REV6_3", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV6_4() As String
+            Get
+                Return ResourceManager.GetString("FW_REV6_4", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV6_5() As String
+            Get
+                Return ResourceManager.GetString("FW_REV6_5", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV6_6() As String
+            Get
+                Return ResourceManager.GetString("FW_REV6_6", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV6_8() As String
+            Get
+                Return ResourceManager.GetString("FW_REV6_8", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FW_REV_END() As String
+            Get
+                Return ResourceManager.GetString("FW_REV_END", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC3_TA() As String
+            Get
+                Return ResourceManager.GetString("HCC3_TA", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_DET_REV1() As String
+            Get
+                Return ResourceManager.GetString("HCC9_DET_REV1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_DET_REV2() As String
+            Get
+                Return ResourceManager.GetString("HCC9_DET_REV2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_INFO_REV1() As String
+            Get
+                Return ResourceManager.GetString("HCC9_INFO_REV1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_INFO_REV2() As String
+            Get
+                Return ResourceManager.GetString("HCC9_INFO_REV2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_INFO_REV3() As String
+            Get
+                Return ResourceManager.GetString("HCC9_INFO_REV3", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_INFO_REV4() As String
+            Get
+                Return ResourceManager.GetString("HCC9_INFO_REV4", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_RV() As String
+            Get
+                Return ResourceManager.GetString("HCC9_RV", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_RV_NAME() As String
+            Get
+                Return ResourceManager.GetString("HCC9_RV_NAME", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC9_TB() As String
+            Get
+                Return ResourceManager.GetString("HCC9_TB", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC_DET() As String
+            Get
+                Return ResourceManager.GetString("HCC_DET", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC_DET_NAME() As String
+            Get
+                Return ResourceManager.GetString("HCC_DET_NAME", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC_MB() As String
+            Get
+                Return ResourceManager.GetString("HCC_MB", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC_MB_RV() As String
+            Get
+                Return ResourceManager.GetString("HCC_MB_RV", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HCC_MB_RV_NAME() As String
+            Get
+                Return ResourceManager.GetString("HCC_MB_RV_NAME", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MCU_INFO_CUT() As String
+            Get
+                Return ResourceManager.GetString("MCU_INFO_CUT", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MCU_INFO_END1() As String
+            Get
+                Return ResourceManager.GetString("MCU_INFO_END1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MCU_INFO_END2() As String
+            Get
+                Return ResourceManager.GetString("MCU_INFO_END2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MCU_INFO_REV1() As String
+            Get
+                Return ResourceManager.GetString("MCU_INFO_REV1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MCU_INFO_REV2() As String
+            Get
+                Return ResourceManager.GetString("MCU_INFO_REV2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MOTHRBOARD_RV() As String
+            Get
+                Return ResourceManager.GetString("MOTHRBOARD_RV", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property MOTHRBOARD_RV_NAME() As String
+            Get
+                Return ResourceManager.GetString("MOTHRBOARD_RV_NAME", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property NONE_RS_1() As String
+            Get
+                Return ResourceManager.GetString("NONE_RS_1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property NONE_RS_ERR() As String
+            Get
+                Return ResourceManager.GetString("NONE_RS_ERR", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property STATUS() As String
+            Get
+                Return ResourceManager.GetString("STATUS", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

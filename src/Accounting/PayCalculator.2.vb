@@ -1,0 +1,301 @@
+Namespace Accounting
+''' <summary>
+''' The names under which the screens and SettingsLoader reach the pay state. Where a caller's name
+''' stands for a member PayCalculator already has (the same test, the same formula), it is that
+''' member under the caller's name; the rest are the module's own fields, typed from their use.
+''' </summary>
+Partial Module PayCalculator
+
+    ''' <summary>
+    ''' The surcharge switch (0 or 1) that UpdateSurcharge, CalculateTimeSurcharge and the store
+    ''' path set and ApplySurcharge multiplies by SurchargeAmount.
+    ''' </summary>
+    Public Property CurrentSurchargeState As Integer
+        Get
+            Return SurchargeActive
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeActive = value
+        End Set
+    End Property
+
+    Public Property AdjustSign As Integer
+        Get
+            Return SurchargeActive
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeActive = value
+        End Set
+    End Property
+
+    Public Property PolicyMode As Integer
+        Get
+            Return SurchargeActive
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeActive = value
+        End Set
+    End Property
+
+    Public Property SurchargeRate As Integer
+        Get
+            Return SurchargeActive
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeActive = value
+        End Set
+    End Property
+
+    Public Property RateMode As Integer
+        Get
+            Return SurchargeActive
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeActive = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The surcharge amount (or summed percentage after CalculateTimeSurcharge) that goes with the
+    ''' switch above.
+    ''' </summary>
+    Public Property AdjustAmount As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    Public Property PolicyPoints As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    Public Property SurchargeUnit As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    Public Property BaseSurcharge As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    Public Property ExtraMinutes As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    Public Property SurchargeFee As Integer
+        Get
+            Return SurchargeAmount
+        End Get
+        Set(ByVal value As Integer)
+            SurchargeAmount = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The time-window state: 1 while a time window applies.
+    ''' </summary>
+    Public Property TimeSurchargeState As Integer
+        Get
+            Return RateState
+        End Get
+        Set(ByVal value As Integer)
+            RateState = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The amount ApplySurcharge last started from.
+    ''' </summary>
+    Public Property BaseFee As Long
+        Get
+            Return LastBaseAmount
+        End Get
+        Set(ByVal value As Long)
+            LastBaseAmount = value
+        End Set
+    End Property
+
+    ' Call and rule numbers the screens hand to the fee calculation; ApplySurcharge logs them.
+    Public FeeMode As Integer = 0
+    Public Rate As Integer = 0
+    Public DefaultRate As Integer = 0
+    Public PriceMode As Integer = 0
+    Public RoundingMode As Integer = 0
+    Public FareRule As Integer = 0
+    Public DateTimeKind As Integer = 0
+
+    Public ExtraFee As Long = 0
+    Public CommissionFee As Long = 0
+
+    ' Night start day and surcharge number of the schedule, and the values the order screen keeps
+    ' for comparing them.
+    Public NightStartDay As Integer = 0
+    Public NightSurchargeNo As Integer = 0
+    Public SurchargeA As Integer = 0
+    Public SurchargeB As Integer = 0
+    Public SurchargeState2 As Integer = 0
+    Public SurchargeState3 As Integer = 0
+    Public StateValue1 As Integer = 0
+    Public StateValue2 As Integer = 0
+
+    ' The agency's own check window, compared as "yyyyMMddHH" text, and its mode.
+    Public 내대리점시작시간 As String = ""
+    Public 내대리점체크끝시각 As String = ""
+    Public 내대리점체크시작시각 As Integer = 0
+    Public 로그인시고급기능적용 As Integer = 0
+    Public 고급기능할증시간세부설정_활성화_창열기 As Integer = 0
+    Public 처리건수 As Integer = 0
+
+    ' The store record last read by SettingsLoader.LoadReadingRecord.
+    Public CurrentStartTime As String = ""
+    Public CurrentEndTime As String = ""
+    Public CurrentRecordId As Long = 0
+    Public CurrentGroupId As Long = 0
+    Public CurrentTypeId As Integer = 0
+    Public CurrentValue1 As Long = 0
+    Public CurrentValue2 As Long = 0
+    Public CurrentValue3 As Long = 0
+
+    ' The settings row SettingsLoader.LoadSettingsRecord reads, and the copy it keeps as loaded.
+    Public SanityRate As Integer = 0
+    Public LimitAdjustFlag As Integer = 0
+    Public LimitAdjustText As String = ""
+    Public WellName As String = ""
+    Public GasInjWellName As String = ""
+    Public BlockMultiplier As String = ""
+    Public FfdFlag As Long = 0
+    Public GasInfluxFlag As String = ""
+    Public PvtValue As Long = 0
+    Public PhaseMode As Integer = 0
+    Public Rse As Long = 0
+    Public DpNumber As Integer = 0
+    Public SavedGasInjWellName As String = ""
+    Public SavedBlockMultiplier As String = ""
+    Public SavedFfdFlag As Long = 0
+    Public SavedPvtValue As Long = 0
+    Public SavedPhaseMode As Integer = 0
+    Public SavedRse As Long = 0
+    Public OilFlow As Integer = 0
+    Public WaterFlow As Integer = 0
+
+    Partial Public Structure PayRecord
+        Dim RecordId As Long
+        Dim GroupId As Long
+        Dim TypeId As Integer
+        Dim StartTime As String
+        Dim EndTime As String
+        Dim Value1 As Long
+        Dim Value2 As Long
+        Dim Value3 As Long
+        Dim Code As Integer
+        Dim UseSaturday As Integer
+        Dim SaturdaySurcharge As Long
+        Dim UseFlatSurcharge As Integer
+        Dim FlatSurcharge As Long
+        Dim UseTimeSurcharge As Integer
+        Dim TimeSurchargePerHour As Long
+
+        ''' <summary>
+        ''' The time window of the record is the start and end time it was loaded with.
+        ''' </summary>
+        Public ReadOnly Property TimeSurchargeStart As String
+            Get
+                Return StartTime
+            End Get
+        End Property
+
+        Public ReadOnly Property TimeSurchargeEnd As String
+            Get
+                Return EndTime
+            End Get
+        End Property
+    End Structure
+
+    ''' <summary>
+    ''' The schedule of an account and campaign: LoadRates.
+    ''' </summary>
+    Public Sub LoadSurchargeSchedule(ByVal accountKey As String, ByVal campaignKey As String)
+        LoadRates(accountKey, campaignKey)
+    End Sub
+
+    ''' <summary>
+    ''' Night window, weekend and fixed units for a time of day: UpdateSurcharge.
+    ''' </summary>
+    Public Sub CheckSurchargeState(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
+        UpdateSurcharge(timeOfDay, callType, changed, count, units)
+    End Sub
+
+    Public Sub switch_orderConentBrandConfig(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
+        UpdateSurcharge(timeOfDay, callType, changed, count, units)
+    End Sub
+
+    ''' <summary>
+    ''' Base, window and weekday percentages for now: CalculateTimeSurcharge.
+    ''' </summary>
+    Public Sub 할증상태점검하기_2020_2_7_DB(ByRef changed As Boolean, ByVal callType As Integer, ByVal applyBase As Integer)
+        CalculateTimeSurcharge(changed, callType, applyBase)
+    End Sub
+
+    Public Sub switch_orderConentDefaultConfig(ByRef changed As Boolean, ByVal callType As Integer, ByVal applyBase As Integer)
+        CalculateTimeSurcharge(changed, callType, applyBase)
+    End Sub
+
+    ''' <summary>
+    ''' An amount with the current surcharge applied: ApplySurcharge.
+    ''' </summary>
+    Public Sub AdjustFee(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub CalculateFee(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub CalculateDeduction(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub ApplyRate(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub ApplyExtraCharge(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub Calculate(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub CalculateFare(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+    Public Sub ConvertAddDateTime(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
+        ApplySurcharge(callId, finalAmount, amount)
+    End Sub
+
+End Module
+End Namespace
