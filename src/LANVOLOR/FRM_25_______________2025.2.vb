@@ -141,7 +141,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     End Sub
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These are cleared before the read, which sets them again when the shop has cards.
         ' SixthCount and FourteenthText are not cleared here because both branches of the read
@@ -185,7 +185,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     End Sub
 
 
-    Private Sub OnFirstRowSelected(sender As Object, e As EventArgs)
+    Private Sub OnFirstRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택1.Click
         ' This does nothing unless the list has at least one row. Each picture handler reads row
         ' n-1 and stores n as SeventhCount.
         If GetHistoryGrid().RowCount < 1 Then
@@ -200,7 +200,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드내역표시하기(1)
     End Sub
 
-    Private Sub OnSecondRowSelected(sender As Object, e As EventArgs)
+    Private Sub OnSecondRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택2.Click
         If GetHistoryGrid().RowCount < 2 Then
             Exit Sub
         End If
@@ -213,7 +213,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드내역표시하기(2)
     End Sub
 
-    Private Sub OnThirdRowSelected(sender As Object, e As EventArgs)
+    Private Sub OnThirdRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택3.Click
 
         ' This guard keeps a click on a picture whose card is not in the list from reading past
         ' the last row.
@@ -229,7 +229,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드내역표시하기(3)
     End Sub
 
-    Private Sub OnFourthRowSelected(sender As Object, e As EventArgs)
+    Private Sub OnFourthRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택4.Click
         If GetHistoryGrid().RowCount < 4 Then
             Exit Sub
         End If
@@ -242,7 +242,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드내역표시하기(4)
     End Sub
 
-    Private Sub OnResetClick(sender As Object, e As EventArgs)
+    Private Sub OnResetClick(sender As Object, e As EventArgs) Handles Btn_카드직접입.Click
         ' Only the selected card's iSequence is cleared. The other shared card values stay until
         ' another card is picked or the form loads again.
         Initializer.SixteenthText = ""

@@ -13,39 +13,39 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Friend WithEvents Label13 As System.Windows.Forms.Label
 
 
-    Private Sub OnDigitsOnlyKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnDigitsOnlyKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TXT_카드번호1.KeyPress, TXT_카드번호2.KeyPress, TXT_카드번호3.KeyPress, TXT_카드번호4.KeyPress, TXT_유효기간월.KeyPress, TXT_유효기간년.KeyPress
         ' Control keys are let through so Backspace and similar keys still work.
         If (Char.IsDigit(e.KeyChar) = False) And (Char.IsControl(e.KeyChar) = False) Then    '숫자이외엔 동작않게 하기
             e.Handled = True
         End If
     End Sub
 
-    Private Sub OnFirstGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnFirstGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호1.KeyUp
         ' Focus moves on once a group holds four digits.
         If Text결제번호_1.Text.Length = 4 Then
             Text결제번호_2.Focus()
         End If
     End Sub
 
-    Private Sub OnSecondGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnSecondGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호2.KeyUp
         If Text결제번호_2.Text.Length = 4 Then
             Text결제번호_3.Focus()
         End If
     End Sub
 
-    Private Sub OnThirdGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnThirdGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호3.KeyUp
         If Text결제번호_3.Text.Length = 4 Then
             Text결제번호_4.Focus()
         End If
     End Sub
 
-    Private Sub OnFourthGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnFourthGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호4.KeyUp
         If Text결제번호_4.Text.Length = 4 Then
             Text유효기간_월.Focus()
         End If
     End Sub
 
-    Private Sub OnMonthKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnMonthKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_유효기간월.KeyUp
         If Text유효기간_월.Text.Length = 2 Then
             ' Only months 1 to 12 move on to the year. Anything else is cleared so it can be typed
             ' again.
@@ -59,9 +59,9 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         End If
     End Sub
 
-    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs)
+    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs) Handles Btn_카드_자동충전_설정.Click
         ' The result code is set before saving, so it holds even if the save fails.
-        SessionState.FormResult = 3
+        SessionState.g충전선택구분 = 3
 
         '-----------------------------------------------
         '- 카드 1번째로 지정
@@ -115,7 +115,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     End Sub
 
-    Private Sub OnShowPanelClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnShowPanelClick(sender As System.Object, e As System.EventArgs) Handles Btn_확인.Click
         lab결제여부.Visible = True
     End Sub
 
@@ -291,12 +291,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     End Sub
 
-    Private Sub OnExitClick(sender As Object, e As EventArgs)
-        SessionState.FormResult = 3
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles Btn_카드추가등록2.Click
+        SessionState.g충전선택구분 = 3
         Me.Close()
     End Sub
 
-    Private Sub OnResetClick2(sender As Object, e As EventArgs)
+    Private Sub OnResetClick2(sender As Object, e As EventArgs) Handles Button2.Click
         ' The shared card number is cleared too, not just the boxes on this form.
         Initializer.SixteenthText = ""
         PicCircle2.Visible = False
@@ -309,30 +309,30 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Label카드번호_아이폰위.Visible = True
     End Sub
 
-    Private Sub OnCloseClick(sender As Object, e As EventArgs)
+    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles btn_종료하기2.Click, Btn_취소.Click
         Me.Close()
     End Sub
 
-    Private Sub OnCharge1Click(sender As Object, e As EventArgs)
+    Private Sub OnCharge1Click(sender As Object, e As EventArgs) Handles Button1.Click
         충전하기(1)
     End Sub
 
-    Private Sub OnSelectOption1Click(sender As Object, e As EventArgs)
+    Private Sub OnSelectOption1Click(sender As Object, e As EventArgs) Handles btn_선택.Click
         SessionState.SelectResult = 1
         Me.Close()
     End Sub
 
-    Private Sub OnCharge2Click(sender As Object, e As EventArgs)
+    Private Sub OnCharge2Click(sender As Object, e As EventArgs) Handles btn_충전하기2.Click
         충전하기(2)
     End Sub
 
-    Private Sub OnCancelClick(sender As Object, e As EventArgs)
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles btn_선택_안함.Click
         SessionState.SelectResult = 1
         Me.Close()
     End Sub
 
-    Private Sub OnQuitClick(sender As Object, e As EventArgs)
-        SessionState.FormResult = 3
+    Private Sub OnQuitClick(sender As Object, e As EventArgs) Handles Btn_카드추가등록3.Click
+        SessionState.g충전선택구분 = 3
         Me.Close()
     End Sub
 

@@ -21,6 +21,29 @@ Public Class Frm_0_암호입력_상점
     Dim blnbackground As Boolean = False
     Dim strver As String = ""
 
+    ' 방식 for a settings file that holds none of the five run modes 환경설정자료읽기 knows; of
+    ' those five it is the one 암호검사 loads the password for.
+    Const 실행방식 As String = "대리점실행_개별"
+    ' The text frm_환경설정 writes in place of a password that is not to be kept.
+    Const gstr_초기화 As String = "풀어공백즈"
+
+    ' Other screens name the login's boxes by these names.
+    Friend ReadOnly Property tb_아이디 As TextBox
+        Get
+            Return IdTextBox
+        End Get
+    End Property
+    Friend ReadOnly Property tb_상점입력 As TextBox
+        Get
+            Return PasswordTextBox
+        End Get
+    End Property
+    Friend ReadOnly Property chk_사용 As CheckBox
+        Get
+            Return RememberCheckBox
+        End Get
+    End Property
+
     Public Sub 서버기본읽기()
         환경설정자료읽기()
         If SessionState.방식 = "" Then
@@ -70,7 +93,7 @@ Public Class Frm_0_암호입력_상점
         shellLink.Save()
     End Sub
 
-    Private Sub Form5_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form5_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
 
     End Sub
@@ -114,7 +137,7 @@ Public Class Frm_0_암호입력_상점
         SessionState.전국지사암호 = tmp암호
     End Sub
 
-    Private Sub label_size_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub label_size_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SizeLabel.Click
 
     End Sub
 
@@ -420,7 +443,7 @@ Public Class Frm_0_암호입력_상점
                 Call MsgBox("업그레이드 후 사용 가능합니다", vbCritical)
                 Me.Close()
                 Exit Sub
-            Case "대리점실행"
+            Case "대리점실행", "상점"
                 아이디 = Me.IdTextBox.Text
                 암호 = Me.PasswordTextBox.Text
                 If 아이디.Trim <> "" Then

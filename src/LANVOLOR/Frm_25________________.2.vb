@@ -14,7 +14,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         카드충전_읽은내역_txt기록()
     End Sub
 
-    Private Sub OnRegisterClick(sender As Object, e As EventArgs)
+    Private Sub OnRegisterClick(sender As Object, e As EventArgs) Handles AllAutoChargeButton.Click
         카드충전_상점자료_읽어오기()
         카드충전_읽은내역_txt기록()
     End Sub

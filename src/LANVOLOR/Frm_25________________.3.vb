@@ -125,7 +125,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
 
     End Sub
 
-    Private Sub Btn_결제요청_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_결제요청_Click(sender As Object, e As EventArgs) Handles SubmitButton.Click
 
         If SelectedRowIndex = 0 Then
         Else
@@ -144,18 +144,18 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
 
     End Sub
 
-    Private Sub CardNumberBox_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub CardNumberBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CardNumberBox.KeyPress
         If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then
             If e.KeyChar <> "." Then e.Handled = True
         End If
     End Sub
 
-    Private Sub CardGroup_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub CardGroup_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
 
     End Sub
 
-    Private Sub CloseButton_Click(sender As Object, e As EventArgs)
-        Monitoring.SessionState.isDialoged = 1
+    Private Sub CloseButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
+        Monitoring.SessionState.g신청완료여부 = 1
         Me.Close()
     End Sub
 

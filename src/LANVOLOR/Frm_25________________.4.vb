@@ -103,12 +103,12 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         Loop
     End Function
 
-    Private Sub OnCardGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnCardGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles RegisteredCardsGrid.CellClick
 
     End Sub
 
 
-    Private Sub OnCardGridCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnCardGridCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles RegisteredCardsGrid.CellMouseDown
         ' Header cells report -1 indexes and are ignored.
         If e.RowIndex < 0 Or e.ColumnIndex < 0 Then Return
         Dim Sel_Row As Integer = e.RowIndex
@@ -265,7 +265,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     End Sub
 
 
-    Private Sub OnCardPart1KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnCardPart1KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CardNumber1TextBox.KeyDown
         ' KeyDown fires before the key's character is added, so the length seen here excludes the
         ' current keystroke.
         If e.KeyCode = Keys.Enter Or GetCardNumber1TextBox().Text.Length = 4 Then
@@ -273,18 +273,18 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         End If
     End Sub
 
-    Private Sub OnCardPart2KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnCardPart2KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CardNumber2TextBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetCardNumber2TextBox().Text.Length = 4 Then
             GetEmailBox().Focus()
         End If
     End Sub
 
-    Private Sub OnCardPart3KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnCardPart3KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles EmailBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetEmailBox().Text.Length = 4 Then
             GetAddressBox().Focus()
         End If
     End Sub
-    Private Sub OnCardPart4KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnCardPart4KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AddressBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetAddressBox().Text.Length = 4 Then
             GetCvcBox().Focus()
         End If
@@ -292,25 +292,25 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     ''' <summary>
     ''' GetCvcBox holds the month and GetExpiryBox the year; focus goes month, year, then password.
     ''' </summary>
-    Private Sub OnExpiryMonthKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnExpiryMonthKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CvcBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetCvcBox().Text.Length = 2 Then
             GetExpiryBox().Focus()
         End If
     End Sub
 
-    Private Sub OnExpiryYearKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnExpiryYearKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ExpiryBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetExpiryBox().Text.Length = 2 Then
             GetCardPassword2TextBox().Focus()
         End If
     End Sub
 
-    Private Sub OnCvcKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnCvcKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CardPassword2TextBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetCardPassword2TextBox().Text.Length = 2 Then
             GetSubmitButton().Focus()
         End If
     End Sub
 
-    Private Sub OnLoadClearCardItems(sender As System.Object, e As System.EventArgs)
+    Private Sub OnLoadClearCardItems(sender As System.Object, e As System.EventArgs) Handles AddNewButton.Click
         SelectedRowIndex = 0
         카드항목지우기()
     End Sub
@@ -327,7 +327,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         GetCvcBox().Text = ""
     End Sub
 
-    Private Sub OnCardPanelLoad(sender As Object, e As EventArgs)
+    Private Sub OnCardPanelLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
     End Sub
@@ -336,14 +336,14 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     ''' Each radio handler acts only for the radio that became checked, so the handler of the
     ''' unchecked one does nothing.
     ''' </summary>
-    Private Sub OnCardModeChecked(sender As Object, e As EventArgs)
+    Private Sub OnCardModeChecked(sender As Object, e As EventArgs) Handles BusinessRadio.CheckedChanged
         If GetBusinessRadio().Checked = True Then
             GetPersonalCardPanel().Visible = False
             GetBusinessNumberPanel().Visible = True
         End If
     End Sub
 
-    Private Sub OnAccountModeChecked(sender As Object, e As EventArgs)
+    Private Sub OnAccountModeChecked(sender As Object, e As EventArgs) Handles PersonalCardRadio.CheckedChanged
         If GetPersonalCardRadio().Checked = True Then
             GetPersonalCardPanel().Visible = True
             GetBusinessNumberPanel().Visible = False

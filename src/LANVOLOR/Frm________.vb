@@ -8,7 +8,7 @@ Public Class Frm_배달요금_추가
     Public Sub 배달요금_변경하기_start()
         Me.Show()
         항목초기화()
-        SessionState.변경배달요금 = 0
+        SessionState.g_Jaro_Basic_Cost3 = 0
         추가배달요금 = 0
         금액표시하기()
 
@@ -56,22 +56,22 @@ Public Class Frm_배달요금_추가
     End Sub
     Public Sub 금액표시하기()
 
-        ExistingFeeLabel.Text = Format(SessionState.배달요금, "#,##0원")
+        ExistingFeeLabel.Text = Format(SessionState.g_Jaro_Basic_Cost, "#,##0원")
         AddedAmountLabel.Text = Format(추가배달요금, "#,##0원")
         ' Recomputed on every display; e.g. a fee of 3,000 plus an added 1,500 gives 4,500.
-        SessionState.변경배달요금 = SessionState.배달요금 + 추가배달요금
-        ChangedFeeLabel.Text = Format(SessionState.변경배달요금, "#,##0원")
+        SessionState.g_Jaro_Basic_Cost3 = SessionState.g_Jaro_Basic_Cost + 추가배달요금
+        ChangedFeeLabel.Text = Format(SessionState.g_Jaro_Basic_Cost3, "#,##0원")
 
     End Sub
 
     Private Sub btn_배달요금추가완료_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
-        Frm_E상점주문지도포함_POS.tc속성로켓4_복사_복사_복사_2.Text = Format(SessionState.변경배달요금, "#,##0원")
+        Frm_E상점주문지도포함_POS.tc속성로켓4_복사_복사_복사_2.Text = Format(SessionState.g_Jaro_Basic_Cost3, "#,##0원")
         Me.Close()
     End Sub
 
     Private Sub btn_배달요금추가_취소_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         ' Resets the new fee to the existing one so a cancel leaves the order unchanged.
-        SessionState.변경배달요금 = SessionState.배달요금
+        SessionState.g_Jaro_Basic_Cost3 = SessionState.g_Jaro_Basic_Cost
         Me.Close()
     End Sub
 

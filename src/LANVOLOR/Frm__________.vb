@@ -3,6 +3,13 @@ Imports Bootstrap
 Namespace LANVOLOR
 Public Class Frm_가상계좌번경_공지
 
+    ' The store's virtual account number, as loaded into SessionState.
+    Private ReadOnly Property global_가상계좌 As String
+        Get
+            Return CStr(Monitoring.SessionState.AccountNumber)
+        End Get
+    End Property
+
     Private Sub lab_가상계좌_Click(sender As Object, e As EventArgs) Handles lab_가상계좌.Click
 
     End Sub

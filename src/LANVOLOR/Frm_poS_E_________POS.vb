@@ -96,7 +96,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' These are the baseline visibilities. The branches below switch single items only, so an
         ' item they leave alone keeps this value.
-        get_ShopMenuItem().Visible = True
+        ShopMenuItem.Visible = True
         GetPrintMenuItem2().Visible = False
         GetSaveMenuItem().Visible = False
         GetMenuItem2().Visible = False
@@ -154,14 +154,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                                     GetMenuItem3().Visible = False
                                     GetMenuItemOne().Visible = True
                                 Case Else
-                                    get_FileMenuItem().Visible = False
+                                    fileMenuItem.Visible = False
 
                             End Select
                         End If
                         GetPrintMenuItem3().Visible = False
                     Case Else
                         GetFifthMenuItem().Visible = False
-                        get_ShopMenuItem().Visible = False
+                        ShopMenuItem.Visible = False
                         GetSaveMenuItem().Visible = False
                         GetMenuItem2().Visible = False
                         GetPrintMenuItem2().Visible = False
@@ -170,7 +170,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         GetMenuItem5().Visible = False
                         GetMenuItem7().Visible = False
                         GetMenuItem6().Visible = False
-                        get_FileMenuItem().Visible = False
+                        fileMenuItem.Visible = False
                         If Bootstrap.Initializer.SecondCount = 1 Then
                             Select Case S_품목
                                 Case S_구분값6
@@ -187,12 +187,12 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetFifthMenuItem().Visible = True
                 MenuItemSave().Visible = False
                 GetMenuItem3().Visible = False
-                get_FileMenuItem().Visible = False
+                fileMenuItem.Visible = False
 
                 If Monitoring.SessionState.UseInterfaceMenu = 1 Then
-                    get_FileMenuItem().Visible = True
+                    fileMenuItem.Visible = True
                 Else
-                    get_FileMenuItem().Visible = False
+                    fileMenuItem.Visible = False
                 End If
                 GetPrintMenuItem3().Visible = True
 
@@ -201,11 +201,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' This runs after the item switch, so with the interface menu off these items stay hidden
         ' whatever the switch set.
         If Monitoring.SessionState.UseInterfaceMenu = 0 Then
-            get_FileMenuItem().Visible = False
+            fileMenuItem.Visible = False
             GetFirstMenuItem().Visible = False
             GetSecondMenuItem().Visible = False
-            get_FileMenuItem().Visible = False
-            get_ExitMenuItem().Visible = False
+            fileMenuItem.Visible = False
+            exitMenuItem.Visible = False
         End If
 
 
@@ -222,11 +222,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 DeletedSlipId = GetOrderGrid().Rows(e.RowIndex).Cells(Dgr_접수_주문번호).Value
                 GetThirdMenuItem().Visible = True
                 GetFifthMenuItem().Visible = False
-                get_ShopMenuItem().Visible = False
+                ShopMenuItem.Visible = False
 
                 Call Tools.GridHelper.ShowCellContextMenu(sender, e, GetOrderGrid(), GetGridMenu())
             Case Else
-                get_ShopMenuItem().Visible = True
+                ShopMenuItem.Visible = True
                 Dim S_품목_최종상태 As String
                 S_품목_최종상태 = ""
                 If GetOrderGrid().Rows(e.RowIndex).Cells(Dgr_최종상태).Value Is Nothing Then
@@ -264,71 +264,71 @@ Partial Public Class frm_E상점주문지도포함_POS
                             GetMenuItem1().Visible = True
                     End Select
                 Else
-                    get_ShopMenuItem().Visible = False
+                    ShopMenuItem.Visible = False
                 End If
 
                 If Monitoring.SessionState.UseInterfaceMenu = 1 Then
                     Select Case ShopType
                         Case "현재인터페이스를 사용하지 않는 콜봇인 경우"
-                            get_ExitMenuItem().Visible = True
-                            get_FileMenuItem().Visible = False
+                            exitMenuItem.Visible = True
+                            fileMenuItem.Visible = False
                         Case Else
-                            get_ExitMenuItem().Visible = False
+                            exitMenuItem.Visible = False
 
                             ' Items sorting after "배차중" hide the file, first and second items.
                             ' Exactly "배차중" with DiscountType 2 leaves them as already set.
-                            ' Everything else shows the file item and get_MenuItem1.
+                            ' Everything else shows the file item and menuItem1.
                             If S_품목 > "배차중" Then
-                                get_FileMenuItem().Visible = False
+                                fileMenuItem.Visible = False
                                 GetFirstMenuItem().Visible = False
                                 GetSecondMenuItem().Visible = False
 
                             ElseIf S_품목 = "배차중" And DiscountType = 2 Then
                             Else
-                                get_FileMenuItem().Visible = True
-                                get_MenuItem1().Visible = True
+                                fileMenuItem.Visible = True
+                                menuItem1.Visible = True
                             End If
                     End Select
                 Else
-                    get_ExitMenuItem().Visible = False
+                    exitMenuItem.Visible = False
                 End If
 
 
-                ' For "즉배", print item 3 and get_MenuItem1 end up visible whatever ShopType is.
+                ' For "즉배", print item 3 and menuItem1 end up visible whatever ShopType is.
                 ' Only "완료" also shows the exit item.
                 If S_품목 = "즉배" Then
                     If ShopType = "완료" Then
                         GetPrintMenuItem3().Visible = True
-                        get_ExitMenuItem().Visible = True
+                        exitMenuItem.Visible = True
                     End If
                     GetPrintMenuItem3().Visible = True
-                    get_MenuItem1().Visible = True
+                    menuItem1.Visible = True
                 End If
 
-                ' This is called before the auto-link block below, so the get_MenuItem1 and
-                ' get_MenuItem2 changes there happen after it.
+                ' This is called before the auto-link block below, so the menuItem1 and
+                ' menuItem2 changes there happen after it.
                 Call Tools.GridHelper.ShowCellContextMenu(sender, e, GetOrderGrid(), GetGridMenu())
 
         End Select
 
-        ' With auto-link off, both get_MenuItem1 and get_MenuItem2 are hidden, overriding anything
+        ' With auto-link off, both menuItem1 and menuItem2 are hidden, overriding anything
         ' the branches above set.
         If Monitoring.SessionState.UseAutoLinkOnReceipt = 1 Then  '''' 접수시점 자동링크 사용시에만 사용하는 부분임.
             If S_품목 < "배차중" Then
                 If ShopType = "정상" Then
-                    get_MenuItem1().Visible = False
-                    get_MenuItem2().Visible = True
+                    menuItem1.Visible = False
+                    menuItem2.Visible = True
                 Else
-                    get_MenuItem1().Visible = True
-                    get_MenuItem2().Visible = False
+                    menuItem1.Visible = True
+                    menuItem2.Visible = False
                 End If
             Else
-                get_MenuItem2().Visible = False
-                get_MenuItem1().Visible = False
+                menuItem2.Visible = False
+                menuItem1.Visible = False
             End If
         Else   '''' 접수시점 자동링크 사용시에만 사용하는 부분임.
-            get_MenuItem2().Visible = False
-            get_MenuItem1().Visible = False
+            menuItem2.Visible = False
+            menuItem1.Visible = False
         End If '''' 접수시점 자동링크 사용시에만 사용하는 부분임.
 
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             POS_프린트내용이_있는지검사()
             ' On positive ticks the clock shows 24-hour time only. On the other ticks the line
             ' below shows the date with 12-hour "hh".
-            get_InfoLabel4().Text = Format(현재시각, "HH:mm:ss")
+            InfoLabel4.Text = Format(현재시각, "HH:mm:ss")
             ' Both branches keep the header and footer texts the same. Only the colours and the
             ' detail caption differ between ticks.
             If GetBorderPanel().Visible = True Then
@@ -114,7 +114,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetFooterLabel().Text = "일반접수 OFF"
             End If
             ' "hh" is 12-hour, so 14:05 shows as 02:05 here.
-            get_InfoLabel4().Text = Format(현재시각, "yy년MM월dd hh:mm:ss")
+            InfoLabel4.Text = Format(현재시각, "yy년MM월dd hh:mm:ss")
 
         End If
 
@@ -133,7 +133,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' More than 99 minutes is shown as immediate dispatch, and both adjust buttons are
         ' disabled.
         If SessionState.AddMinusConfig_분단위 > 99 Then
-            get_HeaderLabel().Text = "  즉시 배차 "
+            HeaderLabel.Text = "  즉시 배차 "
             GetNinthButton2().Enabled = False
             GetEighthButton().Enabled = False
         Else
@@ -142,7 +142,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' With 10 minutes extra, 5 minutes store processing and a current time of 12:00, the
             ' label shows 12:15.
             OrderSangtapTime = DateAdd(DateInterval.Minute, SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값, 현재시각)
-            get_InfoLabel3().Text = Format(OrderSangtapTime, "HH:mm")
+            InfoLabel3.Text = Format(OrderSangtapTime, "HH:mm")
             '추가옵션에 분단위로 최소배차시간 늘림
 
             Dim F_할증 As String
@@ -166,11 +166,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 0
                     GetHeaderPanel6().Visible = False
                     GetFooterPanel().Visible = False
-                    get_HeaderLabel().Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
+                    HeaderLabel.Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
                 Case 1
                     GetHeaderPanel6().Visible = True
                     GetFooterPanel().Visible = False
-                    get_HeaderLabel().Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
+                    HeaderLabel.Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
 
                     If SessionState.상점정보_조회됨 Then
                         GetTitleLabel6().Text = ""
@@ -179,7 +179,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 2
                     GetHeaderPanel6().Visible = True
                     GetFooterPanel().Visible = False
-                    get_HeaderLabel().Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
+                    HeaderLabel.Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
 
                     If SessionState.상점정보_조회됨 Then
                         GetTitleLabel6().Text = ""
@@ -189,7 +189,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 3
                     GetHeaderPanel6().Visible = True
                     GetFooterPanel().Visible = True
-                    get_HeaderLabel().Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
+                    HeaderLabel.Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
 
                     If SessionState.상점정보_조회됨 Then
                         GetSubtitleLabel().Text = ""
@@ -201,7 +201,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case Else
                     GetHeaderPanel6().Visible = False
                     GetFooterPanel().Visible = False
-                    get_HeaderLabel().Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
+                    HeaderLabel.Text = (SessionState.AddMinusConfig_분단위 + SessionState.추가_상점_처리시간값) & "분간 " & SessionState.배차대기문구 & F_할증
             End Select
         End If
         현재영업시간인지확인하기()
@@ -230,7 +230,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         ' When the connection check fails, the link flag is switched off and
                         ' MapTimer is started.
                         SessionState.ConnectionManager.ConfigBaeMinConnectUseFlag(False)
-                        get_MapTimer().Start()
+                        mapTimer.Start()
                     Else
                         GetSearchButton5().BackColor = Color.WhiteSmoke
                         GetLabel7().Text = "브랜드 콜연동   "

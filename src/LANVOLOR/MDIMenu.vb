@@ -99,7 +99,7 @@ Public Class MDIMenu
         frm_환경설정.ShowDialog()
     End Sub
 
-    Private Sub btn공지_Click_1(sender As Object, e As EventArgs)
+    Private Sub btn공지_Click_1(sender As Object, e As EventArgs) Handles 사용자권한설정ToolStripMenuItem1.Click
         ' Only ErrorCode 1 passes. The record is saved before the permission dialog opens.
         If Monitoring.SessionState.ErrorCode = 1 Then
             Monitoring.SessionState.PermissionItem = "사용자권한설정"
@@ -123,7 +123,7 @@ Public Class MDIMenu
         End If
     End Sub
 
-    Private Sub btn삭제_Click(sender As Object, e As EventArgs)
+    Private Sub btn삭제_Click(sender As Object, e As EventArgs) Handles 주문관리ToolStripMenuItem.Click
         If Monitoring.SessionState.AccessLevel = "허용" Then
             Dim 긴급팝업 As New frm_E상점주문지도포함_POS
             긴급팝업.MdiParent = Me
@@ -197,7 +197,7 @@ Public Class MDIMenu
 
     End Sub
 
-    Private Sub 거리요금제설정하기ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 거리요금제설정하기ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 거리요금제설정하기ToolStripMenuItem.Click
         On Error Resume Next
         If Monitoring.SessionState.AccessLevel = "지사" Then
 
@@ -261,7 +261,7 @@ Public Class MDIMenu
         End If
     End Sub
 
-    Private Sub 배달원ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 배달원ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 배달원ToolStripMenuItem.Click
 
     End Sub
 

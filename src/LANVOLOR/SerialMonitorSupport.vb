@@ -269,6 +269,11 @@ Public Class SerialMonitorSupport
     End Function
 
     Private Sub InitFileWatcher()
+        ' The setting BAEMIN_REPORT_PATH puts the report folder elsewhere on this machine.
+        If ("" & Environment.GetEnvironmentVariable("BAEMIN_REPORT_PATH")) <> "" Then
+            msBaeMinIncomeReportPath = Environment.GetEnvironmentVariable("BAEMIN_REPORT_PATH")
+        End If
+
         If System.IO.Directory.Exists(msBaeMinIncomeReportPath) = False Then
             Exit Sub
         End If

@@ -42,7 +42,7 @@ Partial Public Class SerialMonitorSupportInternal
         str_Rank &= "" & lineN & "" & str_NeedCr & "" & lineN & ""
         str_Rank &= ""
         ' Every call sets LastResult to ETX.
-        AppState.SessionState.LastResult = Chr(HED.ETX)
+        Monitoring.SessionState.LastResult = Chr(HED.ETX)
 
         Return str_Rank
     End Function

@@ -41,7 +41,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The connection check runs only when this marker is absent from the response.
         If (sValTmp.IndexOf(StringTable.StringTable.GetString(12276)) < 0) Then
-            If (SerialMonitorSupport.RalnerelMinCheckConnected()) Then
+            If (SerialMonitorSupport.BaeMinCheckConnected()) Then
                 Return StringTable.StringTable.GetString(12288)
             End If
             If (sValTmp.IndexOf(StringTable.StringTable.GetString(12358)) >= 0) Then

@@ -74,7 +74,7 @@ Partial Public Class SerialMonitorSupportInternal
             Resposta &= StringTable.StringTable.GetString(80118)
 
             ' LastResult is set only when a full record is returned.
-            AppState.SessionState.LastResult = StringTable.StringTable.GetString(80170)
+            Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(80170)
 
             Return Resposta
 
@@ -122,7 +122,7 @@ Partial Public Class SerialMonitorSupportInternal
             ' closing piece.
             Resposta &= StringTable.StringTable.GetString(80522)
 
-            AppState.SessionState.LastResult = StringTable.StringTable.GetString(80580)
+            Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(80580)
 
             Return Resposta
 
@@ -186,7 +186,7 @@ Partial Public Class SerialMonitorSupportInternal
 
             ' The LastResult value is specific to this layout, so a caller can tell which builder
             ' produced the last record.
-            AppState.SessionState.LastResult = StringTable.StringTable.GetString(81118)
+            Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(81118)
 
             Return Resposta
 

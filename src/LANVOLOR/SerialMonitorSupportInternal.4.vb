@@ -155,7 +155,7 @@ Partial Public Class SerialMonitorSupportInternal
         s1 += StringTable.GetString(18376)
 
         ' LastResult is set only after the full report is built, never on the early returns above.
-        AppState.SessionState.LastResult = StringTable.GetString(18448)
+        Monitoring.SessionState.LastResult = StringTable.GetString(18448)
 
         Return s1
     End Function
@@ -234,7 +234,7 @@ Partial Public Class SerialMonitorSupportInternal
         s1 += StringTable.GetString(18744)
 
         ' Set only on the success path, after the report text is complete.
-        AppState.SessionState.LastResult = StringTable.GetString(18816)
+        Monitoring.SessionState.LastResult = StringTable.GetString(18816)
 
         Return s1
     End Function
@@ -358,7 +358,7 @@ Partial Public Class SerialMonitorSupportInternal
         s1 += StringTable.GetString(19262)
 
         ' LastResult is written only when this report completes, after the text is built.
-        AppState.SessionState.LastResult = StringTable.GetString(19334)
+        Monitoring.SessionState.LastResult = StringTable.GetString(19334)
 
         Return s1
     End Function

@@ -99,7 +99,7 @@ Partial Public Class SerialMonitorSupportInternal
         Result = Result & vbNewLine
 
         ' This is set only on the full path, so every early return leaves LastResult as it was.
-        AppState.SessionState.LastResult = "Completed"
+        Monitoring.SessionState.LastResult = "Completed"
         Return Result
     End Function
 
@@ -174,7 +174,7 @@ Partial Public Class SerialMonitorSupportInternal
         Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Input_Voltage_at_Band_Edge" & Chr(9) & Input_Voltage_at_Band_Edge & Chr(9) & "Ch" & n3 & vbNewLine
         Result = Result & vbNewLine
 
-        AppState.SessionState.LastResult = "Completed"
+        Monitoring.SessionState.LastResult = "Completed"
         Return Result
     End Function
 
@@ -243,7 +243,7 @@ Partial Public Class SerialMonitorSupportInternal
         Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & n3 & vbNewLine
         Result = Result & vbNewLine
 
-        AppState.SessionState.LastResult = "Completed"
+        Monitoring.SessionState.LastResult = "Completed"
         Return Result
     End Function
 

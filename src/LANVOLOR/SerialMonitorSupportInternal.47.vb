@@ -134,7 +134,7 @@ Partial Public Class SerialMonitorSupportInternal
         LOCresult &= StringTable.StringTable.GetString(116250)
 
         ' This is set on every call, whether or not any field was found in y.
-        AppState.SessionState.LastResult = StringTable.StringTable.GetString(116322)
+        Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(116322)
         Return LOCresult
     End Function
 
@@ -242,7 +242,7 @@ Partial Public Class SerialMonitorSupportInternal
         LOCresult &= StringTable.StringTable.GetString(116998)
 
         ' This is recorded on every call, regardless of what was extracted.
-        AppState.SessionState.LastResult = StringTable.StringTable.GetString(117070)
+        Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(117070)
         Return LOCresult
     End Function
 

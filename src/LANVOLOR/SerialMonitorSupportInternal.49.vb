@@ -203,10 +203,10 @@ Partial Public Class SerialMonitorSupportInternal
         ' fault.
         If svLine.IndexOf(StringTable.StringTable.GetString(123392)) >= 0 Or svLine.IndexOf(StringTable.StringTable.GetString(123404)) >= 0 Then
             strResult &= StringTable.StringTable.GetString(123418)
-            AppState.SessionState.LastResult = StringTable.StringTable.GetString(123470)
+            Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(123470)
         Else
             strResult &= StringTable.StringTable.GetString(123484)
-            AppState.SessionState.LastResult = StringTable.StringTable.GetString(123556)
+            Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(123556)
         End If
 
         Return strResult

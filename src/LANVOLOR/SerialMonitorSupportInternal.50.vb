@@ -112,7 +112,7 @@ Partial Public Class SerialMonitorSupportInternal
         report &= StringTable.GetString(124192)
 
         ' LastResult is written only after the report has been fully built.
-        AppState.SessionState.LastResult = StringTable.GetString(124264)
+        Monitoring.SessionState.LastResult = StringTable.GetString(124264)
         Return report
     End Function
 
@@ -179,7 +179,7 @@ Partial Public Class SerialMonitorSupportInternal
             report = report & StringTable.GetString(124654) & hpt & StringTable.GetString(124668) & category & StringTable.GetString(124674) & hpt & StringTable.GetString(124690)
             report &= StringTable.GetString(124696)
 
-            AppState.SessionState.LastResult = StringTable.GetString(124768)
+            Monitoring.SessionState.LastResult = StringTable.GetString(124768)
             Return report
         End If
     End Function
@@ -281,7 +281,7 @@ Partial Public Class SerialMonitorSupportInternal
         report = report & StringTable.GetString(125270) & hpt & StringTable.GetString(125284) & category & StringTable.GetString(125290) & hpt & StringTable.GetString(125306)
         report &= StringTable.GetString(125312)
 
-        AppState.SessionState.LastResult = StringTable.GetString(125384)
+        Monitoring.SessionState.LastResult = StringTable.GetString(125384)
         Return report
     End Function
 

@@ -164,7 +164,7 @@ Partial Public Class SerialMonitorSupportInternal
 		str = String.Concat(Tarray)
 		str = str & StringTable.GetString(155036)
 		' LastResult is written only after the record is complete.
-		AppState.SessionState.LastResult = StringTable.GetString(155108)
+		Monitoring.SessionState.LastResult = StringTable.GetString(155108)
 		Return str
 	End Function
 
@@ -327,7 +327,7 @@ Partial Public Class SerialMonitorSupportInternal
 						str = String.Concat(Tarray)
 						str = str & StringTable.GetString(155842)
 						' LastResult is set only on this full-success path.
-						AppState.SessionState.LastResult = StringTable.GetString(155914)
+						Monitoring.SessionState.LastResult = StringTable.GetString(155914)
 						Return str
 					End If
 				End If

@@ -81,7 +81,7 @@ Partial Public Class SerialMonitorSupportInternal
         rowHtml &= StringTable.StringTable.GetString(23344)
 
         ' LastResult is written only once a row has been built.
-        AppState.SessionState.LastResult = StringTable.StringTable.GetString(23404)
+        Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(23404)
         ' The append happens only while the searched text is absent from _collectedOutput.
         If _collectedOutput.IndexOf(StringTable.StringTable.GetString(23414)) < 0 Then _collectedOutput &= StringTable.StringTable.GetString(23466)
 
@@ -133,7 +133,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         rowHtml &= StringTable.StringTable.GetString(23776)
 
-        AppState.SessionState.LastResult = StringTable.StringTable.GetString(23824)
+        Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(23824)
 
         Return rowHtml
     End Function
@@ -192,7 +192,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         rowHtml &= StringTable.StringTable.GetString(24166)
 
-        AppState.SessionState.LastResult = StringTable.StringTable.GetString(24238)
+        Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(24238)
 
         Return rowHtml
     End Function

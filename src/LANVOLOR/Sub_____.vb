@@ -108,7 +108,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         SavedTotal = 0
 
 
-        get_MapPanel4().Visible = False
+        mapPanel4.Visible = False
 
 
         IsAddressEditing = True '묶음콜 첫번째 콜인가?
@@ -124,7 +124,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
         _isUpdatingOrder = True '묶음콜 접수 중 
-        주문전표_수정하기_통합_20160630()
+        주문전표_수정하기_통합_20160630_XXX()
 
         ' Reset straight after the edit call, so _isUpdatingOrder is True only while that call
         ' runs.
@@ -172,7 +172,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' On failure the grid's data source is left unchanged.
         If DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(sql, _centerAgencyAdapter, _centerAgencyTable) = False Then Exit Sub
 
-        get_OrderGrid2().DataSource = _centerAgencyTable
+        orderGrid2.DataSource = _centerAgencyTable
 
 
     End Sub
@@ -223,14 +223,14 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' ReportProgress throws InvalidOperationException unless the worker has
         ' WorkerReportsProgress set.
-        get_LoadWorker().ReportProgress(4)
+        loadWorker.ReportProgress(4)
 
-        get_LoadWorker().ReportProgress(3)
+        loadWorker.ReportProgress(3)
 
-        get_LoadWorker().ReportProgress(1)
+        loadWorker.ReportProgress(1)
 
 
-        get_LoadWorker().ReportProgress(2)
+        loadWorker.ReportProgress(2)
 
     End Sub
 

@@ -342,7 +342,7 @@ Public Class frm_환경설정
 
     End Sub
 
-    Private Sub RefreshDeliveryTime_Click(sender As Object, e As EventArgs)
+    Private Sub RefreshDeliveryTime_Click(sender As Object, e As EventArgs) Handles OrderTimeCheckBox.Click
         배달시간설정()
     End Sub
 

@@ -47,7 +47,7 @@ Public Class frm_공지작성
         ' Widths must be loaded before 기본내용읽기, because 공지읽어오기 applies them to the notice grid.
         GridSize읽어오기()
 
-        If SessionState.g사용자종류 = "대리점" Then
+        If SessionState.AccessLevel = "대리점" Then
             ServerBox.Visible = True
             DealerBox.Visible = True
         End If
@@ -64,7 +64,7 @@ Public Class frm_공지작성
 
     End Sub
     Public Sub 기본내용읽기()
-        If SessionState.g사용자종류 = "대리점" Then
+        If SessionState.AccessLevel = "대리점" Then
             대리점읽어오기()
             공지읽어오기()
         Else
@@ -150,7 +150,7 @@ Public Class frm_공지작성
         간지시작 = "( (공지출력시작일자>='" & s날짜 & "') and (공지출력시작일자<='" & s종료일자 & "'))"
         s쿼리 = ""
         s쿼리 = "Select 공지출력시작일자,컨텐츠,전송일자,계약시작일자,계약종료일자 From T_PMS_EventScript"
-        If (SessionState.g사용자종류 = "대리점") Then
+        If (SessionState.AccessLevel = "대리점") Then
             s쿼리 = s쿼리 & "  where " & 간지시작
             s쿼리 = s쿼리 & " order by 전송일자"
         Else
@@ -237,7 +237,7 @@ Public Class frm_공지작성
 
         For loopi = 0 To maxrow - 1
             If (StoreGrid.Rows(loopi).Selected = True) Then
-                If (SessionState.g사용자종류 = "대리점") Then
+                If (SessionState.AccessLevel = "대리점") Then
                     s쿼리 = StoreGrid.Rows(loopi).Cells("상점명").Value.ToString
                     lngSN = Me.StoreGrid.Rows(loopi).Cells("상점ID").Value
                     ' Title is overwritten with each selected store name and written as the second
@@ -282,14 +282,14 @@ Public Class frm_공지작성
         s쿼리 = s쿼리 & "insert into T_PMS_EventScript (전송컴터ID,전송일자,소속대리점ID,상점명,상점ID,컨텐츠,수정자ID,"
         s쿼리 = s쿼리 & "EventSN,"
         s쿼리 = s쿼리 & "공지출력시작일자,공지출력종료일자) values ("
-        If SessionState.g사용자종류 = "대리점" Then
+        If SessionState.AccessLevel = "대리점" Then
             s쿼리 = s쿼리 & "'" & gcurDate & "'"
             s쿼리 = s쿼리 & ",'" & Replace(SessionState.Title, "'", "''") & "'"
             s쿼리 = s쿼리 & ",'" & Replace(Trim(s상점명), "'", "''") & "'"
             s쿼리 = s쿼리 & ",'" & Replace(NoticeText.Text, "'", "''") & "'"
             s쿼리 = s쿼리 & ",0"
             s쿼리 = s쿼리 & ",''"
-            s쿼리 = s쿼리 & ",'" & SessionState.g사용자종류 & "'"
+            s쿼리 = s쿼리 & ",'" & SessionState.AccessLevel & "'"
             s쿼리 = s쿼리 & "," & CStr(SessionState.g공지보내기시작번호)
             s쿼리 = s쿼리 & ",'','')"
         Else
@@ -310,7 +310,7 @@ Public Class frm_공지작성
     End Sub
 
 
-    Private Sub TimeButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TimeButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimeButton.Click
 
     End Sub
 
@@ -362,7 +362,7 @@ Public Class frm_공지작성
             MqttSessionManager.RequestStop()
             ' 변수변경
             SessionState.g운영모드 = ServerBox.Text
-            g12NdrRBeXEo42d31O.ConnectionSetup.ConfigureConnection()
+            ServerSetup.ConnectionSetup.ConfigureConnection()
             ApplicationHelpers.AppConfig.ServerSetting = SessionState.gServerSetting
             SettingsLoader.RunAll()
             ' 대리점콤보박스 

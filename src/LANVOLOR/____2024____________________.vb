@@ -148,8 +148,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' at SubTabs.Height - 32 + I_지명_더할것 - I_탄력. Example: default screen, search active,
             ' summary visible gives Top = 202 + 67 + 32 - 47 = 254 and Height = H - 258.
             GetItemGrid3().Top = 202 + I_더할것 + I_지명_더할것 - I_상단_보정
-            GetItemGrid3().Height = get_SubTabs().Height + I_상단_보정 - 234 - I_더할것 - I_탄력
-            GetItemGrid3().Width = get_SubTabs().Width - 14
+            GetItemGrid3().Height = SubTabs.Height + I_상단_보정 - 234 - I_더할것 - I_탄력
+            GetItemGrid3().Width = SubTabs.Width - 14
 
         Else
 
@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Narrow map example with default screen, search active and summary visible: Top = 188
             ' + 55 + 32 - 36 = 239 and Height = H + 36 - 214 + 24 - 55 - 4 - 28 = H - 241, so the
             ' bottom sits at H - 2.
-            GetItemGrid3().Height = get_SubTabs().Height + I_상단_보정 - 214 + 24 - I_더할것 - I_탄력 - 28
+            GetItemGrid3().Height = SubTabs.Height + I_상단_보정 - 214 + 24 - I_더할것 - I_탄력 - 28
 
         End If
 
@@ -290,10 +290,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     End If
                     IsTimerPending = False '2012-01-18
-                    get_RefreshTimer2().Stop()
+                    refreshTimer2.Stop()
                     ' Stop then Start restarts the interval, so the refresh fires only after the
                     ' last key press.
-                    get_RefreshTimer2().Start()
+                    refreshTimer2.Start()
 
                 Else
                     txt_주소즐겨찾기_input1().Text = ""
@@ -315,14 +315,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Exit Sub
 
             Case "지우기"
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
 
                 txt_주소즐겨찾기_input1().HintDetails.HintText = StringTable.StringTable.GetString(481620)
                 초기화면버턴누른효과(0, 1)
                 GetSearchTextBox().Focus()
                 IsTimerPending = False '2012-01-18
 
-                get_RefreshTimer2().Stop()
+                refreshTimer2.Stop()
                 Exit Sub
         End Select
 
@@ -332,8 +332,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             txt_주소즐겨찾기_input1().SelectionStart = txt_주소즐겨찾기_input1().Text.Length
             txt_주소즐겨찾기_input1().SelectionLength = 0
             IsTimerPending = False '2012-01-18
-            get_RefreshTimer2().Stop()
-            get_RefreshTimer2().Start()
+            refreshTimer2.Stop()
+            refreshTimer2.Start()
         Else
             txt_주소즐겨찾기_input1().Text = ""
             txt_주소즐겨찾기_input1().Text = ""

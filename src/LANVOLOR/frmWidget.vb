@@ -36,6 +36,53 @@ Public Class frmWidget
 
     Dim mCliClk As Object = False
 
+    ' The widget's size, position and opacity are the same values frm_이미지조정 keeps in
+    ' SessionState (WidgetWidth/Height/Top/Left/Opacity); these names point at them.
+    Private Property g_int_VSize As Integer
+        Get
+            Return SessionState.WidgetWidth
+        End Get
+        Set(value As Integer)
+            SessionState.WidgetWidth = value
+        End Set
+    End Property
+    Private Property g_int_HSize As Integer
+        Get
+            Return SessionState.WidgetHeight
+        End Get
+        Set(value As Integer)
+            SessionState.WidgetHeight = value
+        End Set
+    End Property
+    Private Property g_int_VTop As Integer
+        Get
+            Return SessionState.WidgetTop
+        End Get
+        Set(value As Integer)
+            SessionState.WidgetTop = value
+        End Set
+    End Property
+    Private Property g_int_VLeft As Integer
+        Get
+            Return SessionState.WidgetLeft
+        End Get
+        Set(value As Integer)
+            SessionState.WidgetLeft = value
+        End Set
+    End Property
+    Private Property g_int_VABL As Integer
+        Get
+            Return SessionState.WidgetOpacity
+        End Get
+        Set(value As Integer)
+            SessionState.WidgetOpacity = value
+        End Set
+    End Property
+    Dim g_bln_화면_최대화 As Boolean
+    Dim g_bln_StartUp As Boolean
+    Dim g_bln_작업위젯사용 As Boolean
+    Dim g_int_작업형태 As Integer
+
 
     Private Sub frmWidget_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 

@@ -373,9 +373,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             If GetBorderPanel().Visible = True Then
 
             Else
-                If get_PreviewBrowser().Visible = True Then
+                If PreviewBrowser.Visible = True Then
                     GetProductPanel().Visible = False
-                    get_PreviewBrowser().Visible = False
+                    PreviewBrowser.Visible = False
                     GetHeaderPanel3().Visible = False
                 End If
             End If

@@ -202,7 +202,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Monitoring.SessionState.CallerPhoneNumber = _pendingPhoneNumber
             고객관리_해당전표_처리결과_완료표시하기()
             _phoneInputMode = 3
-            Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
+            ARS_이미_있는고객_조회후_접수준비하기()
         End If
     End Sub
 
@@ -281,7 +281,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Makes 고객전화_접속_신규처리 keep this row's time instead of stamping the current time; that
         ' method clears the flag again.
         _isCallOpen = True
-        Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
+        ARS_이미_있는고객_조회후_접수준비하기()
     End Sub
 
     Public Sub 고객전화_접속_신규처리()

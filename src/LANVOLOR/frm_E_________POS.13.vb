@@ -20,7 +20,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         PhoneState = 0
         HasValidAddress = True
         GetListPanel().Visible = False '선택한 지역명 표시 리스트 숨긴다
-        get_MapHostPanel().Visible = False
+        MapHostPanel.Visible = False
         GetAddressInputBox().Text = ""
 
         GetItemGrid3().Visible = False
@@ -34,7 +34,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If Monitoring.SessionState.Index = 1 Then
 
             ViewMode = 3
-            get_SubTabs().TabPages(0).Text = StringTable.StringTable.GetString(371524)
+            SubTabs.TabPages(0).Text = StringTable.StringTable.GetString(371524)
             GetLinesGrid().Visible = False
             GetPrintButton3().Visible = False
             구역지정우선_거리요금제_읽은_가나다지역_있을경우_첫화면표시()
@@ -60,7 +60,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetPaymentPanel2().Visible = True
 
                 GetAddressInputBox().HintDetails.HintText = StringTable.StringTable.GetString(371548) 'hint설정
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetInfoLabel().Visible = True
                 GetInfoLabel().BringToFront()
 
@@ -129,7 +129,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 _addressLines(13) = Monitoring.SessionState.업종
                 _addressLines(16) = Monitoring.SessionState.X좌표
                 _addressLines(17) = Monitoring.SessionState.Y좌표
-                get_MapCaptionLabel().Text = _addressLines(6)
+                MapCaptionLabel.Text = _addressLines(6)
 
             End If
             ' This lets the label changes repaint before control returns. Pending input events can
@@ -178,7 +178,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub 고객관리에서_주소읽어왔을경우()
         GetListPanel().Visible = False '선택한 지역명 표시 리스트 숨긴다
-        get_MapHostPanel().Visible = False
+        MapHostPanel.Visible = False
         If Monitoring.SessionState.읽은주소 <> "" Then
         Else
             If Monitoring.SessionState.지도확인여부 = True Then
@@ -251,7 +251,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If GetInfoLabel().Visible = True Then BookmarkMatched = 1
         ' The distance fare is used only when the footer is visible and both MapX and MapY are
         ' filled. In every other case the fixed fare is used.
-        If get_FooterPanel().Visible = True Then
+        If FooterPanel.Visible = True Then
             If MapY = "" Or MapX = "" Then
                 BookmarkMatched = 1
             Else
@@ -291,7 +291,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' From here on, a failing statement is skipped and the next one runs, so later lines can
         ' run even when earlier ones did not.
         On Error Resume Next
-        get_InputTextBox().Text = "" : CType(GetFaxPhoneBox(), TextBox).Text = "" : 화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
+        InputTextBox.Text = "" : CType(GetFaxPhoneBox(), TextBox).Text = "" : 화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
         Monitoring.SessionState.정확지명선택 = False : Dim 지명있음 As Boolean = False
         ' The combo placeholder text counts as no place name.
         If GetCustomerComboBox().Text <> "" And GetCustomerComboBox().Text <> StringTable.StringTable.GetString(371816) Then
@@ -337,11 +337,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             Dim 높이 As Integer
             Dim 너비 As Integer
             너비 = 0 : 높이 = 0
-            높이 = get_PreviewBrowser().Height : 너비 = get_PreviewBrowser().Width
+            높이 = PreviewBrowser.Height : 너비 = PreviewBrowser.Width
             GetItemGrid3().Left = GetPaymentPanel2().Left + 1
             GetSummaryPanel6().Visible = True
             If IsSearchActive = True Then
-                GetMapPanel().Visible = True : get_PreviewBrowser().Visible = False : GetProductPanel().Visible = False : GetHeaderPanel3().Visible = False
+                GetMapPanel().Visible = True : PreviewBrowser.Visible = False : GetProductPanel().Visible = False : GetHeaderPanel3().Visible = False
             Else
                 동선택후_지명_TOP_LEFT_20170627(0)
                 GetMapPanel().Visible = False

@@ -267,15 +267,15 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             Call 고객관리_수신전화_내역읽기()
 
-            get_StoreComboBox().Items.Clear()
+            StoreComboBox.Items.Clear()
 
-            get_StoreComboBox().Items.Add("제목")
-            get_StoreComboBox().Items.Add("통화요약")
+            StoreComboBox.Items.Add("제목")
+            StoreComboBox.Items.Add("통화요약")
 
-            get_StoreComboBox().Items.Add("후속조치")
-            get_StoreComboBox().Items.Add("미처리")
-            get_StoreComboBox().Items.Add("해결")
-            get_StoreComboBox().SelectedItem = "제목"
+            StoreComboBox.Items.Add("후속조치")
+            StoreComboBox.Items.Add("미처리")
+            StoreComboBox.Items.Add("해결")
+            StoreComboBox.SelectedItem = "제목"
 
         End If
 

@@ -22,39 +22,39 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case StringTable.StringTable.GetString(385484)
                     ' Each Case sets a picture and, where present, its index button. Assigning
                     ' Image shares the same Image object rather than copying it.
-                    GetPicture06().BackgroundImage = GetPictureBox7().Image : GetSlipPictureBox().BackgroundImage = get_ConsonantGaMoButton().Image
+                    GetPicture06().BackgroundImage = GetPictureBox7().Image : GetSlipPictureBox().BackgroundImage = ConsonantGaMoButton.Image
                 Case StringTable.StringTable.GetString(385490)
-                    GetPicture04().BackgroundImage = GetPictureBox5().Image : get_ConsonantNaButton().BackgroundImage = GetImageSlot36().Image
+                    GetPicture04().BackgroundImage = GetPictureBox5().Image : ConsonantNaButton.BackgroundImage = GetImageSlot36().Image
                 Case StringTable.StringTable.GetString(385496)
-                    GetPicture02().BackgroundImage = GetPictureBox3().Image : GetMapPictureBox3().BackgroundImage = get_ConsonantDaMoButton().Image
+                    GetPicture02().BackgroundImage = GetPictureBox3().Image : GetMapPictureBox3().BackgroundImage = ConsonantDaMoButton.Image
                 Case StringTable.StringTable.GetString(385502)
-                    ProductImage25().BackgroundImage = GetPictureBox13().Image : get_ConsonantRaButton().BackgroundImage = GetImageSlot32().Image
+                    ProductImage25().BackgroundImage = GetPictureBox13().Image : ConsonantRaButton.BackgroundImage = GetImageSlot32().Image
                 Case StringTable.StringTable.GetString(385508)
-                    ProductImage23().BackgroundImage = GetPicture28().Image : get_ConsonantMaButton().BackgroundImage = GetImageSlot34().Image
+                    ProductImage23().BackgroundImage = GetPicture28().Image : ConsonantMaButton.BackgroundImage = GetImageSlot34().Image
                 Case StringTable.StringTable.GetString(385514)
-                    ProductImage21().BackgroundImage = GetPicture26().Image : get_ConsonantBaButton().BackgroundImage = GetImageSlot38().Image
+                    ProductImage21().BackgroundImage = GetPicture26().Image : ConsonantBaButton.BackgroundImage = GetImageSlot38().Image
                 Case StringTable.StringTable.GetString(385520)
-                    ProductImage20().BackgroundImage = GetPicture25().Image : get_ConsonantSaButton().BackgroundImage = GetImageSlot30().Image
+                    ProductImage20().BackgroundImage = GetPicture25().Image : ConsonantSaButton.BackgroundImage = GetImageSlot30().Image
                 Case StringTable.StringTable.GetString(385526)
-                    GetPicture05().BackgroundImage = GetPictureBox6().Image : get_ConsonantAButton().BackgroundImage = get_ConsonantAMoButton().Image
+                    GetPicture05().BackgroundImage = GetPictureBox6().Image : ConsonantAButton.BackgroundImage = ConsonantAMoButton.Image
                 Case StringTable.StringTable.GetString(385532)
-                    GetPicture03().BackgroundImage = GetPictureBox4().Image : get_ConsonantJaButton().BackgroundImage = GetImageSlot35().Image
+                    GetPicture03().BackgroundImage = GetPictureBox4().Image : ConsonantJaButton.BackgroundImage = GetImageSlot35().Image
                 Case StringTable.StringTable.GetString(385538)
-                    GetPicture01().BackgroundImage = GetPictureBox23().Image : get_ConsonantChaButton().BackgroundImage = GetImageSlot39().Image
+                    GetPicture01().BackgroundImage = GetPictureBox23().Image : ConsonantChaButton.BackgroundImage = GetImageSlot39().Image
                 Case StringTable.StringTable.GetString(385544)
-                    ProductImage24().BackgroundImage = GetPicture29().Image : get_ConsonantKaButton().BackgroundImage = GetImageSlot31().Image
+                    ProductImage24().BackgroundImage = GetPicture29().Image : ConsonantKaButton.BackgroundImage = GetImageSlot31().Image
                 Case StringTable.StringTable.GetString(385550)
-                    ProductImage22().BackgroundImage = GetPicture27().Image : get_ConsonantTaButton().BackgroundImage = GetImageSlot33().Image
+                    ProductImage22().BackgroundImage = GetPicture27().Image : ConsonantTaButton.BackgroundImage = GetImageSlot33().Image
                 Case StringTable.StringTable.GetString(385556)
-                    ProductImage19().BackgroundImage = GetPicture24().Image : get_ConsonantPaButton().BackgroundImage = GetImageSlot37().Image
+                    ProductImage19().BackgroundImage = GetPicture24().Image : ConsonantPaButton.BackgroundImage = GetImageSlot37().Image
                 Case StringTable.StringTable.GetString(385562)
-                    ProductImage18().BackgroundImage = GetPicture23().Image : get_ConsonantHaButton().BackgroundImage = GetImageSlot28().Image
+                    ProductImage18().BackgroundImage = GetPicture23().Image : ConsonantHaButton.BackgroundImage = GetImageSlot28().Image
                 Case StringTable.StringTable.GetString(385568)
                     ProductImage17().BackgroundImage = GetPicture22().Image
                 Case StringTable.StringTable.GetString(385574)
-                    get_ConsonantBButton().BackgroundImage = GetImageSlot29().Image
+                    ConsonantBButton.BackgroundImage = GetImageSlot29().Image
                 Case StringTable.StringTable.GetString(385580)
-                    get_ConsonantQButton().BackgroundImage = get_ConsonantQMoButton().Image
+                    ConsonantQButton.BackgroundImage = ConsonantQMoButton.Image
 
             End Select
         Else '20170127 버턴선택.
@@ -62,39 +62,39 @@ Partial Public Class frm_E상점주문지도포함_POS
             Select Case A
 
                 Case StringTable.StringTable.GetString(385586)
-                    GetPicture06().Image = GetPictureBox7().Image : GetSlipPictureBox().Image = get_ConsonantGaMoButton().Image
+                    GetPicture06().Image = GetPictureBox7().Image : GetSlipPictureBox().Image = ConsonantGaMoButton.Image
                 Case StringTable.StringTable.GetString(385592)
-                    GetPicture04().Image = GetPictureBox5().Image : get_ConsonantNaButton().Image = GetImageSlot36().Image
+                    GetPicture04().Image = GetPictureBox5().Image : ConsonantNaButton.Image = GetImageSlot36().Image
                 Case StringTable.StringTable.GetString(385598)
-                    GetPicture02().Image = GetPictureBox3().Image : GetMapPictureBox3().Image = get_ConsonantDaMoButton().Image
+                    GetPicture02().Image = GetPictureBox3().Image : GetMapPictureBox3().Image = ConsonantDaMoButton.Image
                 Case StringTable.StringTable.GetString(385604)
-                    ProductImage25().Image = GetPictureBox13().Image : get_ConsonantRaButton().Image = GetImageSlot32().Image
+                    ProductImage25().Image = GetPictureBox13().Image : ConsonantRaButton.Image = GetImageSlot32().Image
                 Case StringTable.StringTable.GetString(385610)
-                    ProductImage23().Image = GetPicture28().Image : get_ConsonantMaButton().Image = GetImageSlot34().Image
+                    ProductImage23().Image = GetPicture28().Image : ConsonantMaButton.Image = GetImageSlot34().Image
                 Case StringTable.StringTable.GetString(385616)
-                    ProductImage21().Image = GetPicture26().Image : get_ConsonantBaButton().Image = GetImageSlot38().Image
+                    ProductImage21().Image = GetPicture26().Image : ConsonantBaButton.Image = GetImageSlot38().Image
                 Case StringTable.StringTable.GetString(385622)
-                    ProductImage20().Image = GetPicture25().Image : get_ConsonantSaButton().Image = GetImageSlot30().Image
+                    ProductImage20().Image = GetPicture25().Image : ConsonantSaButton.Image = GetImageSlot30().Image
                 Case StringTable.StringTable.GetString(385628)
-                    GetPicture05().Image = GetPictureBox6().Image : get_ConsonantAButton().Image = get_ConsonantAMoButton().Image
+                    GetPicture05().Image = GetPictureBox6().Image : ConsonantAButton.Image = ConsonantAMoButton.Image
                 Case StringTable.StringTable.GetString(385634)
-                    GetPicture03().Image = GetPictureBox4().Image : get_ConsonantJaButton().Image = GetImageSlot35().Image
+                    GetPicture03().Image = GetPictureBox4().Image : ConsonantJaButton.Image = GetImageSlot35().Image
                 Case StringTable.StringTable.GetString(385640)
-                    GetPicture01().Image = GetPictureBox23().Image : get_ConsonantChaButton().Image = GetImageSlot39().Image
+                    GetPicture01().Image = GetPictureBox23().Image : ConsonantChaButton.Image = GetImageSlot39().Image
                 Case StringTable.StringTable.GetString(385646)
-                    ProductImage24().Image = GetPicture29().Image : get_ConsonantKaButton().Image = GetImageSlot31().Image
+                    ProductImage24().Image = GetPicture29().Image : ConsonantKaButton.Image = GetImageSlot31().Image
                 Case StringTable.StringTable.GetString(385652)
-                    ProductImage22().Image = GetPicture27().Image : get_ConsonantTaButton().Image = GetImageSlot33().Image
+                    ProductImage22().Image = GetPicture27().Image : ConsonantTaButton.Image = GetImageSlot33().Image
                 Case StringTable.StringTable.GetString(385658)
-                    ProductImage19().Image = GetPicture24().Image : get_ConsonantPaButton().Image = GetImageSlot37().Image
+                    ProductImage19().Image = GetPicture24().Image : ConsonantPaButton.Image = GetImageSlot37().Image
                 Case StringTable.StringTable.GetString(385664)
-                    ProductImage18().Image = GetPicture23().Image : get_ConsonantHaButton().Image = GetImageSlot28().Image
+                    ProductImage18().Image = GetPicture23().Image : ConsonantHaButton.Image = GetImageSlot28().Image
                 Case StringTable.StringTable.GetString(385670)
                     ProductImage17().Image = GetPicture22().Image
                 Case StringTable.StringTable.GetString(385676)
-                    get_ConsonantBButton().Image = GetImageSlot29().Image
+                    ConsonantBButton.Image = GetImageSlot29().Image
                 Case StringTable.StringTable.GetString(385682)
-                    get_ConsonantQButton().Image = get_ConsonantQMoButton().Image
+                    ConsonantQButton.Image = ConsonantQMoButton.Image
 
             End Select
         End If

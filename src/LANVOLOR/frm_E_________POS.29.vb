@@ -16,8 +16,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Each browser gets the same points sized to its own area less 5 px. dvcid is URL-encoded
         ' with the system ANSI code page.
-        Dim sndStr As String = "&fx=" & MAPNormalizeCoordinates(CustomerToken.Trim) & "&fy=" & MAPNormalizeCoordinates(_storeCode.Trim) & "&sx=" & MAPNormalizeCoordinates(MapX.Trim) & "&sy=" & MAPNormalizeCoordinates(MapY.Trim) & "&tx=&ty=" & "" & "&width=" & (get_PreviewBrowser().Width - 5) & "&height=" & (get_PreviewBrowser().Height - 5) & "&dvcid=" & System.Web.HttpUtility.UrlEncode(Monitoring.SessionState.접속단말기_고유식별키_대문자.Trim, System.Text.Encoding.Default)
-        NavigateAndWait2(get_PreviewBrowser(), sndStr)
+        Dim sndStr As String = "&fx=" & MAPNormalizeCoordinates(CustomerToken.Trim) & "&fy=" & MAPNormalizeCoordinates(_storeCode.Trim) & "&sx=" & MAPNormalizeCoordinates(MapX.Trim) & "&sy=" & MAPNormalizeCoordinates(MapY.Trim) & "&tx=&ty=" & "" & "&width=" & (PreviewBrowser.Width - 5) & "&height=" & (PreviewBrowser.Height - 5) & "&dvcid=" & System.Web.HttpUtility.UrlEncode(Monitoring.SessionState.접속단말기_고유식별키_대문자.Trim, System.Text.Encoding.Default)
+        NavigateAndWait2(PreviewBrowser, sndStr)
 
         sndStr = "&fx=" & MAPNormalizeCoordinates(CustomerToken.Trim) & "&fy=" & MAPNormalizeCoordinates(_storeCode.Trim) & "&sx=" & MAPNormalizeCoordinates(MapX.Trim) & "&sy=" & MAPNormalizeCoordinates(MapY.Trim) & "&tx=&ty=" & "" & "&width=" & (GetPreviewBrowser().Width - 5) & "&height=" & (GetPreviewBrowser().Height - 5) & "&dvcid=" & System.Web.HttpUtility.UrlEncode(Monitoring.SessionState.접속단말기_고유식별키_대문자.Trim, System.Text.Encoding.Default)
         NavigateAndWait2(GetPreviewBrowser(), sndStr)
@@ -54,13 +54,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             '최초로딩시 데이터  도착지정보 없음 @보정
             GetBrowser().Visible = False
             GetPreviewBrowser().Visible = False
-            get_PreviewBrowser().Visible = False
+            PreviewBrowser.Visible = False
             RoutesDrawn = True
         Else
             ' With no customer point, the session Name/Path2 are drawn as default points.
             If CustomerToken = "" Then
-                MapHelper.OrderSubmitter.Fnc_OM_SetMapDefaultValues(get_PreviewBrowser(), Monitoring.SessionState.Name, Monitoring.SessionState.Path2, 0)
-                MapHelper.OrderSubmitter.Fnc_OM_SetMapMultiPoints(get_PreviewBrowser(), Monitoring.SessionState.Name, Monitoring.SessionState.Path2)
+                MapHelper.OrderSubmitter.Fnc_OM_SetMapDefaultValues(PreviewBrowser, Monitoring.SessionState.Name, Monitoring.SessionState.Path2, 0)
+                MapHelper.OrderSubmitter.Fnc_OM_SetMapMultiPoints(PreviewBrowser, Monitoring.SessionState.Name, Monitoring.SessionState.Path2)
                 If _hasSecondaryMap Then
                     MapHelper.OrderSubmitter.Fnc_OM_SetMapDefaultValues(GetPreviewBrowser(), Monitoring.SessionState.Name, Monitoring.SessionState.Path2, 0)
                     MapHelper.OrderSubmitter.Fnc_OM_SetMapMultiPoints(GetPreviewBrowser(), Monitoring.SessionState.Name, Monitoring.SessionState.Path2)
@@ -122,7 +122,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetDeliveryOptionsPanel().Visible = False
 
         ' The footer is raised last so it sits above the panels shown just before.
-        get_FooterPanel().BringToFront()
+        FooterPanel.BringToFront()
 
 
 
@@ -150,8 +150,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         If Monitoring.SessionState.대표번호_구분용_100보다큰수 > 100 Then
 
             GetItemGrid3().Top = 202 + 추가량2 + 추가량1 - 위치보정
-            GetItemGrid3().Height = get_SubTabs().Height + 위치보정 - 234 - 추가량2 - 추가량5
-            GetItemGrid3().Width = get_SubTabs().Width - 14
+            GetItemGrid3().Height = SubTabs.Height + 위치보정 - 234 - 추가량2 - 추가량5
+            GetItemGrid3().Width = SubTabs.Width - 14
         Else
             If IsDefaultScreen Then
 
@@ -161,7 +161,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
             ' Off the default screen, Top = 163 and Height = SubTabs.Height − 190.
             GetItemGrid3().Top = 163 + 추가량2 + 추가량1 - 위치보정
-            GetItemGrid3().Height = get_SubTabs().Height + 위치보정 - 214 + 24 - 추가량2 - 추가량5
+            GetItemGrid3().Height = SubTabs.Height + 위치보정 - 214 + 24 - 추가량2 - 추가량5
         End If
 
 
@@ -243,9 +243,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub p_요금제_추가입력_전화번호입력창_초기화_20180525()
         GetMapLabel().Text = ""
-        get_AmountLabel().Text = ""
-        get_OptionCheck3().Checked = False
-        get_OptionCheck2().Checked = False
+        AmountLabel.Text = ""
+        OptionCheck3.Checked = False
+        OptionCheck2.Checked = False
 
     End Sub
 

@@ -427,7 +427,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             GetMousePanel().Visible = True
         End If
-        GetSecondLabel().Text = CStr(get_ThirdTabPage().Width)
+        GetSecondLabel().Text = CStr(ThirdTabPage.Width)
     End Sub
 
     Private Sub OnFormEmptyEventB(sender As Object, e As EventArgs)

@@ -373,7 +373,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim ls_con As String = ""
         S_tel1 = ""
         SessionState.OrderEditRequested = True
-        주문전표_수정하기_통합_20160630()
+        주문전표_수정하기_통합_20160630_XXX()
 
         ' Shown again after loading, since pressing the order button hides them.
         GetButton110().Visible = True

@@ -147,7 +147,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Ondal and Kakao figures.
         tmp_total = Monitoring.SessionState.TOD_Motor + Monitoring.SessionState.TOD_Delivery + Monitoring.SessionState.TOD_Pickup + Monitoring.SessionState.TOD_New
         Me.GetTotalLabel7().Text = Format(tmp_total, "###,##0건") + Format(tmp_deliveryfee + Monitoring.SessionState.TOD_Web + Monitoring.SessionState.TOD_cancel, "###,##0건")
-        Me.get_StatusLabel2().Text = Format(tmp_Sum, "###,##0건")
+        Me.statusLabel2.Text = Format(tmp_Sum, "###,##0건")
 
     End Sub
 

@@ -333,7 +333,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         On Error Resume Next
 
         strSelectCMD = ""
-        strSelectCMD = "SELECT * FROM " & DATABASE_NAME & ".dbo.t_회사정보 "
+        strSelectCMD = "SELECT * FROM " & ForClassLib_USER.StringLib.ClssStrUtil_1.DBNAME & ".dbo.t_회사정보 "
         strSelectCMD = strSelectCMD & " where c_지사ID = '" & Replace(SessionState.Title, "'", "''") & "'"
 
         SqlConnections.Database.GetReader(Conn, strSelectCMD, rs)
@@ -353,8 +353,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim query As String = "SELECT M3.M_MemberID " _
                + "FROM t_회사정보 AS M1, " _
-                & DATABASE_NAME & ".dbo.t_ManagementMember AS M2, " _
-                & DATABASE_NAME & ".dbo.t_Member         AS M3 "
+                & ForClassLib_USER.StringLib.ClssStrUtil_1.DBNAME & ".dbo.t_ManagementMember AS M2, " _
+                & ForClassLib_USER.StringLib.ClssStrUtil_1.DBNAME & ".dbo.t_Member         AS M3 "
         query += "WHERE M1.c_지사ID = '" & Replace(SessionState.Title, "'", "''") & "'" _
                 + " AND M2.I_WCompanyMemberID = M3.M_WCompanyMemberID "
 

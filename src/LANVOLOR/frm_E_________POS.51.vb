@@ -92,7 +92,7 @@ Namespace LANVOLOR
             queryText = " UPDATE O_SangHosData "
             queryText = queryText & " SET KT인터넷전화_배달내역 = " & I_설정내용 & " "
 
-            queryText = queryText & " Where SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(G_Login_단말번호, "'", "''") & "'"
+            queryText = queryText & " Where SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(_terminalNumber, "'", "''") & "'"
 
 
             ' The row count returned by the update is not used, so a failed save leaves the screen
@@ -296,7 +296,7 @@ Namespace LANVOLOR
 
 
             s_해당동정보 = "SELECT * FROM O_SangHosData_배달구역내용   "
-            s_해당동정보 = s_해당동정보 & " WHERE SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(G_Login_단말번호, "'", "''") & "'" & " Order By indexnum Asc "
+            s_해당동정보 = s_해당동정보 & " WHERE SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(_terminalNumber, "'", "''") & "'" & " Order By indexnum Asc "
 
             If SqlConnections.DbConnection1.GetDatatable(s_해당동정보, _resultAdapter2, _resultTable3) = False Then
                 MessageBox.Show("배달구역 설정정보를 가져오지 못했습니다.")
@@ -360,7 +360,7 @@ Namespace LANVOLOR
             GetCustomerComboBox().Items.Insert(0, "★☞선택지번도로명")
             GetCustomerComboBox().SelectedItem = "선택지번도로명"
 
-            get_SubTabs().Visible = True
+            SubTabs.Visible = True
 
 
         End Sub
@@ -374,7 +374,7 @@ Namespace LANVOLOR
 
 
             s_해당동정보 = "SELECT * FROM SQL_배달구역_할증테이블_20220323   "
-            s_해당동정보 = s_해당동정보 & " WHERE SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(G_Login_단말번호, "'", "''") & "'"
+            s_해당동정보 = s_해당동정보 & " WHERE SangHo_Code='" & Replace(Title, "'", "''") & "' And Dang='" & Replace(_terminalNumber, "'", "''") & "'"
             s_해당동정보 = s_해당동정보 & " Order By indexnum Asc "
 
             If SqlConnections.DbConnection1.GetDatatable(s_해당동정보, _surchargeAdapter, _surchargeTable) = False Then
@@ -406,13 +406,13 @@ Namespace LANVOLOR
 
             On Error Resume Next
 
-            If I_예외개수 = 0 Then Exit Sub
+            If ExceptionAreaCount = 0 Then Exit Sub
 
             Dim S_배달지역이름 As String
 
             Dim s_번호 As String = ""
 
-            MapHelper.OrderSubmitter.F_Generate_Rollcall_RichTextBox(get_PreviewBrowser())
+            MapHelper.OrderSubmitter.F_Generate_Rollcall_RichTextBox(PreviewBrowser)
             If _hasSecondaryMap Then MapHelper.OrderSubmitter.F_Generate_Rollcall_RichTextBox(GetPreviewBrowser())
 
             Dim i As Integer
@@ -454,7 +454,7 @@ Namespace LANVOLOR
 
                     End If
 
-                    PaintMapRegionHighlight(get_PreviewBrowser(), S_배달지역이름, S_CID & " " & S_배달지역이름 & S_동_양식 & s_번호)
+                    PaintMapRegionHighlight(PreviewBrowser, S_배달지역이름, S_CID & " " & S_배달지역이름 & S_동_양식 & s_번호)
 
                     If _hasSecondaryMap Then
                         PaintMapRegionHighlight(GetPreviewBrowser(),

@@ -213,7 +213,7 @@ Namespace LANVOLOR
                         ' With this flag set, the next OnBaeMinCompleted shows its message once
                         ' and then clears it.
                         Me._baeminDirectLinked = True
-                        get_MapTimer().Start()
+                        mapTimer.Start()
                     End If
                 End If
             End If
@@ -265,17 +265,17 @@ Namespace LANVOLOR
         Private Sub OnPrintRetryTick(sender As Object, e As EventArgs)
             ' The animation timer is stopped during re-initialisation and started again
             ' afterwards.
-            get_AnimationTimer().Stop()
+            animationTimer.Stop()
             본죽_프린트초기화()
-            get_AnimationTimer().Start()
+            animationTimer.Start()
         End Sub
         Public Sub 본죽_프린트초기화()
             If KDN_Printer_CheckType = 1 Then
                 ' While _isChecking is set, the port is not probed. Stop then Start only restarts
                 ' the timer's interval, which puts the retry off.
                 If _isChecking Then
-                    get_AnimationTimer().Stop()
-                    get_AnimationTimer().Start()
+                    animationTimer.Stop()
+                    animationTimer.Start()
                 Else
                     Dim Printer_State As Boolean = ConnectionManager.CheckStatusOnly
                     If Printer_State = False Then     '< 에러
@@ -288,27 +288,27 @@ Namespace LANVOLOR
         Private Sub OnOrderCellClick(sender As Object, e As EventArgs)
             ' This is cleared before the dialog so that a True left from an earlier edit cannot
             ' cause an update after a cancel.
-            KDN_JeonpyoChange = False
+            SessionState.AmountChanged = False
             _isReceiving = True
             OrderId = CLng(GetOrderGrid().CurrentRow.Cells("Call_Number").Value)
             ' Thousands separators are removed first because Val stops at the first comma:
             ' "12,000" would give 12, not 12000.
-            KDN_JeonpyoChangeAmount = CLng(Val(GetOrderGrid().CurrentRow.Cells("Bill_Price").Value.ToString().Replace(",", "")))
+            SessionState.RequestAmount = CLng(Val(GetOrderGrid().CurrentRow.Cells("Bill_Price").Value.ToString().Replace(",", "")))
 
-            Dim TemporalTransactionPrice As Long = KDN_JeonpyoChangeAmount
+            Dim TemporalTransactionPrice As Long = SessionState.RequestAmount
 
             My.Forms.frm_카드결제요청금액변경_201512.ShowDialog()
 
-            If KDN_JeonpyoChange = False Then
+            If SessionState.AmountChanged = False Then
                 Return
             End If
             Dim Cmd_Str As String = ""
-            Cmd_Str = "Update Call_Slip SET Bill_Price = '" & KDN_changePayment & "' "
-            If TemporalTransactionPrice <> KDN_changePayment Then
+            Cmd_Str = "Update Call_Slip SET Bill_Price = '" & SessionState.RequestAmount & "' "
+            If TemporalTransactionPrice <> SessionState.RequestAmount Then
                 ' The "000" format pads to at least three digits: 5 becomes "005", 12000 stays
                 ' "12000".
                 Dim tempKDNChangePayment As String = Format(TemporalTransactionPrice, "000")
-                Dim tempTransactionPaymentAmt As String = Format(KDN_changePayment, "000")
+                Dim tempTransactionPaymentAmt As String = Format(SessionState.RequestAmount, "000")
                 ' When the charge changed, Call_State is cut to its first 29 characters and
                 ' "(old颺new)" is added.
                 Cmd_Str = Cmd_Str & ", Call_State = SubString(Call_State + '', 1, 29) + '(" + tempKDNChangePayment + "颺" + tempTransactionPaymentAmt + ")' "
@@ -324,7 +324,7 @@ Namespace LANVOLOR
             End If
             ' The grid cell is changed only after the database update succeeded, so a failed
             ' update leaves the old price shown.
-            GetOrderGrid().CurrentRow.Cells("Bill_Price").Value = KDN_changePayment
+            GetOrderGrid().CurrentRow.Cells("Bill_Price").Value = SessionState.RequestAmount
             _isReceiving = False
             전표_접수내역다시보기_20170720()
             상태창표시()

@@ -144,9 +144,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim iTryCnt As Integer = 0
 
 
-        If get_OrderGrid2().RowCount > 0 Then
-            For iy = 0 To get_OrderGrid2().RowCount - 1
-                s거래처명 = Trim(Str(get_OrderGrid2().Rows(iy).Cells.Item("uc배차번호_").Value))
+        If orderGrid2.RowCount > 0 Then
+            For iy = 0 To orderGrid2.RowCount - 1
+                s거래처명 = Trim(Str(orderGrid2.Rows(iy).Cells.Item("uc배차번호_").Value))
                 If s공급내역.Equals("") Then
                 Else
                     s공급내역 = s공급내역 & ","
@@ -229,7 +229,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         IsLoaded = True
         SavedTotal = 0
 
-        get_MapPanel4().Visible = False
+        mapPanel4.Visible = False
 
         IsAddressEditing = True
 
@@ -378,11 +378,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
             GetSearchPanel().Visible = False
-            get_ConsonantSearchPanel().Visible = False
+            ConsonantSearchPanel.Visible = False
             GetHeaderPanel3().Visible = False
 
             GetFeeCalcButton().Enabled = False  '대리비계산 비활성화
-            get_InputTextBox().Text = DetailAddress3
+            InputTextBox.Text = DetailAddress3
             GetSearchBox2().Text = _originName
 
             MapX = Latitude
@@ -430,22 +430,22 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 If ix상단여백이동량 = 0 Then
                     GetHeaderPanel3().Top = 163 + _contentTop + ix가로높낮이_상단이동_
-                    GetHeaderPanel3().Height = get_SubTabs().Height - 175 - 15 - ix가로높낮이_하단줄임_
+                    GetHeaderPanel3().Height = SubTabs.Height - 175 - 15 - ix가로높낮이_하단줄임_
 
                     GetHeaderPanel3().BringToFront()
 
                     ' 하단 빈백판넬
-                    get_PreviewBrowser().Top = 160 + _contentTop + 2 + ix가로높낮이_상단이동_
-                    get_PreviewBrowser().Left = GetHeaderPanel3().Left
-                    get_PreviewBrowser().Height = GetHeaderPanel3().Height - 8 - ix가로높낮이_하단줄임_
+                    PreviewBrowser.Top = 160 + _contentTop + 2 + ix가로높낮이_상단이동_
+                    PreviewBrowser.Left = GetHeaderPanel3().Left
+                    PreviewBrowser.Height = GetHeaderPanel3().Height - 8 - ix가로높낮이_하단줄임_
                 Else
                     GetHeaderPanel3().Top = 33 + _contentTop + 3 + ix가로높낮이_상단이동_
-                    GetHeaderPanel3().Height = get_SubTabs().Height - 46 - 10 - 13 - ix가로높낮이_하단줄임_
+                    GetHeaderPanel3().Height = SubTabs.Height - 46 - 10 - 13 - ix가로높낮이_하단줄임_
 
                     GetHeaderPanel3().BringToFront()
 
-                    get_PreviewBrowser().Top = GetHeaderPanel3().Top + ix가로높낮이_상단이동_
-                    get_PreviewBrowser().Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
+                    PreviewBrowser.Top = GetHeaderPanel3().Top + ix가로높낮이_상단이동_
+                    PreviewBrowser.Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
 
                 End If
             Else
@@ -453,34 +453,34 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 If ix상단여백이동량 = 0 Then
                     GetHeaderPanel3().Top = 160 + ix가로높낮이_상단이동_
-                    GetHeaderPanel3().Height = get_SubTabs().Height - 175 - 5 - ix가로높낮이_하단줄임_
+                    GetHeaderPanel3().Height = SubTabs.Height - 175 - 5 - ix가로높낮이_하단줄임_
 
                     GetHeaderPanel3().BringToFront()
 
-                    get_PreviewBrowser().Top = 160 + ix가로높낮이_상단이동_
-                    get_PreviewBrowser().Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
-                    get_PreviewBrowser().Left = GetHeaderPanel3().Left
+                    PreviewBrowser.Top = 160 + ix가로높낮이_상단이동_
+                    PreviewBrowser.Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
+                    PreviewBrowser.Left = GetHeaderPanel3().Left
 
                     GetOrderPanel().Top = -5
 
 
                 Else
                     GetHeaderPanel3().Top = 30 + ix가로높낮이_상단이동_
-                    GetHeaderPanel3().Height = get_SubTabs().Height - 46 - 5 - ix가로높낮이_하단줄임_
+                    GetHeaderPanel3().Height = SubTabs.Height - 46 - 5 - ix가로높낮이_하단줄임_
 
                     GetHeaderPanel3().BringToFront()
 
-                    get_PreviewBrowser().Left = GetHeaderPanel3().Left
-                    get_PreviewBrowser().Top = 30 + ix가로높낮이_상단이동_
-                    get_PreviewBrowser().Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
+                    PreviewBrowser.Left = GetHeaderPanel3().Left
+                    PreviewBrowser.Top = 30 + ix가로높낮이_상단이동_
+                    PreviewBrowser.Height = GetHeaderPanel3().Height - ix가로높낮이_하단줄임_
                 End If
             End If
 
-            get_PreviewBrowser().Visible = True
+            PreviewBrowser.Visible = True
             GetHeaderPanel3().Visible = False
 
 
-            get_PreviewBrowser().Visible = True
+            PreviewBrowser.Visible = True
             GetHeaderPanel3().Visible = False
 
             GetMapPanel().Visible = False
@@ -492,13 +492,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetTotalLabel10().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
 
 
-            Call OrderSubmitter.ShowOrderOnMap(get_PreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+            Call OrderSubmitter.ShowOrderOnMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
 
 
             IsInputDone = True
 
             GetTotalLabel3().Visible = False
-            get_InputTextBox().Text = DetailAddress3
+            InputTextBox.Text = DetailAddress3
             GetFaxPhoneBox().Text = SessionState.DeliveryAddress
             GetFaxPhoneBox().Text = ContactPhone
 
@@ -512,7 +512,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' 운행화면 ---------------------------------------------------
 
-            get_ContentPanel2().Visible = True
+            contentPanel2.Visible = True
 
             HasPendingInput = False
 

@@ -33,7 +33,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             ' Phone order mode keeps what was already typed; every other mode clears both input
             ' boxes.
-            get_InputTextBox().Text = ""
+            InputTextBox.Text = ""
             CType(GetFaxPhoneBox(), TextBox).Text = ""
 
         End If
@@ -114,7 +114,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 아파트카테고리있는지없는지검사(s동명칭, I_길이)
             End If
 
-            get_FooterPanel().Visible = False
+            FooterPanel.Visible = False
 
             ' SearchMode was set to 0 above, so a value of 1 here comes from the search calls in
             ' between.
@@ -136,13 +136,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
 
-            get_PreviewBrowser().Visible = False
+            PreviewBrowser.Visible = False
             GetHeaderPanel3().Visible = False
 
             If IsSearchActive Then
                 동선택후_지명_TOP_LEFT_20170627(0)
                 GetMapPanel().Visible = True
-                get_PreviewBrowser().Visible = False
+                PreviewBrowser.Visible = False
                 GetHeaderPanel3().Visible = False
             Else
                 If SearchMode = 1 Then
@@ -182,8 +182,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If B_현금카드 Then
                     보이기_p_요금제_추가입력_전화번호입력창_20190117(1)
                 Else
-                    If get_FooterPanel().Visible Then
-                        get_FooterPanel().Visible = False
+                    If FooterPanel.Visible Then
+                        FooterPanel.Visible = False
                     End If
                 End If
             Case 1
@@ -196,11 +196,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
             Case 2
                 p_요금제_추가입력_전화번호입력창_초기화_20180525()
-                get_InputTextBox().Text = ""
+                InputTextBox.Text = ""
                 ' BringToFront orders a control among its parent's children, so the footer is
                 ' moved into the payment panel first.
-                get_FooterPanel().Parent = GetPaymentPanel2()
-                get_FooterPanel().BringToFront()
+                FooterPanel.Parent = GetPaymentPanel2()
+                FooterPanel.BringToFront()
                 보이기_p_요금제_추가입력_전화번호입력창_20190117(0)
 
                 GetPaymentPanel2().Visible = True
@@ -208,20 +208,20 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 GetKeywordTextBox().HintDetails.HintText = "동명 목록보기를 선택해주세요"
 
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetHeaderPanel3().Visible = False
             Case 3
                 GetRouteIconPanel().Visible = False
                 GetKeywordTextBox().HintDetails.HintText = "동명 목록보기를 선택해주세요"
 
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetHeaderPanel3().Visible = False
 
                 p_요금제_추가입력_전화번호입력창_초기화_20180525()
 
-                get_FooterPanel().Parent = GetPaymentPanel2()
-                get_FooterPanel().BringToFront()
-                get_FooterPanel().Visible = False
+                FooterPanel.Parent = GetPaymentPanel2()
+                FooterPanel.BringToFront()
+                FooterPanel.Visible = False
                 GetPaymentPanel2().Visible = True
 
             Case 4
@@ -243,43 +243,43 @@ Partial Public Class frm_E상점주문지도포함_POS
                     내비거래_측정중표시하기_20180515(0)
                 Else
                     GetHeaderPanel3().Visible = False
-                    get_PreviewBrowser().Visible = True
+                    PreviewBrowser.Visible = True
 
                 End If
 
                 GetRouteIconPanel().Visible = False
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
 
                 GetRouteIconPanel().Visible = False
 
                 GetPaymentPanel2().Visible = True
                 GetSummaryPanel6().Visible = False
-                get_FooterPanel().BringToFront()
+                FooterPanel.BringToFront()
 
             Case 5
                 GetItemGrid3().Visible = False
                 GetLinesGrid().Visible = False
                 GetSummaryPanel6().Visible = False
                 GetMapPanel().Visible = False
-                get_FooterPanel().Visible = False
-                get_ConsonantSearchPanel().Visible = False
+                FooterPanel.Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetRouteIconPanel().Visible = False
                 GetPaymentPanel2().Visible = True
                 보이기_p_요금제_추가입력_전화번호입력창_20190117(1)
-                get_PreviewBrowser().Visible = True
+                PreviewBrowser.Visible = True
 
             Case 6
                 GetItemGrid3().Visible = False
                 GetLinesGrid().Visible = False
                 GetSummaryPanel6().Visible = False
                 GetMapPanel().Visible = False
-                get_FooterPanel().Visible = False
-                get_ConsonantSearchPanel().Visible = False
+                FooterPanel.Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetRouteIconPanel().Visible = False
                 GetPaymentPanel2().Visible = True
                 보이기_p_요금제_추가입력_전화번호입력창_20190117(1)
                 GetProductPanel().Visible = False
-                get_PreviewBrowser().Visible = False
+                PreviewBrowser.Visible = False
                 GetProductPanel().Visible = False
 
             Case 10
@@ -309,12 +309,12 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
                 GetRouteIconPanel().Visible = False
-                get_ConsonantSearchPanel().Visible = False
+                ConsonantSearchPanel.Visible = False
                 GetRouteIconPanel().Visible = False
 
                 GetPaymentPanel2().Visible = True
                 GetSummaryPanel6().Visible = False
-                get_FooterPanel().BringToFront()
+                FooterPanel.BringToFront()
 
         End Select
     End Sub
@@ -325,8 +325,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' There is no upper limit. Each step widens columns 0 to 18 by 11, so the grid needs at
         ' least 19 columns.
         SessionState.GridFontSize = SessionState.GridFontSize + 1
-        get_TotalLabel5().Font = New Font("맑은 고딕", CSng(SessionState.GridFontSize), FontStyle.Regular)
-        get_TitleLabel().Text = SessionState.GridFontSize
+        totalLabel5.Font = New Font("맑은 고딕", CSng(SessionState.GridFontSize), FontStyle.Regular)
+        TitleLabel.Text = SessionState.GridFontSize
         폰트설정하기()
 
         Dim i As Integer = 0
@@ -353,8 +353,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             ABABAB = True
         End If
 
-        get_TotalLabel5().Font = New Font("맑은 고딕", CSng(SessionState.GridFontSize), FontStyle.Regular)
-        get_TitleLabel().Text = SessionState.GridFontSize
+        totalLabel5.Font = New Font("맑은 고딕", CSng(SessionState.GridFontSize), FontStyle.Regular)
+        TitleLabel.Text = SessionState.GridFontSize
 
         폰트설정하기()
 

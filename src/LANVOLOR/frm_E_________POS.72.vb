@@ -81,11 +81,11 @@ Namespace LANVOLOR
         End Function
 
         Private Sub OnLeftButtonMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-            Me.get_FooterPanel2().BackgroundImage = Me.GetBodyPanel().BackgroundImage
+            Me.footerPanel2.BackgroundImage = Me.GetBodyPanel().BackgroundImage
         End Sub
 
         Private Sub OnLeftButtonMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-            Me.get_FooterPanel2().BackgroundImage = Me.GetFooterPanel6().BackgroundImage
+            Me.footerPanel2.BackgroundImage = Me.GetFooterPanel6().BackgroundImage
         End Sub
 
         Private Sub OnHelpLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -93,11 +93,11 @@ Namespace LANVOLOR
         End Sub
 
         Private Sub OnLeftButtonEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Me.get_FooterPanel2().BackgroundImage = Me.GetHeaderPanel2().BackgroundImage
+            Me.footerPanel2.BackgroundImage = Me.GetHeaderPanel2().BackgroundImage
         End Sub
 
         Private Sub OnRightButtonEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Me.get_FooterPanel2().BackgroundImage = Me.GetFooterPanel6().BackgroundImage
+            Me.footerPanel2.BackgroundImage = Me.GetFooterPanel6().BackgroundImage
         End Sub
 
         Private Sub RegisterDeliveryOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)

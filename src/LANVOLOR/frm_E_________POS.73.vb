@@ -59,7 +59,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' 0 and 1 convert to False and True.
         GetProductPanel().Visible = 0
-        get_PreviewBrowser().Visible = 0
+        PreviewBrowser.Visible = 0
         GetHeaderPanel3().Visible = 0
         GetLinesGrid().Visible = 1
         If IsDefaultScreen = False Then
@@ -78,13 +78,13 @@ NEXT_STEP:
         If Monitoring.SessionState.BranchCode > 100 Then
             ' Both branches leave column 0 plus column 1 at the panel width minus 5. For a 500
             ' panel that is 405 + 90 here and 415 + 80 below.
-            GetLinesGrid().Columns.Item(0).Width = get_ContentPanel3().Width - 80 - 5 - 10 '그리드의 칼럼사이즈 조절.
+            GetLinesGrid().Columns.Item(0).Width = ContentPanel3.Width - 80 - 5 - 10 '그리드의 칼럼사이즈 조절.
 
             GetLinesGrid().Columns.Item(1).Width = 90 '그리드의 칼럼사이즈 조절.
         Else
 
 
-            GetLinesGrid().Columns.Item(0).Width = get_ContentPanel3().Width - 80 - 5  '그리드의 칼럼사이즈 조절.
+            GetLinesGrid().Columns.Item(0).Width = ContentPanel3.Width - 80 - 5  '그리드의 칼럼사이즈 조절.
             GetLinesGrid().Columns.Item(1).Width = 80 '그리드의 칼럼사이즈 조절.
 
         End If
@@ -208,17 +208,17 @@ NEXT_STEP:
         CurrentGroup = i_가나다_코드
         GetItemGrid3().RowCount = 0
         For ff = 0 To _rowCount - 1
-            OLD_MOK = (get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509548)).Value.ToString())
+            OLD_MOK = (SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509548)).Value.ToString())
             If i_가나다_코드 = 16 Then
                 If OLD_MOK.Substring(0, 1) > StringTable.StringTable.GetString(509556) Or OLD_MOK.Substring(0, 1) < StringTable.StringTable.GetString(509562) Then
                     ' The grid grows one row at a time, and tt is always the next free row.
                     GetItemGrid3().RowCount = tt + 1
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509568)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509576)).Value.ToString 'name(1)
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509584)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509596)).Value.ToString 'name(2)
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509608)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509620)).Value.ToString '첨가지역
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509632)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509644)).Value.ToString 'jijum_code
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509654)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509666)).Value.ToString 'X2
-                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509678)).Value = Replace(get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509686)).Value.ToString().Trim, StringTable.StringTable.GetString(509694), "") 'OLD_POINT_ID
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509568)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509576)).Value.ToString 'name(1)
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509584)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509596)).Value.ToString 'name(2)
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509608)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509620)).Value.ToString '첨가지역
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509632)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509644)).Value.ToString 'jijum_code
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509654)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509666)).Value.ToString 'X2
+                    GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509678)).Value = Replace(SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509686)).Value.ToString().Trim, StringTable.StringTable.GetString(509694), "") 'OLD_POINT_ID
                     GetItemGrid3().Rows(tt).Height = GridRowHeight
                     tt = tt + 1
                 End If
@@ -229,7 +229,7 @@ NEXT_STEP:
                     MELD_TF = True
                     If GetCustomerComboBox().Text <> StringTable.StringTable.GetString(509700) And GetCustomerComboBox().Text <> "" Then
                         LIKE_TF = True
-                        CHAJU_DONG = Replace(get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509712)).Value.ToString.Trim(), StringTable.StringTable.GetString(509720), "")
+                        CHAJU_DONG = Replace(SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509712)).Value.ToString.Trim(), StringTable.StringTable.GetString(509720), "")
                         해당동존재여부_검사하기_20180516(CHAJU_DONG, GetCustomerComboBox().Text, MELD_TF)
                     Else
                     End If
@@ -238,12 +238,12 @@ NEXT_STEP:
                     ' still True after the dong check.
                     If MELD_TF = True Then
                         GetItemGrid3().RowCount = tt + 1
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509726)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509734)).Value.ToString 'name(1)
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509742)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509754)).Value.ToString 'name(2)
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509766)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509778)).Value.ToString '첨가지역
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509790)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509802)).Value.ToString 'jijum_code
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509812)).Value = get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509824)).Value.ToString 'X2
-                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509836)).Value = Replace(get_SummaryGrid().Rows(ff).Cells(StringTable.StringTable.GetString(509844)).Value.ToString.Trim(), StringTable.StringTable.GetString(509852), "") 'OLD_POINT_ID
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509726)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509734)).Value.ToString 'name(1)
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509742)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509754)).Value.ToString 'name(2)
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509766)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509778)).Value.ToString '첨가지역
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509790)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509802)).Value.ToString 'jijum_code
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509812)).Value = SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509824)).Value.ToString 'X2
+                        GetItemGrid3().Rows(tt).Cells.Item(StringTable.StringTable.GetString(509836)).Value = Replace(SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509844)).Value.ToString.Trim(), StringTable.StringTable.GetString(509852), "") 'OLD_POINT_ID
                         GetItemGrid3().Rows(tt).Height = GridRowHeight
                         tt = tt + 1
                     End If
@@ -283,7 +283,7 @@ NEXT_STEP:
         GetButtonPanel5().Visible = False
         Monitoring.SessionState.IsDongSelected = False
         SearchMode = 0
-        get_InputTextBox().Text = "" '첨가지 clear.
+        InputTextBox.Text = "" '첨가지 clear.
         CType(GetFaxPhoneBox(), TextBox).Text = "" '지점코드 clear.
 
         화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
@@ -294,7 +294,7 @@ NEXT_STEP:
         GetMapPanel().Visible = False ' 2018-03-26...
 
         ' The grid is kept 12 narrower than the tab area.
-        GetItemGrid3().Width = get_SubTabs().Width - 12
+        GetItemGrid3().Width = SubTabs.Width - 12
         동선택후_지명_TOP_LEFT_20170627(0)
         GetMapPanel().Visible = False
         GetItemGrid3().Visible = True
@@ -313,7 +313,7 @@ NEXT_STEP:
         Else
             GetPaymentPanel2().Visible = True
         End If
-        get_PreviewBrowser().Visible = False
+        PreviewBrowser.Visible = False
         GetHeaderPanel3().Visible = False
         GetProductPanel().Visible = False
     End Sub

@@ -225,7 +225,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             대리점ID읽어오기()
             영업시간확인()
             대리점상태읽기_2021()
-            상점잔액보기(잔액값, 잔액값)
+            상점잔액보기(_storeBalance, _storeBalance)
             ' One server time string is read once and copied into all six boxes, so they always
             ' match.
             Dim 텍스트확인용시간 As String = SqlConnections.Database.GetSqlDateTime()

@@ -43,11 +43,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Hours 0 through 7 (until 07:59) use the previous day of the mask box date.
         If Hour(Now) >= 0 And Hour(Now) <= 7 Then
-            sEndDate = DateAdd(DateInterval.Day, -1, GetCodeMaskBox().Text) & " 06:00:00"
+            sEndDate = DateAdd(DateInterval.Day, -1, CDate(GetCodeMaskBox().Text)) & " 06:00:00"
         Else
             sEndDate = sStartDate & " 19:00:00"
         End If
-        sNow = DateAdd(DateInterval.Day, 1, sStartDate) & " 06:00:00"
+        sNow = DateAdd(DateInterval.Day, 1, CDate(sStartDate)) & " 06:00:00"
         sTemp2 = Format(Now, StringTable.GetString(512356))
 
         _bannerText = ""

@@ -95,11 +95,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub 보이기_p_요금제_추가입력_전화번호입력창_20190117(ByVal I_bring As Integer)
 
-        get_FooterPanel().Visible = True
-        get_InputTextBox().Focus()
+        FooterPanel.Visible = True
+        InputTextBox.Focus()
         ' Only 1 changes the z-order.
         If I_bring = 1 Then
-            get_FooterPanel().BringToFront()
+            FooterPanel.BringToFront()
         End If
 
     End Sub

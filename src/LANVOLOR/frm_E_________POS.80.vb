@@ -317,8 +317,8 @@ Namespace LANVOLOR
                 Else
                     If UsesTotalAmount = True Then
                         _deductedAmount = _selectedCustomerId
-                        If _prepaidBalance < 20000 Then
-                            If _prepaidBalance < _deductedAmount Then
+                        If _storeBalance < 20000 Then
+                            If _storeBalance < _deductedAmount Then
                                 MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
                                 IsDeferred = False
                                 Exit Sub
@@ -331,12 +331,12 @@ Namespace LANVOLOR
                         ' MinimumBalance stops the order. Otherwise MinimumBalance becomes the
                         ' applied deduction.
                         If Monitoring.SessionState.MinimumBalanceCheck = 1 Then
-                            If _prepaidBalance < Monitoring.SessionState.MinimumBalance Then
+                            If _storeBalance < Monitoring.SessionState.MinimumBalance Then
                                 MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
                                 IsDeferred = False
                                 Exit Sub
                             End If
-                            If _prepaidBalance < 20000 Then
+                            If _storeBalance < 20000 Then
                                 MsgBox("유효제공권 1만원 이하 사용 관련 문의 지양바랍니다.", vbCritical)
                             End If
                             Monitoring.SessionState.AppliedDeduction = Monitoring.SessionState.MinimumBalance
@@ -348,8 +348,8 @@ Namespace LANVOLOR
             Else
                 If UsesTotalAmount = True Then
                     _deductedAmount = _selectedCustomerId
-                    If _prepaidBalance < 20000 Then
-                        If _prepaidBalance < _deductedAmount Then
+                    If _storeBalance < 20000 Then
+                        If _storeBalance < _deductedAmount Then
                             MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
                             IsDeferred = False
                             Exit Sub
@@ -359,12 +359,12 @@ Namespace LANVOLOR
                     End If
                 Else
                     If Monitoring.SessionState.MinimumBalanceCheck = 1 Then
-                        If _prepaidBalance < Monitoring.SessionState.MinimumBalance Then
+                        If _storeBalance < Monitoring.SessionState.MinimumBalance Then
                             MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
                             IsDeferred = False
                             Exit Sub
                         End If
-                        If _prepaidBalance < 20000 Then
+                        If _storeBalance < 20000 Then
                             MsgBox("유효제공권 1만원 이하 사용 관련 문의 지양바랍니다.", vbCritical)
                         End If
                         Monitoring.SessionState.AppliedDeduction = Monitoring.SessionState.MinimumBalance
@@ -587,7 +587,7 @@ Namespace LANVOLOR
             _selectedCustomerId = 0
             HasPendingRefresh = False
             ' Shows the balance with separators. Example: 15000 becomes "15,000원".
-            GetOrderDateLabel().Text = Format$(_prepaidBalance, "#,##0원")
+            GetOrderDateLabel().Text = Format$(_storeBalance, "#,##0원")
             GetRefreshTimer5().Enabled = True
             Call 현재시간읽어오기()
             GetStatusLabel7().Text = Mid(_currentTimeText, 1, 10)

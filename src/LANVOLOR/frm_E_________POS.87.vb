@@ -446,7 +446,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetItemGrid().ClearSelection()
             묶음콜_판넬_초기화_20241118()
             GetBottomPanel().Visible = True
-            GetBottomPanel().Parent = get_MapPanel()
+            GetBottomPanel().Parent = mapPanel
 
             GetBottomPanel().BringToFront()
 

@@ -83,7 +83,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnFormLoad4(ByVal sender As Object, ByVal e As System.EventArgs)
 
         GetTimeLabel().Text = Format(Now, "시작일시 HH:mm:ss")
-        get_ZipCodeBox().Text = Format(Now, "배달완료일시 HH:mm:ss")
+        ZipCodeBox.Text = Format(Now, "배달완료일시 HH:mm:ss")
 
         SearchMode = 0
 
@@ -100,9 +100,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             GetBorderPanel().Visible = False
             Mode = 0
-            CType(get_QuantityInput(), TextBox).Text = ""
+            CType(quantityInput, TextBox).Text = ""
 
-            Select Case get_MainTabs().SelectedIndex
+            Select Case MainTabs.SelectedIndex
 
                 Case 0
                     GetResetButton().Enabled = True
@@ -124,8 +124,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                         초기화면버턴누른효과(0, 1)
 
                         전표_호출후_변수초기화()
-                        get_MapHostPanel().Visible = False
-                        get_MapHostPanel().Visible = False
+                        MapHostPanel.Visible = False
+                        MapHostPanel.Visible = False
                         GetListPanel().Visible = False
                         GetItemPanel().Visible = False
                         GetButtonPanel5().Visible = False
@@ -141,7 +141,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                         _isGridVisible = True
 
-                        get_SubTabs().SelectedIndex = 0
+                        SubTabs.SelectedIndex = 0
 
                         초기화시_도착지_금액_목적지_변수정리(0)
                         If _hasPendingCall Then
@@ -181,15 +181,15 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     _isPhoneOrderMode = False
                     _hasPendingCall = False
-                    get_FooterPanel().Visible = False
+                    FooterPanel.Visible = False
 
                     GetScanInput().Text = ""
                     _lastRowIndex = -1
                     HasValidAddress = True
 
                     Me.SuspendLayout()
-                    get_MapHostPanel().Top = 81
-                    get_MapHostPanel().Left = 265
+                    MapHostPanel.Top = 81
+                    MapHostPanel.Left = 265
 
                     GetTaxLabel2().Visible = False
                     GetDiscountLabel().Visible = False
@@ -199,10 +199,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                     GetTotalLabel7().Visible = False
                     GetCustomerLabel2().Visible = False
 
-                    GetHeaderPanel().Width = get_OrderGrid().Width
+                    GetHeaderPanel().Width = OrderGrid.Width
 
-                    get_MapHostPanel().Visible = False
-                    get_MapHostPanel().Visible = False
+                    MapHostPanel.Visible = False
+                    MapHostPanel.Visible = False
                     GetListPanel().Visible = False
                     GetCustomerLabel2().Visible = False
 
@@ -221,7 +221,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 2 '공지사항
                     _isPhoneOrderMode = False
                     _hasPendingCall = False
-                    get_FooterPanel().Visible = False
+                    FooterPanel.Visible = False
                     HasValidAddress = True
                     GetItemGrid3().Visible = False
                     GetStatusLabel7().Enabled = False
@@ -266,9 +266,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 4  '전표 조회 탭
                     _isPhoneOrderMode = False
                     _hasPendingCall = False
-                    get_FooterPanel().Visible = False
-                    get_ActionButton3().Text = "<현금(카드)결제 내역 조회>"
-                    get_ActionButton2().Visible = True
+                    FooterPanel.Visible = False
+                    actionButton3.Text = "<현금(카드)결제 내역 조회>"
+                    actionButton2.Visible = True
                     GetItemGrid3().Visible = False
 
                     GetRefreshTimer5().Enabled = False
@@ -301,7 +301,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 5  '20160802 추가
                     _isPhoneOrderMode = False
                     _hasPendingCall = False
-                    get_FooterPanel().Visible = False
+                    FooterPanel.Visible = False
                     GetItemGrid3().Visible = False
 
                     GetRefreshTimer5().Enabled = False
@@ -392,7 +392,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub P설정_소리_판넬_초기화_2017(ByVal I_설정종류 As Integer)
 
-        get_ConsonantSearchPanel().Visible = False
+        ConsonantSearchPanel.Visible = False
         GetPhoneInput2().Visible = False
 
         SearchByPhoneRequested = False

@@ -19,7 +19,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         arr = s검색어.Replace("'", "''").Split(",")
         n검색어건수 = arr.Length
 
-        dbg아파트검색_202005 = Me.get_SummaryGrid()
+        dbg아파트검색_202005 = Me.SummaryGrid
 
         If _isGridLoaded2 = True Then   ' 주소로 검색되면 건너뛴다.
             '  다시 읽어오지 않는다.
@@ -49,13 +49,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             If DataAccess.Connections.SqlConnections.Database.GetDatatable(strSQL, _dataAdapter7, _resultTable4) = False Then
 
             Else
-                Me.get_SummaryGrid().DataSource = _resultTable4
+                Me.SummaryGrid.DataSource = _resultTable4
             End If
 
             _isGridLoaded2 = True
 
-            Me.get_SummaryGrid().Columns("vat").Visible = False
-            With Me.get_SummaryGrid()
+            Me.SummaryGrid.Columns("vat").Visible = False
+            With Me.SummaryGrid
                 .Columns("addr_2").Visible = False
                 .Columns("si").Visible = False
                 .Columns("part2").Visible = False
@@ -64,7 +64,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 .Columns("addr_1").Visible = False
             End With
 
-            _rowCount = Me.get_SummaryGrid().RowCount
+            _rowCount = Me.SummaryGrid.RowCount
         End If
 
     End Sub

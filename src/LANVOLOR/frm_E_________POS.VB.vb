@@ -68,7 +68,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ls_sql = ls_sql & "  LEFT OUTER JOIN ( "
         ls_sql = ls_sql & " SELECT U_NO8, U_ID8, U_DATE18, U_CODE8, U_MESSAGE8, B_YN8 FROM notice_user "
-        ls_sql = ls_sql & "  where U_ID8='" & Replace(gm_id, "'", "''") & "' "
+        ls_sql = ls_sql & "  where U_ID8='" & Replace(SessionState.UserId, "'", "''") & "' "
         ls_sql = ls_sql & "   and U_DATE18 >='" & ls_today & "' and U_DATE18< '" & ls_tomorrow & "' "
         ls_sql = ls_sql & "  and U_CODE8='" & Replace(SessionState.gTALMETRA_Code, "'", "''") & "\" & Replace(SessionState.Title, "'", "''") & "' "
         ls_sql = ls_sql & "  ) AS notice_b ON notice_a.u_no=notice_b.U_NO8 "

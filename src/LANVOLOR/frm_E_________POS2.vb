@@ -237,7 +237,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
         End If
 
         GetPrintMenuItem3().Visible = True
-        get_ShopMenuItem().Visible = True
+        ShopMenuItem.Visible = True
 
         GetPrintMenuItem2().Visible = False
         GetSaveMenuItem().Visible = False
@@ -319,7 +319,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
         ' DeletedSlipId.
         If 순서 >= "3" Then
             GetStaffMenuItem().Visible = False
-            get_ShopMenuItem().Visible = False
+            ShopMenuItem.Visible = False
             GetThirdMenuItem().Visible = True
             GetFifthMenuItem().Visible = False
             GetPrintMenuItem3().Visible = False
@@ -331,11 +331,11 @@ Partial  Public Class frm_E상점주문지도포함_POS
         Else
 
             If 순서 > "2" Then
-                get_ShopMenuItem().Visible = False
+                ShopMenuItem.Visible = False
                 GetSaveMenuItem().Visible = False
                 GetPrintMenuItem2().Visible = False
             Else
-                get_ShopMenuItem().Visible = True
+                ShopMenuItem.Visible = True
 
                 If GetOrderListGrid().Rows(e.RowIndex).Cells("").Value.ToString = "" Or GetOrderListGrid().Rows(e.RowIndex).Cells("").Value.ToString = "" Then
                     GetPrintMenuItem2().Visible = False
@@ -404,7 +404,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
         Me.GetStatusLabel3().Image = Me.GetTitleLabel().Image
 
-        get_ConsonantSearchPanel().BackColor = Color.FromArgb(252, 213, 181)
+        ConsonantSearchPanel.BackColor = Color.FromArgb(252, 213, 181)
 
         제일처음_기본화면설정하기_고객전화_20150515(Me.CustomerPhoneMode)
 

@@ -3,23 +3,23 @@ Namespace LANVOLOR
 Public Class frm_F_전표추가입력수정
 
     Private Sub frm_F_전표추가입력수정_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        OriginalNoteBox.Text = SessionState.OrgAddPlainNum
-        OriginalDestinationLabel.Text = SessionState.OrgSelectedAddress
-        OriginalPhoneBox.Text = SessionState.OrgPhonNumber
+        OriginalNoteBox.Text = SessionState.OrderContent
+        OriginalDestinationLabel.Text = SessionState.DeliveryAddress
+        OriginalPhoneBox.Text = SessionState.PhoneNumber
 
         ' Edits start from the originals.
-        NoteBox.Text = SessionState.OrgAddPlainNum
-        TelInput.Text = SessionState.OrgPhonNumber
+        NoteBox.Text = SessionState.OrderContent
+        TelInput.Text = SessionState.PhoneNumber
 
         NoteBox.Focus()
     End Sub
 
     ''' <summary>
-    ''' Clears both flags; the Org session values stay untouched.
+    ''' Clears both flags; the slip's session values stay untouched.
     ''' </summary>
     Private Sub Btn_변경취소_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
-        SessionState.CheckPhonNumber = False
-        SessionState.CheckAdd = False
+        SessionState.SlipChanged = False
+        SessionState.SlipSaved = False
         Me.Close()
     End Sub
 
@@ -27,10 +27,10 @@ Public Class frm_F_전표추가입력수정
     ''' Both flags are set even when nothing was edited; only the note is trimmed.
     ''' </summary>
     Private Sub Btn_변경하기_Click(sender As Object, e As EventArgs) Handles ConfirmButton.Click
-        SessionState.CheckPhonNumber = True
-        SessionState.CheckAdd = True
-        SessionState.OrgPhonNumber = TelInput.Text
-        SessionState.OrgAddPlainNum = NoteBox.Text.Trim
+        SessionState.SlipChanged = True
+        SessionState.SlipSaved = True
+        SessionState.PhoneNumber = TelInput.Text
+        SessionState.OrderContent = NoteBox.Text.Trim
         Me.Close()
     End Sub
 

@@ -1,6 +1,6 @@
 Namespace LANVOLOR
 ''' <summary>
-''' Reports the choice through Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED: 0 for none or
+''' Reports the choice through Monitoring.SessionState.PaymentChoice: 0 for none or
 ''' closed, 1 for deposit, 2 for cash.
 ''' </summary>
 Public Class frm_카드현금으로완료
@@ -20,7 +20,7 @@ Public Class frm_카드현금으로완료
     Private Sub frm_카드현금으로완료_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '''''''''''''''''½°ID입력여부에 따른 예치금 표시 유무''''''''''
         If Monitoring.SessionState.Offset = 1 And Monitoring.SessionState.m_bS_IS_AGENT_AB = True Then
-            If Monitoring.SessionState.m_bS_ABON_P_SAVE_OK = True Then
+            If Monitoring.SessionState.IsOverLimit = True Then
                 '예치금 사용여부
                 Me.PIC_예치금.Enabled = True
             Else
@@ -35,15 +35,15 @@ Public Class frm_카드현금으로완료
             Me.PIC_예치금.Enabled = False
         End If
         ''''''''''''''''''''''''''''''''''''''''''
-        Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED = 0
+        Monitoring.SessionState.PaymentChoice = 0
 
-        Me.T_Lab_기사이름.Text = Monitoring.SessionState.m_tiSelectMenuButton
+        Me.T_Lab_기사이름.Text = Monitoring.SessionState.SelectedCustomer
         ' The amount is shown with thousands separators, so 100000 becomes "100,000".
-        Me.Tlab_결제금액.Text = Format(Monitoring.SessionState.m_saveMoney1, "#,##0")
+        Me.Tlab_결제금액.Text = Format(Monitoring.SessionState.SelectedAmount, "#,##0")
     End Sub
     Private Sub P_닫기_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles P_닫기.Click
         ' Closing without a choice must leave 0, so the caller does not act on an earlier value.
-        Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED = 0
+        Monitoring.SessionState.PaymentChoice = 0
         Close()
     End Sub
 
@@ -57,12 +57,12 @@ Public Class frm_카드현금으로완료
 
 
     Private Sub PIC_예치금_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PIC_예치금.Click
-        ' When Title differs from l_DS_MODENAME, the result stays 0 and the dialog stays open.
-        If Monitoring.SessionState.Title <> Monitoring.SessionState.l_DS_MODENAME Then
-            Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED = 0
+        ' When Title differs from LookupResult, the result stays 0 and the dialog stays open.
+        If Monitoring.SessionState.Title <> Monitoring.SessionState.LookupResult Then
+            Monitoring.SessionState.PaymentChoice = 0
             MsgBox("", MsgBoxStyle.Critical, "")
         Else
-            Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED = 1
+            Monitoring.SessionState.PaymentChoice = 1
             Close()
         End If
 
@@ -82,7 +82,7 @@ Public Class frm_카드현금으로완료
 
 
     Private Sub P_현금_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles P_현금.Click
-        Monitoring.SessionState.m_lIRS_SELECTMONEY_FITNISHED = 2
+        Monitoring.SessionState.PaymentChoice = 2
         Close()
     End Sub
 

@@ -38,8 +38,8 @@ Public Class frm_카드결제금액입력
 
     Private Sub btn숫자호출취소_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         ' The amount is zeroed so the next activation starts with an empty box.
-        SessionState.IsAmountConfirmed = False
-        SessionState.CardPaymentAmount = 0
+        SessionState.CardPayConfirmed = False
+        SessionState.CardPayAmount = 0
 
         Me.Hide()
         Me.Close()
@@ -48,7 +48,7 @@ Public Class frm_카드결제금액입력
 
     Private Sub txt결제금액_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmountInput.TextChanged
 
-        If SessionState.AmountInputMode = 1 Then
+        If SessionState.CardPayMode = 1 Then
             ' This handler only ever enables the button; it is disabled only in Load and
             ' Activated. Amounts of 100 or less never enable it in mode 1.
             If Val(AmountInput.TextNoComma) > 100 Then
@@ -154,7 +154,7 @@ Public Class frm_카드결제금액입력
         p지연시간_초기시간저장 = SessionState.InitialDelayMinutes
         el_지연시간_변경할_수_있는지여부 = SessionState.CanChangeDelay
         ' In mode 1 the button starts disabled until the amount exceeds 100.
-        If SessionState.AmountInputMode = 1 Then
+        If SessionState.CardPayMode = 1 Then
             ConfirmButton.Enabled = False
         Else
             ConfirmButton.Enabled = True
@@ -186,7 +186,7 @@ Public Class frm_카드결제금액입력
 
 
         ' Reset on each load so that only the confirm button reports a confirmed amount.
-        SessionState.IsAmountConfirmed = False
+        SessionState.CardPayConfirmed = False
     End Sub
 
     Private Sub frm_카드결제금액입력_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
@@ -199,13 +199,13 @@ Public Class frm_카드결제금액입력
 
         ' Activated fires whenever the form regains focus. It replaces any unconfirmed typing with
         ' the saved amount, or with an empty box when the saved amount is 0.
-        If SessionState.CardPaymentAmount <> 0 Then
-            AmountInput.Text = CStr(SessionState.CardPaymentAmount)
+        If SessionState.CardPayAmount <> 0 Then
+            AmountInput.Text = CStr(SessionState.CardPayAmount)
             BackspaceButton.Text = ""
         Else
             AmountInput.Text = ""
             BackspaceButton.Text = ""
-            If SessionState.AmountInputMode = 1 Then
+            If SessionState.CardPayMode = 1 Then
                 ConfirmButton.Enabled = False
             Else
                 ConfirmButton.Enabled = True
@@ -214,11 +214,11 @@ Public Class frm_카드결제금액입력
     End Sub
 
     Private Sub btn숫자호출하기_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
-        SessionState.IsAmountConfirmed = True
+        SessionState.CardPayConfirmed = True
 
         ' Val stops at the first comma, so the comma-free text is required: Val("1,234") is 1,
         ' while Val("1234") is 1234. Empty text gives 0.
-        SessionState.CardPaymentAmount = Val(AmountInput.TextNoComma)
+        SessionState.CardPayAmount = Val(AmountInput.TextNoComma)
 
         ' The amount must be read before Close, because FormClosing empties AmountInput.
         Me.Hide()
@@ -236,7 +236,7 @@ Public Class frm_카드결제금액입력
             AmountInput.Text = ""
 
             BackspaceButton.Text = "입  력 중"
-            SessionState.CardPaymentAmount = 0
+            SessionState.CardPayAmount = 0
         End If
 
         If Len(AmountInput.TextNoComma) > 0 Then

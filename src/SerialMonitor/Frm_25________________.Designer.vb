@@ -63,11 +63,28 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
         Me.Label13 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.Label5V = New System.Windows.Forms.Label()
+        Me.P_카드충전_등록하기 = New System.Windows.Forms.Panel()
+        Me.Label37 = New System.Windows.Forms.Label()
+        Me.Label36 = New System.Windows.Forms.Label()
+        Me.l사업자등록번 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Lab_상점_el11 = New System.Windows.Forms.Label()
+        Me.Lab_상점_el16 = New System.Windows.Forms.Label()
+        Me.Lab_상점_el12 = New System.Windows.Forms.Label()
+        Me.Label15 = New System.Windows.Forms.Label()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.ChK_법인번호 = New System.Windows.Forms.CheckBox()
+        Me.lab_법인줄 = New System.Windows.Forms.Label()
+        Me.lab_주민번호입력필 = New System.Windows.Forms.Label()
+        Me.Label10 = New System.Windows.Forms.Label()
         Me.ContentPanel.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.PersonalCardPanel.SuspendLayout()
         Me.BusinessNumberPanel.SuspendLayout()
         Me.Panel1.SuspendLayout()
+        Me.P_카드충전_등록하기.SuspendLayout()
         CType(Me.RegisteredCardsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -107,6 +124,7 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
         Me.ContentPanel.Controls.Add(Me.Label13)
         Me.ContentPanel.Controls.Add(Me.Label8)
         Me.ContentPanel.Controls.Add(Me.Label5V)
+        Me.ContentPanel.Controls.Add(Me.P_카드충전_등록하기)
         Me.ContentPanel.Location = New System.Drawing.Point(3, 4)
         Me.ContentPanel.Name = "Panel1"
         Me.ContentPanel.Size = New System.Drawing.Size(878, 609)
@@ -754,6 +772,136 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
         Me.Label5V.Text = "등록기업명"
         Me.Label5V.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
+        'P_카드충전_등록하기
+        '
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label37)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label36)
+        Me.P_카드충전_등록하기.Controls.Add(Me.l사업자등록번)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label4)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Lab_상점_el11)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Lab_상점_el16)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Lab_상점_el12)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label15)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label12)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label7)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label6)
+        Me.P_카드충전_등록하기.Controls.Add(Me.ChK_법인번호)
+        Me.P_카드충전_등록하기.Controls.Add(Me.lab_법인줄)
+        Me.P_카드충전_등록하기.Controls.Add(Me.lab_주민번호입력필)
+        Me.P_카드충전_등록하기.Controls.Add(Me.Label10)
+        Me.P_카드충전_등록하기.Location = New System.Drawing.Point(6, 452)
+        Me.P_카드충전_등록하기.Name = "P_카드충전_등록하기"
+        Me.P_카드충전_등록하기.Size = New System.Drawing.Size(860, 56)
+        Me.P_카드충전_등록하기.TabIndex = 8040
+        Me.P_카드충전_등록하기.Visible = False
+        '
+        'Label37
+        '
+        Me.Label37.Location = New System.Drawing.Point(4, 4)
+        Me.Label37.Name = "Label37"
+        Me.Label37.Size = New System.Drawing.Size(100, 22)
+        Me.Label37.TabIndex = 0
+        '
+        'Label36
+        '
+        Me.Label36.Location = New System.Drawing.Point(110, 4)
+        Me.Label36.Name = "Label36"
+        Me.Label36.Size = New System.Drawing.Size(100, 22)
+        Me.Label36.TabIndex = 1
+        '
+        'l사업자등록번
+        '
+        Me.l사업자등록번.Location = New System.Drawing.Point(216, 4)
+        Me.l사업자등록번.Name = "l사업자등록번"
+        Me.l사업자등록번.Size = New System.Drawing.Size(100, 22)
+        Me.l사업자등록번.TabIndex = 2
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(322, 4)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(100, 22)
+        Me.Label4.TabIndex = 3
+        '
+        'Lab_상점_el11
+        '
+        Me.Lab_상점_el11.Location = New System.Drawing.Point(428, 4)
+        Me.Lab_상점_el11.Name = "Lab_상점_el11"
+        Me.Lab_상점_el11.Size = New System.Drawing.Size(100, 22)
+        Me.Lab_상점_el11.TabIndex = 4
+        '
+        'Lab_상점_el16
+        '
+        Me.Lab_상점_el16.Location = New System.Drawing.Point(534, 4)
+        Me.Lab_상점_el16.Name = "Lab_상점_el16"
+        Me.Lab_상점_el16.Size = New System.Drawing.Size(100, 22)
+        Me.Lab_상점_el16.TabIndex = 5
+        '
+        'Lab_상점_el12
+        '
+        Me.Lab_상점_el12.Location = New System.Drawing.Point(640, 4)
+        Me.Lab_상점_el12.Name = "Lab_상점_el12"
+        Me.Lab_상점_el12.Size = New System.Drawing.Size(100, 22)
+        Me.Lab_상점_el12.TabIndex = 6
+        '
+        'Label15
+        '
+        Me.Label15.Location = New System.Drawing.Point(746, 4)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(100, 22)
+        Me.Label15.TabIndex = 7
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(4, 30)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(100, 22)
+        Me.Label12.TabIndex = 8
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(110, 30)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(100, 22)
+        Me.Label7.TabIndex = 9
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(216, 30)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(100, 22)
+        Me.Label6.TabIndex = 10
+        '
+        'ChK_법인번호
+        '
+        Me.ChK_법인번호.AutoSize = True
+        Me.ChK_법인번호.Location = New System.Drawing.Point(322, 30)
+        Me.ChK_법인번호.Name = "ChK_법인번호"
+        Me.ChK_법인번호.Size = New System.Drawing.Size(100, 22)
+        Me.ChK_법인번호.TabIndex = 11
+        Me.ChK_법인번호.UseVisualStyleBackColor = True
+        '
+        'lab_법인줄
+        '
+        Me.lab_법인줄.Location = New System.Drawing.Point(428, 30)
+        Me.lab_법인줄.Name = "lab_법인줄"
+        Me.lab_법인줄.Size = New System.Drawing.Size(100, 22)
+        Me.lab_법인줄.TabIndex = 12
+        '
+        'lab_주민번호입력필
+        '
+        Me.lab_주민번호입력필.Location = New System.Drawing.Point(534, 30)
+        Me.lab_주민번호입력필.Name = "lab_주민번호입력필"
+        Me.lab_주민번호입력필.Size = New System.Drawing.Size(100, 22)
+        Me.lab_주민번호입력필.TabIndex = 13
+        '
+        'Label10
+        '
+        Me.Label10.Location = New System.Drawing.Point(640, 30)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(100, 22)
+        Me.Label10.TabIndex = 14
+        '
         'Frm_25_상점카드충전_페이링_신청작성
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 12.0!)
@@ -773,8 +921,76 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
         Me.BusinessNumberPanel.PerformLayout()
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
+        Me.P_카드충전_등록하기.ResumeLayout(False)
+        Me.P_카드충전_등록하기.PerformLayout()
         CType(Me.RegisteredCardsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+
+        ' The names the original declarations and the former SerialMonitor twin give the same controls.
+        Me.DBG_등록카드보기 = Me.RegisteredCardsGrid
+        Me.TXT_사업자1 = Me.OwnerNameBox
+        Me.TXT_사업자2 = Me.AmountBox
+        Me.TXT_사업자3 = Me.CardNumberBox
+        Me.txt_이메일 = Me.InquiryMailTextBox
+        Me.txt_상점_휴대전화 = Me.PaymentInput
+        Me.txt_상점_전화번호 = Me.ChargeInput
+        Me.txt_상점_주소 = Me.PinBox
+        Me.btn_카드충전_등록하기 = Me.SubmitButton
+        Me.txt_카드등록_유효기간월 = Me.CvcBox
+        Me.txt_카드등록_유효기간년도 = Me.ExpiryBox
+        Me.txt_카드등록_카드번호1 = Me.CardNumber1TextBox
+        Me.txt_카드등록_카드번호2 = Me.CardNumber2TextBox
+        Me.txt_카드등록_카드번호3 = Me.EmailBox
+        Me.txt_카드등록_카드번호4 = Me.AddressBox
+        Me.CHK_카드등록_카드번호_등록여부 = Me.AgreeCheckBox
+        Me.msk_txt_카드등록_주민번호1 = Me.ReferenceBox
+        Me.msk_txt_카드등록_주민번호2 = Me.NameBox
+        Me.txt_카드등록_종목 = Me.ItemTextBox
+        Me.txt_카드등록_업태 = Me.BusinessTypeTextBox
+        Me.txt_카드등록_대표 = Me.RepresentativeTextBox
+        Me.txt_카드등록_상호 = Me.CompanyNameTextBox
+        Me.Label5_V = Me.Label5V
+        Me.btn_취소 = Me.CancelButton
+        Me.Txt_카드암호2자리 = Me.CardPassword2TextBox
+        Me.Btn_삭제 = Me.DeleteButton
+        Me.Btn_자동충전_사용안함 = Me.AutoChargeOffButton
+        Me.Btn_전체자동충전허용 = Me.AllAutoChargeButton
+        Me.Btn_새로추가 = Me.AddNewButton
+        Me.P_개인카드선택 = Me.PersonalCardPanel
+        Me.P_사업자번호선택 = Me.BusinessNumberPanel
+        Me.RD_사업자선택 = Me.BusinessRadio
+        Me.RD_개인카드 = Me.PersonalCardRadio
+        Me.cardRegisterPanel = Me.P_카드충전_등록하기
+        Me.businessNoPart3Box = Me.TXT_사업자3
+        Me.businessNoPart2Box = Me.TXT_사업자2
+        Me.businessNoPart1Box = Me.TXT_사업자1
+        Me.businessNoHintLabel = Me.Label37
+        Me.businessNoCaptionLabel = Me.Label36
+        Me.businessRegNoLabel = Me.l사업자등록번
+        Me.shopHeaderLabel = Me.Label4
+        Me.shopMobileInput = Me.txt_상점_휴대전화
+        Me.shopPhoneInput = Me.txt_상점_전화번호
+        Me.shopAddressBox = Me.txt_상점_주소
+        Me.shopNotice11Label = Me.Lab_상점_el11
+        Me.shopNotice16Label = Me.Lab_상점_el16
+        Me.shopNotice12Label = Me.Lab_상점_el12
+        Me.cardFormLabel15 = Me.Label15
+        Me.cardFormLabel12 = Me.Label12
+        Me.registerCardButton = Me.btn_카드충전_등록하기
+        Me.cardFormLabel7 = Me.Label7
+        Me.cardExpiryMonthBox = Me.txt_카드등록_유효기간월
+        Me.cardExpiryYearBox = Me.txt_카드등록_유효기간년도
+        Me.cardFormLabel6 = Me.Label6
+        Me.cardNumberPart2Box = Me.txt_카드등록_카드번호2
+        Me.cardNumberPart3Box = Me.txt_카드등록_카드번호3
+        Me.cardNumberPart4Box = Me.txt_카드등록_카드번호4
+        Me.cardRegisteredCheck = Me.CHK_카드등록_카드번호_등록여부
+        Me.corporateNoCheck = Me.ChK_법인번호
+        Me.residentNoCaptionLabel = Me.lab_법인줄
+        Me.residentNoPart2Box = Me.msk_txt_카드등록_주민번호2
+        Me.residentNoPart1Box = Me.msk_txt_카드등록_주민번호1
+        Me.residentNoRequiredLabel = Me.lab_주민번호입력필
+        Me.cardFormLabel10 = Me.Label10
 
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         종료일자 = RegionBox.Text & ""
         Dim 시작일자 As String = Format(DateAdd(DateInterval.Day, 1, 종료일자), "yyyy-MM-dd")
-        조회종료일자 = Format(DateAdd(DateInterval.Day, -1, 시작일자), "yyyy-MM-dd")
+        조회종료일자 = Format(DateAdd(DateInterval.Day, -1, CDate(시작일자)), "yyyy-MM-dd")
 
         P시작종료일자계산하기(종료일자, 조회종료일자, 조회_시작일자, 조회_종료일자)
 
@@ -191,7 +191,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         종료일자 = CouponMonthBox.Text & ""
         Dim 시작일자 As String = Format(DateAdd(DateInterval.Day, 1, 종료일자), "yyyy-MM-dd")
-        조회종료일자 = Format(DateAdd(DateInterval.Day, -1, 시작일자), "yyyy-MM-dd")
+        조회종료일자 = Format(DateAdd(DateInterval.Day, -1, CDate(시작일자)), "yyyy-MM-dd")
 
         조회_시작일자 = Format(종료일자, "yyyy-MM-dd") & " 00:00:00"
         조회_종료일자 = Format(조회종료일자, "yyyy-MM-dd") & " 23:59:59"

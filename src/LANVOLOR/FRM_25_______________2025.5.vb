@@ -1,0 +1,172 @@
+Namespace LANVOLOR
+Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
+    Inherits System.Windows.Forms.Form
+
+    ' The controls that the code names by their role.
+
+    ''' <summary>The registered cards read from TR_ST_PointPay_CardRegist.</summary>
+    Private Function GetHistoryGrid() As DataGridView
+        Return DBG_등록카드보기
+    End Function
+
+    ''' <summary>The panel of registered-card buttons, shown when the store has cards.</summary>
+    Private Function GetCardGroupBox() As Panel
+        Return P_카드선택
+    End Function
+
+    ' The four registered-card buttons; one more is shown for each card on file.
+    Private Function GetFirstCardPicture() As Button
+        Return btn_카드선택1
+    End Function
+    Private Function GetBackButton() As Button
+        Return btn_카드선택2
+    End Function
+    Private Function GetConfirmButton2() As Button
+        Return btn_카드선택3
+    End Function
+    Private Function GetCancelButton() As Button
+        Return btn_카드선택4
+    End Function
+
+    ' The card number in four groups of four digits, and its expiry.
+    Private Function GetCardNumberBox1() As TextBox
+        Return TXT_카드번호1
+    End Function
+    Private Function GetCardIdPart1() As TextBox
+        Return TXT_카드번호1
+    End Function
+    Private Function GetPointInputBox() As TextBox
+        Return TXT_카드번호2
+    End Function
+    Private Function GetChargeAmountBox() As TextBox
+        Return TXT_카드번호3
+    End Function
+    Private Function GetPasswordBox() As TextBox
+        Return TXT_카드번호4
+    End Function
+    Private Function GetRemarkBox() As TextBox
+        Return TXT_유효기간년
+    End Function
+    Private Function GetReceiptBox() As TextBox
+        Return TXT_유효기간월
+    End Function
+
+    ''' <summary>The amount to charge.</summary>
+    Private Function GetAmountInput() As NumberInputControl.NumberInput
+        Return txt_카드충전_금액
+    End Function
+
+    ''' <summary>Installment months for a charge by card number.</summary>
+    Private Function GetCardTypeCombo() As ComboBox
+        Return CMB_할부개월
+    End Function
+
+    ''' <summary>Installment months for a charge by card ID.</summary>
+    Private Function GetInstallmentMonthsComboBox() As ComboBox
+        Return Cmb_아이디사용_할부개월
+    End Function
+
+    ''' <summary>The card ID (member card key) for a charge by card ID.</summary>
+    Private Function GetAmountBox() As TextBox
+        Return TXT_CMSID
+    End Function
+
+    ''' <summary>The card ID panel, hidden when the card is entered anew.</summary>
+    Private Function GetCardInfoPanel() As Panel
+        Return P_CMSID보기
+    End Function
+
+    ''' <summary>The card number entry panel.</summary>
+    Private Function GetKeypadPanel() As Panel
+        Return P_카드번호넣기
+    End Function
+
+    ''' <summary>The available points shown in the header.</summary>
+    Private Function GetStatusLabel() As Label
+        Return Label1
+    End Function
+
+    Private Function GetConfirmButton() As Button
+        Return Btn_확인
+    End Function
+
+    ' The text lines of the card ID page, cleared on load.
+    Private Function GetFooterLabel() As Label
+        Return Label18
+    End Function
+    Private Function GetPrintButton() As Label
+        Return Label17
+    End Function
+    Private Function GetSaveButton() As Label
+        Return LAB_등록카드번호
+    End Function
+
+    ' The same controls under the names the card display code uses.
+    Private ReadOnly Property Text결제번호_1 As TextBox
+        Get
+            Return TXT_카드번호1
+        End Get
+    End Property
+    Private ReadOnly Property Text결제번호_2 As TextBox
+        Get
+            Return TXT_카드번호2
+        End Get
+    End Property
+    Private ReadOnly Property Text결제번호_3 As TextBox
+        Get
+            Return TXT_카드번호3
+        End Get
+    End Property
+    Private ReadOnly Property Text결제번호_4 As TextBox
+        Get
+            Return TXT_카드번호4
+        End Get
+    End Property
+    Private ReadOnly Property Text유효기간_월 As TextBox
+        Get
+            Return TXT_유효기간월
+        End Get
+    End Property
+    Private ReadOnly Property Text유효기간_년 As TextBox
+        Get
+            Return TXT_유효기간년
+        End Get
+    End Property
+    Private ReadOnly Property btn카드1 As Button
+        Get
+            Return btn_카드선택1
+        End Get
+    End Property
+    Private ReadOnly Property btn카드2 As Button
+        Get
+            Return btn_카드선택2
+        End Get
+    End Property
+    Private ReadOnly Property btn카드3 As Button
+        Get
+            Return btn_카드선택3
+        End Get
+    End Property
+    Private ReadOnly Property btn카드4 As Button
+        Get
+            Return btn_카드선택4
+        End Get
+    End Property
+    Private ReadOnly Property CheckBox자동충전 As CheckBox
+        Get
+            Return CHK_자동충전설
+        End Get
+    End Property
+    Private ReadOnly Property TextBox자동충전액 As NumberInputControl.NumberInput
+        Get
+            Return NUM_자동추가금액
+        End Get
+    End Property
+    Private ReadOnly Property TextBox자동충전비율 As NumberInputControl.NumberInput
+        Get
+            Return num_대리점포인트유지잔액
+        End Get
+    End Property
+
+End Class
+End Namespace
