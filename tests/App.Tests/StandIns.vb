@@ -1,0 +1,66 @@
+Imports System.IO
+Imports System.Net.Sockets
+
+''' <summary>
+''' What the program needs around it while the tests run: its install folders, the SQL Server
+''' stand-in (stubs/SqlServer) on 127.0.0.1:1433 with a fresh database from src/Database/Schema.sql,
+''' and an MQTT broker (Debian's mosquitto) on 127.0.0.1:1883.
+''' </summary>
+Public Class StandIns
+    Implements IDisposable
+
+    Public Shared ReadOnly RepoRoot As String = FindRepoRoot()
+    Private ReadOnly _processes As New List(Of Process)
+
+    Public Sub New()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        For Each folder In {"c:\POS_DB_Temp\", "c:\SPS_Server\", "c:\POS_DB\"}
+            Directory.CreateDirectory(folder)
+        Next
+        Dim server = Path.Combine(RepoRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
+        Start("dotnet", """" & server & """ --port 1433 --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
+        If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)
+    End Sub
+
+    Private Sub Start(fileName As String, arguments As String, port As Integer)
+        Dim info As New ProcessStartInfo(fileName, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Dim p = Process.Start(info)
+        _processes.Add(p)
+        For i = 1 To 300
+            If Listening(port) Then Return
+            If p.HasExited Then Throw New InvalidOperationException(fileName & " stopped: " & p.StandardError.ReadToEnd())
+            Threading.Thread.Sleep(100)
+        Next
+        Throw New TimeoutException(fileName & " does not listen on " & port)
+    End Sub
+
+    Private Shared Function Listening(port As Integer) As Boolean
+        Try
+            Using c As New TcpClient()
+                c.Connect("127.0.0.1", port)
+                Return True
+            End Using
+        Catch ex As SocketException
+            Return False
+        End Try
+    End Function
+
+    Private Shared Function FindRepoRoot() As String
+        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "src", "App.vbproj"))
+            d = d.Parent
+        End While
+        Return d.FullName
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p In _processes
+            If Not p.HasExited Then p.Kill()
+        Next
+    End Sub
+End Class
+
+<CollectionDefinition("program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of StandIns)
+End Class
