@@ -2498,7 +2498,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'mainGroup
         '
-        Me.mainGroup.Location = New System.Drawing.Point(3, 180)
+        Me.mainGroup.Location = New System.Drawing.Point(3, 3)
         Me.mainGroup.Name = "mainGroup"
         Me.mainGroup.Size = New System.Drawing.Size(103, 53)
         Me.mainGroup.TabIndex = 0
@@ -2506,7 +2506,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'searchGroup
         '
-        Me.searchGroup.Location = New System.Drawing.Point(109, 180)
+        Me.searchGroup.Location = New System.Drawing.Point(109, 3)
         Me.searchGroup.Name = "searchGroup"
         Me.searchGroup.Size = New System.Drawing.Size(103, 53)
         Me.searchGroup.TabIndex = 1
@@ -2515,7 +2515,7 @@ Partial Class frm_E상점주문지도포함_POS
         'paymentGroup
         '
         Me.paymentGroup.Controls.Add(Me.cashRadio)
-        Me.paymentGroup.Location = New System.Drawing.Point(215, 180)
+        Me.paymentGroup.Location = New System.Drawing.Point(215, 3)
         Me.paymentGroup.Name = "paymentGroup"
         Me.paymentGroup.Size = New System.Drawing.Size(116, 53)
         Me.paymentGroup.TabIndex = 2
@@ -2534,7 +2534,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.discountGroup.Controls.Add(Me.percentRadio)
         Me.discountGroup.Controls.Add(Me.amountRadio)
-        Me.discountGroup.Location = New System.Drawing.Point(334, 180)
+        Me.discountGroup.Location = New System.Drawing.Point(334, 3)
         Me.discountGroup.Name = "discountGroup"
         Me.discountGroup.Size = New System.Drawing.Size(229, 53)
         Me.discountGroup.TabIndex = 3
@@ -2564,7 +2564,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.takeoutGroup.Controls.Add(Me.deliveryRadio)
         Me.takeoutGroup.Controls.Add(Me.orderTotalLabel)
         Me.takeoutGroup.Controls.Add(Me.paidLabel)
-        Me.takeoutGroup.Location = New System.Drawing.Point(566, 180)
+        Me.takeoutGroup.Location = New System.Drawing.Point(566, 3)
         Me.takeoutGroup.Name = "takeoutGroup"
         Me.takeoutGroup.Size = New System.Drawing.Size(435, 53)
         Me.takeoutGroup.TabIndex = 4
@@ -2607,7 +2607,7 @@ Partial Class frm_E상점주문지도포함_POS
         'customerGroup
         '
         Me.customerGroup.Controls.Add(Me.customerNameLabel)
-        Me.customerGroup.Location = New System.Drawing.Point(1004, 180)
+        Me.customerGroup.Location = New System.Drawing.Point(1004, 3)
         Me.customerGroup.Name = "customerGroup"
         Me.customerGroup.Size = New System.Drawing.Size(106, 53)
         Me.customerGroup.TabIndex = 5
@@ -2629,7 +2629,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.orderTabPage.Controls.Add(Me.discountGroup)
         Me.orderTabPage.Controls.Add(Me.takeoutGroup)
         Me.orderTabPage.Controls.Add(Me.customerGroup)
-        Me.orderTabPage.Controls.Add(Me.listPanel)
         Me.orderTabPage.Controls.Add(Me.toolPanel)
         Me.orderTabPage.Controls.Add(Me.soundPanel)
         Me.orderTabPage.Controls.Add(Me.contentPanel2)
@@ -2814,7 +2813,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SummaryGrid2
         '
         Me.SummaryGrid2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.SummaryGrid2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn24})
+        Me.SummaryGrid2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn38})
         Me.SummaryGrid2.Location = New System.Drawing.Point(96, 3)
         Me.SummaryGrid2.Name = "SummaryGrid2"
         Me.SummaryGrid2.Size = New System.Drawing.Size(480, 160)
@@ -2885,9 +2884,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.PaymentPanel2.Controls.Add(Me.FooterPanel)
         Me.PaymentPanel2.Controls.Add(Me.ConsonantSearchPanel)
         Me.PaymentPanel2.Controls.Add(Me.SearchBarPanel)
-        Me.PaymentPanel2.Location = New System.Drawing.Point(3, 364)
+        Me.PaymentPanel2.Location = New System.Drawing.Point(-1, 28)
         Me.PaymentPanel2.Name = "PaymentPanel2"
-        Me.PaymentPanel2.Size = New System.Drawing.Size(513, 345)
+        Me.PaymentPanel2.Size = New System.Drawing.Size(511, 210)
         Me.PaymentPanel2.TabIndex = 0
         '
         'PrintButton7
@@ -3120,7 +3119,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TitleLabel
         '
-        Me.TitleLabel.Location = New System.Drawing.Point(3, 370)
+        Me.TitleLabel.Location = New System.Drawing.Point(3, 3)
         Me.TitleLabel.Name = "TitleLabel"
         Me.TitleLabel.Size = New System.Drawing.Size(100, 20)
         Me.TitleLabel.TabIndex = 0
@@ -3128,7 +3127,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TotalLabel
         '
-        Me.TotalLabel.Location = New System.Drawing.Point(106, 370)
+        Me.TotalLabel.Location = New System.Drawing.Point(106, 3)
         Me.TotalLabel.Name = "TotalLabel"
         Me.TotalLabel.Size = New System.Drawing.Size(100, 20)
         Me.TotalLabel.TabIndex = 1
@@ -3136,7 +3135,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DateLabel2
         '
-        Me.DateLabel2.Location = New System.Drawing.Point(209, 370)
+        Me.DateLabel2.Location = New System.Drawing.Point(209, 3)
         Me.DateLabel2.Name = "DateLabel2"
         Me.DateLabel2.Size = New System.Drawing.Size(100, 20)
         Me.DateLabel2.TabIndex = 2
@@ -3144,7 +3143,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerLabel
         '
-        Me.CustomerLabel.Location = New System.Drawing.Point(312, 370)
+        Me.CustomerLabel.Location = New System.Drawing.Point(312, 3)
         Me.CustomerLabel.Name = "CustomerLabel"
         Me.CustomerLabel.Size = New System.Drawing.Size(100, 20)
         Me.CustomerLabel.TabIndex = 3
@@ -3152,7 +3151,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StatusLabel
         '
-        Me.StatusLabel.Location = New System.Drawing.Point(415, 370)
+        Me.StatusLabel.Location = New System.Drawing.Point(415, 3)
         Me.StatusLabel.Name = "StatusLabel"
         Me.StatusLabel.Size = New System.Drawing.Size(100, 20)
         Me.StatusLabel.TabIndex = 4
@@ -3160,7 +3159,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SaveButton3
         '
-        Me.SaveButton3.Location = New System.Drawing.Point(518, 370)
+        Me.SaveButton3.Location = New System.Drawing.Point(518, 3)
         Me.SaveButton3.Name = "SaveButton3"
         Me.SaveButton3.Size = New System.Drawing.Size(90, 30)
         Me.SaveButton3.TabIndex = 5
@@ -3170,15 +3169,15 @@ Partial Class frm_E상점주문지도포함_POS
         'OrdersGrid
         '
         Me.OrdersGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrdersGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.PriceColumn2, Me.NameColumn2, Me.CodeColumn3, Me.UnitColumn2, Me.DateColumn2, Me.ExtraColumn})
-        Me.OrdersGrid.Location = New System.Drawing.Point(611, 370)
+        Me.OrdersGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.PriceColumn2, Me.NameColumn2, Me.CodeColumn3, Me.UnitColumn2, Me.DateColumn2, Me.ExtraColumn, Me.gridColumn15, Me.gridColumn16, Me.FirstTextColumn, Me.SecondTextColumn, Me.ThirdTextColumn, Me.FourthTextColumn, Me.FifthTextColumn, Me.SixthTextColumn, Me.SeventhTextColumn, Me.EighthTextColumn, Me.NinthTextColumn, Me.DataColumn01, Me.DataColumn02, Me.DataColumn03, Me.DataColumn04, Me.DataColumn05, Me.DataColumn06, Me.DataColumn07, Me.DataColumn08, Me.DataColumn09, Me.DataColumn10, Me.DataColumn11, Me.DataColumn12, Me.DataColumn13, Me.DataColumn14, Me.DataColumn15, Me.DataColumn16, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn20, Me.DataColumn21, Me.DataColumn22, Me.DataColumn23, Me.DataColumn24, Me.DataColumn25, Me.DataColumn26, Me.DataColumn27, Me.DataColumn28})
+        Me.OrdersGrid.Location = New System.Drawing.Point(611, 3)
         Me.OrdersGrid.Name = "OrdersGrid"
         Me.OrdersGrid.Size = New System.Drawing.Size(480, 160)
         Me.OrdersGrid.TabIndex = 6
         '
         'CategoryBox
         '
-        Me.CategoryBox.Location = New System.Drawing.Point(1094, 370)
+        Me.CategoryBox.Location = New System.Drawing.Point(1094, 3)
         Me.CategoryBox.Name = "CategoryBox"
         Me.CategoryBox.Size = New System.Drawing.Size(120, 20)
         Me.CategoryBox.TabIndex = 7
@@ -3186,8 +3185,8 @@ Partial Class frm_E상점주문지도포함_POS
         'HistoryGrid
         '
         Me.HistoryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.HistoryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.discountColumn2, Me.remarkColumn4, Me.lineNoColumn, Me.barcodeColumn})
-        Me.HistoryGrid.Location = New System.Drawing.Point(3, 533)
+        Me.HistoryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.gridColumn4, Me.gridColumn5, Me.gridColumn6, Me.gridColumn7, Me.gridColumn8, Me.gridColumn9, Me.gridColumn10, Me.gridColumn11, Me.gridColumn12, Me.gridColumn13, Me.gridColumn14})
+        Me.HistoryGrid.Location = New System.Drawing.Point(3, 166)
         Me.HistoryGrid.Name = "HistoryGrid"
         Me.HistoryGrid.Size = New System.Drawing.Size(480, 160)
         Me.HistoryGrid.TabIndex = 8
@@ -3195,36 +3194,36 @@ Partial Class frm_E상점주문지도포함_POS
         'PaymentGrid
         '
         Me.PaymentGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.PaymentGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn22})
-        Me.PaymentGrid.Location = New System.Drawing.Point(486, 533)
+        Me.PaymentGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn36})
+        Me.PaymentGrid.Location = New System.Drawing.Point(486, 166)
         Me.PaymentGrid.Name = "PaymentGrid"
         Me.PaymentGrid.Size = New System.Drawing.Size(480, 160)
         Me.PaymentGrid.TabIndex = 9
         '
         'StockGrid
         '
-        Me.StockGrid.Location = New System.Drawing.Point(3, 696)
+        Me.StockGrid.Location = New System.Drawing.Point(3, 329)
         Me.StockGrid.Name = "StockGrid"
         Me.StockGrid.Size = New System.Drawing.Size(480, 160)
         Me.StockGrid.TabIndex = 10
         '
         'CartGrid
         '
-        Me.CartGrid.Location = New System.Drawing.Point(486, 696)
+        Me.CartGrid.Location = New System.Drawing.Point(486, 329)
         Me.CartGrid.Name = "CartGrid"
         Me.CartGrid.Size = New System.Drawing.Size(480, 160)
         Me.CartGrid.TabIndex = 11
         '
         'ReturnsGrid
         '
-        Me.ReturnsGrid.Location = New System.Drawing.Point(3, 859)
+        Me.ReturnsGrid.Location = New System.Drawing.Point(3, 492)
         Me.ReturnsGrid.Name = "ReturnsGrid"
         Me.ReturnsGrid.Size = New System.Drawing.Size(480, 160)
         Me.ReturnsGrid.TabIndex = 12
         '
         'DiscountGrid
         '
-        Me.DiscountGrid.Location = New System.Drawing.Point(486, 859)
+        Me.DiscountGrid.Location = New System.Drawing.Point(486, 492)
         Me.DiscountGrid.Name = "DiscountGrid"
         Me.DiscountGrid.Size = New System.Drawing.Size(480, 160)
         Me.DiscountGrid.TabIndex = 13
@@ -3232,15 +3231,15 @@ Partial Class frm_E상점주문지도포함_POS
         'TaxGrid
         '
         Me.TaxGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.TaxGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.NameColumn7, Me.RemarkColumn3, Me.CodeColumn, Me.NameColumn, Me.PriceColumn, Me.AmountColumn, Me.MemoColumn, Me.TaxColumn, Me.UnitColumn, Me.RemarkColumn, Me.GetGridColumn01})
-        Me.TaxGrid.Location = New System.Drawing.Point(3, 1022)
+        Me.TaxGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn06, Me.ItemColumn07, Me.ItemColumn08, Me.ItemColumn09, Me.ItemColumn10, Me.ItemColumn11, Me.ItemColumn12, Me.ItemColumn13, Me.ItemColumn14, Me.ItemColumn15, Me.ItemColumn16})
+        Me.TaxGrid.Location = New System.Drawing.Point(3, 655)
         Me.TaxGrid.Name = "TaxGrid"
         Me.TaxGrid.Size = New System.Drawing.Size(480, 160)
         Me.TaxGrid.TabIndex = 14
         '
         'RegionBox
         '
-        Me.RegionBox.Location = New System.Drawing.Point(486, 1022)
+        Me.RegionBox.Location = New System.Drawing.Point(486, 655)
         Me.RegionBox.Name = "RegionBox"
         Me.RegionBox.Size = New System.Drawing.Size(120, 20)
         Me.RegionBox.TabIndex = 15
@@ -3248,8 +3247,8 @@ Partial Class frm_E상점주문지도포함_POS
         'ProductGrid
         '
         Me.ProductGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ProductGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.StatusColumn, Me.RemarkColumn2, Me.SubtotalColumn})
-        Me.ProductGrid.Location = New System.Drawing.Point(609, 1022)
+        Me.ProductGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn29, Me.DataColumn30, Me.DataColumn31})
+        Me.ProductGrid.Location = New System.Drawing.Point(609, 655)
         Me.ProductGrid.Name = "ProductGrid"
         Me.ProductGrid.Size = New System.Drawing.Size(480, 160)
         Me.ProductGrid.TabIndex = 16
@@ -3304,14 +3303,14 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerGrid
         '
-        Me.CustomerGrid.Location = New System.Drawing.Point(3, 1185)
+        Me.CustomerGrid.Location = New System.Drawing.Point(3, 818)
         Me.CustomerGrid.Name = "CustomerGrid"
         Me.CustomerGrid.Size = New System.Drawing.Size(480, 160)
         Me.CustomerGrid.TabIndex = 17
         '
         'CloseButton2
         '
-        Me.CloseButton2.Location = New System.Drawing.Point(486, 1185)
+        Me.CloseButton2.Location = New System.Drawing.Point(486, 818)
         Me.CloseButton2.Name = "CloseButton2"
         Me.CloseButton2.Size = New System.Drawing.Size(90, 30)
         Me.CloseButton2.TabIndex = 18
@@ -3321,15 +3320,17 @@ Partial Class frm_E상점주문지도포함_POS
         'ShippingGrid
         '
         Me.ShippingGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ShippingGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.stockColumn2, Me.priceColumn6, Me.vatColumn, Me.subtotalColumn2, Me.totalColumn, Me.quantityColumn2, Me.stockColumn, Me.amountColumn2, Me.TotalColumn3, Me.DiscountColumn5, Me.TaxColumn4})
-        Me.ShippingGrid.Location = New System.Drawing.Point(579, 1185)
+        Me.ShippingGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn32, Me.DataColumn33, Me.DataColumn34, Me.DataColumn35, Me.DataColumn36, Me.DataColumn37, Me.ItemColumn01, Me.ItemColumn02, Me.ItemColumn03, Me.ItemColumn04, Me.ItemColumn05})
+        Me.ShippingGrid.Location = New System.Drawing.Point(579, 818)
         Me.ShippingGrid.Name = "ShippingGrid"
         Me.ShippingGrid.Size = New System.Drawing.Size(480, 160)
         Me.ShippingGrid.TabIndex = 19
         '
         'InvoiceGrid
         '
-        Me.InvoiceGrid.Location = New System.Drawing.Point(3, 1348)
+        Me.InvoiceGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.InvoiceGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn21})
+        Me.InvoiceGrid.Location = New System.Drawing.Point(3, 981)
         Me.InvoiceGrid.Name = "InvoiceGrid"
         Me.InvoiceGrid.Size = New System.Drawing.Size(480, 160)
         Me.InvoiceGrid.TabIndex = 20
@@ -3393,7 +3394,7 @@ Partial Class frm_E상점주문지도포함_POS
         'Dgv_PoSang
         '
         Me.Dgv_PoSang.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Dgv_PoSang.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn15})
+        Me.Dgv_PoSang.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn29})
         Me.Dgv_PoSang.Location = New System.Drawing.Point(3, 189)
         Me.Dgv_PoSang.Name = "Dgv_PoSang"
         Me.Dgv_PoSang.Size = New System.Drawing.Size(480, 160)
@@ -3402,7 +3403,7 @@ Partial Class frm_E상점주문지도포함_POS
         'Dgv_WhiteList
         '
         Me.Dgv_WhiteList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Dgv_WhiteList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn17})
+        Me.Dgv_WhiteList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn31})
         Me.Dgv_WhiteList.Location = New System.Drawing.Point(3, 352)
         Me.Dgv_WhiteList.Name = "Dgv_WhiteList"
         Me.Dgv_WhiteList.Size = New System.Drawing.Size(480, 160)
@@ -3411,7 +3412,7 @@ Partial Class frm_E상점주문지도포함_POS
         'Dgv_Sub
         '
         Me.Dgv_Sub.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Dgv_Sub.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn16})
+        Me.Dgv_Sub.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn30})
         Me.Dgv_Sub.Location = New System.Drawing.Point(3, 515)
         Me.Dgv_Sub.Name = "Dgv_Sub"
         Me.Dgv_Sub.Size = New System.Drawing.Size(480, 160)
@@ -3532,7 +3533,7 @@ Partial Class frm_E상점주문지도포함_POS
         'Dgv_List
         '
         Me.Dgv_List.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Dgv_List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn14})
+        Me.Dgv_List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn28})
         Me.Dgv_List.Location = New System.Drawing.Point(3, 26)
         Me.Dgv_List.Name = "Dgv_List"
         Me.Dgv_List.Size = New System.Drawing.Size(480, 160)
@@ -3703,7 +3704,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetMapTab2.AutoScroll = True
         Me.GetMapTab2.Location = New System.Drawing.Point(4, 22)
         Me.GetMapTab2.Name = "GetMapTab2"
-        Me.GetMapTab2.Size = New System.Drawing.Size(1248, 338)
+        Me.GetMapTab2.Size = New System.Drawing.Size(1248, 329)
         Me.GetMapTab2.TabIndex = 2
         Me.GetMapTab2.Text = "GetMapTab2"
         Me.GetMapTab2.UseVisualStyleBackColor = True
@@ -3726,7 +3727,7 @@ Partial Class frm_E상점주문지도포함_POS
         'GetItemsGrid4
         '
         Me.GetItemsGrid4.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.GetItemsGrid4.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.col태그, Me.GetProductColumn, Me.GetDiscountColumn3, Me.GetUnitPriceColumn, Me.GetTaxColumn})
+        Me.GetItemsGrid4.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.col태그, Me.GetProductColumn, Me.GetDiscountColumn3, Me.GetUnitPriceColumn, Me.GetTaxColumn, Me.GetTotalColumn4, Me.GetRemarkColumn, Me.GetUnitColumn, Me.GetBarcodeColumn2, Me.GetQtyColumn, Me.GetAmountColumn2, Me.GetIdColumn})
         Me.GetItemsGrid4.Location = New System.Drawing.Point(441, 3)
         Me.GetItemsGrid4.Name = "GetItemsGrid4"
         Me.GetItemsGrid4.Size = New System.Drawing.Size(480, 160)
@@ -3752,7 +3753,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetItemsTab.AutoScroll = True
         Me.GetItemsTab.Location = New System.Drawing.Point(4, 22)
         Me.GetItemsTab.Name = "GetItemsTab"
-        Me.GetItemsTab.Size = New System.Drawing.Size(1248, 338)
+        Me.GetItemsTab.Size = New System.Drawing.Size(1248, 329)
         Me.GetItemsTab.TabIndex = 1
         Me.GetItemsTab.Text = "GetItemsTab"
         Me.GetItemsTab.UseVisualStyleBackColor = True
@@ -3783,8 +3784,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetHistoryGrid
         '
-        Me.GetHistoryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.GetHistoryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetTotalColumn4, Me.GetRemarkColumn, Me.GetUnitColumn, Me.GetBarcodeColumn2})
         Me.GetHistoryGrid.Location = New System.Drawing.Point(672, 3)
         Me.GetHistoryGrid.Name = "GetHistoryGrid"
         Me.GetHistoryGrid.Size = New System.Drawing.Size(480, 160)
@@ -3801,8 +3800,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetPaymentGrid
         '
-        Me.GetPaymentGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.GetPaymentGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetQtyColumn, Me.GetAmountColumn2, Me.GetIdColumn})
         Me.GetPaymentGrid.Location = New System.Drawing.Point(3, 166)
         Me.GetPaymentGrid.Name = "GetPaymentGrid"
         Me.GetPaymentGrid.Size = New System.Drawing.Size(480, 160)
@@ -3870,8 +3867,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetSummaryGrid3
         '
-        Me.GetSummaryGrid3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.GetSummaryGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ShippingColumn, Me.WeightColumn, Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn})
         Me.GetSummaryGrid3.Location = New System.Drawing.Point(486, 166)
         Me.GetSummaryGrid3.Name = "GetSummaryGrid3"
         Me.GetSummaryGrid3.Size = New System.Drawing.Size(480, 160)
@@ -4401,7 +4396,7 @@ Partial Class frm_E상점주문지도포함_POS
         'grid_Order
         '
         Me.grid_Order.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grid_Order.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn18})
+        Me.grid_Order.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn32})
         Me.grid_Order.Location = New System.Drawing.Point(3, 232)
         Me.grid_Order.Name = "grid_Order"
         Me.grid_Order.Size = New System.Drawing.Size(480, 160)
@@ -4479,7 +4474,7 @@ Partial Class frm_E상점주문지도포함_POS
         'grid_Order_폐기
         '
         Me.grid_Order_폐기.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grid_Order_폐기.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn19})
+        Me.grid_Order_폐기.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn33})
         Me.grid_Order_폐기.Location = New System.Drawing.Point(3, 3)
         Me.grid_Order_폐기.Name = "grid_Order_폐기"
         Me.grid_Order_폐기.Size = New System.Drawing.Size(480, 160)
@@ -4686,7 +4681,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'mapIncludeCheckBox
         '
-        Me.mapIncludeCheckBox.Location = New System.Drawing.Point(3, 259)
+        Me.mapIncludeCheckBox.Location = New System.Drawing.Point(3, 653)
         Me.mapIncludeCheckBox.Name = "mapIncludeCheckBox"
         Me.mapIncludeCheckBox.Size = New System.Drawing.Size(110, 20)
         Me.mapIncludeCheckBox.TabIndex = 1
@@ -4695,7 +4690,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'printOrderCheckBox
         '
-        Me.printOrderCheckBox.Location = New System.Drawing.Point(116, 259)
+        Me.printOrderCheckBox.Location = New System.Drawing.Point(116, 653)
         Me.printOrderCheckBox.Name = "printOrderCheckBox"
         Me.printOrderCheckBox.Size = New System.Drawing.Size(110, 20)
         Me.printOrderCheckBox.TabIndex = 2
@@ -4704,7 +4699,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'confirmButton
         '
-        Me.confirmButton.Location = New System.Drawing.Point(229, 259)
+        Me.confirmButton.Location = New System.Drawing.Point(229, 653)
         Me.confirmButton.Name = "confirmButton"
         Me.confirmButton.Size = New System.Drawing.Size(90, 30)
         Me.confirmButton.TabIndex = 3
@@ -4722,14 +4717,14 @@ Partial Class frm_E상점주문지도포함_POS
         Me.mapPanel.Controls.Add(Me.mapLabel)
         Me.mapPanel.Controls.Add(Me.totalLabel2)
         Me.mapPanel.Controls.Add(Me.ReservationGrid)
-        Me.mapPanel.Location = New System.Drawing.Point(3, 896)
+        Me.mapPanel.Location = New System.Drawing.Point(869, 21)
         Me.mapPanel.Name = "mapPanel"
-        Me.mapPanel.Size = New System.Drawing.Size(528, 315)
+        Me.mapPanel.Size = New System.Drawing.Size(420, 652)
         Me.mapPanel.TabIndex = 1
         '
         'orderLabel
         '
-        Me.orderLabel.Location = New System.Drawing.Point(322, 259)
+        Me.orderLabel.Location = New System.Drawing.Point(322, 653)
         Me.orderLabel.Name = "orderLabel"
         Me.orderLabel.Size = New System.Drawing.Size(100, 20)
         Me.orderLabel.TabIndex = 4
@@ -4737,7 +4732,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'titleLabel2
         '
-        Me.titleLabel2.Location = New System.Drawing.Point(425, 259)
+        Me.titleLabel2.Location = New System.Drawing.Point(425, 653)
         Me.titleLabel2.Name = "titleLabel2"
         Me.titleLabel2.Size = New System.Drawing.Size(100, 20)
         Me.titleLabel2.TabIndex = 5
@@ -4745,7 +4740,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'mapLabel
         '
-        Me.mapLabel.Location = New System.Drawing.Point(3, 292)
+        Me.mapLabel.Location = New System.Drawing.Point(3, 686)
         Me.mapLabel.Name = "mapLabel"
         Me.mapLabel.Size = New System.Drawing.Size(100, 20)
         Me.mapLabel.TabIndex = 6
@@ -4753,7 +4748,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'totalLabel2
         '
-        Me.totalLabel2.Location = New System.Drawing.Point(106, 292)
+        Me.totalLabel2.Location = New System.Drawing.Point(106, 686)
         Me.totalLabel2.Name = "totalLabel2"
         Me.totalLabel2.Size = New System.Drawing.Size(100, 20)
         Me.totalLabel2.TabIndex = 7
@@ -4770,7 +4765,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.listPanel.Location = New System.Drawing.Point(373, 118)
         Me.listPanel.Name = "listPanel"
         Me.listPanel.Size = New System.Drawing.Size(528, 59)
-        Me.listPanel.TabIndex = 6
+        Me.listPanel.TabIndex = 2
         '
         'quantityInput
         '
@@ -4831,10 +4826,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'toolPanel
         '
-        Me.toolPanel.Location = New System.Drawing.Point(1113, 180)
+        Me.toolPanel.Location = New System.Drawing.Point(1113, 3)
         Me.toolPanel.Name = "toolPanel"
         Me.toolPanel.Size = New System.Drawing.Size(103, 53)
-        Me.toolPanel.TabIndex = 7
+        Me.toolPanel.TabIndex = 6
         '
         'fileMenuItem
         '
@@ -4850,9 +4845,9 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'orderGrid2
         '
-        Me.orderGrid2.Location = New System.Drawing.Point(3, 3)
+        Me.orderGrid2.Location = New System.Drawing.Point(2, 49)
         Me.orderGrid2.Name = "orderGrid2"
-        Me.orderGrid2.Size = New System.Drawing.Size(480, 160)
+        Me.orderGrid2.Size = New System.Drawing.Size(846, 592)
         Me.orderGrid2.TabIndex = 0
         '
         'loadWorker
@@ -4936,7 +4931,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ItemsGrid6
         '
         Me.ItemsGrid6.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ItemsGrid6.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn20})
+        Me.ItemsGrid6.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn34})
         Me.ItemsGrid6.Location = New System.Drawing.Point(3, 44)
         Me.ItemsGrid6.Name = "ItemsGrid6"
         Me.ItemsGrid6.Size = New System.Drawing.Size(480, 160)
@@ -5001,7 +4996,7 @@ Partial Class frm_E상점주문지도포함_POS
         'CartPanel
         '
         Me.CartPanel.Controls.Add(Me.AmountLabel2)
-        Me.CartPanel.Location = New System.Drawing.Point(1110, 51)
+        Me.CartPanel.Location = New System.Drawing.Point(930, 12)
         Me.CartPanel.Name = "CartPanel"
         Me.CartPanel.Size = New System.Drawing.Size(204, 26)
         Me.CartPanel.TabIndex = 1
@@ -5083,70 +5078,70 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OptionOneRadio
         '
-        Me.OptionOneRadio.Location = New System.Drawing.Point(534, 896)
+        Me.OptionOneRadio.Location = New System.Drawing.Point(3, 675)
         Me.OptionOneRadio.Name = "OptionOneRadio"
         Me.OptionOneRadio.Size = New System.Drawing.Size(110, 20)
-        Me.OptionOneRadio.TabIndex = 2
+        Me.OptionOneRadio.TabIndex = 3
         Me.OptionOneRadio.Text = "OptionOneRadio"
         Me.OptionOneRadio.UseVisualStyleBackColor = True
         '
         'OptionTwoRadio
         '
-        Me.OptionTwoRadio.Location = New System.Drawing.Point(647, 896)
+        Me.OptionTwoRadio.Location = New System.Drawing.Point(116, 675)
         Me.OptionTwoRadio.Name = "OptionTwoRadio"
         Me.OptionTwoRadio.Size = New System.Drawing.Size(110, 20)
-        Me.OptionTwoRadio.TabIndex = 3
+        Me.OptionTwoRadio.TabIndex = 4
         Me.OptionTwoRadio.Text = "OptionTwoRadio"
         Me.OptionTwoRadio.UseVisualStyleBackColor = True
         '
         'OptionThreeRadio
         '
-        Me.OptionThreeRadio.Location = New System.Drawing.Point(760, 896)
+        Me.OptionThreeRadio.Location = New System.Drawing.Point(229, 675)
         Me.OptionThreeRadio.Name = "OptionThreeRadio"
         Me.OptionThreeRadio.Size = New System.Drawing.Size(110, 20)
-        Me.OptionThreeRadio.TabIndex = 4
+        Me.OptionThreeRadio.TabIndex = 5
         Me.OptionThreeRadio.Text = "OptionThreeRadio"
         Me.OptionThreeRadio.UseVisualStyleBackColor = True
         '
         'HeaderLabel
         '
-        Me.HeaderLabel.Location = New System.Drawing.Point(0, 0)
+        Me.HeaderLabel.Location = New System.Drawing.Point(342, 675)
         Me.HeaderLabel.Name = "HeaderLabel"
         Me.HeaderLabel.Size = New System.Drawing.Size(100, 20)
-        Me.HeaderLabel.TabIndex = 5
+        Me.HeaderLabel.TabIndex = 6
         Me.HeaderLabel.Text = "HeaderLabel"
         '
         'OptionFourRadio
         '
-        Me.OptionFourRadio.Location = New System.Drawing.Point(873, 896)
+        Me.OptionFourRadio.Location = New System.Drawing.Point(445, 675)
         Me.OptionFourRadio.Name = "OptionFourRadio"
         Me.OptionFourRadio.Size = New System.Drawing.Size(110, 20)
-        Me.OptionFourRadio.TabIndex = 6
+        Me.OptionFourRadio.TabIndex = 7
         Me.OptionFourRadio.Text = "OptionFourRadio"
         Me.OptionFourRadio.UseVisualStyleBackColor = True
         '
         'OptionFiveRadio
         '
-        Me.OptionFiveRadio.Location = New System.Drawing.Point(986, 896)
+        Me.OptionFiveRadio.Location = New System.Drawing.Point(558, 675)
         Me.OptionFiveRadio.Name = "OptionFiveRadio"
         Me.OptionFiveRadio.Size = New System.Drawing.Size(110, 20)
-        Me.OptionFiveRadio.TabIndex = 7
+        Me.OptionFiveRadio.TabIndex = 8
         Me.OptionFiveRadio.Text = "OptionFiveRadio"
         Me.OptionFiveRadio.UseVisualStyleBackColor = True
         '
         'ItemGrid2
         '
-        Me.ItemGrid2.Location = New System.Drawing.Point(3, 1214)
+        Me.ItemGrid2.Location = New System.Drawing.Point(671, 675)
         Me.ItemGrid2.Name = "ItemGrid2"
         Me.ItemGrid2.Size = New System.Drawing.Size(480, 160)
-        Me.ItemGrid2.TabIndex = 8
+        Me.ItemGrid2.TabIndex = 9
         '
         'DetailGrid
         '
-        Me.DetailGrid.Location = New System.Drawing.Point(486, 1214)
+        Me.DetailGrid.Location = New System.Drawing.Point(3, 838)
         Me.DetailGrid.Name = "DetailGrid"
         Me.DetailGrid.Size = New System.Drawing.Size(480, 160)
-        Me.DetailGrid.TabIndex = 9
+        Me.DetailGrid.TabIndex = 10
         '
         'MainTabs
         '
@@ -5166,7 +5161,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MainTabs.Name = "MainTabs"
         Me.MainTabs.SelectedIndex = 0
         Me.MainTabs.Size = New System.Drawing.Size(1314, 821)
-        Me.MainTabs.TabIndex = 2
+        Me.MainTabs.TabIndex = 11
         Me.MainTabs.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -5175,6 +5170,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.FirstTabPage.Controls.Add(Me.ShopPanel)
         Me.FirstTabPage.Controls.Add(Me.mapPanel)
+        Me.FirstTabPage.Controls.Add(Me.listPanel)
         Me.FirstTabPage.Controls.Add(Me.OptionOneRadio)
         Me.FirstTabPage.Controls.Add(Me.OptionTwoRadio)
         Me.FirstTabPage.Controls.Add(Me.OptionThreeRadio)
@@ -5186,6 +5182,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FirstTabPage.Controls.Add(Me.TitleLabel3)
         Me.FirstTabPage.Controls.Add(Me.OrderGrid4)
         Me.FirstTabPage.Controls.Add(Me.SubTabs)
+        Me.FirstTabPage.Controls.Add(Me.ProductPanel)
         Me.FirstTabPage.Controls.Add(Me.BorderPanel)
         Me.FirstTabPage.Controls.Add(Me.InfoLabel8)
         Me.FirstTabPage.Controls.Add(Me.buttonPanel5)
@@ -5200,18 +5197,18 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TitleLabel3
         '
-        Me.TitleLabel3.Location = New System.Drawing.Point(969, 1214)
+        Me.TitleLabel3.Location = New System.Drawing.Point(486, 838)
         Me.TitleLabel3.Name = "TitleLabel3"
         Me.TitleLabel3.Size = New System.Drawing.Size(100, 20)
-        Me.TitleLabel3.TabIndex = 10
+        Me.TitleLabel3.TabIndex = 11
         Me.TitleLabel3.Text = "TitleLabel3"
         '
         'OrderGrid4
         '
-        Me.OrderGrid4.Location = New System.Drawing.Point(3, 1377)
+        Me.OrderGrid4.Location = New System.Drawing.Point(589, 838)
         Me.OrderGrid4.Name = "OrderGrid4"
         Me.OrderGrid4.Size = New System.Drawing.Size(480, 160)
-        Me.OrderGrid4.TabIndex = 11
+        Me.OrderGrid4.TabIndex = 12
         '
         'SecondTabPage
         '
@@ -5357,11 +5354,11 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.SubTabs.Controls.Add(Me.ThirdTabPage)
         Me.SubTabs.Controls.Add(Me.FourthTabPage)
-        Me.SubTabs.Location = New System.Drawing.Point(3, 1540)
+        Me.SubTabs.Location = New System.Drawing.Point(0, 0)
         Me.SubTabs.Name = "SubTabs"
         Me.SubTabs.SelectedIndex = 0
-        Me.SubTabs.Size = New System.Drawing.Size(1182, 1053)
-        Me.SubTabs.TabIndex = 12
+        Me.SubTabs.Size = New System.Drawing.Size(860, 672)
+        Me.SubTabs.TabIndex = 13
         '
         'ThirdTabPage
         '
@@ -5383,7 +5380,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.AutoScroll = True
         Me.ThirdTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ThirdTabPage.Name = "ThirdTabPage"
-        Me.ThirdTabPage.Size = New System.Drawing.Size(1174, 1027)
+        Me.ThirdTabPage.Size = New System.Drawing.Size(852, 646)
         Me.ThirdTabPage.TabIndex = 0
         Me.ThirdTabPage.Text = "ThirdTabPage"
         Me.ThirdTabPage.UseVisualStyleBackColor = True
@@ -5395,7 +5392,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FourthTabPage.AutoScroll = True
         Me.FourthTabPage.Location = New System.Drawing.Point(4, 22)
         Me.FourthTabPage.Name = "FourthTabPage"
-        Me.FourthTabPage.Size = New System.Drawing.Size(1174, 1027)
+        Me.FourthTabPage.Size = New System.Drawing.Size(852, 646)
         Me.FourthTabPage.TabIndex = 1
         Me.FourthTabPage.Text = "FourthTabPage"
         Me.FourthTabPage.UseVisualStyleBackColor = True
@@ -5474,19 +5471,19 @@ Partial Class frm_E상점주문지도포함_POS
         Me.itemPanel.Controls.Add(Me.footerLabel)
         Me.itemPanel.Location = New System.Drawing.Point(1, 186)
         Me.itemPanel.Name = "itemPanel"
-        Me.itemPanel.Size = New System.Drawing.Size(500, 53)
+        Me.itemPanel.Size = New System.Drawing.Size(445, 53)
         Me.itemPanel.TabIndex = 1
         '
         'scanInput
         '
-        Me.scanInput.Location = New System.Drawing.Point(3, 23)
+        Me.scanInput.Location = New System.Drawing.Point(3, 3)
         Me.scanInput.Name = "scanInput"
         Me.scanInput.Size = New System.Drawing.Size(120, 21)
         Me.scanInput.TabIndex = 0
         '
         'totalLabel12
         '
-        Me.totalLabel12.Location = New System.Drawing.Point(126, 23)
+        Me.totalLabel12.Location = New System.Drawing.Point(126, 3)
         Me.totalLabel12.Name = "totalLabel12"
         Me.totalLabel12.Size = New System.Drawing.Size(100, 20)
         Me.totalLabel12.TabIndex = 1
@@ -5494,7 +5491,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'taxCheckBox
         '
-        Me.taxCheckBox.Location = New System.Drawing.Point(229, 23)
+        Me.taxCheckBox.Location = New System.Drawing.Point(229, 3)
         Me.taxCheckBox.Name = "taxCheckBox"
         Me.taxCheckBox.Size = New System.Drawing.Size(110, 20)
         Me.taxCheckBox.TabIndex = 2
@@ -5516,7 +5513,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'footerLabel
         '
-        Me.footerLabel.Location = New System.Drawing.Point(397, 0)
+        Me.footerLabel.Location = New System.Drawing.Point(342, 3)
         Me.footerLabel.Name = "footerLabel"
         Me.footerLabel.Size = New System.Drawing.Size(100, 20)
         Me.footerLabel.TabIndex = 3
@@ -5590,7 +5587,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.canvasPanel.Location = New System.Drawing.Point(905, 51)
         Me.canvasPanel.Name = "canvasPanel"
         Me.canvasPanel.Size = New System.Drawing.Size(518, 60)
-        Me.canvasPanel.TabIndex = 3
+        Me.canvasPanel.TabIndex = 2
         '
         'customerLabel3
         '
@@ -5646,7 +5643,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.buttonPanel7.Location = New System.Drawing.Point(905, 51)
         Me.buttonPanel7.Name = "buttonPanel7"
         Me.buttonPanel7.Size = New System.Drawing.Size(103, 53)
-        Me.buttonPanel7.TabIndex = 4
+        Me.buttonPanel7.TabIndex = 3
         '
         'confirmButton4
         '
@@ -5999,10 +5996,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ProductPanel.Controls.Add(Me.SignaturePictureBox)
         Me.ProductPanel.Controls.Add(Me.QrPictureBox)
         Me.ProductPanel.Controls.Add(Me.NoticePictureBox)
-        Me.ProductPanel.Location = New System.Drawing.Point(3, 3)
+        Me.ProductPanel.Location = New System.Drawing.Point(869, 21)
         Me.ProductPanel.Name = "ProductPanel"
-        Me.ProductPanel.Size = New System.Drawing.Size(547, 332)
-        Me.ProductPanel.TabIndex = 0
+        Me.ProductPanel.Size = New System.Drawing.Size(413, 651)
+        Me.ProductPanel.TabIndex = 14
         '
         'ScanPictureBox
         '
@@ -6082,10 +6079,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.OptionsGroupBox.Controls.Add(Me.CardRadio3)
         Me.OptionsGroupBox.Controls.Add(Me.PrintButton8)
         Me.OptionsGroupBox.Controls.Add(Me.ReportRadio)
-        Me.OptionsGroupBox.Location = New System.Drawing.Point(553, 3)
+        Me.OptionsGroupBox.Location = New System.Drawing.Point(3, 3)
         Me.OptionsGroupBox.Name = "OptionsGroupBox"
         Me.OptionsGroupBox.Size = New System.Drawing.Size(435, 53)
-        Me.OptionsGroupBox.TabIndex = 1
+        Me.OptionsGroupBox.TabIndex = 0
         Me.OptionsGroupBox.Text = "OptionsGroupBox"
         '
         'CashRadio2
@@ -6126,31 +6123,30 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DetailTab2
         '
-        Me.DetailTab2.Controls.Add(Me.ProductPanel)
         Me.DetailTab2.Controls.Add(Me.OptionsGroupBox)
         Me.DetailTab2.Controls.Add(Me.DetailPanel)
         Me.DetailTab2.Controls.Add(Me.SummaryPanel2)
         Me.DetailTab2.AutoScroll = True
         Me.DetailTab2.Location = New System.Drawing.Point(4, 22)
         Me.DetailTab2.Name = "DetailTab2"
-        Me.DetailTab2.Size = New System.Drawing.Size(1248, 338)
+        Me.DetailTab2.Size = New System.Drawing.Size(1248, 329)
         Me.DetailTab2.TabIndex = 0
         Me.DetailTab2.Text = "DetailTab2"
         Me.DetailTab2.UseVisualStyleBackColor = True
         '
         'DetailPanel
         '
-        Me.DetailPanel.Location = New System.Drawing.Point(991, 3)
+        Me.DetailPanel.Location = New System.Drawing.Point(441, 3)
         Me.DetailPanel.Name = "DetailPanel"
         Me.DetailPanel.Size = New System.Drawing.Size(103, 53)
-        Me.DetailPanel.TabIndex = 2
+        Me.DetailPanel.TabIndex = 1
         '
         'SummaryPanel2
         '
-        Me.SummaryPanel2.Location = New System.Drawing.Point(1097, 3)
+        Me.SummaryPanel2.Location = New System.Drawing.Point(547, 3)
         Me.SummaryPanel2.Name = "SummaryPanel2"
         Me.SummaryPanel2.Size = New System.Drawing.Size(103, 53)
-        Me.SummaryPanel2.TabIndex = 3
+        Me.SummaryPanel2.TabIndex = 2
         '
         'TitleLabel5
         '
@@ -6199,7 +6195,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderGrid5
         '
         Me.OrderGrid5.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrderGrid5.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.TotalColumn2})
+        Me.OrderGrid5.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn20})
         Me.OrderGrid5.Location = New System.Drawing.Point(3, 3)
         Me.OrderGrid5.Name = "OrderGrid5"
         Me.OrderGrid5.Size = New System.Drawing.Size(480, 160)
@@ -6315,10 +6311,10 @@ Partial Class frm_E상점주문지도포함_POS
         'ItemsGrid
         '
         Me.ItemsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ItemsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.gridColumn15, Me.gridColumn16, Me.FirstTextColumn, Me.SecondTextColumn, Me.ThirdTextColumn, Me.FourthTextColumn, Me.FifthTextColumn, Me.SixthTextColumn, Me.SeventhTextColumn, Me.EighthTextColumn, Me.NinthTextColumn, Me.DataColumn01, Me.DataColumn02, Me.DataColumn03, Me.DataColumn04, Me.DataColumn05, Me.DataColumn06, Me.DataColumn07, Me.DataColumn08, Me.DataColumn09})
-        Me.ItemsGrid.Location = New System.Drawing.Point(486, 3)
+        Me.ItemsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetGridColumn18, Me.GetGridColumn19, Me.GetGridColumn20, Me.GetGridColumn21, Me.GetGridColumn22, Me.GetGridColumn23, Me.GetGridColumn24, Me.GetGridColumn25, Me.GetGridColumn26, Me.GetGridColumn27, Me.GetGridColumn28, Me.GetGridColumn29, Me.GetGridColumn30, Me.GetGridColumn31, Me.GetGridColumn32, Me.GridTextColumn1, Me.GridTextColumn2, Me.gridColumn1, Me.gridColumn2, Me.gridColumn3})
+        Me.ItemsGrid.Location = New System.Drawing.Point(2, 49)
         Me.ItemsGrid.Name = "ItemsGrid"
-        Me.ItemsGrid.Size = New System.Drawing.Size(480, 160)
+        Me.ItemsGrid.Size = New System.Drawing.Size(846, 592)
         Me.ItemsGrid.TabIndex = 1
         '
         'SearchTextBox2
@@ -6563,7 +6559,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PhoneInput
         '
-        Me.PhoneInput.Location = New System.Drawing.Point(519, 364)
+        Me.PhoneInput.Location = New System.Drawing.Point(122, 4)
         Me.PhoneInput.Name = "PhoneInput"
         Me.PhoneInput.Size = New System.Drawing.Size(120, 21)
         Me.PhoneInput.TabIndex = 3
@@ -6581,14 +6577,14 @@ Partial Class frm_E상점주문지도포함_POS
         Me.HeaderPanel3.Controls.Add(Me.TelInput)
         Me.HeaderPanel3.Controls.Add(Me.Browser)
         Me.HeaderPanel3.Controls.Add(Me.MousePanel)
-        Me.HeaderPanel3.Location = New System.Drawing.Point(642, 364)
+        Me.HeaderPanel3.Location = New System.Drawing.Point(3, 364)
         Me.HeaderPanel3.Name = "HeaderPanel3"
         Me.HeaderPanel3.Size = New System.Drawing.Size(529, 324)
         Me.HeaderPanel3.TabIndex = 4
         '
         'SearchBox2
         '
-        Me.SearchBox2.Location = New System.Drawing.Point(89, 3)
+        Me.SearchBox2.Location = New System.Drawing.Point(70, 3)
         Me.SearchBox2.Name = "SearchBox2"
         Me.SearchBox2.Size = New System.Drawing.Size(299, 21)
         Me.SearchBox2.TabIndex = 5
@@ -6596,7 +6592,7 @@ Partial Class frm_E상점주문지도포함_POS
         'FooterPanel4
         '
         Me.FooterPanel4.Controls.Add(Me.TotalLabel16)
-        Me.FooterPanel4.Location = New System.Drawing.Point(486, 1348)
+        Me.FooterPanel4.Location = New System.Drawing.Point(486, 981)
         Me.FooterPanel4.Name = "FooterPanel4"
         Me.FooterPanel4.Size = New System.Drawing.Size(106, 53)
         Me.FooterPanel4.TabIndex = 21
@@ -6618,14 +6614,14 @@ Partial Class frm_E상점주문지도포함_POS
         Me.BorderPanel.Location = New System.Drawing.Point(1, 145)
         Me.BorderPanel.Name = "BorderPanel"
         Me.BorderPanel.Size = New System.Drawing.Size(529, 748)
-        Me.BorderPanel.TabIndex = 13
+        Me.BorderPanel.TabIndex = 15
         '
         'ContentPanel4
         '
         Me.ContentPanel4.Controls.Add(Me.StatusLabel3)
         Me.ContentPanel4.Controls.Add(Me.DateLabel10)
         Me.ContentPanel4.Controls.Add(Me.TimeLabel2)
-        Me.ContentPanel4.Location = New System.Drawing.Point(595, 1348)
+        Me.ContentPanel4.Location = New System.Drawing.Point(595, 981)
         Me.ContentPanel4.Name = "ContentPanel4"
         Me.ContentPanel4.Size = New System.Drawing.Size(312, 53)
         Me.ContentPanel4.TabIndex = 22
@@ -6660,7 +6656,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ListPanel2.Controls.Add(Me.SubtotalLabel2)
         Me.ListPanel2.Controls.Add(Me.DetailCaption)
         Me.ListPanel2.Controls.Add(Me.SubmitButton)
-        Me.ListPanel2.Location = New System.Drawing.Point(3, 1511)
+        Me.ListPanel2.Location = New System.Drawing.Point(3, 1144)
         Me.ListPanel2.Name = "ListPanel2"
         Me.ListPanel2.Size = New System.Drawing.Size(405, 53)
         Me.ListPanel2.TabIndex = 23
@@ -6668,15 +6664,15 @@ Partial Class frm_E상점주문지도포함_POS
         'ItemGrid3
         '
         Me.ItemGrid3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ItemGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodeColumn7, Me.NameColumn6, Me.QuantityColumn6, Me.PriceColumn7, Me.DiscountColumn4, Me.NoteColumn2})
-        Me.ItemGrid3.Location = New System.Drawing.Point(3, 712)
+        Me.ItemGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodeColumn7, Me.NameColumn6, Me.QuantityColumn6, Me.PriceColumn7, Me.DiscountColumn4, Me.NoteColumn2, Me.ColumnOne, Me.QuantityColumn, Me.PriceColumn3, Me.DiscountColumn, Me.TotalColumn2, Me.TaxColumn2, Me.NoteColumn, Me.CodeColumn2, Me.NameColumn3, Me.UnitColumn3, Me.DateColumn})
+        Me.ItemGrid3.Location = New System.Drawing.Point(535, 364)
         Me.ItemGrid3.Name = "ItemGrid3"
         Me.ItemGrid3.Size = New System.Drawing.Size(368, 160)
         Me.ItemGrid3.TabIndex = 6
         '
         'ReportBrowser
         '
-        Me.ReportBrowser.Location = New System.Drawing.Point(374, 712)
+        Me.ReportBrowser.Location = New System.Drawing.Point(3, 691)
         Me.ReportBrowser.Name = "ReportBrowser"
         Me.ReportBrowser.Size = New System.Drawing.Size(400, 240)
         Me.ReportBrowser.TabIndex = 7
@@ -6920,7 +6916,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.qrCodePicture.Location = New System.Drawing.Point(0, 0)
         Me.qrCodePicture.Name = "qrCodePicture"
         Me.qrCodePicture.Size = New System.Drawing.Size(1330, 50)
-        Me.qrCodePicture.TabIndex = 5
+        Me.qrCodePicture.TabIndex = 12
         Me.qrCodePicture.TabStop = False
         '
         'modeOnePicture
@@ -6936,7 +6932,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.searchButtonPicture.Location = New System.Drawing.Point(502, 0)
         Me.searchButtonPicture.Name = "searchButtonPicture"
         Me.searchButtonPicture.Size = New System.Drawing.Size(125, 50)
-        Me.searchButtonPicture.TabIndex = 6
+        Me.searchButtonPicture.TabIndex = 10
         Me.searchButtonPicture.TabStop = False
         '
         'clearButtonPicture
@@ -6944,7 +6940,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.clearButtonPicture.Location = New System.Drawing.Point(377, 0)
         Me.clearButtonPicture.Name = "clearButtonPicture"
         Me.clearButtonPicture.Size = New System.Drawing.Size(125, 50)
-        Me.clearButtonPicture.TabIndex = 7
+        Me.clearButtonPicture.TabIndex = 9
         Me.clearButtonPicture.TabStop = False
         '
         'saveButtonPicture
@@ -6952,7 +6948,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.saveButtonPicture.Location = New System.Drawing.Point(0, 0)
         Me.saveButtonPicture.Name = "saveButtonPicture"
         Me.saveButtonPicture.Size = New System.Drawing.Size(125, 50)
-        Me.saveButtonPicture.TabIndex = 8
+        Me.saveButtonPicture.TabIndex = 6
         Me.saveButtonPicture.TabStop = False
         '
         'closeButtonPicture
@@ -6961,7 +6957,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.closeButtonPicture.Location = New System.Drawing.Point(252, 0)
         Me.closeButtonPicture.Name = "closeButtonPicture"
         Me.closeButtonPicture.Size = New System.Drawing.Size(125, 50)
-        Me.closeButtonPicture.TabIndex = 9
+        Me.closeButtonPicture.TabIndex = 8
         Me.closeButtonPicture.TabStop = False
         '
         'mapPanel4
@@ -6994,38 +6990,38 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'soundPanel
         '
-        Me.soundPanel.Location = New System.Drawing.Point(3, 236)
+        Me.soundPanel.Location = New System.Drawing.Point(3, 59)
         Me.soundPanel.Name = "soundPanel"
         Me.soundPanel.Size = New System.Drawing.Size(103, 53)
-        Me.soundPanel.TabIndex = 8
+        Me.soundPanel.TabIndex = 7
         '
         'sidePanel
         '
         Me.sidePanel.Location = New System.Drawing.Point(200, 100)
         Me.sidePanel.Name = "sidePanel"
         Me.sidePanel.Size = New System.Drawing.Size(103, 53)
-        Me.sidePanel.TabIndex = 10
+        Me.sidePanel.TabIndex = 4
         '
         'contentPanel2
         '
-        Me.contentPanel2.Location = New System.Drawing.Point(1, 77)
+        Me.contentPanel2.Location = New System.Drawing.Point(109, 59)
         Me.contentPanel2.Name = "contentPanel2"
         Me.contentPanel2.Size = New System.Drawing.Size(103, 53)
-        Me.contentPanel2.TabIndex = 9
+        Me.contentPanel2.TabIndex = 8
         '
         'toolPanel2
         '
-        Me.toolPanel2.Location = New System.Drawing.Point(109, 236)
+        Me.toolPanel2.Location = New System.Drawing.Point(215, 59)
         Me.toolPanel2.Name = "toolPanel2"
         Me.toolPanel2.Size = New System.Drawing.Size(103, 53)
-        Me.toolPanel2.TabIndex = 10
+        Me.toolPanel2.TabIndex = 9
         '
         'statusPanel
         '
-        Me.statusPanel.Location = New System.Drawing.Point(215, 236)
+        Me.statusPanel.Location = New System.Drawing.Point(321, 59)
         Me.statusPanel.Name = "statusPanel"
         Me.statusPanel.Size = New System.Drawing.Size(103, 53)
-        Me.statusPanel.TabIndex = 11
+        Me.statusPanel.TabIndex = 10
         '
         'buttonPanel2
         '
@@ -7059,10 +7055,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.buttonPanel2.Controls.Add(Me.priceBox)
         Me.buttonPanel2.Controls.Add(Me.memberBox)
         Me.buttonPanel2.Controls.Add(Me.historyBox)
-        Me.buttonPanel2.Location = New System.Drawing.Point(321, 236)
+        Me.buttonPanel2.Location = New System.Drawing.Point(427, 59)
         Me.buttonPanel2.Name = "buttonPanel2"
         Me.buttonPanel2.Size = New System.Drawing.Size(507, 175)
-        Me.buttonPanel2.TabIndex = 12
+        Me.buttonPanel2.TabIndex = 11
         '
         'logoBox
         '
@@ -7588,7 +7584,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantChaButton)
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantQButton)
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantAButton)
-        Me.ConsonantSearchPanel.Location = New System.Drawing.Point(3, 210)
+        Me.ConsonantSearchPanel.Location = New System.Drawing.Point(1, -1)
         Me.ConsonantSearchPanel.Name = "ConsonantSearchPanel"
         Me.ConsonantSearchPanel.Size = New System.Drawing.Size(507, 132)
         Me.ConsonantSearchPanel.TabIndex = 2
@@ -7802,7 +7798,7 @@ Partial Class frm_E상점주문지도포함_POS
         'P_DataGridView1
         '
         Me.P_DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.P_DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn21})
+        Me.P_DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn35})
         Me.P_DataGridView1.Location = New System.Drawing.Point(445, 166)
         Me.P_DataGridView1.Name = "P_DataGridView1"
         Me.P_DataGridView1.Size = New System.Drawing.Size(480, 160)
@@ -8694,7 +8690,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Panel_Pay.Controls.Add(Me.BtnConfirm)
         Me.Panel_Pay.Controls.Add(Me.BtnBack)
         Me.Panel_Pay.Controls.Add(Me.BtnNext)
-        Me.Panel_Pay.Location = New System.Drawing.Point(411, 1511)
+        Me.Panel_Pay.Location = New System.Drawing.Point(411, 1144)
         Me.Panel_Pay.Name = "Panel_Pay"
         Me.Panel_Pay.Size = New System.Drawing.Size(561, 102)
         Me.Panel_Pay.TabIndex = 24
@@ -10578,10 +10574,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'InfoLabel8
         '
-        Me.InfoLabel8.Location = New System.Drawing.Point(1188, 1540)
+        Me.InfoLabel8.Location = New System.Drawing.Point(869, 0)
         Me.InfoLabel8.Name = "InfoLabel8"
         Me.InfoLabel8.Size = New System.Drawing.Size(100, 20)
-        Me.InfoLabel8.TabIndex = 14
+        Me.InfoLabel8.TabIndex = 16
         Me.InfoLabel8.Text = "InfoLabel8"
         '
         'OptionCheck2
@@ -10799,7 +10795,7 @@ Partial Class frm_E상점주문지도포함_POS
         'dg_tableOutOrderList
         '
         Me.dg_tableOutOrderList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg_tableOutOrderList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn13})
+        Me.dg_tableOutOrderList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn27})
         Me.dg_tableOutOrderList.Location = New System.Drawing.Point(3, 458)
         Me.dg_tableOutOrderList.Name = "dg_tableOutOrderList"
         Me.dg_tableOutOrderList.Size = New System.Drawing.Size(480, 160)
@@ -10808,7 +10804,7 @@ Partial Class frm_E상점주문지도포함_POS
         'dg_rOrderList
         '
         Me.dg_rOrderList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg_rOrderList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn12})
+        Me.dg_rOrderList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn26})
         Me.dg_rOrderList.Location = New System.Drawing.Point(486, 458)
         Me.dg_rOrderList.Name = "dg_rOrderList"
         Me.dg_rOrderList.Size = New System.Drawing.Size(480, 160)
@@ -10863,7 +10859,7 @@ Partial Class frm_E상점주문지도포함_POS
         'dg_orderInputGoods
         '
         Me.dg_orderInputGoods.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg_orderInputGoods.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn11})
+        Me.dg_orderInputGoods.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn25})
         Me.dg_orderInputGoods.Location = New System.Drawing.Point(189, 621)
         Me.dg_orderInputGoods.Name = "dg_orderInputGoods"
         Me.dg_orderInputGoods.Size = New System.Drawing.Size(480, 160)
@@ -10890,6 +10886,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DataGridView2
         '
+        Me.DataGridView2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.discountColumn2, Me.remarkColumn4, Me.lineNoColumn, Me.barcodeColumn, Me.stockColumn2, Me.priceColumn6, Me.vatColumn, Me.subtotalColumn2, Me.totalColumn, Me.quantityColumn2, Me.stockColumn, Me.amountColumn2, Me.TotalColumn3, Me.DiscountColumn5, Me.TaxColumn4, Me.NameColumn7, Me.RemarkColumn3, Me.CodeColumn, Me.NameColumn, Me.PriceColumn, Me.AmountColumn, Me.MemoColumn, Me.TaxColumn, Me.UnitColumn, Me.RemarkColumn, Me.GetGridColumn01, Me.GetGridColumn02, Me.GetGridColumn03, Me.GetGridColumn04, Me.GetGridColumn05, Me.GetGridColumn06, Me.GetGridColumn07, Me.GetGridColumn08, Me.GetGridColumn09, Me.GetGridColumn10, Me.GetGridColumn11, Me.GetGridColumn12, Me.GetGridColumn13, Me.GetGridColumn14, Me.GetGridColumn15, Me.GetGridColumn16, Me.GetGridColumn17})
         Me.DataGridView2.Location = New System.Drawing.Point(795, 621)
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridView2.Size = New System.Drawing.Size(480, 160)
@@ -11053,7 +11051,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapHostPanel.Controls.Add(Me.InfoLabel)
         Me.MapHostPanel.Controls.Add(Me.PhoneMaskBox)
         Me.MapHostPanel.Controls.Add(Me.EmailTextBox)
-        Me.MapHostPanel.Location = New System.Drawing.Point(265, 81)
+        Me.MapHostPanel.Location = New System.Drawing.Point(3, 1249)
         Me.MapHostPanel.Name = "MapHostPanel"
         Me.MapHostPanel.Size = New System.Drawing.Size(558, 286)
         Me.MapHostPanel.TabIndex = 25
@@ -11758,7 +11756,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'totalLabel3
         '
-        Me.totalLabel3.Location = New System.Drawing.Point(777, 712)
+        Me.totalLabel3.Location = New System.Drawing.Point(406, 691)
         Me.totalLabel3.Name = "totalLabel3"
         Me.totalLabel3.Size = New System.Drawing.Size(100, 20)
         Me.totalLabel3.TabIndex = 9
@@ -12134,7 +12132,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.HeaderPanel4.Location = New System.Drawing.Point(227, 102)
         Me.HeaderPanel4.Name = "HeaderPanel4"
         Me.HeaderPanel4.Size = New System.Drawing.Size(432, 106)
-        Me.HeaderPanel4.TabIndex = 11
+        Me.HeaderPanel4.TabIndex = 5
         '
         'NoticeTextBox
         '
@@ -12195,7 +12193,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SummaryPanel6.Controls.Add(Me.ReturnButton4)
         Me.SummaryPanel6.Controls.Add(Me.PayButton2)
         Me.SummaryPanel6.Controls.Add(Me.HelpButton1)
-        Me.SummaryPanel6.Location = New System.Drawing.Point(3, 955)
+        Me.SummaryPanel6.Location = New System.Drawing.Point(1, 29)
         Me.SummaryPanel6.Name = "SummaryPanel6"
         Me.SummaryPanel6.Size = New System.Drawing.Size(561, 69)
         Me.SummaryPanel6.TabIndex = 10
@@ -12692,10 +12690,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.buttonPanel5.Controls.Add(Me.nextButton)
         Me.buttonPanel5.Controls.Add(Me.previousButton)
         Me.buttonPanel5.Controls.Add(Me.customerButton)
-        Me.buttonPanel5.Location = New System.Drawing.Point(3, 2596)
+        Me.buttonPanel5.Location = New System.Drawing.Point(862, 55)
         Me.buttonPanel5.Name = "buttonPanel5"
         Me.buttonPanel5.Size = New System.Drawing.Size(561, 102)
-        Me.buttonPanel5.TabIndex = 15
+        Me.buttonPanel5.TabIndex = 17
         '
         'resetButton
         '
@@ -12808,10 +12806,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'AddressSearchBox
         '
-        Me.AddressSearchBox.Location = New System.Drawing.Point(831, 236)
+        Me.AddressSearchBox.Location = New System.Drawing.Point(937, 59)
         Me.AddressSearchBox.Name = "AddressSearchBox"
         Me.AddressSearchBox.Size = New System.Drawing.Size(120, 21)
-        Me.AddressSearchBox.TabIndex = 13
+        Me.AddressSearchBox.TabIndex = 12
         '
         'AddressSearchPanel
         '
@@ -12881,7 +12879,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'btt_Edit
         '
-        Me.btt_Edit.Location = New System.Drawing.Point(975, 1511)
+        Me.btt_Edit.Location = New System.Drawing.Point(564, 1249)
         Me.btt_Edit.Name = "btt_Edit"
         Me.btt_Edit.Size = New System.Drawing.Size(90, 30)
         Me.btt_Edit.TabIndex = 26
@@ -12899,8 +12897,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BundleGrid
         '
-        Me.BundleGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.BundleGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnOne})
         Me.BundleGrid.Location = New System.Drawing.Point(642, 515)
         Me.BundleGrid.Name = "BundleGrid"
         Me.BundleGrid.Size = New System.Drawing.Size(480, 160)
@@ -12908,10 +12904,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Button102
         '
-        Me.Button102.Location = New System.Drawing.Point(954, 236)
+        Me.Button102.Location = New System.Drawing.Point(1060, 59)
         Me.Button102.Name = "Button102"
         Me.Button102.Size = New System.Drawing.Size(90, 30)
-        Me.Button102.TabIndex = 14
+        Me.Button102.TabIndex = 13
         Me.Button102.Text = "Button102"
         Me.Button102.UseVisualStyleBackColor = True
         '
@@ -12926,10 +12922,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Button111
         '
-        Me.Button111.Location = New System.Drawing.Point(1047, 236)
+        Me.Button111.Location = New System.Drawing.Point(1153, 59)
         Me.Button111.Name = "Button111"
         Me.Button111.Size = New System.Drawing.Size(90, 30)
-        Me.Button111.TabIndex = 15
+        Me.Button111.TabIndex = 14
         Me.Button111.Text = "Button111"
         Me.Button111.UseVisualStyleBackColor = True
         '
@@ -12971,28 +12967,28 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Button172
         '
-        Me.Button172.Location = New System.Drawing.Point(1140, 236)
+        Me.Button172.Location = New System.Drawing.Point(3, 237)
         Me.Button172.Name = "Button172"
         Me.Button172.Size = New System.Drawing.Size(90, 30)
-        Me.Button172.TabIndex = 16
+        Me.Button172.TabIndex = 15
         Me.Button172.Text = "Button172"
         Me.Button172.UseVisualStyleBackColor = True
         '
         'Button182
         '
-        Me.Button182.Location = New System.Drawing.Point(3, 414)
+        Me.Button182.Location = New System.Drawing.Point(96, 237)
         Me.Button182.Name = "Button182"
         Me.Button182.Size = New System.Drawing.Size(90, 30)
-        Me.Button182.TabIndex = 17
+        Me.Button182.TabIndex = 16
         Me.Button182.Text = "Button182"
         Me.Button182.UseVisualStyleBackColor = True
         '
         'Button192
         '
-        Me.Button192.Location = New System.Drawing.Point(96, 414)
+        Me.Button192.Location = New System.Drawing.Point(189, 237)
         Me.Button192.Name = "Button192"
         Me.Button192.Size = New System.Drawing.Size(90, 30)
-        Me.Button192.TabIndex = 18
+        Me.Button192.TabIndex = 17
         Me.Button192.Text = "Button192"
         Me.Button192.UseVisualStyleBackColor = True
         '
@@ -13007,10 +13003,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Button32
         '
-        Me.Button32.Location = New System.Drawing.Point(189, 414)
+        Me.Button32.Location = New System.Drawing.Point(282, 237)
         Me.Button32.Name = "Button32"
         Me.Button32.Size = New System.Drawing.Size(90, 30)
-        Me.Button32.TabIndex = 19
+        Me.Button32.TabIndex = 18
         Me.Button32.Text = "Button32"
         Me.Button32.UseVisualStyleBackColor = True
         '
@@ -13136,10 +13132,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ChannelRadioButton
         '
-        Me.ChannelRadioButton.Location = New System.Drawing.Point(282, 414)
+        Me.ChannelRadioButton.Location = New System.Drawing.Point(375, 237)
         Me.ChannelRadioButton.Name = "ChannelRadioButton"
         Me.ChannelRadioButton.Size = New System.Drawing.Size(110, 20)
-        Me.ChannelRadioButton.TabIndex = 20
+        Me.ChannelRadioButton.TabIndex = 19
         Me.ChannelRadioButton.Text = "ChannelRadioButton"
         Me.ChannelRadioButton.UseVisualStyleBackColor = True
         '
@@ -13250,8 +13246,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CouponGrid
         '
-        Me.CouponGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.CouponGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.TaxColumn2, Me.NoteColumn, Me.CodeColumn2})
         Me.CouponGrid.Location = New System.Drawing.Point(705, 539)
         Me.CouponGrid.Name = "CouponGrid"
         Me.CouponGrid.Size = New System.Drawing.Size(480, 160)
@@ -13267,7 +13261,7 @@ Partial Class frm_E상점주문지도포함_POS
         'CouponSummaryGrid
         '
         Me.CouponSummaryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.CouponSummaryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.NameColumn3, Me.UnitColumn3, Me.DateColumn})
+        Me.CouponSummaryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn17, Me.ItemColumn18, Me.ItemColumn19})
         Me.CouponSummaryGrid.Location = New System.Drawing.Point(594, 500)
         Me.CouponSummaryGrid.Name = "CouponSummaryGrid"
         Me.CouponSummaryGrid.Size = New System.Drawing.Size(480, 160)
@@ -13295,7 +13289,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.CustomerComboBox.Location = New System.Drawing.Point(0, 3)
         Me.CustomerComboBox.Name = "CustomerComboBox"
-        Me.CustomerComboBox.Size = New System.Drawing.Size(120, 20)
+        Me.CustomerComboBox.Size = New System.Drawing.Size(120, 21)
         Me.CustomerComboBox.TabIndex = 11
         '
         'CustomerComboBox4
@@ -13329,7 +13323,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DateMaskBox
         '
-        Me.DateMaskBox.Location = New System.Drawing.Point(1068, 1511)
+        Me.DateMaskBox.Location = New System.Drawing.Point(657, 1249)
         Me.DateMaskBox.Name = "DateMaskBox"
         Me.DateMaskBox.Size = New System.Drawing.Size(120, 21)
         Me.DateMaskBox.TabIndex = 27
@@ -13344,7 +13338,7 @@ Partial Class frm_E상점주문지도포함_POS
         'dbg_E_Todayact
         '
         Me.dbg_E_Todayact.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dbg_E_Todayact.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn10})
+        Me.dbg_E_Todayact.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn24})
         Me.dbg_E_Todayact.Location = New System.Drawing.Point(3, 36)
         Me.dbg_E_Todayact.Name = "dbg_E_Todayact"
         Me.dbg_E_Todayact.Size = New System.Drawing.Size(480, 160)
@@ -13353,7 +13347,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DBG_동List
         '
         Me.DBG_동List.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DBG_동List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn08})
+        Me.DBG_동List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn22})
         Me.DBG_동List.Location = New System.Drawing.Point(3, 199)
         Me.DBG_동List.Name = "DBG_동List"
         Me.DBG_동List.Size = New System.Drawing.Size(480, 160)
@@ -13362,8 +13356,8 @@ Partial Class frm_E상점주문지도포함_POS
         'dbg선택합계
         '
         Me.dbg선택합계.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dbg선택합계.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn25})
-        Me.dbg선택합계.Location = New System.Drawing.Point(3, 1616)
+        Me.dbg선택합계.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.productNameColumn})
+        Me.dbg선택합계.Location = New System.Drawing.Point(780, 1249)
         Me.dbg선택합계.Name = "dbg선택합계"
         Me.dbg선택합계.Size = New System.Drawing.Size(480, 160)
         Me.dbg선택합계.TabIndex = 28
@@ -13411,17 +13405,13 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgrdList5
         '
-        Me.dgrdList5.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgrdList5.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn10, Me.DataColumn11, Me.DataColumn12, Me.DataColumn13, Me.DataColumn14, Me.DataColumn15, Me.DataColumn16, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn20, Me.DataColumn21, Me.DataColumn22, Me.DataColumn23, Me.DataColumn24, Me.DataColumn25, Me.DataColumn26, Me.DataColumn27, Me.DataColumn28, Me.DataColumn29, Me.DataColumn30, Me.DataColumn31, Me.DataColumn32, Me.DataColumn33, Me.DataColumn34, Me.DataColumn35, Me.DataColumn36, Me.DataColumn37, Me.ItemColumn01, Me.ItemColumn02, Me.ItemColumn03, Me.ItemColumn04, Me.ItemColumn05, Me.ItemColumn06, Me.ItemColumn07})
-        Me.dgrdList5.Location = New System.Drawing.Point(395, 414)
+        Me.dgrdList5.Location = New System.Drawing.Point(488, 237)
         Me.dgrdList5.Name = "dgrdList5"
         Me.dgrdList5.Size = New System.Drawing.Size(480, 160)
-        Me.dgrdList5.TabIndex = 21
+        Me.dgrdList5.TabIndex = 20
         '
         'Dgv_S출력
         '
-        Me.Dgv_S출력.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Dgv_S출력.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn32})
         Me.Dgv_S출력.Location = New System.Drawing.Point(554, 313)
         Me.Dgv_S출력.Name = "Dgv_S출력"
         Me.Dgv_S출력.Size = New System.Drawing.Size(480, 160)
@@ -13429,8 +13419,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgv_전표
         '
-        Me.dgv_전표.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgv_전표.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.QuantityColumn})
         Me.dgv_전표.Location = New System.Drawing.Point(3, 476)
         Me.dgv_전표.Name = "dgv_전표"
         Me.dgv_전표.Size = New System.Drawing.Size(480, 160)
@@ -13438,8 +13426,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgv접수내역
         '
-        Me.dgv접수내역.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgv접수내역.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn26})
         Me.dgv접수내역.Location = New System.Drawing.Point(109, 678)
         Me.dgv접수내역.Name = "dgv접수내역"
         Me.dgv접수내역.Size = New System.Drawing.Size(480, 160)
@@ -13465,8 +13451,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DispatchGrid
         '
-        Me.DispatchGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DispatchGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn36})
         Me.DispatchGrid.Location = New System.Drawing.Point(609, 121)
         Me.DispatchGrid.Name = "DispatchGrid"
         Me.DispatchGrid.Size = New System.Drawing.Size(480, 160)
@@ -13623,8 +13607,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DriverGrid
         '
-        Me.DriverGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DriverGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn33})
         Me.DriverGrid.Location = New System.Drawing.Point(3, 558)
         Me.DriverGrid.Name = "DriverGrid"
         Me.DriverGrid.Size = New System.Drawing.Size(480, 160)
@@ -13688,8 +13670,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FeeListGrid
         '
-        Me.FeeListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.FeeListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetGridColumn02, Me.GetGridColumn03, Me.GetGridColumn04, Me.GetGridColumn05, Me.GetGridColumn06, Me.GetGridColumn07, Me.GetGridColumn08, Me.GetGridColumn09, Me.GetGridColumn10, Me.GetGridColumn11, Me.GetGridColumn12, Me.GetGridColumn13, Me.GetGridColumn14, Me.GetGridColumn15, Me.GetGridColumn16})
         Me.FeeListGrid.Location = New System.Drawing.Point(465, 817)
         Me.FeeListGrid.Name = "FeeListGrid"
         Me.FeeListGrid.Size = New System.Drawing.Size(480, 160)
@@ -13697,7 +13677,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FifthButton2
         '
-        Me.FifthButton2.Location = New System.Drawing.Point(486, 1616)
+        Me.FifthButton2.Location = New System.Drawing.Point(3, 1538)
         Me.FifthButton2.Name = "FifthButton2"
         Me.FifthButton2.Size = New System.Drawing.Size(90, 30)
         Me.FifthButton2.TabIndex = 29
@@ -13720,15 +13700,13 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.FixedFarePanel.Controls.Add(Me.CardRadioButton2)
         Me.FixedFarePanel.Controls.Add(Me.DistrictSearchBox)
-        Me.FixedFarePanel.Location = New System.Drawing.Point(579, 1616)
+        Me.FixedFarePanel.Location = New System.Drawing.Point(96, 1538)
         Me.FixedFarePanel.Name = "FixedFarePanel"
         Me.FixedFarePanel.Size = New System.Drawing.Size(306, 53)
         Me.FixedFarePanel.TabIndex = 30
         '
         'FLX_선택_쿠폰지출_내역_보기
         '
-        Me.FLX_선택_쿠폰지출_내역_보기.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.FLX_선택_쿠폰지출_내역_보기.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.PriceColumn3})
         Me.FLX_선택_쿠폰지출_내역_보기.Location = New System.Drawing.Point(96, 459)
         Me.FLX_선택_쿠폰지출_내역_보기.Name = "FLX_선택_쿠폰지출_내역_보기"
         Me.FLX_선택_쿠폰지출_내역_보기.Size = New System.Drawing.Size(480, 160)
@@ -13764,17 +13742,13 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'grdCallList
         '
-        Me.grdCallList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdCallList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DiscountColumn})
-        Me.grdCallList.Location = New System.Drawing.Point(3, 577)
+        Me.grdCallList.Location = New System.Drawing.Point(3, 400)
         Me.grdCallList.Name = "grdCallList"
         Me.grdCallList.Size = New System.Drawing.Size(480, 160)
-        Me.grdCallList.TabIndex = 22
+        Me.grdCallList.TabIndex = 21
         '
         'grd접수목록
         '
-        Me.grd접수목록.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grd접수목록.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn27})
         Me.grd접수목록.Location = New System.Drawing.Point(486, 476)
         Me.grd접수목록.Name = "grd접수목록"
         Me.grd접수목록.Size = New System.Drawing.Size(480, 160)
@@ -13790,7 +13764,7 @@ Partial Class frm_E상점주문지도포함_POS
         'grid_new
         '
         Me.grid_new.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grid_new.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn09})
+        Me.grid_new.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn23})
         Me.grid_new.Location = New System.Drawing.Point(3, 721)
         Me.grid_new.Name = "grid_new"
         Me.grid_new.Size = New System.Drawing.Size(480, 160)
@@ -13804,8 +13778,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GridView1
         '
-        Me.GridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.GridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn35})
         Me.GridView1.Location = New System.Drawing.Point(471, 324)
         Me.GridView1.Name = "GridView1"
         Me.GridView1.Size = New System.Drawing.Size(480, 160)
@@ -13861,7 +13833,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HistoryGrid2
         '
-        Me.HistoryGrid2.Location = New System.Drawing.Point(3, 1779)
+        Me.HistoryGrid2.Location = New System.Drawing.Point(405, 1538)
         Me.HistoryGrid2.Name = "HistoryGrid2"
         Me.HistoryGrid2.Size = New System.Drawing.Size(480, 160)
         Me.HistoryGrid2.TabIndex = 31
@@ -13901,8 +13873,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'InputGrid
         '
-        Me.InputGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.InputGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn30})
         Me.InputGrid.Location = New System.Drawing.Point(3, 36)
         Me.InputGrid.Name = "InputGrid"
         Me.InputGrid.Size = New System.Drawing.Size(480, 160)
@@ -13947,7 +13917,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'KeywordPanel
         '
-        Me.KeywordPanel.Location = New System.Drawing.Point(486, 1779)
+        Me.KeywordPanel.Location = New System.Drawing.Point(888, 1538)
         Me.KeywordPanel.Name = "KeywordPanel"
         Me.KeywordPanel.Size = New System.Drawing.Size(103, 53)
         Me.KeywordPanel.TabIndex = 32
@@ -14033,7 +14003,7 @@ Partial Class frm_E상점주문지도포함_POS
         'LinesGrid
         '
         Me.LinesGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.LinesGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn})
+        Me.LinesGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.StatusColumn, Me.RemarkColumn2, Me.SubtotalColumn, Me.ShippingColumn, Me.WeightColumn})
         Me.LinesGrid.Location = New System.Drawing.Point(1, 201)
         Me.LinesGrid.Name = "LinesGrid"
         Me.LinesGrid.Size = New System.Drawing.Size(480, 160)
@@ -14176,8 +14146,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MainGrid
         '
-        Me.MainGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.MainGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn37})
         Me.MainGrid.Location = New System.Drawing.Point(415, 284)
         Me.MainGrid.Name = "MainGrid"
         Me.MainGrid.Size = New System.Drawing.Size(480, 160)
@@ -14191,7 +14159,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MainTabControl.Location = New System.Drawing.Point(3, 447)
         Me.MainTabControl.Name = "MainTabControl"
         Me.MainTabControl.SelectedIndex = 0
-        Me.MainTabControl.Size = New System.Drawing.Size(1256, 364)
+        Me.MainTabControl.Size = New System.Drawing.Size(1256, 355)
         Me.MainTabControl.TabIndex = 18
         '
         'MapAddressBox
@@ -14219,10 +14187,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MapPinImage
         '
-        Me.MapPinImage.Location = New System.Drawing.Point(486, 577)
+        Me.MapPinImage.Location = New System.Drawing.Point(486, 400)
         Me.MapPinImage.Name = "MapPinImage"
         Me.MapPinImage.Size = New System.Drawing.Size(60, 40)
-        Me.MapPinImage.TabIndex = 23
+        Me.MapPinImage.TabIndex = 22
         Me.MapPinImage.TabStop = False
         '
         'MapToggleButton
@@ -14366,13 +14334,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.OrderButtonPicture.Location = New System.Drawing.Point(126, 0)
         Me.OrderButtonPicture.Name = "OrderButtonPicture"
         Me.OrderButtonPicture.Size = New System.Drawing.Size(125, 50)
-        Me.OrderButtonPicture.TabIndex = 12
+        Me.OrderButtonPicture.TabIndex = 7
         Me.OrderButtonPicture.TabStop = False
         '
         'OrderDataGrid
         '
-        Me.OrderDataGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrderDataGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn28})
         Me.OrderDataGrid.Location = New System.Drawing.Point(3, 1746)
         Me.OrderDataGrid.Name = "OrderDataGrid"
         Me.OrderDataGrid.Size = New System.Drawing.Size(480, 160)
@@ -14389,7 +14355,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderListGrid
         '
         Me.OrderListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetGridColumn17, Me.GetGridColumn18, Me.GetGridColumn19, Me.GetGridColumn20, Me.GetGridColumn21, Me.GetGridColumn22, Me.GetGridColumn23, Me.GetGridColumn24, Me.GetGridColumn25, Me.GetGridColumn26, Me.GetGridColumn27, Me.GetGridColumn28, Me.GetGridColumn29, Me.GetGridColumn30, Me.GetGridColumn31})
+        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3})
         Me.OrderListGrid.Location = New System.Drawing.Point(3, 980)
         Me.OrderListGrid.Name = "OrderListGrid"
         Me.OrderListGrid.Size = New System.Drawing.Size(480, 160)
@@ -14468,10 +14434,10 @@ Partial Class frm_E상점주문지도포함_POS
         'Panel30
         '
         Me.Panel30.Controls.Add(Me.lbl_초기화면_가나다주소검색_POS)
-        Me.Panel30.Location = New System.Drawing.Point(549, 577)
+        Me.Panel30.Location = New System.Drawing.Point(549, 400)
         Me.Panel30.Name = "Panel30"
         Me.Panel30.Size = New System.Drawing.Size(126, 53)
-        Me.Panel30.TabIndex = 24
+        Me.Panel30.TabIndex = 23
         '
         'Panel_목적지1_전화검색
         '
@@ -14481,19 +14447,19 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Panel_목적지1_전화검색.Controls.Add(Me.ShowMemoCheck)
         Me.Panel_목적지1_전화검색.Controls.Add(Me.TaxCheckBox2)
         Me.Panel_목적지1_전화검색.Controls.Add(Me.Txt_Tel_2_1)
-        Me.Panel_목적지1_전화검색.Location = New System.Drawing.Point(678, 577)
+        Me.Panel_목적지1_전화검색.Location = New System.Drawing.Point(678, 400)
         Me.Panel_목적지1_전화검색.Name = "Panel_목적지1_전화검색"
         Me.Panel_목적지1_전화검색.Size = New System.Drawing.Size(548, 60)
-        Me.Panel_목적지1_전화검색.TabIndex = 25
+        Me.Panel_목적지1_전화검색.TabIndex = 24
         '
         'panel_일반주소입력
         '
         Me.panel_일반주소입력.Controls.Add(Me.ScrollBar)
         Me.panel_일반주소입력.Controls.Add(Me.StoreGrid)
-        Me.panel_일반주소입력.Location = New System.Drawing.Point(3, 740)
+        Me.panel_일반주소입력.Location = New System.Drawing.Point(3, 563)
         Me.panel_일반주소입력.Name = "panel_일반주소입력"
         Me.panel_일반주소입력.Size = New System.Drawing.Size(506, 166)
-        Me.panel_일반주소입력.TabIndex = 26
+        Me.panel_일반주소입력.TabIndex = 25
         '
         'PaymentButton
         '
@@ -14527,28 +14493,28 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PhoneInput2
         '
-        Me.PhoneInput2.Location = New System.Drawing.Point(567, 955)
+        Me.PhoneInput2.Location = New System.Drawing.Point(122, 4)
         Me.PhoneInput2.Name = "PhoneInput2"
         Me.PhoneInput2.Size = New System.Drawing.Size(120, 21)
         Me.PhoneInput2.TabIndex = 13
         '
         'PhoneNumberBox
         '
-        Me.PhoneNumberBox.Location = New System.Drawing.Point(592, 1779)
+        Me.PhoneNumberBox.Location = New System.Drawing.Point(994, 1538)
         Me.PhoneNumberBox.Name = "PhoneNumberBox"
         Me.PhoneNumberBox.Size = New System.Drawing.Size(120, 21)
         Me.PhoneNumberBox.TabIndex = 33
         '
         'PhoneTextBox
         '
-        Me.PhoneTextBox.Location = New System.Drawing.Point(3, 814)
+        Me.PhoneTextBox.Location = New System.Drawing.Point(3, 805)
         Me.PhoneTextBox.Name = "PhoneTextBox"
         Me.PhoneTextBox.Size = New System.Drawing.Size(120, 21)
         Me.PhoneTextBox.TabIndex = 19
         '
         'Pic_공지사항접수배경2_최소컨트롤
         '
-        Me.Pic_공지사항접수배경2_최소컨트롤.Location = New System.Drawing.Point(126, 814)
+        Me.Pic_공지사항접수배경2_최소컨트롤.Location = New System.Drawing.Point(126, 805)
         Me.Pic_공지사항접수배경2_최소컨트롤.Name = "Pic_공지사항접수배경2_최소컨트롤"
         Me.Pic_공지사항접수배경2_최소컨트롤.Size = New System.Drawing.Size(60, 40)
         Me.Pic_공지사항접수배경2_최소컨트롤.TabIndex = 20
@@ -14556,7 +14522,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Pic_공지사항접수배경2_최소컨트롤_타고옴
         '
-        Me.Pic_공지사항접수배경2_최소컨트롤_타고옴.Location = New System.Drawing.Point(189, 814)
+        Me.Pic_공지사항접수배경2_최소컨트롤_타고옴.Location = New System.Drawing.Point(189, 805)
         Me.Pic_공지사항접수배경2_최소컨트롤_타고옴.Name = "Pic_공지사항접수배경2_최소컨트롤_타고옴"
         Me.Pic_공지사항접수배경2_최소컨트롤_타고옴.Size = New System.Drawing.Size(60, 40)
         Me.Pic_공지사항접수배경2_최소컨트롤_타고옴.TabIndex = 21
@@ -14564,7 +14530,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Pic_설정관리
         '
-        Me.Pic_설정관리.Location = New System.Drawing.Point(252, 814)
+        Me.Pic_설정관리.Location = New System.Drawing.Point(252, 805)
         Me.Pic_설정관리.Name = "Pic_설정관리"
         Me.Pic_설정관리.Size = New System.Drawing.Size(60, 40)
         Me.Pic_설정관리.TabIndex = 22
@@ -14572,7 +14538,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Pic_전화온것인경우의버턴1
         '
-        Me.Pic_전화온것인경우의버턴1.Location = New System.Drawing.Point(315, 814)
+        Me.Pic_전화온것인경우의버턴1.Location = New System.Drawing.Point(315, 805)
         Me.Pic_전화온것인경우의버턴1.Name = "Pic_전화온것인경우의버턴1"
         Me.Pic_전화온것인경우의버턴1.Size = New System.Drawing.Size(60, 40)
         Me.Pic_전화온것인경우의버턴1.TabIndex = 23
@@ -14580,7 +14546,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Pic_전화온것인경우의버턴2
         '
-        Me.Pic_전화온것인경우의버턴2.Location = New System.Drawing.Point(378, 814)
+        Me.Pic_전화온것인경우의버턴2.Location = New System.Drawing.Point(378, 805)
         Me.Pic_전화온것인경우의버턴2.Name = "Pic_전화온것인경우의버턴2"
         Me.Pic_전화온것인경우의버턴2.Size = New System.Drawing.Size(60, 40)
         Me.Pic_전화온것인경우의버턴2.TabIndex = 24
@@ -14824,10 +14790,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReceiptGrid
         '
-        Me.ReceiptGrid.Location = New System.Drawing.Point(512, 740)
+        Me.ReceiptGrid.Location = New System.Drawing.Point(512, 563)
         Me.ReceiptGrid.Name = "ReceiptGrid"
         Me.ReceiptGrid.Size = New System.Drawing.Size(480, 160)
-        Me.ReceiptGrid.TabIndex = 27
+        Me.ReceiptGrid.TabIndex = 26
         '
         'ReceivedRadioButton
         '
@@ -14840,8 +14806,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReceiveOverrun
         '
-        Me.ReceiveOverrun.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ReceiveOverrun.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.productNameColumn})
         Me.ReceiveOverrun.Location = New System.Drawing.Point(3, 682)
         Me.ReceiveOverrun.Name = "ReceiveOverrun"
         Me.ReceiveOverrun.Size = New System.Drawing.Size(480, 160)
@@ -14849,8 +14813,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RecentOrderGrid
         '
-        Me.RecentOrderGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.RecentOrderGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetGridColumn32, Me.GridTextColumn1, Me.GridTextColumn2, Me.gridColumn1, Me.gridColumn2, Me.gridColumn3, Me.gridColumn4, Me.gridColumn5, Me.gridColumn6, Me.gridColumn7, Me.gridColumn8, Me.gridColumn9, Me.gridColumn10, Me.gridColumn11, Me.gridColumn12, Me.gridColumn13, Me.gridColumn14})
         Me.RecentOrderGrid.Location = New System.Drawing.Point(486, 1143)
         Me.RecentOrderGrid.Name = "RecentOrderGrid"
         Me.RecentOrderGrid.Size = New System.Drawing.Size(480, 160)
@@ -14877,18 +14839,16 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RegionInputBox
         '
-        Me.RegionInputBox.Location = New System.Drawing.Point(995, 740)
+        Me.RegionInputBox.Location = New System.Drawing.Point(995, 563)
         Me.RegionInputBox.Name = "RegionInputBox"
         Me.RegionInputBox.Size = New System.Drawing.Size(120, 21)
-        Me.RegionInputBox.TabIndex = 28
+        Me.RegionInputBox.TabIndex = 27
         '
         'ReservationGrid
         '
-        Me.ReservationGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ReservationGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn29})
         Me.ReservationGrid.Location = New System.Drawing.Point(1, 0)
         Me.ReservationGrid.Name = "ReservationGrid"
-        Me.ReservationGrid.Size = New System.Drawing.Size(480, 160)
+        Me.ReservationGrid.Size = New System.Drawing.Size(410, 650)
         Me.ReservationGrid.TabIndex = 8
         '
         'RiderGrid
@@ -14965,7 +14925,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SearchButton3
         '
-        Me.SearchButton3.Location = New System.Drawing.Point(690, 955)
+        Me.SearchButton3.Location = New System.Drawing.Point(244, 3)
         Me.SearchButton3.Name = "SearchButton3"
         Me.SearchButton3.Size = New System.Drawing.Size(90, 30)
         Me.SearchButton3.TabIndex = 14
@@ -15015,7 +14975,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SequenceFilterCombo
         '
-        Me.SequenceFilterCombo.Location = New System.Drawing.Point(715, 1779)
+        Me.SequenceFilterCombo.Location = New System.Drawing.Point(1117, 1538)
         Me.SequenceFilterCombo.Name = "SequenceFilterCombo"
         Me.SequenceFilterCombo.Size = New System.Drawing.Size(120, 20)
         Me.SequenceFilterCombo.TabIndex = 34
@@ -15086,7 +15046,7 @@ Partial Class frm_E상점주문지도포함_POS
         'StatusGrid
         '
         Me.StatusGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.StatusGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn23})
+        Me.StatusGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn37})
         Me.StatusGrid.Location = New System.Drawing.Point(3, 1004)
         Me.StatusGrid.Name = "StatusGrid"
         Me.StatusGrid.Size = New System.Drawing.Size(480, 160)
@@ -15094,8 +15054,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StoreGrid
         '
-        Me.StoreGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.StoreGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn31})
         Me.StoreGrid.Location = New System.Drawing.Point(23, 3)
         Me.StoreGrid.Name = "StoreGrid"
         Me.StoreGrid.Size = New System.Drawing.Size(480, 160)
@@ -15103,8 +15061,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'storeOrderGrid
         '
-        Me.storeOrderGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.storeOrderGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn34})
         Me.storeOrderGrid.Location = New System.Drawing.Point(697, 702)
         Me.storeOrderGrid.Name = "storeOrderGrid"
         Me.storeOrderGrid.Size = New System.Drawing.Size(480, 160)
@@ -15161,7 +15117,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'tbx_요금
         '
-        Me.tbx_요금.Location = New System.Drawing.Point(838, 1779)
+        Me.tbx_요금.Location = New System.Drawing.Point(3, 1701)
         Me.tbx_요금.Name = "tbx_요금"
         Me.tbx_요금.Size = New System.Drawing.Size(120, 21)
         Me.tbx_요금.TabIndex = 35
@@ -15218,14 +15174,14 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'txt_E1배달시_상세위치
         '
-        Me.txt_E1배달시_상세위치.Location = New System.Drawing.Point(441, 814)
+        Me.txt_E1배달시_상세위치.Location = New System.Drawing.Point(441, 805)
         Me.txt_E1배달시_상세위치.Name = "txt_E1배달시_상세위치"
         Me.txt_E1배달시_상세위치.Size = New System.Drawing.Size(120, 21)
         Me.txt_E1배달시_상세위치.TabIndex = 25
         '
         'txt_Reaserch
         '
-        Me.txt_Reaserch.Location = New System.Drawing.Point(961, 1779)
+        Me.txt_Reaserch.Location = New System.Drawing.Point(126, 1701)
         Me.txt_Reaserch.Name = "txt_Reaserch"
         Me.txt_Reaserch.Size = New System.Drawing.Size(120, 21)
         Me.txt_Reaserch.TabIndex = 36
@@ -15281,24 +15237,24 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'txt입력전화번호_등록하지않는다
         '
-        Me.txt입력전화번호_등록하지않는다.Location = New System.Drawing.Point(1084, 1779)
+        Me.txt입력전화번호_등록하지않는다.Location = New System.Drawing.Point(249, 1701)
         Me.txt입력전화번호_등록하지않는다.Name = "txt입력전화번호_등록하지않는다"
         Me.txt입력전화번호_등록하지않는다.Size = New System.Drawing.Size(120, 21)
         Me.txt입력전화번호_등록하지않는다.TabIndex = 37
         '
         'txt콜센터_호출_요금제_목적지직접입력
         '
-        Me.txt콜센터_호출_요금제_목적지직접입력.Location = New System.Drawing.Point(1118, 740)
+        Me.txt콜센터_호출_요금제_목적지직접입력.Location = New System.Drawing.Point(1118, 563)
         Me.txt콜센터_호출_요금제_목적지직접입력.Name = "txt콜센터_호출_요금제_목적지직접입력"
         Me.txt콜센터_호출_요금제_목적지직접입력.Size = New System.Drawing.Size(120, 21)
-        Me.txt콜센터_호출_요금제_목적지직접입력.TabIndex = 29
+        Me.txt콜센터_호출_요금제_목적지직접입력.TabIndex = 28
         '
         'UserLabel
         '
-        Me.UserLabel.Location = New System.Drawing.Point(567, 2596)
+        Me.UserLabel.Location = New System.Drawing.Point(862, 0)
         Me.UserLabel.Name = "UserLabel"
         Me.UserLabel.Size = New System.Drawing.Size(100, 20)
-        Me.UserLabel.TabIndex = 16
+        Me.UserLabel.TabIndex = 18
         Me.UserLabel.Text = "UserLabel"
         '
         'VoidButton
@@ -15370,8 +15326,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         '최초조사
         '
-        Me.최초조사.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.최초조사.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn38})
         Me.최초조사.Location = New System.Drawing.Point(3, 650)
         Me.최초조사.Name = "최초조사"
         Me.최초조사.Size = New System.Drawing.Size(480, 160)
@@ -15384,17 +15338,17 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ClientSize = New System.Drawing.Size(1314, 871)
         Me.Controls.Add(Me.summaryPanel4)
         Me.Controls.Add(Me.CartPanel)
-        Me.Controls.Add(Me.MainTabs)
         Me.Controls.Add(Me.canvasPanel)
         Me.Controls.Add(Me.buttonPanel7)
-        Me.Controls.Add(Me.qrCodePicture)
-        Me.Controls.Add(Me.searchButtonPicture)
-        Me.Controls.Add(Me.clearButtonPicture)
-        Me.Controls.Add(Me.saveButtonPicture)
-        Me.Controls.Add(Me.closeButtonPicture)
         Me.Controls.Add(Me.sidePanel)
         Me.Controls.Add(Me.HeaderPanel4)
+        Me.Controls.Add(Me.saveButtonPicture)
         Me.Controls.Add(Me.OrderButtonPicture)
+        Me.Controls.Add(Me.closeButtonPicture)
+        Me.Controls.Add(Me.clearButtonPicture)
+        Me.Controls.Add(Me.searchButtonPicture)
+        Me.Controls.Add(Me.MainTabs)
+        Me.Controls.Add(Me.qrCodePicture)
         Me.Name = "frm_E상점주문지도포함_POS"
         Me.Text = "frm_E상점주문지도포함_POS"
         CType(Me.최초조사, System.ComponentModel.ISupportInitialize).EndInit()

@@ -9,7 +9,7 @@ Imports System.Net.Sockets
 Public Class StandIns
     Implements IDisposable
 
-    Public Shared ReadOnly RepoRoot As String = FindRepoRoot()
+    Public Shared ReadOnly RepoRoot As String = Metadata("RepoRoot")
     Private ReadOnly _processes As New List(Of Process)
 
     Public Sub New()
@@ -17,7 +17,7 @@ Public Class StandIns
         For Each folder In {"c:\POS_DB_Temp\", "c:\SPS_Server\", "c:\POS_DB\"}
             Directory.CreateDirectory(folder)
         Next
-        Dim server = Path.Combine(RepoRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
+        Dim server = Metadata("SqlServerStandIn")
         Start("dotnet", """" & server & """ --port 1433 --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
         If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)
     End Sub
@@ -45,12 +45,8 @@ Public Class StandIns
         End Try
     End Function
 
-    Private Shared Function FindRepoRoot() As String
-        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "src", "App.vbproj"))
-            d = d.Parent
-        End While
-        Return d.FullName
+    Private Shared Function Metadata(key As String) As String
+        Return GetType(StandIns).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False).Cast(Of Reflection.AssemblyMetadataAttribute)().First(Function(a) a.Key = key).Value
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
