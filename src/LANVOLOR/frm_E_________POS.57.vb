@@ -109,7 +109,7 @@ Namespace LANVOLOR
         End Sub
 
         Public Sub 검색내용만들기_0922_A()
-            KDN_SearchCallString = ""
+            SessionState.SearchString = ""
             Dim ls_temp As String = "Select Branch_Info.Branch_Tel1, Branch_Info.Branch_Tel2, Branch_Info.Branch_Tel3," +
                 " Branch_Info.Branch_Name, Branch_Info.Address, Branch_Info.Branch_DoroJuso, Branch_Info.Branch_Map, " +
                 " Call_Slip.Branch_Floor, Call_Slip.Branch_Room, " +
@@ -143,7 +143,7 @@ Namespace LANVOLOR
                 " Where "
             ' The string ends in "Where ", so the caller must append the conditions before running
             ' it.
-            KDN_SearchCallString = ls_temp
+            SessionState.SearchString = ls_temp
 
         End Sub
         Public Sub 배민해당코드_완료하기(S_배민완료검사 As String)

@@ -157,7 +157,6 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private KDN_Delay_User As Boolean
     Private KDN_OKPOS_Exist_2016 As Boolean
     Private KDN_Printer_CheckType As Integer
-    Private KDN_SearchCallString As String = ""
     Private KDN_TimeCheckInNumber As String = ""
 
 #End Region

@@ -1731,7 +1731,7 @@ Module SessionState
     Public NaviMeasureMode1 As Integer
     Public NaviMeasureMode2 As Integer
     Public ProductPanelHidden As Integer
-    Public GridFontSize As Single
+    Public GridFontSize As Single = 10
 
     Public SearchString As String = ""
     Public StoreFilter As String = ""
