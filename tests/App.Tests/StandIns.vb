@@ -18,7 +18,7 @@ Public Class StandIns
             Directory.CreateDirectory(folder)
         Next
         Dim server = Metadata("SqlServerStandIn")
-        Start("dotnet", """" & server & """ --port 1433 --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
+        Start("dotnet", """" & server & """ --port 1433 --user sa --user """" --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
         If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)
     End Sub
 
