@@ -199,7 +199,7 @@ Partial Module AddressFormatter
                 Dim l_동_후보_보완 As String = p_찾을_주소.Replace("동", "")
                 If l_동_후보_보완.IndexOf(l_동_후보 + "로") >= 0 Then
                     l_동_후보_보완 = l_동_후보_보완.Replace(l_동_후보 + "로", "")
-                    l_위치 = p_찾을_주소.IndexOf(l_동_후보)
+                    l_위치 = l_동_후보_보완.IndexOf(l_동_후보)
                 End If
             End If
 

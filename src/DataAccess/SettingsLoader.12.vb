@@ -220,7 +220,7 @@ Namespace DataAccess
                 s = Xml.Substring(i, 1)
 
 
-                If s.Equals(">") Then
+                If s.Equals(">") Or intStartFound And s = "<" Then
                     ' if first ">" then skip it
                     If Not intStartFound Then
                         intStartFound = True
