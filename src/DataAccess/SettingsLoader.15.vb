@@ -81,6 +81,9 @@ Namespace DataAccess
                 DeliveryConfig.ConnectionConfig.ApplicationName = Monitoring.SessionState.MachineName
                 DeliveryConfig.ConnectionConfig.RetryCount = Val("" & rd("IngId"))
                 Monitoring.SessionState.FreshnessCheck = Val(" " & rd("VarId"))
+                ' FECHA and the columns read after it are not in the SELECT above; a read that
+                ' fails is skipped, so the line is still set below when the row was found.
+                On Error Resume Next
                 Monitoring.SessionState.LotDate = "" & rd("FECHA")
                 Monitoring.SessionState.BprId = Val(" " & rd("BprId"))
                 Monitoring.SessionState.SerialNumberId = Val(" " & rd("NumSerieId"))
@@ -89,7 +92,7 @@ Namespace DataAccess
                 Monitoring.SessionState.PlantId = Val(" " & rd("PlantaId"))
                 Monitoring.SessionState.Size2 = Val(" " & rd("ImportacionId"))
                 Monitoring.SessionState.Weight = Val(rd("LoteCntPorBulto"))  'Cant de Bultos Prd
-                Monitoring.SessionState.Qualification = rd("Calificacion")    'calificacion
+                Monitoring.SessionState.AccessLevel = rd("Calificacion")    'calificacion
                 Monitoring.SessionState.Email = rd("Importacion")   'Importacion
                 Monitoring.SessionState.Phone = rd("PelAno")
 

@@ -316,10 +316,8 @@ CREATE TABLE [guest_temp] (
 GO
 
 CREATE TABLE [HDR_PUAL] (
-    [IngId] NVARCHAR(255) NULL,
-    [VarId] NVARCHAR(255) NULL,
     [IngDescripcion] NVARCHAR(255) NULL,
-    [FchPrd] NVARCHAR(255) NULL,
+    [VENCE] NVARCHAR(255) NULL,
     [NumSerieId] NVARCHAR(255) NULL,
     [MAQUINA] NVARCHAR(255) NULL,
     [Tabla14] NVARCHAR(255) NULL,
@@ -327,7 +325,6 @@ CREATE TABLE [HDR_PUAL] (
     [Poke] NVARCHAR(255) NULL,
     [LoteIdExt] NVARCHAR(255) NULL,
     [LoteCntPorBulto] NVARCHAR(255) NULL,
-    [qyBultosIng] NVARCHAR(255) NULL,
     [qyBultosPed] NVARCHAR(255) NULL,
     [EquipoId] NVARCHAR(255) NULL,
     [Calificacion] NVARCHAR(255) NULL,
@@ -584,7 +581,10 @@ GO
 CREATE TABLE [O_SangHosData_배달구역내용] (
     [SangHo_Code] NVARCHAR(255) NULL,
     [Dang] NVARCHAR(255) NULL,
-    [indexnum] NVARCHAR(255) NULL
+    [indexnum] NVARCHAR(255) NULL,
+    [구역순번] NVARCHAR(255) NULL,
+    [동이름] NVARCHAR(255) NULL,
+    [금액] INT NULL
 )
 GO
 
@@ -764,6 +764,7 @@ CREATE TABLE [SMS_TR] (
 GO
 
 CREATE TABLE [SQL_배달구역_할증테이블_20220323] (
+    [동이름] NVARCHAR(255) NULL,
     [SangHo_Code] NVARCHAR(255) NULL,
     [Dang] NVARCHAR(255) NULL,
     [indexnum] NVARCHAR(255) NULL
@@ -957,7 +958,8 @@ CREATE TABLE [T_고객주문내역] (
     [주문내용] NVARCHAR(255) NULL,
     [배달지] NVARCHAR(255) NULL,
     [결제내용] NVARCHAR(255) NULL,
-    [마트상품고객매칭번호] NVARCHAR(255) NULL
+    [마트상품고객매칭번호] NVARCHAR(255) NULL,
+    [전화번호] NVARCHAR(255) NULL
 )
 GO
 
@@ -1656,7 +1658,8 @@ GO
 
 CREATE TABLE [콜센터상세환경설정] (
     [가맹점아이디] NVARCHAR(255) NULL,
-    [가맹점비번] NVARCHAR(255) NULL
+    [가맹점비번] NVARCHAR(255) NULL,
+    [전국가맹점UID] NVARCHAR(255) NULL
 )
 GO
 

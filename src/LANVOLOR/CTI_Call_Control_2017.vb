@@ -51,7 +51,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
     End Sub
-    Private Sub OnRightButtonStateChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnRightButtonStateChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AddressTextBox.MouseDown
 
 
         ' Only a right click sets the hint flag. Any other button clears it.
@@ -64,7 +64,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     '//////////////////////////////////////////////////////////////////
     '////ARS POS 기능관련/////////////////////
     '//////////////////////////////////////////////////////////////////
-    Private Sub OnSoundOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSoundOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StoreOptionCheck.CheckedChanged
 
         ' UseArsPos holds 1 or 0, and the settings files are written at once so the choice
         ' persists.
@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 #End Region
 #End Region
 
-    Private Sub OnCustomerRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCustomerRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinesGrid.DoubleClick
         Dim lv_index As Integer
 
         If GetPrintButton7().Visible = True Then GetPrintButton7().Visible = False
@@ -325,7 +325,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPollTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPollTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
         ' The timer is stopped and is not restarted within this handler.
         GetPollTimer().Stop()
         If Not _internetPhoneDisabled Then
@@ -369,7 +369,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' is left as it is and 영업시간확인 still runs. Assigning Today and TimeOfDay changes the system
     ''' date and time, and any failure doing so is also ignored.
     ''' </summary>
-    Private Sub OnSyncClockLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSyncClockLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         Dim s_서버시간 As String = DataAccess.Connections.SqlConnections.Database.GetSqlDateTime()
         Today = CDate(s_서버시간)
@@ -379,7 +379,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnOrderGridCellClick2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnOrderGridCellClick2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LinesGrid.CellMouseClick
 
         ' A RowIndex below 0 is the header row.
         If e.RowIndex < 0 Then
@@ -517,7 +517,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     '//***********************************************************************
     '//▶VOIP프로그램에서 데이타 전송하는 경우...처리 완료....!!
     '//***********************************************************************
-    Private Sub OnPhoneKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnPhoneKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PhoneInput2.KeyDown
 
         If e.KeyCode = Keys.ProcessKey Then
         End If

@@ -412,7 +412,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnSearchBoxMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub OnSearchBoxMouseUp(sender As Object, e As MouseEventArgs) Handles AddressTextBox.MouseUp
         If e.Button = MouseButtons.Right Then
             ' Every path clears IsHintPending, and only a right click while a hint is pending
             ' refreshes the hint and saves the search text.
@@ -440,27 +440,27 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' Each payment button passes a fixed code to the shared switch routine.
     ''' </summary>
-    Private Sub OnPayment1Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment1Clicked(sender As Object, e As EventArgs) Handles MenuItem7.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(1)
     End Sub
 
-    Private Sub OnPayment0Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment0Clicked(sender As Object, e As EventArgs) Handles MenuItem6.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(0)
     End Sub
 
-    Private Sub OnPayment4Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment4Clicked(sender As Object, e As EventArgs) Handles MenuItem4.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(4)
     End Sub
 
-    Private Sub OnPayment5Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment5Clicked(sender As Object, e As EventArgs) Handles Mnu_Payment5.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(5)
     End Sub
 
-    Private Sub OnPayment6Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment6Clicked(sender As Object, e As EventArgs) Handles Mnu_Payment6.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(6)
     End Sub
 
-    Private Sub OnPayment7Clicked(sender As Object, e As EventArgs)
+    Private Sub OnPayment7Clicked(sender As Object, e As EventArgs) Handles Mnu_Payment7.Click
         현금을_카드로_카드를현금으로_변경하기_20170816(7)
     End Sub
 

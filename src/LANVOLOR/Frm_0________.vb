@@ -587,7 +587,7 @@ Public Class Frm_0_암호입력_상점
                 End If
 
                 ' The End statement stops the whole application, not just this form.
-                If SessionState.T지정암호 = False Or SessionState.T대리점확인 = 1 Then
+                If SessionState.IsFresh = False Or SessionState.T대리점확인 = 1 Then
                     Call MsgBox("Server에서 확인되지 않거나 총괄대리점입니다", vbCritical)
 
                     End

@@ -13,15 +13,15 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _noticeCount As Integer
     Dim _agencyPlanActive As Boolean
 
-    Private Sub CopyBackgroundImageOnMouse(sender As Object, e As MouseEventArgs)
+    Private Sub CopyBackgroundImageOnMouse(sender As Object, e As MouseEventArgs) Handles mapPanel4.MouseMove
         GetMapPanel4.BackgroundImage = GetContentPanel2.BackgroundImage
     End Sub
 
-    Private Sub CopyBackgroundImageOnClick(sender As Object, e As EventArgs)
+    Private Sub CopyBackgroundImageOnClick(sender As Object, e As EventArgs) Handles mapPanel4.MouseEnter
         GetMapPanel4.BackgroundImage = GetContentPanel2.BackgroundImage
     End Sub
 
-    Private Sub CopyAlternateBackgroundImageOnClick(sender As Object, e As EventArgs)
+    Private Sub CopyAlternateBackgroundImageOnClick(sender As Object, e As EventArgs) Handles mapPanel4.MouseLeave
         GetMapPanel4.BackgroundImage = GetStatusPanel.BackgroundImage
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End Select
     End Sub
 
-    Private Sub OnNoticeButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnNoticeButtonClick(sender As Object, e As EventArgs) Handles lbl_공지사항온갯수.Click
         GetHeaderPanel4.Visible = False
         ' With more than one notice the screen moves to tab 2. Otherwise it stays put and reloads
         ' the notices.
@@ -258,7 +258,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnIntegratedManagerClick(sender As Object, e As EventArgs)
+    Private Sub OnIntegratedManagerClick(sender As Object, e As EventArgs) Handles IntegratedManagerButton.Click
         ' ShowDialog blocks until the manager closes, and only then does the screen return to tab
         ' 0.
         Forms2.Forms2.FormRegistry.Frm_KOvan통합관리.ShowDialog()

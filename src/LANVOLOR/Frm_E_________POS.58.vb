@@ -437,12 +437,12 @@ Namespace LANVOLOR
             MsgBox("위치 주소가 검색되지 않았습니다.", MsgBoxStyle.Critical)
         End Sub
 
-        Private Sub HandleAddDeliveryFee(sender As Object, e As EventArgs)
+        Private Sub HandleAddDeliveryFee(sender As Object, e As EventArgs) Handles tc속성로켓4_복사_복사_복사_2.Click
             Call 배달요금_추가하기()
         End Sub
 
         '추가요금 반영하기
-        Private Sub HandleDeliveryFeeConfirmed(sender As Object, e As EventArgs)
+        Private Sub HandleDeliveryFeeConfirmed(sender As Object, e As EventArgs) Handles FifthMenuItem.Click
             Call 배달요금_추가하기()
             ' Neither this handler nor 배달요금_추가하기 clears _deliveryFeeChanged. Once set, it stays
             ' True for later clicks unless it is reset elsewhere in the class.

@@ -7,7 +7,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Column 0 re-approves, column 2 settles card or cash payment, and column 14 marks a delivery
     ''' complete. Any other column except 1 resets Mode.
     ''' </summary>
-    Private Sub HandleGridCellClick(e As Object, g As DataGridViewCellEventArgs)
+    Private Sub HandleGridCellClick(e As Object, g As DataGridViewCellEventArgs) Handles SlipGrid.CellClick
         ' These two flags are cleared on every click, header clicks included, before anything else
         ' is checked.
         _isSearchActive = False

@@ -58,12 +58,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnHideOverlayClick(sender As Object, e As EventArgs)
+    Private Sub OnHideOverlayClick(sender As Object, e As EventArgs) Handles hideOverlayButton.Click
         GetBottomPanel.Visible = False
     End Sub
 
 
-    Private Sub OnGridCellClick2(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnGridCellClick2(sender As Object, e As DataGridViewCellEventArgs) Handles itemGrid.CellClick
         Dim checkCell As DataGridViewCheckBoxCell
         Dim dg As DataGridView
 
@@ -151,7 +151,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnBundleCallClick(sender As Object, e As EventArgs)
+    Private Sub OnBundleCallClick(sender As Object, e As EventArgs) Handles bundleCallButton.Click
         Dim i As Integer = 0
         Dim iCnt As Integer
         Dim lngSuv As Long
@@ -324,7 +324,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnMapDocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
     End Sub
 
-    Private Sub OnShowListPanel(sender As Object, e As EventArgs)
+    Private Sub OnShowListPanel(sender As Object, e As EventArgs) Handles SearchButton.Click
         MapBrowser.Visible = False
         DragPanel.Height = GetBottomPanel.Height - 5
         MainPanel.Visible = False
@@ -337,7 +337,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ClearButton.BringToFront()
     End Sub
 
-    Private Sub OnRestoreMapPanel(sender As Object, e As EventArgs)
+    Private Sub OnRestoreMapPanel(sender As Object, e As EventArgs) Handles ClearButton.Click
         MapBrowser.Visible = True
         DragPanel.Height = GetBottomPanel.Height - MainPanel.Height - 5
         MainPanel.Visible = True
@@ -393,7 +393,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnSplitterMouseDown2(sender As Object, e As MouseEventArgs)
+    Private Sub OnSplitterMouseDown2(sender As Object, e As MouseEventArgs) Handles DragPanel.MouseDown
         DragPanel.SuspendLayout()
 
         If (e.Button = MouseButtons.Left) AndAlso (Math.Abs(e.Y - DragPanel.Height) <= 10) Then
@@ -402,7 +402,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnSplitterMouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub OnSplitterMouseMove(sender As Object, e As MouseEventArgs) Handles DragPanel.MouseMove
         If (Math.Abs(e.Y - DragPanel.Height) <= 10) Then
             DragPanel.Cursor = Cursors.SizeNS
         Else
@@ -418,7 +418,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnSplitterMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub OnSplitterMouseUp(sender As Object, e As MouseEventArgs) Handles DragPanel.MouseUp
         DragPanel.ResumeLayout()
         IsResizing = False
         DragPanel.Cursor = Cursors.Default

@@ -207,7 +207,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' OnBackgroundProgressChanged, not percentages. 4 and 3 do no work there, 1 loads the address
     ''' grid and 2 loads today's call list, in that order.
     ''' </summary>
-    Private Sub OnBackgroundWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnBackgroundWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles loadWorker.DoWork
         DateChecker.UpdateToday()
 
 
@@ -237,7 +237,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' Raised on the thread that owns the worker, so each case can touch the grids directly.
     ''' </summary>
-    Private Sub OnBackgroundProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub OnBackgroundProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles loadWorker.ProgressChanged
 
         Select Case e.ProgressPercentage
 
@@ -371,7 +371,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Load times are added to LoadTimeLog before and after each stage, so the log shows how long
     ''' each stage took.
     ''' </summary>
-    Private Sub OnStartupWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnStartupWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles saveWorker.DoWork
 
         Monitoring.SessionState.LoadTimeLog = Monitoring.SessionState.LoadTimeLog & StringTable.GetString(463620) & Format(Now(), StringTable.GetString(463642))
 

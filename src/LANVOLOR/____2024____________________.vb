@@ -192,7 +192,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnKeyboardButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnKeyboardButtonClick(sender As Object, e As EventArgs) Handles slipPictureBox.Click, ConsonantNaButton.Click, MapPictureBox3.Click, ConsonantRaButton.Click, ConsonantMaButton.Click, ConsonantBaButton.Click, ConsonantSaButton.Click, ConsonantAButton.Click, ConsonantJaButton.Click, ConsonantChaButton.Click, ConsonantKaButton.Click, ConsonantTaButton.Click, ConsonantPaButton.Click, ConsonantHaButton.Click, ConsonantBButton.Click, ConsonantQButton.Click
 
         ' Mid is 1-based. Character 4 of the button name picks the key and characters 6–7 pick the
         ' mode. Only the mode "중성" appends to the input; any other mode clears it and loads

@@ -423,7 +423,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ClientHost.CloseHandler.Execute()
     End Sub
 
-    Private Sub OnCardChargeMouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub OnCardChargeMouseClick(sender As Object, e As MouseEventArgs) Handles TitleLabel3.MouseClick
         카드충전_202501()
     End Sub
 

@@ -100,11 +100,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         통계보기1()
     End Sub
 
-    Private Sub OnStartDateChanged(sender As Object, e As EventArgs)
+    Private Sub OnStartDateChanged(sender As Object, e As EventArgs) Handles CodeMaskBox.TextChanged
 
     End Sub
 
-    Private Sub OnStartDateInputRejected(sender As Object, e As MaskInputRejectedEventArgs)
+    Private Sub OnStartDateInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles CodeMaskBox.MaskInputRejected
 
     End Sub
 
@@ -113,11 +113,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         통계보기1()
     End Sub
 
-    Private Sub OnEndDateChanged(sender As Object, e As EventArgs)
+    Private Sub OnEndDateChanged(sender As Object, e As EventArgs) Handles DateMaskBox.TextChanged
 
     End Sub
 
-    Private Sub OnEndDateInputRejected(sender As Object, e As MaskInputRejectedEventArgs)
+    Private Sub OnEndDateInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles DateMaskBox.MaskInputRejected
 
     End Sub
 
@@ -255,12 +255,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnMapSearchClick(sender As Object, e As EventArgs)
+    Private Sub OnMapSearchClick(sender As Object, e As EventArgs) Handles searchButton2.Click
         SessionState.G지도조회시전체 = True
         지도검색하기()
     End Sub
 
-    Private Sub OnShowRateClick(sender As Object, e As EventArgs)
+    Private Sub OnShowRateClick(sender As Object, e As EventArgs) Handles Button07.Click
         현재책정된요금표시()
     End Sub
 
@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnCurrentRateClick(sender As Object, e As EventArgs)
+    Private Sub OnCurrentRateClick(sender As Object, e As EventArgs) Handles Button17.Click
         현재책정된요금표시()
     End Sub
 
@@ -300,12 +300,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnNoticeTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnNoticeTimerTick(sender As Object, e As EventArgs) Handles StatusTimer.Tick
         StatusTimer.Stop()
         SettingsLoader.LoadSettingsRow(SessionState.G쇼핑몰코드)
     End Sub
 
-    Private Sub OnFavoriteTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnFavoriteTimerTick(sender As Object, e As EventArgs) Handles ClockTimer.Tick
         ClockTimer.Stop()
         전체가나다_주소즐겨찾기_읽어오기()
     End Sub
@@ -317,12 +317,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         SettingsLoader.RunAutoUpgrade("상점용")
     End Sub
 
-    Private Sub OnNoticeLoadTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnNoticeLoadTimerTick(sender As Object, e As EventArgs) Handles IdleTimer.Tick
         IdleTimer.Stop()
         Call 공지사항일괄읽기()
     End Sub
 
-    Private Sub OnSendMessageClick(sender As Object, e As EventArgs)
+    Private Sub OnSendMessageClick(sender As Object, e As EventArgs) Handles 주문메모전송.Click
 
         If Trim(NoteTextBox.Text) = "" Then
             MsgBox("전송할 메세지를 입력하세요.", MsgBoxStyle.Critical)

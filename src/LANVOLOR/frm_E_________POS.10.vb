@@ -16,7 +16,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private SelectedCustomerId As Long
     Private _callerBoxMode As Integer
 
-    Private Sub OnDeleteCustomerClick(sender As Object, e As EventArgs)
+    Private Sub OnDeleteCustomerClick(sender As Object, e As EventArgs) Handles actionButton22.Click
 
         Dim 쿼리 As String
 
@@ -72,7 +72,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnSearchByAddressClick(sender As Object, e As EventArgs)
+    Private Sub OnSearchByAddressClick(sender As Object, e As EventArgs) Handles actionButton7.Click
 
         ' Both fields must be set before the search window opens. 1 selects address search.
         _mapSearchType = 1
@@ -81,7 +81,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnSearchByMapClick(sender As Object, e As EventArgs)
+    Private Sub OnSearchByMapClick(sender As Object, e As EventArgs) Handles actionButton162.Click
 
         ' 2 selects map search.
         _mapSearchType = 2
@@ -90,7 +90,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnRefreshIncomingClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshIncomingClick(sender As Object, e As EventArgs) Handles RefreshButton.Click
 
         고객관리_수신전화_내역읽기()
 
@@ -176,7 +176,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnStartDateChanged2(sender As Object, e As EventArgs)
+    Private Sub OnStartDateChanged2(sender As Object, e As EventArgs) Handles CardNumberBox.Click
 
         CalendarInputHelper.ShowDatePicker(CardNumberBox, StringTable.StringTable.GetString(366314))
         고객관리_수신전화_내역읽기()
@@ -187,7 +187,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnFirstDateChanged(sender As Object, e As EventArgs)
+    Private Sub OnFirstDateChanged(sender As Object, e As EventArgs) Handles PhoneMaskBox.Click
 
         CalendarInputHelper.ShowDatePicker(PhoneMaskBox, StringTable.StringTable.GetString(366342))
 
@@ -197,7 +197,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnSecondDateChanged(sender As Object, e As EventArgs)
+    Private Sub OnSecondDateChanged(sender As Object, e As EventArgs) Handles ZipCodeBox.Click
 
         CalendarInputHelper.ShowDatePicker(ZipCodeBox, StringTable.StringTable.GetString(366370))
         고객관리_수신전화_내역읽기()
@@ -282,7 +282,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnImportExcelClick(sender As Object, e As EventArgs)
+    Private Sub OnImportExcelClick(sender As Object, e As EventArgs) Handles actionButton32.Click
 
         Frm_고객관리_엑셀파일변환.동이름받기(GetCustomerComboBox())
         Frm_고객관리_엑셀파일변환.ShowDialog()
@@ -290,7 +290,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPhoneKeyPress2(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnPhoneKeyPress2(sender As Object, e As KeyPressEventArgs) Handles SearchBox2.KeyPress
 
         If CStr(e.KeyChar) = StringTable.StringTable.GetString(366578) Then
             If Trim(GetSearchBox2().Text) = "" Then
@@ -306,7 +306,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnSearchKeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub OnSearchKeyUp(sender As Object, e As KeyEventArgs) Handles SearchBox2.KeyUp
 
         _lastInputText = GetSearchBox2().Text
 
@@ -365,7 +365,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPhoneNumberLeave(sender As Object, e As EventArgs)
+    Private Sub OnPhoneNumberLeave(sender As Object, e As EventArgs) Handles PhoneInput.Leave
 
         If GetPhoneInput().Text <> "" Then
             If Not 전화번호_글자수_오류확인(GetPhoneInput().Text) Then

@@ -10,7 +10,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' The empty entry is removed from the customer combo box whichever combo box raised the event.
     ''' </summary>
-    Private Sub AdjustDropDownWidth(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AdjustDropDownWidth(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerComboBox.DropDown
         '콤보박스의 DropDown 이벤트에 사용
         GetCustomerComboBox().Items.Remove("")
 
@@ -32,7 +32,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub ResetSelectionIfEmpty(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetSelectionIfEmpty(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerComboBox.DropDownClosed
 
         ' Removing the entry before adding it keeps 선택안함 in the list exactly once, as its last
         ' item.
@@ -178,7 +178,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnGridCellSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
     End Sub
 
-    Private Sub OnColumnWidthChanged2(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs)
+    Private Sub OnColumnWidthChanged2(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles ItemsGrid.ColumnWidthChanged
 
         ' The width array is indexed by column index, so it needs at least as many entries as the
         ' grid has columns.
@@ -234,7 +234,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' The failure counter is shared with the customer phone box. The first bad entry warns and
     ''' refocuses, and the next consecutive failure in either box clears it and resets the counter.
     ''' </summary>
-    Private Sub OnPhoneFieldValidating(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPhoneFieldValidating(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContactPhoneBox.Validating
 
         ' Unlike the customer phone box, this text is not trimmed, so a whitespace-only entry
         ' still goes to the length check.
@@ -255,7 +255,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnSecondPhoneFieldValidating(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSecondPhoneFieldValidating(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerPhoneBox.Validating
 
         If GetCustomerPhoneBox().Text.Trim = "" Then
             Exit Sub

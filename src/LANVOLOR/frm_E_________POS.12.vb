@@ -50,7 +50,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub HandleUnusedEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnSearchKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnSearchKeyPress(sender As Object, e As KeyPressEventArgs) Handles scanInput.KeyPress
         If CStr(e.KeyChar) = StringTable.StringTable.GetString(371062) Then
             ' A blank search box triggers no lookup.
             If ScanInput.Text.Trim() = "" Then
@@ -180,7 +180,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전표_접수내역다시보기_20170720()
     End Sub
 
-    Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles itemGrid.CellMouseClick
         If e.RowIndex >= 0 Then
             ItemGrid.CurrentCell = ItemGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
             Dim selectedId As Long = CLng(ItemGrid.CurrentRow.Cells(5).Value)
@@ -210,7 +210,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         계좌정보최종위치_표시하기_20160529()
     End Sub
 
-    Private Sub OnNextRowClick(sender As Object, e As EventArgs)
+    Private Sub OnNextRowClick(sender As Object, e As EventArgs) Handles nextButton.Click
         ' At or past the last row the index is clamped and nothing is reprocessed; on an empty
         ' grid this sets it to -1.
         If _selectedRow >= ItemsGrid.RowCount - 1 Then
@@ -225,7 +225,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnPreviousRowClick(sender As Object, e As EventArgs)
+    Private Sub OnPreviousRowClick(sender As Object, e As EventArgs) Handles previousButton.Click
         If _selectedRow <> 0 Then
             If ItemsGrid.RowCount < 1 Then
                 Return
@@ -242,7 +242,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnIncomingGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub OnIncomingGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemsGrid.CellMouseClick
         Dim selectedId As Long
         ' The handler does nothing only when RetryCount is 0 and Index is not 1.
         If Not (DeliveryConfig.ConnectionConfig.RetryCount = 0 And Monitoring.SessionState.Index <> 1) Then
@@ -332,7 +332,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnGridCellNoOp(sender As Object, e As DataGridViewCellEventArgs)
     End Sub
 
-    Private Sub OnDistrictGridDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub OnDistrictGridDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemGrid3.CellMouseDoubleClick
         Dim rowIndex As Integer
         If Not (e.RowIndex < 0 Or e.ColumnIndex < 0) Then
             Try
@@ -364,7 +364,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnGridCellSelected(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub OnGridCellSelected(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemGrid3.CellMouseClick
         If e.RowIndex >= 0 Then
             ' The flag suppresses exactly one click's cell change, then resets.
             If _itemSelected Then

@@ -109,11 +109,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         Call POS_자료읽어오기_공통_20170621()
     End Sub
 
-    Private Sub OnRefreshMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnRefreshMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles totalLabel9.MouseClick
         Call POS_자료읽어오기_공통_20170621()
     End Sub
 
-    Private Sub OnRefreshMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnRefreshMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DateLabel4.MouseDoubleClick
         Call POS_자료읽어오기_공통_20170621()
     End Sub
 

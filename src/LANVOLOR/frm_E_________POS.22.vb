@@ -124,7 +124,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Mid is 1-based, so this takes the fourth character of the control's name. A name shorter
     ''' than four characters gives "", which matches no case.
     ''' </summary>
-    Private Sub OnButtonMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnButtonMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles slipPictureBox.MouseUp, ConsonantNaButton.MouseUp, MapPictureBox3.MouseUp, ConsonantRaButton.MouseUp, ConsonantMaButton.MouseUp, ConsonantBaButton.MouseUp, ConsonantSaButton.MouseUp, ConsonantAButton.MouseUp, ConsonantJaButton.MouseUp, ConsonantChaButton.MouseUp, ConsonantKaButton.MouseUp, ConsonantTaButton.MouseUp, ConsonantPaButton.MouseUp, ConsonantHaButton.MouseUp, ConsonantBButton.MouseUp, ConsonantQButton.MouseUp
 
         Dim Str버턴 As String = Mid(sender.Name, 4, 1)
         Dim Str버턴확장 As String = Mid(sender.Text, 6, 2)
@@ -209,7 +209,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     '***************************************************************************************************************
     '***************************************************************************************************************
     '***************************************************************************************************************
-    Private Sub OnHistoryGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnHistoryGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles SummaryGrid.CellMouseClick
 
         Dim int_Select_X_ As Integer
         Dim int_Select_Y_ As Integer
@@ -235,7 +235,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Call 선택한_일자_내역보기(Str선택된_일자)
     End Sub
 
-    Private Sub OnCashGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnCashGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles ProductGrid.CellMouseClick
 
         Dim int_Select_X_ As Integer
         Dim int_Select_Y_ As Integer
@@ -263,7 +263,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         선택한_현금_일자_내역보기(Int일)
 
     End Sub
-    Private Sub OnCouponGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnCouponGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles FLX_선택_쿠폰지출_내역_보기.CellMouseClick
 
         Dim int_Select_X_ As Integer
         Dim int_Select_Y_ As Integer

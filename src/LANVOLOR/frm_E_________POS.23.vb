@@ -22,13 +22,13 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         SS시작날짜 = ApplicationExit.ValueConverter.GetNowText().Substring(0, 10)
 
-        ' Between 00:00 and 07:59 the window starts at 07:00 on the day before StartDateBox, so
+        ' Between 00:00 and 07:59 the window starts at 07:00 on the day before CardNumberBox, so
         ' calls after midnight still fall in the previous business day. For example, at 03:00 it
         ' covers from 07:00 yesterday onward.
         If Hour(Now) >= 0 And Hour(Now) <= 7 Then
-            SS시작날짜 = DateAdd("d", -1, StartDateBox.Text) & " " & "07:00"
+            SS시작날짜 = DateAdd("d", -1, CardNumberBox.Text) & " " & "07:00"
         Else
-            SS시작날짜 = StartDateBox.Text & " " & "07:00"
+            SS시작날짜 = CardNumberBox.Text & " " & "07:00"
         End If
 
         ' The upper bound is 23:59 on the day after the date in ZipCodeBox.
@@ -484,10 +484,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         System.Windows.Forms.Application.DoEvents()
 
     End Sub
-    Private Sub OnSoundOffButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSoundOffButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles confirmButton4.Click
         P설정_소리_판넬_초기화_2017(0)
     End Sub
-    Private Sub OnMapTabButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnMapTabButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles MapTabPage.Enter
         ' When MapMode is above 2, the external web map opens in the default browser and the form
         ' returns to the first tab.
         If Monitoring.SessionState.MapMode > 2 Then

@@ -46,7 +46,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
     End Sub
-    Private Sub OnOrderSelected(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOrderSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_CheckBox01.Click, Main_CheckBox02.Click, Main_CheckBox03.Click, Main_CheckBox04.Click, Main_CheckBox05.Click
 
         Dim n_index As Integer = 0
 
@@ -188,12 +188,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles printMenuItem.Click
         프린트테스트20170912_COM()
 
     End Sub
 
-    Private Sub OnDeleteClick(sender As Object, e As EventArgs)
+    Private Sub OnDeleteClick(sender As Object, e As EventArgs) Handles ThirdMenuItem.Click
         POS_접수_전표삭제처리하기()
 
     End Sub

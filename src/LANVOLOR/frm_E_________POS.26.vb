@@ -143,12 +143,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         AmountLabel.Text = Format$(Monitoring.SessionState.공업지역_여부, "0")
 
 
-        ' The fare branch below must set 계산요금. If it is still 0 and the order is deferred, the
+        ' The fare branch below must set CalculatedFee. If it is still 0 and the order is deferred, the
         ' warning is shown instead of a fare.
-        Monitoring.SessionState.계산요금 = 0
+        Monitoring.SessionState.CalculatedFee = 0
         Dim l_비포장 As Long = 0, l_공시지가 As Long = 0
 
-        Monitoring.SessionState.계산요금 = 0
+        Monitoring.SessionState.CalculatedFee = 0
 
 
         If Monitoring.SessionState.Index = 1 Then
@@ -160,7 +160,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         '계산한 금액이 0인 경우에 처리하는 것임
-        If Monitoring.SessionState.계산요금 = 0 And Monitoring.SessionState.후불_여부 = True Then
+        If Monitoring.SessionState.CalculatedFee = 0 And Monitoring.SessionState.후불_여부 = True Then
             tbx_요금.Text = ""
             MsgBox(StringTable.GetString(392374), MsgBoxStyle.Critical, Monitoring.SessionState.Title & StringTable.GetString(392402) & Monitoring.SessionState.선택거리 & StringTable.GetString(392408))
         Else
@@ -170,7 +170,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Else
                 GetMapLabel().ForeColor = System.Drawing.Color.Black
             End If
-            Accounting.PayCalculator.CalculateFee(Accounting.PayCalculator.FeeMode, _selectedCustomerId, Monitoring.SessionState.계산요금) ''최종 요금 취득하는 것이다.
+            Accounting.PayCalculator.CalculateFee(Accounting.PayCalculator.FeeMode, _selectedCustomerId, Monitoring.SessionState.CalculatedFee) ''최종 요금 취득하는 것이다.
 
             ' Shows _selectedCustomerId plus ExtraFee with group separators, for example 12000 +
             ' 3000 as "15,000".

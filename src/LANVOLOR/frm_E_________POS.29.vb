@@ -170,7 +170,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnSoundPanelReset(sender As Object, e As EventArgs)
+    Private Sub OnSoundPanelReset(sender As Object, e As EventArgs) Handles cancelButton4.Click
 
         P설정_소리_판넬_초기화_2017(0)
 

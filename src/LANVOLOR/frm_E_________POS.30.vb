@@ -14,7 +14,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 	Dim _extraInputMode As Integer
 	Dim _kakaoBuildingName As String
 
-	Private Sub OnSelectionIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OnSelectionIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SubTabs.SelectedIndexChanged
 		ConsonantSearchPanel.Visible = False
 		GetSearchHintBox().HintDetails.HintText = ""
 
@@ -504,7 +504,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 	End Sub
 
-	Private Sub OnPrinterPortTextChanged(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OnPrinterPortTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RegionComboBox.TextChanged
 		' Nothing is refilled when the text equals the last region text.
 		If GetRegionComboBox().Text = Monitoring.SessionState.LastRegionText Then Exit Sub
 

@@ -88,19 +88,19 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPrintSettingsChanged(sender As Object, e As EventArgs)
+    Private Sub OnPrintSettingsChanged(sender As Object, e As EventArgs) Handles CreditRadioButton.CheckedChanged
         Call 프린트설정확인()
     End Sub
 
-    Private Sub OnPrintSettingsSaved(sender As Object, e As EventArgs)
+    Private Sub OnPrintSettingsSaved(sender As Object, e As EventArgs) Handles PaymentComboBox.SelectedIndexChanged
         Call 프린트설정확인()
     End Sub
 
-    Private Sub OnPrintSettingsRefreshed(sender As Object, e As EventArgs)
+    Private Sub OnPrintSettingsRefreshed(sender As Object, e As EventArgs) Handles FirstRadioButton.CheckedChanged
         Call 프린트설정확인()
     End Sub
 
-    Private Sub OnPrintSettingsReset(sender As Object, e As EventArgs)
+    Private Sub OnPrintSettingsReset(sender As Object, e As EventArgs) Handles CategoryComboBox.SelectedIndexChanged
         Call 프린트설정확인()
     End Sub
 
@@ -177,7 +177,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Exit Sub
     End Sub
 
-    Private Sub OnPrinterOneSelected(sender As Object, e As EventArgs)
+    Private Sub OnPrinterOneSelected(sender As Object, e As EventArgs) Handles PrintButton.Click
 
         ' Only the exact text "USB 프린트" selects the USB path. Any other text uses the COM test.
         If GetProductComboBox2().Text = "USB 프린트" Then
@@ -186,7 +186,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             프린트테스트20160818_COM(1)
         End If
     End Sub
-    Private Sub OnPrinterTwoSelected(sender As Object, e As EventArgs)
+    Private Sub OnPrinterTwoSelected(sender As Object, e As EventArgs) Handles printButton6.Click
 
         If GetRegionComboBox().Text = "USB 프린트" Then
             프린트테스트20160818_USB(2)

@@ -158,7 +158,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         프린트설정확인()
     End Sub
 
-    Private Sub OnPrinterNameChanged(sender As Object, e As EventArgs)
+    Private Sub OnPrinterNameChanged(sender As Object, e As EventArgs) Handles ProductComboBox2.TextChanged
 
         ' Stops when the box still shows the saved printer name, so refilling the saved value does
         ' not rerun printer setup.
@@ -385,7 +385,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetContentPanel5().BackgroundImage = GetFooterPanel2().BackgroundImage
     End Sub
 
-    Private Sub OnPasswordConfirmClick(sender As Object, e As EventArgs)
+    Private Sub OnPasswordConfirmClick(sender As Object, e As EventArgs) Handles returnButton3.Click
         GetCanvasPanel().Visible = False
         GetMapOptionCheck().Checked = False
         ' Until the form has finished initialising, a click only hides the panel and clears the

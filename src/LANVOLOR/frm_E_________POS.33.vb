@@ -226,12 +226,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         If _isCardCall = True Then '20170601 -
 
             SessionState.GV_Long_고정요금제사전결제_결제금액 = 0
-            SessionState.고정요금제사전결제_결제금액범위이내 = False
+            SessionState.CardPayConfirmed = False
 
 
         Else
             SessionState.GV_Long_고정요금제사전결제_결제금액 = 0
-            SessionState.고정요금제사전결제_결제금액범위이내 = False
+            SessionState.CardPayConfirmed = False
         End If
 
 
@@ -273,7 +273,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If IsLoaded = True Then
             Call POS_에서넘어온_변수를_금액으로_변경()
             If b_카드로할인받는경우생기나체크하기 Then
-                If SessionState.GV_Long_고정요금제사전결제_결제금액 > 100 Then
+                If SessionState.V_거꾸로입력의_숫자_test > 100 Then
 
                 Else
                     MsgBox("금액을 입력해주세요.카드로할인받기", MsgBoxStyle.Critical)
@@ -295,7 +295,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Call 결제금액_입력_공통_20170904(b_카드로할인받는경우생기나체크하기)
 
             '//취소건
-            If Not SessionState.고정요금제사전결제_결제금액범위이내 Then
+            If Not SessionState.CardPayConfirmed Then
                 Exit Sub
             End If
 
@@ -303,7 +303,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If _isCardCall = True Then
             ConnectionConfig.ActiveCount = 0
-            SessionState.브라우저경유진행방식_결제금액_카드 = SessionState.카드결제금액
+            SessionState.브라우저경유진행방식_결제금액_카드 = SessionState.CardPayAmount
             SessionState.정식주문전평가_예약구간제할증_콜이동_주문수정 = 1
             SessionState.GM_BSTR_작은콜_구간제할증적용여부 = True
             Call 호출하기_전표저장시작점_20150825_20170614_main()

@@ -59,21 +59,21 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         ''20171108 - 완전반자동에서 사용하는 두번째 화면인 카드결제 금액입력창을 복사해서 사용
-        Monitoring.SessionState.카드결제금액 = 0
+        Monitoring.SessionState.CardPayAmount = 0
 
-        Monitoring.SessionState.금액입력하기전전화번호저장 = False
-        Monitoring.SessionState.요금제 = 1
-        Monitoring.SessionState.쿠폰결제 = _couponPaid
-        Monitoring.SessionState.배달시간 = _deliveryMinutes
-        Monitoring.SessionState.요금제 = 1
-        Monitoring.SessionState.지연대기 = _hasPendingDelay
-        Monitoring.SessionState.카드결제금액 = 0
+        Monitoring.SessionState.CardPayConfirmed = False
+        Monitoring.SessionState.CardPayMode = 1
+        Monitoring.SessionState.CardPayCoupon = _couponPaid
+        Monitoring.SessionState.CardPayMinutes = _deliveryMinutes
+        Monitoring.SessionState.CardPayMode = 1
+        Monitoring.SessionState.CardPayDelay = _hasPendingDelay
+        Monitoring.SessionState.CardPayAmount = 0
 
         If IsLoaded Then
             POS_에서넘어온_변수를_금액으로_변경()
             ' An amount of 100 or less counts as not entered. The numeric entry panel is opened
             ' instead, and nothing is saved.
-            If Monitoring.SessionState.카드결제금액 <= 100 Then
+            If Monitoring.SessionState.V_거꾸로입력의_숫자_test <= 100 Then
 
                 MsgBox(StringTable.StringTable.GetString(405906), MsgBoxStyle.Critical)
                 MapPanel4.BringToFront()
@@ -95,22 +95,22 @@ Partial Public Class frm_E상점주문지도포함_POS
                 frm_카드결제금액입력.ShowDialog()
                 _cardDialogOpen = False
 
-                ' The dialog must set 금액입력하기전전화번호저장 to True, or the order is dropped without
+                ' The dialog must set CardPayConfirmed to True, or the order is dropped without
                 ' saving.
-                If Monitoring.SessionState.금액입력하기전전화번호저장 = False Then
+                If Monitoring.SessionState.CardPayConfirmed = False Then
                     Exit Sub
                 Else
-                    If Monitoring.SessionState.금액입력하기전전화번호저장 = False Then
+                    If Monitoring.SessionState.CardPayConfirmed = False Then
                         p_요금제_추가입력_전화번호입력창_초기화_20180525() '20180525
                         Exit Sub
                     End If
                 End If
-                _couponPaid = Monitoring.SessionState.쿠폰결제
+                _couponPaid = Monitoring.SessionState.CardPayCoupon
             End If
         End If
         ' Re-read on both paths, because the dialog or the entry screen may have changed the
         ' coupon choice.
-        _couponPaid = Monitoring.SessionState.쿠폰결제
+        _couponPaid = Monitoring.SessionState.CardPayCoupon
         DeliveryConfig.ConnectionConfig.ActiveCount = 0
         Monitoring.SessionState.지불구분 = Monitoring.SessionState.기본지불구분
         ' Marks the slip as prepaid by card. 카드결제요청진행 is True only for the duration of the save
@@ -171,13 +171,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             N_거리금액존재여부 = False
         Else
         End If
-        Monitoring.SessionState.카드결제금액 = 0
+        Monitoring.SessionState.CardPayAmount = 0
         If IsLoaded Then
             POS_에서넘어온_변수를_금액으로_변경()
 
             ' Without a required amount, the IsLoaded path goes straight on to the save.
             If N_거리금액존재여부 = True Then
-                If Monitoring.SessionState.카드결제금액 <= 100 Then
+                If Monitoring.SessionState.V_거꾸로입력의_숫자_test <= 100 Then
                     MsgBox(StringTable.StringTable.GetString(405946), MsgBoxStyle.Critical)
                     MapPanel4.BringToFront()
                     System.Windows.Forms.Application.DoEvents()
@@ -195,27 +195,27 @@ Partial Public Class frm_E상점주문지도포함_POS
             If N_거리금액존재여부 = True Then
                 ' Session values are copied only on the dialog path, since the card dialog reads
                 ' them.
-                Monitoring.SessionState.금액입력하기전전화번호저장 = False
-                Monitoring.SessionState.쿠폰결제 = _couponPaid
-                Monitoring.SessionState.배달시간 = _deliveryMinutes
-                Monitoring.SessionState.요금제 = 1
-                Monitoring.SessionState.지연대기 = _hasPendingDelay
+                Monitoring.SessionState.CardPayConfirmed = False
+                Monitoring.SessionState.CardPayCoupon = _couponPaid
+                Monitoring.SessionState.CardPayMinutes = _deliveryMinutes
+                Monitoring.SessionState.CardPayMode = 1
+                Monitoring.SessionState.CardPayDelay = _hasPendingDelay
 
                 _cardDialogOpen = True
                 frm_카드결제금액입력.ShowDialog()
                 System.Windows.Forms.Application.DoEvents()
                 _cardDialogOpen = False
 
-                If Monitoring.SessionState.금액입력하기전전화번호저장 = False Then
+                If Monitoring.SessionState.CardPayConfirmed = False Then
                     Exit Sub
                 Else
                     ''계속진행
-                    If Monitoring.SessionState.금액입력하기전전화번호저장 = False Then
+                    If Monitoring.SessionState.CardPayConfirmed = False Then
                         p_요금제_추가입력_전화번호입력창_초기화_20180525() '20180525
                         Exit Sub
                     End If
                 End If
-                _couponPaid = Monitoring.SessionState.쿠폰결제
+                _couponPaid = Monitoring.SessionState.CardPayCoupon
             End If
 
         End If

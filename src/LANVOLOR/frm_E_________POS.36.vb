@@ -222,7 +222,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OpenStoreMessageForm(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenStoreMessageForm(sender As System.Object, e As System.EventArgs) Handles ShopMenuItem.Click
         Dim s_dm_등록번호 As Long = 0
         ' A phone number other than the session title is looked up in dm고객관리 with quotes doubled;
         ' the title itself uses SessionState.Size2 directly.

@@ -292,7 +292,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
     Private Sub OnReportTypeChanged(ByVal sender As System.Object,
-                                    ByVal e As System.EventArgs)
+                                    ByVal e As System.EventArgs) Handles MainTabControl.SelectedIndexChanged
         ' While the flag is set, one tab change is absorbed: the flag is cleared and no report
         ' loads.
         If _isGridVisible = True Then

@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Dim RemainingAddress As String
 
-    Private Sub OnChargeButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnChargeButtonClick(sender As Object, e As EventArgs) Handles OrderDateLabel.Click
         카드충전_202501()
     End Sub
 

@@ -457,7 +457,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnNoticeTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNoticeTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClockTimer2.Tick
         ' The timer is stopped before loading, so each Start gives a single notice read.
         GetClockTimer2().Stop()
 

@@ -488,7 +488,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OpenExceptionSettings(sender As Object, e As EventArgs)
+    Private Sub OpenExceptionSettings(sender As Object, e As EventArgs) Handles ButtonNineteen.Click
         ' ShowDialog blocks until the dialog closes, so the settings view reloads only after
         ' editing ends.
         frm_POS예외등록.ShowDialog()

@@ -31,13 +31,13 @@ Namespace LANVOLOR
             Next
         End Sub
 
-        Private Sub OnChangePasswordClick(sender As Object, e As EventArgs)
+        Private Sub OnChangePasswordClick(sender As Object, e As EventArgs) Handles payButton.Click
             P설정_소리_판넬_초기화_2017(0)
             Frm_1_암호변경_2021.ShowDialog()
 
         End Sub
 
-        Private Sub OnMouseDownCheckEnabled(sender As Object, e As MouseEventArgs)
+        Private Sub OnMouseDownCheckEnabled(sender As Object, e As MouseEventArgs) Handles CustomerComboBox.MouseDown
             If GetCustomerComboBox().Enabled = False Then
                 Exit Sub
             End If
@@ -398,7 +398,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnChangeOrderClick(sender As Object, e As EventArgs)
+        Private Sub OnChangeOrderClick(sender As Object, e As EventArgs) Handles 변경ToolStripMenuItem.Click
             frm_2_동순서_변경하기.ShowDialog()
         End Sub
 

@@ -295,13 +295,13 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim regionName As String
 
         ' For each stored option, 1 checks the box and any other value clears it.
-        If SessionState.ShowStockOption = 1 Then
+        If SessionState.n_설정1 = 1 Then
             GetShowStockCheck().Checked = True
         Else
             GetShowStockCheck().Checked = False
         End If
 
-        If SessionState.ShowTaxOption = 1 Then
+        If SessionState.n_설정3 = 1 Then
             GetShowTaxCheck().Checked = True
         Else
             GetShowTaxCheck().Checked = False
@@ -313,7 +313,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ExtraPrintCheck.Checked = False
         End If
 
-        If SessionState.IncludeMapOption = 1 Then
+        If SessionState.n_설정6 = 1 Then
             GetIncludeMapCheck().Checked = True
         Else
             GetIncludeMapCheck().Checked = False
@@ -325,19 +325,19 @@ Partial Public Class frm_E상점주문지도포함_POS
             ShowMemoCheck.Checked = False
         End If
 
-        If SessionState.ShowDiscountOption = 1 Then
+        If SessionState.n_설정8 = 1 Then
             GetShowDiscountCheck().Checked = True
         Else
             GetShowDiscountCheck().Checked = False
         End If
 
-        If SessionState.ShowNotesOption = 1 Then
+        If SessionState.n_설정9 = 1 Then
             GetShowNotesCheck().Checked = True
         Else
             GetShowNotesCheck().Checked = False
         End If
 
-        If SessionState.CardPaymentMode = 1 Then
+        If SessionState.n_설정10 = 1 Then
             GetCashRadio4().Checked = False
             GetCardRadio().Checked = True
         Else
@@ -345,7 +345,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetCardRadio().Checked = False
         End If
 
-        If SessionState.CheckOneOption = 1 Then
+        If SessionState.ColorStatus = 1 Then
             GetCheckBoxOne().Checked = True
         Else
             GetCheckBoxOne().Checked = False
@@ -357,7 +357,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetTaxCheckBox2().Checked = False
         End If
 
-        If SessionState.PrintOrderOption = 1 Then
+        If SessionState.n_설정19 = 1 Then
             PrintOrderCheckBox.Checked = True
         Else
             PrintOrderCheckBox.Checked = False
@@ -384,7 +384,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetOrderTypeCombo().Visible = False
         Else
             GetCardRadioButton().Checked = True
-            If SessionState.OptionLevel = 0 Then
+            If SessionState.ScreenZoom = 0 Then
                 GetOptionCheckBox().Checked = True
             Else
                 GetOptionCheckBox().Checked = False
@@ -425,19 +425,19 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetContentPanel5().Visible = False
         End If
 
-        If SessionState.AutoAcceptOption = 1 Then
+        If SessionState.AutoLemondFormPrint = 1 Then
             GetCheckBox1().Checked = True
         Else
             GetCheckBox1().Checked = False
         End If
 
-        If SessionState.MapIncludeOption = 1 Then
+        If SessionState.MapIncludeUse = 1 Then
             MapIncludeCheckBox.Checked = True
         Else
             MapIncludeCheckBox.Checked = False
         End If
 
-        If SessionState.ShowNoticeOption = 1 Then
+        If SessionState.gPosBaeFlag = 1 Then
             GetLabel7().Visible = True
             GetCheckBox2().Checked = True
         Else
@@ -455,7 +455,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
         QuantityInput2.Text = CStr(SessionState.SelectedDelayMinutes)
 
-        If SessionState.AutoRefreshOption = 1 Then
+        If SessionState.AutoMsgPrint = 1 Then
             AutoRefreshCheckBox.Checked = True
         Else
             AutoRefreshCheckBox.Checked = False
@@ -471,7 +471,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             AnimationTimer.Stop()
         End If
 
-        If SessionState.DiscountByAmount = 1 Then
+        If SessionState.MsgPrintUse = 1 Then
             GetAmountRadio().Checked = True
         Else
             GetPercentRadio().Checked = True
@@ -480,19 +480,19 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetScrollBar().Value = _volumeLevel
         GetQuantityInput().Text = CStr(_volumeLevel)
 
-        If SessionState.ExtraOption = 1 Then
+        If SessionState.n_설정22 = 1 Then
             OptionCheckBox.Checked = True
         Else
             OptionCheckBox.Checked = False
         End If
 
-        If SessionState.DineInDefault = 1 Then
+        If SessionState.DineInUse = 1 Then
             GetDineInRadio().Checked = True
         Else
             GetDeliveryRadio().Checked = True
         End If
 
-        If SessionState.CardDefault = 1 Then
+        If SessionState.n_설정24 = 1 Then
             GetCardRadio4().Checked = True
         Else
             GetCashRadio().Checked = True
@@ -535,7 +535,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnStatusTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnStatusTimerTick(sender As Object, e As EventArgs) Handles RefreshTimer.Tick
 
         ' The timer is stopped for the whole tick so that a slow status check cannot overlap the
         ' next tick. It is restarted only on the non-standalone path, so standalone mode stops
@@ -571,7 +571,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnBaeminSetupClick(sender As Object, e As EventArgs)
+    Private Sub OnBaeminSetupClick(sender As Object, e As EventArgs) Handles CheckBox2.Click
         배민직접연동_설정()
 
     End Sub

@@ -34,14 +34,14 @@ Namespace LANVOLOR
             KDN_TimeCheckInNumber += "" & CStr(_isSerialReady) & Format(Now, "yy.MM.dd HH:mm:ss")
         End Sub
 
-        Private Sub StartBaeMinWork(sender As Object, e As ComponentModel.DoWorkEventArgs)
+        Private Sub StartBaeMinWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles printWorker.DoWork
             KDN_TimeCheckInNumber += "" & Format(Now, "yy.MM.dd HH:mm:ss")
             '------------------------------------------------------------------------------------------
             ConnectionManager.ConfigBaeMinConnectUseFlag(True)
             ConnectionManager.InitBaeminOnly()
         End Sub
 
-        Private Sub OnBaeMinCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub OnBaeMinCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles printWorker.RunWorkerCompleted
             Dim is_baeminXconnect As Boolean = SerialMonitorSupport.BaeMinCheckConnected()
             If is_baeminXconnect = True Then
                 GetLabel7().BackColor = Color.FromArgb(192, 255, 192)
@@ -189,7 +189,7 @@ Namespace LANVOLOR
         Private Sub OnSpareEvent(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Shown
             KDN_TimeCheckInNumber += "" & Format(Now, "yy.MM.dd HH:mm:ss")
             가나다_즐겨찾기_사이즈조정_20170731()
             If KDN_OKPOS_Exist_2016 Then
@@ -285,7 +285,7 @@ Namespace LANVOLOR
             End If
         End Sub
 
-        Private Sub OnOrderCellClick(sender As Object, e As EventArgs)
+        Private Sub OnOrderCellClick(sender As Object, e As EventArgs) Handles saveMenuItem.Click
             ' This is cleared before the dialog so that a True left from an earlier edit cannot
             ' cause an update after a cancel.
             SessionState.AmountChanged = False

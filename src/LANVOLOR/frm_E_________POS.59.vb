@@ -524,7 +524,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
     End Sub
 
-    Private Sub OnDestinationChangeClick(sender As Object, e As EventArgs)
+    Private Sub OnDestinationChangeClick(sender As Object, e As EventArgs) Handles SaveButton4.Click
         If _isPosMode = False Then
             '2.0 에서는 주문건과 목적지변경건은 구분없이 사용될것같음
             Call 상점목적지변경_일반전표()

@@ -89,7 +89,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetFifthButton2().Text = GetContentPanel3().Top
     End Sub
 
-    Private Sub DistanceUpdate_Click(sender As Object, e As EventArgs)
+    Private Sub DistanceUpdate_Click(sender As Object, e As EventArgs) Handles addButton.Click
         Dim strStatus As String
         Dim strLongitude As String
         Dim strLatitude As String

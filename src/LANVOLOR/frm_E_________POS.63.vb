@@ -21,7 +21,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' Scroll events before the form is ready are ignored, so setup cannot overwrite the input box.
     ''' </summary>
-    Private Sub SyncTextBoxOnScroll(sender As Object, e As ScrollEventArgs)
+    Private Sub SyncTextBoxOnScroll(sender As Object, e As ScrollEventArgs) Handles ScrollBar.Scroll
         If _isReady = False Then
             Exit Sub
         End If
@@ -37,7 +37,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub ClampAndSyncValue(sender As Object, e As KeyEventArgs)
+    Private Sub ClampAndSyncValue(sender As Object, e As KeyEventArgs) Handles quantityInput.KeyUp
 
         ' Typed input is capped at 100 before it reaches the scroll bar. Val reads non-numeric
         ' text as 0.

@@ -182,7 +182,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnSearchBoxKeyDown(sender As Object, e As KeyEventArgs)
+        Private Sub OnSearchBoxKeyDown(sender As Object, e As KeyEventArgs) Handles txt_Reaserch.KeyDown
             ' Every key press restarts the delay timer, so a search waits until typing pauses.
             RefreshTimer2.Stop()
             RefreshTimer2.Start()
@@ -240,7 +240,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnSearchBoxKeyUp(sender As Object, e As KeyEventArgs)
+        Private Sub OnSearchBoxKeyUp(sender As Object, e As KeyEventArgs) Handles txt_Reaserch.KeyUp
 
             ' Consumes the flag set by the paste handling in key-down, exactly once.
             If _skipNextKeyInput = True Then
@@ -389,7 +389,7 @@ Namespace LANVOLOR
         ''' Works only while all areas are selected. Otherwise it just cancels a pending timed
         ''' search.
         ''' </summary>
-        Private Sub Btt_onlystart_Click(sender As Object, e As EventArgs)
+        Private Sub Btt_onlystart_Click(sender As Object, e As EventArgs) Handles refreshTimer2.Tick
             If GetCustomerComboBox().Text = "(모두)" Then
             Else
                 RefreshTimer2.Stop()
@@ -407,14 +407,14 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnSearchBoxLeave(sender As Object, e As EventArgs)
+        Private Sub OnSearchBoxLeave(sender As Object, e As EventArgs) Handles txt_Reaserch.Leave
 
             RefreshTimer2.Stop()
             IsTimerPending = False
 
         End Sub
 
-        Private Sub Btt_END_Click(sender As Object, e As EventArgs)
+        Private Sub Btt_END_Click(sender As Object, e As EventArgs) Handles SearchButton3.Click
             ' The search button is enabled again only on the direct-search branch. It stays
             ' disabled after a phone search or when no area text is set.
             GetSearchButton3().Enabled = False

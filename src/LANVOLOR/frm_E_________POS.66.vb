@@ -438,7 +438,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Output mode overwrites the file. The 53 comma-delimited values written here can be read
         ' back with Input.
-        FileOpen(1, My.Application.Info.DirectoryPath & "\fr7315월.cfg", OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath & "\Grid18_Size.Txt", OpenMode.Output)
         Dim A As Integer = 0
 
         For A = 0 To 52

@@ -300,7 +300,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnColumnDisplayOrderChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub OnColumnDisplayOrderChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles callGrid.ColumnDisplayIndexChanged
         ' The file is written only while _columnSaveEnabled is True, so reorders made with the
         ' flag off are not saved.
         If _columnSaveEnabled = False Then Exit Sub

@@ -38,7 +38,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnFormShown(sender As Object, e As EventArgs)
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
         _skipApartmentCheck = True
         If _isDeliveryAreaEnabled = True Then Call 배달가능지역선택표시하기()
     End Sub
@@ -145,14 +145,14 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnShowScrollBar(sender As Object, e As EventArgs)
+    Private Sub OnShowScrollBar(sender As Object, e As EventArgs) Handles InfoLabel6.MouseEnter
         InfoLabel6.BringToFront()
         InfoLabel6.Left = MapPanel.Left - 28
         InfoLabel6.Width = 30
         InfoLabel6.Height = 150
     End Sub
 
-    Private Sub OnSmallScrollBarResize(sender As Object, e As EventArgs)
+    Private Sub OnSmallScrollBarResize(sender As Object, e As EventArgs) Handles InfoLabel6.MouseLeave
         InfoLabel6.Left = MapPanel.Left - 10
         InfoLabel6.Width = 12
         InfoLabel6.Height = 55
@@ -162,7 +162,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Widens the map over the whole tab. For example, a tab 1000 wide gives a map at left 2 that
     ''' is 993 wide.
     ''' </summary>
-    Private Sub OnSplitterMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub OnSplitterMouseDown(sender As Object, e As MouseEventArgs) Handles InfoLabel6.MouseDown
         Dim i_temp_정보가로 As Integer
 
         i_temp_정보가로 = MainTabs.Width
@@ -181,19 +181,19 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnExpandScrollBar(sender As Object, e As EventArgs)
+    Private Sub OnExpandScrollBar(sender As Object, e As EventArgs) Handles InfoLabel7.MouseEnter
         InfoLabel7.Width = 30
         InfoLabel7.Height = 150
 
     End Sub
 
-    Private Sub OnShrinkScrollBar(sender As Object, e As EventArgs)
+    Private Sub OnShrinkScrollBar(sender As Object, e As EventArgs) Handles InfoLabel7.MouseLeave
         InfoLabel7.Width = 12
         InfoLabel7.Height = 55
     End Sub
 
 
-    Private Sub OnReceiptViewShrinkClick(sender As Object, e As MouseEventArgs)
+    Private Sub OnReceiptViewShrinkClick(sender As Object, e As MouseEventArgs) Handles InfoLabel7.MouseDown
         Call 전표보기_화면_적게하기()
     End Sub
 
@@ -229,7 +229,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Same geometry as 전표보기_화면_적게하기, but it leaves _isFullWidthView True and does not bring
     ''' ListPanel forward.
     ''' </summary>
-    Private Sub ApplyCompactLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyCompactLayout(sender As Object, e As EventArgs) Handles CompactLayoutButton.Click
         Dim i_temp_정보가로 As Integer
 
         i_temp_정보가로 = MainTabs.Width
@@ -522,7 +522,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnRefreshTimerTick3(sender As Object, e As EventArgs)
+    Private Sub OnRefreshTimerTick3(sender As Object, e As EventArgs) Handles RefreshTimer6.Tick
         ' The timer is stopped first, so each start of the timer produces one reload.
         RefreshTimer6.Stop()
 

@@ -50,7 +50,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Dim _regionConfirmed As Boolean
-    Private Sub OnOrderFormReset(sendder As Object, ondel As EventArgs)
+    Private Sub OnOrderFormReset(sendder As Object, ondel As EventArgs) Handles CustomerComboBox.SelectedIndexChanged
         _regionConfirmed = False
 
         ' With RetryCount 0 the district combo is disabled and no reset happens.

@@ -116,7 +116,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     '공지사항 스크롤.
-    Private Sub OnMarqueeRestart(sender As Object, e As EventArgs)
+    Private Sub OnMarqueeRestart(sender As Object, e As EventArgs) Handles AutoSaveTimer.Tick
         ' Stopping the timer makes this a single run per start. The timer is started again by
         ' 배너공지_읽어오기 and HideBannerPanel.
         GetAutoSaveTimer().Stop()
@@ -235,7 +235,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnNoOpTick(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ShowBannerPanel(sender As Object, e As EventArgs)
+    Private Sub ShowBannerPanel(sender As Object, e As EventArgs) Handles AmountLabel2.MouseEnter
         ' The scrolling label is hidden here, so its timer is stopped.
         If Not _marqueeTimer2 Is Nothing Then
             _marqueeTimer2.Stop()
@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnPanelIdleTick(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub HideBannerPanel(sender As Object, e As EventArgs)
+    Private Sub HideBannerPanel(sender As Object, e As EventArgs) Handles NoticeLabel.MouseLeave
         GetNoticeLabel().Visible = False
         GetAmountLabel2().Visible = True
         ' Fixed collapsed size restored after the banner panel closes.
@@ -282,7 +282,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles OrderGrid3.CellClick
         Dim lCount As Long
         Dim sSql As String
         Dim sSql2 As String
@@ -390,7 +390,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetThirdPanel().Visible = True
     End Sub
 
-    Private Sub OnRefreshTick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshTick(sender As Object, e As EventArgs) Handles animationTimer.Tick
         ' Both timers are stopped while the tables are reloaded. Only the animation timer is
         ' restarted at the end.
         ClockTimer.Stop()

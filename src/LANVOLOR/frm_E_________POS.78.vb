@@ -11,7 +11,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _lastScanned As String
     Dim _elapsedTicks As Integer
 
-    Private Sub MoveWindowByKey(sender As Object, e As EventArgs)
+    Private Sub MoveWindowByKey(sender As Object, e As EventArgs) Handles TenthButton.Click
         Dim namStr1 As String
 
         Dim iDong번호_20241021 As Integer = 0
@@ -70,7 +70,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub ExpandPanels(sender As Object, e As EventArgs)
+    Private Sub ExpandPanels(sender As Object, e As EventArgs) Handles ThirdPanel.MouseEnter
         ' Adds 25 pixels, and CollapsePanels takes off exactly 25. Calls must be paired or the
         ' sizes drift.
         GetThirdPanel().Top = GetThirdPanel().Top - 25
@@ -83,7 +83,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetTenthButton().Height = GetTenthButton().Height + 25
     End Sub
 
-    Private Sub CollapsePanels(sender As Object, e As EventArgs)
+    Private Sub CollapsePanels(sender As Object, e As EventArgs) Handles ThirdPanel.MouseLeave
         GetThirdPanel().Top = GetThirdPanel().Top + 25
         GetThirdPanel().Height = GetThirdPanel().Height - 25
 
@@ -119,7 +119,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         해당갯수만큼_동표시하기_20241021()
     End Sub
 
-    Private Sub HandleFirstButtonClick(sender As Object, e As MouseEventArgs)
+    Private Sub HandleFirstButtonClick(sender As Object, e As MouseEventArgs) Handles SixthButton2.MouseUp
         GetRefreshTimer3().Stop()
         _elapsedTicks = 0
         Dim Is_down_중복클릭_배경색_회색으로_표시_취소 As Boolean = False
@@ -136,7 +136,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub HandleLastButtonClick(sender As Object, e As MouseEventArgs)
+    Private Sub HandleLastButtonClick(sender As Object, e As MouseEventArgs) Handles SeventhButton.MouseUp
         GetRefreshTimer3().Stop()
         _elapsedTicks = 0
         Dim Is_down_중복클릭_배경색_회색으로_표시_취소 As Boolean = False
@@ -162,7 +162,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub HandleItemPress(sender As Object, e As MouseEventArgs)
+    Private Sub HandleItemPress(sender As Object, e As MouseEventArgs) Handles SixthButton2.MouseDown, SeventhButton.MouseDown
 
         _lastScanned = sender.AccessibleName
 
@@ -172,7 +172,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnHoldTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnHoldTimerTick(sender As Object, e As EventArgs) Handles RefreshTimer3.Tick
         _elapsedTicks = _elapsedTicks + 1
         ' The mark appears on the third tick. A release before that stops the timer and resets the
         ' count, so nothing is marked.

@@ -108,7 +108,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnNoticeRowSelected(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNoticeRowSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles OrderGrid4.SelectionChanged
         On Error Resume Next
         GetAddressTextBox().Text = OrderGrid4.CurrentRow.Cells(11).Value.ToString()
 
@@ -200,7 +200,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub ResetSearchSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetSearchSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerComboBox.Leave
         If GetCustomerComboBox().Text.Trim = "" Then
             GetCustomerComboBox().SelectedItem = "등록동"
             GetItemGrid3().ClearSelection()
@@ -333,7 +333,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnDongMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnDongMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles OptionCheck1.MouseClick
         If OptionCheck1.Checked Then
             ConnectionConfig.HostName = GetCustomerComboBox().Text & "," & AddressResult
             SessionState.SortDirection = 0

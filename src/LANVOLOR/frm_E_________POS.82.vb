@@ -21,7 +21,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Asks the operator for order data and hands it to the receipt processor; a blank or cancelled
     ''' InputBox (empty string) ends the handler with nothing sent.
     ''' </summary>
-    Private Sub OnInputBoxClick(sender As Object, e As EventArgs)
+    Private Sub OnInputBoxClick(sender As Object, e As EventArgs) Handles 접수입력_Trx.Click
         Dim F As String = SessionState.ConnectionManager.GetDataXml()
 
         F = StringTable.StringTable.GetString(525330)

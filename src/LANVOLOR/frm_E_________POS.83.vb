@@ -10,7 +10,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim IsGridLoading As Boolean
     Dim _rowHeight As Integer
     Dim ValidFrom As String
-    Dim _columnWidths() As Integer
+    Dim _columnWidths(30) As Integer
 
     Public Sub 현재접수콜_위도경도파악_동이름검사하기()
         If ReceiveOverrun.RowCount < 1 Then Exit Sub
@@ -73,7 +73,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Next
     End Sub
 
-    Private Sub OnRefreshTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshTimerTick(sender As Object, e As EventArgs) Handles RefreshTimer4.Tick
         GetRefreshTimer4().Stop()
         현재접수콜_위도경도파악_동이름검사하기()
     End Sub

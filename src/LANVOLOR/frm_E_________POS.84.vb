@@ -339,7 +339,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Button paging. Lists under 12 items never page. Both buttons stop when the window is already
     ''' at the start, and both clamp _lastIndex to the last item.
     ''' </summary>
-    Private Sub OnScrollButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnScrollButtonClick(sender As Object, e As EventArgs) Handles ItemButton.Click
         Dim n_전체사이즈 As Integer
         Dim n_이동갯수 As Integer
 
@@ -418,7 +418,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Timer tick: it ages the layout offset, refreshes call counts, updates the status panel and
     ''' handles call-count changes.
     ''' </summary>
-    Private Sub OnUiTimerTick(ByVal 내용 As Object, ByVal 응답 As System.EventArgs)
+    Private Sub OnUiTimerTick(ByVal 내용 As Object, ByVal 응답 As System.EventArgs) Handles RefreshTimer5.Tick
 
         ' The counter stops at 200 so it cannot grow without bound.
         If _layoutOffset < 200 Then

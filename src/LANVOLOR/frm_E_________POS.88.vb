@@ -14,7 +14,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _isCardSelected As Boolean
     Private _savedOptionValue As Integer
 
-    Private Sub SaveSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
 
         Dim query As String
         Dim logText As String
@@ -80,7 +80,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnFormLoad4(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad4(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainTabs.SelectedIndexChanged
 
         GetTimeLabel().Text = Format(Now, "시작일시 HH:mm:ss")
         ZipCodeBox.Text = Format(Now, "배달완료일시 HH:mm:ss")
@@ -350,7 +350,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub ChangePasswordClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChangePasswordClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitButton.Click
 
         Dim query As String
         Dim newPassword As String

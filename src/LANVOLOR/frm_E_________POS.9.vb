@@ -21,7 +21,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Dim IsTimerPending As Boolean
 
-    Private Sub OnSearchKeyPressed(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnSearchKeyPressed(sender As Object, e As KeyPressEventArgs) Handles txt_주소즐겨찾기_input1.KeyPress
         IsTimerPending = False
         RefreshTimer2.Stop()
         RefreshTimer2.Start()
@@ -92,7 +92,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub 고객관리_타머_Tick(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnNewCustomerClick(sender As Object, e As EventArgs)
+    Private Sub OnNewCustomerClick(sender As Object, e As EventArgs) Handles actionButton17.Click
         _alertShown = True
 
         고객관리_항목초기화하기()
@@ -236,7 +236,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub 고객관리_데이터그리드뷰_MouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub 고객관리_데이터그리드뷰_MouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles OrderGrid.CellMouseClick
         Dim TestValue As Boolean
 
         TestValue = e.RowIndex < 0
@@ -285,7 +285,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         CustomerNameBox.Text = _addressLines(18)
     End Sub
 
-    Private Sub OnSaveCustomerClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveCustomerClick(sender As Object, e As EventArgs) Handles ConfirmButton2.Click
         고객관리_폼의내용을_변수에넣기()
 
         If _customerId = 0 Then

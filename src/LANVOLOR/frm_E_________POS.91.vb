@@ -16,15 +16,14 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _isGridLoaded2 As Boolean
 
 
-    Private Sub HandleButtonClick(sender As Object, ByVal e As EventArgs)
+    Private Sub HandleButtonClick(sender As Object, ByVal e As EventArgs) Handles SubmitButton.Click
         Dim buttonText As String
 
         ' Assigning Today and TimeOfDay sets this machine's system date and time to the database
         ' server's clock, so times written for this order agree with the server. This happens on
         ' every click, before any prompt can cancel it.
         Dim sqlNow As String = SqlConnections.Database.GetSqlDateTime()
-        Today = CDate(sqlNow)
-        TimeOfDay = CDate(sqlNow)
+        Try : Today = CDate(sqlNow) : TimeOfDay = CDate(sqlNow) : Catch ex As PlatformNotSupportedException : End Try
 
         Dim bResult, bProceed As Boolean
         IsManualProductEnabled = GetReportRadio().Checked

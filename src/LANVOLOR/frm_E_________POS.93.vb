@@ -262,7 +262,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Frm_송금확인_임시_20250912.ShowDialog()
     End Sub
 
-    Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs)
+    Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs) Handles NoticeTextBox.LinkClicked
 
         Try
             ' The link text goes to the shell's default handler. Any exception is swallowed, so a

@@ -362,7 +362,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetCallCenterCheck() As System.Windows.Forms.CheckBox
-        Return CallCenterCheck
+        Return Main_CheckBox02
     End Function
 
     Friend Function GetCallGrid() As System.Windows.Forms.DataGridView
@@ -814,7 +814,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetDriverSearchCheck() As System.Windows.Forms.CheckBox
-        Return DriverSearchCheck
+        Return Main_CheckBox05
     End Function
 
     Friend Function GetEighthButton() As System.Windows.Forms.Button
@@ -826,7 +826,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetEmergencyCheck() As System.Windows.Forms.CheckBox
-        Return EmergencyCheck
+        Return Main_CheckBox04
     End Function
 
     Friend Function GetExitButton() As System.Windows.Forms.Button
@@ -1406,7 +1406,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetOperatorCheck() As System.Windows.Forms.CheckBox
-        Return OperatorCheck
+        Return Main_CheckBox01
     End Function
 
     Friend Function GetOrderBadgeLabel() As System.Windows.Forms.Label
@@ -1738,7 +1738,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetPosOrderCheck() As System.Windows.Forms.CheckBox
-        Return PosOrderCheck
+        Return Main_CheckBox03
     End Function
 
     Friend Function GetPrevBox() As System.Windows.Forms.PictureBox

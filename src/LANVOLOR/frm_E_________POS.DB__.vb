@@ -259,7 +259,7 @@ Namespace LANVOLOR
         ''' Keeps the three month pickers showing the same month and then reloads the screen. Tag
         ''' names the picker that changed.
         ''' </summary>
-        Private Sub OnTextSourceChanged(sender As Object, e As EventArgs)
+        Private Sub OnTextSourceChanged(sender As Object, e As EventArgs) Handles ProductComboBox.TextChanged, GetStoreComboBox2.TextChanged, GetCustomerComboBox3.TextChanged
             Dim strTemp As String
             Dim strSender As String
 
@@ -313,12 +313,12 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnDeductGridExportClick(sender As Object, e As EventArgs)
+        Private Sub OnDeductGridExportClick(sender As Object, e As EventArgs) Handles GetSaveButton.Click
             DataAccess.SettingsLoader.CheckGridEntry(GetOrderGrid4(), "A", True)
 
         End Sub
 
-        Private Sub OnSummaryGridExportClick(sender As Object, e As EventArgs)
+        Private Sub OnSummaryGridExportClick(sender As Object, e As EventArgs) Handles PrintButton2.Click
             DataAccess.SettingsLoader.CheckGridEntry(GetItemsGrid2(), "A", True)
 
         End Sub
@@ -327,22 +327,22 @@ Namespace LANVOLOR
         ''' These three handlers swap the copy button image for the pressed, hover and normal
         ''' states, whatever the sender is.
         ''' </summary>
-        Private Sub OnToolbarButtonMouseDown(sender As Object, e As MouseEventArgs)
+        Private Sub OnToolbarButtonMouseDown(sender As Object, e As MouseEventArgs) Handles CopyButton.MouseDown
             GetCopyButton().Image = GetCopyPressedImage().Image
 
         End Sub
 
-        Private Sub OnToolbarButtonEnter(sender As Object, e As EventArgs)
+        Private Sub OnToolbarButtonEnter(sender As Object, e As EventArgs) Handles CopyButton.MouseEnter
             GetCopyButton().Image = GetCopyHoverImage().Image
 
         End Sub
 
-        Private Sub OnToolbarButtonLeave(sender As Object, e As EventArgs)
+        Private Sub OnToolbarButtonLeave(sender As Object, e As EventArgs) Handles CopyButton.MouseLeave
             GetCopyButton().Image = GetCopyDefaultImage().Image
 
         End Sub
 
-        Private Sub OnChargeGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+        Private Sub OnChargeGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GetItemsGrid4.CellMouseClick
 
             ' A header click gives RowIndex -1, and there is no row to read.
             If e.RowIndex < 0 Then
@@ -371,7 +371,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnDeductGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+        Private Sub OnDeductGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GetOrderGrid4.CellMouseClick
 
             If e.RowIndex < 0 Then
                 Exit Sub
@@ -392,7 +392,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub OnSummaryGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+        Private Sub OnSummaryGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemsGrid2.CellMouseClick
 
             If e.RowIndex < 0 Then
                 Exit Sub

@@ -107,9 +107,10 @@ Partial Class frm_E상점주문지도포함_POS
         tmpValeur = StringTable.GetString(445344)
         tmpValeur = tmpValeur & StringTable.GetString(445470) & Replace(Monitoring.SessionState.Title, "'", "''") & StringTable.GetString(445502)
 
-        ' Val gives 0 for text that is not a number, so an empty answer leaves UseDispatchProgram
-        ' False. CInt throws OverflowException past the Integer range.
-        tmpInt01 = CInt(Val(StringTable.GetString(445510) & DataAccess.Connections.SqlConnections.Database.GetOneValue(tmpValeur)))
+        ' The combined text must parse as a whole number. Long.Parse throws FormatException
+        ' otherwise, and CInt throws OverflowException past the Integer range. Either exception
+        ' leaves this handler with UseDispatchProgram still False and skips everything below.
+        tmpInt01 = CInt(Long.Parse(StringTable.GetString(445510) & DataAccess.Connections.SqlConnections.Database.GetOneValue(tmpValeur)))
         If (tmpInt01 = 1) Then
             Monitoring.SessionState.UseDispatchProgram = True
         Else
@@ -515,9 +516,9 @@ Partial Class frm_E상점주문지도포함_POS
         sql_SeedKeyCheck = StringTable.GetString(448838)
         sql_SeedKeyCheck = sql_SeedKeyCheck & StringTable.GetString(448904) & Replace(Monitoring.SessionState.Title, "'", "''") & StringTable.GetString(448938) & Replace(Monitoring.SessionState.BranchCode, "'", "''") & StringTable.GetString(448970)
 
-        ' Val returns 0 for text that does not start with a number rather than throwing. A
-        ' missing or odd value therefore only leaves SeedKeyCheck as it was, and only exactly 1
-        ' clears it.
+        ' Val returns 0 for text that does not start with a number rather than throwing, unlike
+        ' Long.Parse above. A missing or odd value therefore only leaves SeedKeyCheck as it was,
+        ' and only exactly 1 clears it.
         tmpInt02 = CInt(Val(StringTable.GetString(448982) & DataAccess.Connections.SqlConnections.Database.GetOneValue(sql_SeedKeyCheck)))
 
         If (tmpInt02 = 1) Then

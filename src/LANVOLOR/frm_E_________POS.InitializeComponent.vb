@@ -39,6 +39,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ShippingColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.WeightColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SupplierColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.자동접수 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.지연 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.시간 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.BrandColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ColorColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SizeColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -2386,6 +2389,21 @@ Partial Class frm_E상점주문지도포함_POS
         Me.WeightColumn.HeaderText = "WeightColumn"
         Me.WeightColumn.Name = "WeightColumn"
         '
+        '자동접수
+        '
+        Me.자동접수.HeaderText = "자동접수"
+        Me.자동접수.Name = "자동접수"
+        '
+        '지연
+        '
+        Me.지연.HeaderText = "지연"
+        Me.지연.Name = "지연"
+        '
+        '시간
+        '
+        Me.시간.HeaderText = "시간"
+        Me.시간.Name = "시간"
+        '
         'SupplierColumn
         '
         Me.SupplierColumn.HeaderText = "SupplierColumn"
@@ -2695,6 +2713,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.itemGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.itemGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.itemCodeColumn, Me.itemNameColumn, Me.itemQuantityColumn, Me.itemPriceColumn, Me.itemAmountColumn, Me.itemRemarkColumn, Me.itemDiscountColumn, Me.itemTotalColumn, Me.itemSeqColumn, Me.itemUnitColumn, Me.itemStockColumn, Me.itemMemoColumn, Me.selectColumn, Me.itemExtraColumn})
         Me.itemGrid.Location = New System.Drawing.Point(3, 36)
+        Me.itemGrid.AllowUserToAddRows = False
         Me.itemGrid.Name = "itemGrid"
         Me.itemGrid.Size = New System.Drawing.Size(480, 160)
         Me.itemGrid.TabIndex = 2
@@ -2723,6 +2742,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.OrderGrid3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrderGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.NameColumn4, Me.QuantityColumn3, Me.PriceColumn5, Me.TotalColumn5, Me.DiscountColumn6, Me.TaxColumn3, Me.CodeColumn6, Me.UnitColumn4, Me.BarcodeColumn3})
         Me.OrderGrid3.Location = New System.Drawing.Point(96, 3)
+        Me.OrderGrid3.AllowUserToAddRows = False
         Me.OrderGrid3.Name = "OrderGrid3"
         Me.OrderGrid3.Size = New System.Drawing.Size(480, 160)
         Me.OrderGrid3.TabIndex = 1
@@ -3210,6 +3230,7 @@ Partial Class frm_E상점주문지도포함_POS
         'CartGrid
         '
         Me.CartGrid.Location = New System.Drawing.Point(486, 329)
+        Me.CartGrid.AllowUserToAddRows = False
         Me.CartGrid.Name = "CartGrid"
         Me.CartGrid.Size = New System.Drawing.Size(480, 160)
         Me.CartGrid.TabIndex = 11
@@ -3249,6 +3270,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ProductGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.ProductGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn29, Me.DataColumn30, Me.DataColumn31})
         Me.ProductGrid.Location = New System.Drawing.Point(609, 655)
+        Me.ProductGrid.AllowUserToAddRows = False
         Me.ProductGrid.Name = "ProductGrid"
         Me.ProductGrid.Size = New System.Drawing.Size(480, 160)
         Me.ProductGrid.TabIndex = 16
@@ -4700,7 +4722,7 @@ Partial Class frm_E상점주문지도포함_POS
         'confirmButton
         '
         Me.confirmButton.Location = New System.Drawing.Point(229, 653)
-        Me.confirmButton.Name = "confirmButton"
+        Me.confirmButton.Name = "BTN_동이름05"
         Me.confirmButton.Size = New System.Drawing.Size(90, 30)
         Me.confirmButton.TabIndex = 3
         Me.confirmButton.Text = "confirmButton"
@@ -4806,7 +4828,7 @@ Partial Class frm_E상점주문지도포함_POS
         'cancelButton2
         '
         Me.cancelButton2.Location = New System.Drawing.Point(435, 3)
-        Me.cancelButton2.Name = "cancelButton2"
+        Me.cancelButton2.Name = "BTN_동이름10"
         Me.cancelButton2.Size = New System.Drawing.Size(90, 30)
         Me.cancelButton2.TabIndex = 4
         Me.cancelButton2.Text = "cancelButton2"
@@ -4852,6 +4874,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'loadWorker
         '
+        Me.loadWorker.WorkerReportsProgress = True
         '
         'saveWorker
         '
@@ -6313,6 +6336,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ItemsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.ItemsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetGridColumn18, Me.GetGridColumn19, Me.GetGridColumn20, Me.GetGridColumn21, Me.GetGridColumn22, Me.GetGridColumn23, Me.GetGridColumn24, Me.GetGridColumn25, Me.GetGridColumn26, Me.GetGridColumn27, Me.GetGridColumn28, Me.GetGridColumn29, Me.GetGridColumn30, Me.GetGridColumn31, Me.GetGridColumn32, Me.GridTextColumn1, Me.GridTextColumn2, Me.gridColumn1, Me.gridColumn2, Me.gridColumn3})
         Me.ItemsGrid.Location = New System.Drawing.Point(2, 49)
+        Me.ItemsGrid.AllowUserToAddRows = False
         Me.ItemsGrid.Name = "ItemsGrid"
         Me.ItemsGrid.Size = New System.Drawing.Size(846, 592)
         Me.ItemsGrid.TabIndex = 1
@@ -6666,6 +6690,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ItemGrid3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.ItemGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodeColumn7, Me.NameColumn6, Me.QuantityColumn6, Me.PriceColumn7, Me.DiscountColumn4, Me.NoteColumn2, Me.ColumnOne, Me.QuantityColumn, Me.PriceColumn3, Me.DiscountColumn, Me.TotalColumn2, Me.TaxColumn2, Me.NoteColumn, Me.CodeColumn2, Me.NameColumn3, Me.UnitColumn3, Me.DateColumn})
         Me.ItemGrid3.Location = New System.Drawing.Point(535, 364)
+        Me.ItemGrid3.AllowUserToAddRows = False
         Me.ItemGrid3.Name = "ItemGrid3"
         Me.ItemGrid3.Size = New System.Drawing.Size(368, 160)
         Me.ItemGrid3.TabIndex = 6
@@ -7727,6 +7752,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SummaryGrid
         '
         Me.SummaryGrid.Location = New System.Drawing.Point(692, 3)
+        Me.SummaryGrid.AllowUserToAddRows = False
         Me.SummaryGrid.Name = "SummaryGrid"
         Me.SummaryGrid.Size = New System.Drawing.Size(480, 160)
         Me.SummaryGrid.TabIndex = 3
@@ -9135,6 +9161,7 @@ Partial Class frm_E상점주문지도포함_POS
         'GridOne
         '
         Me.GridOne.Location = New System.Drawing.Point(723, 166)
+        Me.GridOne.AllowUserToAddRows = False
         Me.GridOne.Name = "GridOne"
         Me.GridOne.Size = New System.Drawing.Size(480, 160)
         Me.GridOne.TabIndex = 5
@@ -9320,7 +9347,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton1
         '
         Me.actionButton1.Location = New System.Drawing.Point(0, 0)
-        Me.actionButton1.Name = "actionButton1"
+        Me.actionButton1.Name = "BTN_동이름35"
         Me.actionButton1.Size = New System.Drawing.Size(90, 30)
         Me.actionButton1.TabIndex = 0
         Me.actionButton1.Text = "actionButton1"
@@ -9329,7 +9356,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton2
         '
         Me.actionButton2.Location = New System.Drawing.Point(3, 33)
-        Me.actionButton2.Name = "actionButton2"
+        Me.actionButton2.Name = "BTN_동이름59"
         Me.actionButton2.Size = New System.Drawing.Size(90, 30)
         Me.actionButton2.TabIndex = 1
         Me.actionButton2.Text = "actionButton2"
@@ -9338,7 +9365,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton3
         '
         Me.actionButton3.Location = New System.Drawing.Point(96, 33)
-        Me.actionButton3.Name = "actionButton3"
+        Me.actionButton3.Name = "BTN_동이름38"
         Me.actionButton3.Size = New System.Drawing.Size(90, 30)
         Me.actionButton3.TabIndex = 2
         Me.actionButton3.Text = "actionButton3"
@@ -9393,7 +9420,7 @@ Partial Class frm_E상점주문지도포함_POS
         'secondaryButton
         '
         Me.secondaryButton.Location = New System.Drawing.Point(405, 33)
-        Me.secondaryButton.Name = "secondaryButton"
+        Me.secondaryButton.Name = "BTN_동이름25"
         Me.secondaryButton.Size = New System.Drawing.Size(90, 30)
         Me.secondaryButton.TabIndex = 5
         Me.secondaryButton.Text = "secondaryButton"
@@ -9500,7 +9527,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton16
         '
         Me.actionButton16.Location = New System.Drawing.Point(1121, 3)
-        Me.actionButton16.Name = "actionButton16"
+        Me.actionButton16.Name = "BTN_동이름58"
         Me.actionButton16.Size = New System.Drawing.Size(90, 30)
         Me.actionButton16.TabIndex = 7
         Me.actionButton16.Text = "actionButton16"
@@ -9527,7 +9554,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton4
         '
         Me.actionButton4.Location = New System.Drawing.Point(189, 181)
-        Me.actionButton4.Name = "actionButton4"
+        Me.actionButton4.Name = "BTN_동이름26"
         Me.actionButton4.Size = New System.Drawing.Size(90, 30)
         Me.actionButton4.TabIndex = 10
         Me.actionButton4.Text = "actionButton4"
@@ -9536,7 +9563,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton5
         '
         Me.actionButton5.Location = New System.Drawing.Point(282, 181)
-        Me.actionButton5.Name = "actionButton5"
+        Me.actionButton5.Name = "BTN_동이름65"
         Me.actionButton5.Size = New System.Drawing.Size(90, 30)
         Me.actionButton5.TabIndex = 11
         Me.actionButton5.Text = "actionButton5"
@@ -9545,7 +9572,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton6
         '
         Me.actionButton6.Location = New System.Drawing.Point(375, 181)
-        Me.actionButton6.Name = "actionButton6"
+        Me.actionButton6.Name = "BTN_동이름44"
         Me.actionButton6.Size = New System.Drawing.Size(90, 30)
         Me.actionButton6.TabIndex = 12
         Me.actionButton6.Text = "actionButton6"
@@ -9563,7 +9590,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton8
         '
         Me.actionButton8.Location = New System.Drawing.Point(561, 181)
-        Me.actionButton8.Name = "actionButton8"
+        Me.actionButton8.Name = "BTN_동이름32"
         Me.actionButton8.Size = New System.Drawing.Size(90, 30)
         Me.actionButton8.TabIndex = 14
         Me.actionButton8.Text = "actionButton8"
@@ -9572,7 +9599,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton9
         '
         Me.actionButton9.Location = New System.Drawing.Point(654, 181)
-        Me.actionButton9.Name = "actionButton9"
+        Me.actionButton9.Name = "BTN_동이름62"
         Me.actionButton9.Size = New System.Drawing.Size(90, 30)
         Me.actionButton9.TabIndex = 15
         Me.actionButton9.Text = "actionButton9"
@@ -9581,7 +9608,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton10
         '
         Me.actionButton10.Location = New System.Drawing.Point(747, 181)
-        Me.actionButton10.Name = "actionButton10"
+        Me.actionButton10.Name = "BTN_동이름41"
         Me.actionButton10.Size = New System.Drawing.Size(90, 30)
         Me.actionButton10.TabIndex = 16
         Me.actionButton10.Text = "actionButton10"
@@ -9590,7 +9617,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton11
         '
         Me.actionButton11.Location = New System.Drawing.Point(840, 181)
-        Me.actionButton11.Name = "actionButton11"
+        Me.actionButton11.Name = "BTN_동이름50"
         Me.actionButton11.Size = New System.Drawing.Size(90, 30)
         Me.actionButton11.TabIndex = 17
         Me.actionButton11.Text = "actionButton11"
@@ -9599,7 +9626,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton12
         '
         Me.actionButton12.Location = New System.Drawing.Point(933, 181)
-        Me.actionButton12.Name = "actionButton12"
+        Me.actionButton12.Name = "BTN_동이름29"
         Me.actionButton12.Size = New System.Drawing.Size(90, 30)
         Me.actionButton12.TabIndex = 18
         Me.actionButton12.Text = "actionButton12"
@@ -9608,7 +9635,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton13
         '
         Me.actionButton13.Location = New System.Drawing.Point(1026, 181)
-        Me.actionButton13.Name = "actionButton13"
+        Me.actionButton13.Name = "BTN_동이름46"
         Me.actionButton13.Size = New System.Drawing.Size(90, 30)
         Me.actionButton13.TabIndex = 19
         Me.actionButton13.Text = "actionButton13"
@@ -9617,7 +9644,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton14
         '
         Me.actionButton14.Location = New System.Drawing.Point(1119, 181)
-        Me.actionButton14.Name = "actionButton14"
+        Me.actionButton14.Name = "BTN_동이름55"
         Me.actionButton14.Size = New System.Drawing.Size(90, 30)
         Me.actionButton14.TabIndex = 20
         Me.actionButton14.Text = "actionButton14"
@@ -9626,7 +9653,7 @@ Partial Class frm_E상점주문지도포함_POS
         'actionButton15
         '
         Me.actionButton15.Location = New System.Drawing.Point(3, 214)
-        Me.actionButton15.Name = "actionButton15"
+        Me.actionButton15.Name = "BTN_동이름34"
         Me.actionButton15.Size = New System.Drawing.Size(90, 30)
         Me.actionButton15.TabIndex = 21
         Me.actionButton15.Text = "actionButton15"
@@ -9644,7 +9671,7 @@ Partial Class frm_E상점주문지도포함_POS
         'PrimaryButton
         '
         Me.PrimaryButton.Location = New System.Drawing.Point(3, 268)
-        Me.PrimaryButton.Name = "PrimaryButton"
+        Me.PrimaryButton.Name = "BTN_동이름37"
         Me.PrimaryButton.Size = New System.Drawing.Size(90, 30)
         Me.PrimaryButton.TabIndex = 2
         Me.PrimaryButton.Text = "PrimaryButton"
@@ -9653,7 +9680,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ThirdButton2
         '
         Me.ThirdButton2.Location = New System.Drawing.Point(96, 268)
-        Me.ThirdButton2.Name = "ThirdButton2"
+        Me.ThirdButton2.Name = "BTN_동이름64"
         Me.ThirdButton2.Size = New System.Drawing.Size(90, 30)
         Me.ThirdButton2.TabIndex = 3
         Me.ThirdButton2.Text = "ThirdButton2"
@@ -9662,7 +9689,7 @@ Partial Class frm_E상점주문지도포함_POS
         'FourthButton
         '
         Me.FourthButton.Location = New System.Drawing.Point(189, 268)
-        Me.FourthButton.Name = "FourthButton"
+        Me.FourthButton.Name = "BTN_동이름43"
         Me.FourthButton.Size = New System.Drawing.Size(90, 30)
         Me.FourthButton.TabIndex = 4
         Me.FourthButton.Text = "FourthButton"
@@ -9671,7 +9698,7 @@ Partial Class frm_E상점주문지도포함_POS
         'FifthButton
         '
         Me.FifthButton.Location = New System.Drawing.Point(282, 268)
-        Me.FifthButton.Name = "FifthButton"
+        Me.FifthButton.Name = "BTN_동이름52"
         Me.FifthButton.Size = New System.Drawing.Size(90, 30)
         Me.FifthButton.TabIndex = 5
         Me.FifthButton.Text = "FifthButton"
@@ -9689,7 +9716,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SeventhButton2
         '
         Me.SeventhButton2.Location = New System.Drawing.Point(468, 268)
-        Me.SeventhButton2.Name = "SeventhButton2"
+        Me.SeventhButton2.Name = "BTN_동이름61"
         Me.SeventhButton2.Size = New System.Drawing.Size(90, 30)
         Me.SeventhButton2.TabIndex = 7
         Me.SeventhButton2.Text = "SeventhButton2"
@@ -9698,7 +9725,7 @@ Partial Class frm_E상점주문지도포함_POS
         'EighthButton2
         '
         Me.EighthButton2.Location = New System.Drawing.Point(561, 268)
-        Me.EighthButton2.Name = "EighthButton2"
+        Me.EighthButton2.Name = "BTN_동이름40"
         Me.EighthButton2.Size = New System.Drawing.Size(90, 30)
         Me.EighthButton2.TabIndex = 8
         Me.EighthButton2.Text = "EighthButton2"
@@ -9707,7 +9734,7 @@ Partial Class frm_E상점주문지도포함_POS
         'NinthButton
         '
         Me.NinthButton.Location = New System.Drawing.Point(654, 268)
-        Me.NinthButton.Name = "NinthButton"
+        Me.NinthButton.Name = "BTN_동이름49"
         Me.NinthButton.Size = New System.Drawing.Size(90, 30)
         Me.NinthButton.TabIndex = 9
         Me.NinthButton.Text = "NinthButton"
@@ -9716,7 +9743,7 @@ Partial Class frm_E상점주문지도포함_POS
         'TenthButton2
         '
         Me.TenthButton2.Location = New System.Drawing.Point(747, 268)
-        Me.TenthButton2.Name = "TenthButton2"
+        Me.TenthButton2.Name = "BTN_동이름28"
         Me.TenthButton2.Size = New System.Drawing.Size(90, 30)
         Me.TenthButton2.TabIndex = 10
         Me.TenthButton2.Text = "TenthButton2"
@@ -11067,6 +11094,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderGrid
         '
         Me.OrderGrid.Location = New System.Drawing.Point(3, 75)
+        Me.OrderGrid.AllowUserToAddRows = False
         Me.OrderGrid.Name = "OrderGrid"
         Me.OrderGrid.Size = New System.Drawing.Size(480, 160)
         Me.OrderGrid.TabIndex = 12
@@ -12549,7 +12577,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SixthButton
         '
         Me.SixthButton.Location = New System.Drawing.Point(3, 3)
-        Me.SixthButton.Name = "SixthButton"
+        Me.SixthButton.Name = "BTN_동이름31"
         Me.SixthButton.Size = New System.Drawing.Size(90, 30)
         Me.SixthButton.TabIndex = 0
         Me.SixthButton.Text = "SixthButton"
@@ -12594,7 +12622,7 @@ Partial Class frm_E상점주문지도포함_POS
         'secondaryButton2
         '
         Me.secondaryButton2.Location = New System.Drawing.Point(96, 3)
-        Me.secondaryButton2.Name = "secondaryButton2"
+        Me.secondaryButton2.Name = "BTN_동이름02"
         Me.secondaryButton2.Size = New System.Drawing.Size(90, 30)
         Me.secondaryButton2.TabIndex = 1
         Me.secondaryButton2.Text = "secondaryButton2"
@@ -12603,7 +12631,7 @@ Partial Class frm_E상점주문지도포함_POS
         'addItemButton2
         '
         Me.addItemButton2.Location = New System.Drawing.Point(189, 3)
-        Me.addItemButton2.Name = "addItemButton2"
+        Me.addItemButton2.Name = "BTN_동이름16"
         Me.addItemButton2.Size = New System.Drawing.Size(90, 30)
         Me.addItemButton2.TabIndex = 2
         Me.addItemButton2.Text = "addItemButton2"
@@ -12612,7 +12640,7 @@ Partial Class frm_E상점주문지도포함_POS
         'removeItemButton
         '
         Me.removeItemButton.Location = New System.Drawing.Point(282, 3)
-        Me.removeItemButton.Name = "removeItemButton"
+        Me.removeItemButton.Name = "BTN_동이름07"
         Me.removeItemButton.Size = New System.Drawing.Size(90, 30)
         Me.removeItemButton.TabIndex = 3
         Me.removeItemButton.Text = "removeItemButton"
@@ -12621,7 +12649,7 @@ Partial Class frm_E상점주문지도포함_POS
         'saveButton11
         '
         Me.saveButton11.Location = New System.Drawing.Point(375, 3)
-        Me.saveButton11.Name = "saveButton11"
+        Me.saveButton11.Name = "BTN_동이름13"
         Me.saveButton11.Size = New System.Drawing.Size(90, 30)
         Me.saveButton11.TabIndex = 4
         Me.saveButton11.Text = "saveButton11"
@@ -12630,7 +12658,7 @@ Partial Class frm_E상점주문지도포함_POS
         'printButton6
         '
         Me.printButton6.Location = New System.Drawing.Point(468, 3)
-        Me.printButton6.Name = "printButton6"
+        Me.printButton6.Name = "BTN_동이름22"
         Me.printButton6.Size = New System.Drawing.Size(90, 30)
         Me.printButton6.TabIndex = 5
         Me.printButton6.Text = "printButton6"
@@ -12639,7 +12667,7 @@ Partial Class frm_E상점주문지도포함_POS
         'clearButton5
         '
         Me.clearButton5.Location = New System.Drawing.Point(3, 36)
-        Me.clearButton5.Name = "clearButton5"
+        Me.clearButton5.Name = "BTN_동이름04"
         Me.clearButton5.Size = New System.Drawing.Size(90, 30)
         Me.clearButton5.TabIndex = 6
         Me.clearButton5.Text = "clearButton5"
@@ -12648,7 +12676,7 @@ Partial Class frm_E상점주문지도포함_POS
         'confirmButton6
         '
         Me.confirmButton6.Location = New System.Drawing.Point(96, 36)
-        Me.confirmButton6.Name = "confirmButton6"
+        Me.confirmButton6.Name = "BTN_동이름19"
         Me.confirmButton6.Size = New System.Drawing.Size(90, 30)
         Me.confirmButton6.TabIndex = 7
         Me.confirmButton6.Text = "confirmButton6"
@@ -12657,7 +12685,7 @@ Partial Class frm_E상점주문지도포함_POS
         'returnButton2
         '
         Me.returnButton2.Location = New System.Drawing.Point(189, 36)
-        Me.returnButton2.Name = "returnButton2"
+        Me.returnButton2.Name = "BTN_동이름01"
         Me.returnButton2.Size = New System.Drawing.Size(90, 30)
         Me.returnButton2.TabIndex = 8
         Me.returnButton2.Text = "returnButton2"
@@ -12747,7 +12775,7 @@ Partial Class frm_E상점주문지도포함_POS
         'customerButton
         '
         Me.customerButton.Location = New System.Drawing.Point(292, 69)
-        Me.customerButton.Name = "customerButton"
+        Me.customerButton.Name = "BTN_동이름18"
         Me.customerButton.Size = New System.Drawing.Size(90, 30)
         Me.customerButton.TabIndex = 15
         Me.customerButton.Text = "customerButton"
@@ -12844,7 +12872,7 @@ Partial Class frm_E상점주문지도포함_POS
         'BackButton
         '
         Me.BackButton.Location = New System.Drawing.Point(609, 337)
-        Me.BackButton.Name = "BackButton"
+        Me.BackButton.Name = "BTN_동이름11"
         Me.BackButton.Size = New System.Drawing.Size(90, 30)
         Me.BackButton.TabIndex = 4
         Me.BackButton.Text = "BackButton"
@@ -13072,7 +13100,7 @@ Partial Class frm_E상점주문지도포함_POS
         'CancelButton8
         '
         Me.CancelButton8.Location = New System.Drawing.Point(1167, 337)
-        Me.CancelButton8.Name = "CancelButton8"
+        Me.CancelButton8.Name = "BTN_동이름23"
         Me.CancelButton8.Size = New System.Drawing.Size(90, 30)
         Me.CancelButton8.TabIndex = 10
         Me.CancelButton8.Text = "CancelButton8"
@@ -13178,7 +13206,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ClearButton6
         '
         Me.ClearButton6.Location = New System.Drawing.Point(3, 500)
-        Me.ClearButton6.Name = "ClearButton6"
+        Me.ClearButton6.Name = "BTN_동이름17"
         Me.ClearButton6.Size = New System.Drawing.Size(90, 30)
         Me.ClearButton6.TabIndex = 11
         Me.ClearButton6.Text = "ClearButton6"
@@ -13443,7 +13471,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DiscountButton3
         '
         Me.DiscountButton3.Location = New System.Drawing.Point(1200, 500)
-        Me.DiscountButton3.Name = "DiscountButton3"
+        Me.DiscountButton3.Name = "BTN_동이름09"
         Me.DiscountButton3.Size = New System.Drawing.Size(90, 30)
         Me.DiscountButton3.TabIndex = 20
         Me.DiscountButton3.Text = "DiscountButton3"
@@ -13459,7 +13487,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton27
         '
         Me.DistrictButton27.Location = New System.Drawing.Point(3, 663)
-        Me.DistrictButton27.Name = "DistrictButton27"
+        Me.DistrictButton27.Name = "BTN_동이름27"
         Me.DistrictButton27.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton27.TabIndex = 21
         Me.DistrictButton27.Text = "DistrictButton27"
@@ -13468,7 +13496,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton30
         '
         Me.DistrictButton30.Location = New System.Drawing.Point(96, 663)
-        Me.DistrictButton30.Name = "DistrictButton30"
+        Me.DistrictButton30.Name = "BTN_동이름30"
         Me.DistrictButton30.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton30.TabIndex = 22
         Me.DistrictButton30.Text = "DistrictButton30"
@@ -13477,7 +13505,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton33
         '
         Me.DistrictButton33.Location = New System.Drawing.Point(189, 663)
-        Me.DistrictButton33.Name = "DistrictButton33"
+        Me.DistrictButton33.Name = "BTN_동이름33"
         Me.DistrictButton33.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton33.TabIndex = 23
         Me.DistrictButton33.Text = "DistrictButton33"
@@ -13486,7 +13514,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton36
         '
         Me.DistrictButton36.Location = New System.Drawing.Point(282, 663)
-        Me.DistrictButton36.Name = "DistrictButton36"
+        Me.DistrictButton36.Name = "BTN_동이름36"
         Me.DistrictButton36.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton36.TabIndex = 24
         Me.DistrictButton36.Text = "DistrictButton36"
@@ -13495,7 +13523,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton39
         '
         Me.DistrictButton39.Location = New System.Drawing.Point(375, 663)
-        Me.DistrictButton39.Name = "DistrictButton39"
+        Me.DistrictButton39.Name = "BTN_동이름39"
         Me.DistrictButton39.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton39.TabIndex = 25
         Me.DistrictButton39.Text = "DistrictButton39"
@@ -13504,7 +13532,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton42
         '
         Me.DistrictButton42.Location = New System.Drawing.Point(468, 663)
-        Me.DistrictButton42.Name = "DistrictButton42"
+        Me.DistrictButton42.Name = "BTN_동이름42"
         Me.DistrictButton42.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton42.TabIndex = 26
         Me.DistrictButton42.Text = "DistrictButton42"
@@ -13513,7 +13541,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton45
         '
         Me.DistrictButton45.Location = New System.Drawing.Point(561, 663)
-        Me.DistrictButton45.Name = "DistrictButton45"
+        Me.DistrictButton45.Name = "BTN_동이름45"
         Me.DistrictButton45.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton45.TabIndex = 27
         Me.DistrictButton45.Text = "DistrictButton45"
@@ -13522,7 +13550,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton47
         '
         Me.DistrictButton47.Location = New System.Drawing.Point(654, 663)
-        Me.DistrictButton47.Name = "DistrictButton47"
+        Me.DistrictButton47.Name = "BTN_동이름47"
         Me.DistrictButton47.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton47.TabIndex = 28
         Me.DistrictButton47.Text = "DistrictButton47"
@@ -13531,7 +13559,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton48
         '
         Me.DistrictButton48.Location = New System.Drawing.Point(747, 663)
-        Me.DistrictButton48.Name = "DistrictButton48"
+        Me.DistrictButton48.Name = "BTN_동이름48"
         Me.DistrictButton48.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton48.TabIndex = 29
         Me.DistrictButton48.Text = "DistrictButton48"
@@ -13540,7 +13568,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton51
         '
         Me.DistrictButton51.Location = New System.Drawing.Point(840, 663)
-        Me.DistrictButton51.Name = "DistrictButton51"
+        Me.DistrictButton51.Name = "BTN_동이름51"
         Me.DistrictButton51.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton51.TabIndex = 30
         Me.DistrictButton51.Text = "DistrictButton51"
@@ -13549,7 +13577,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton54
         '
         Me.DistrictButton54.Location = New System.Drawing.Point(933, 663)
-        Me.DistrictButton54.Name = "DistrictButton54"
+        Me.DistrictButton54.Name = "BTN_동이름54"
         Me.DistrictButton54.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton54.TabIndex = 31
         Me.DistrictButton54.Text = "DistrictButton54"
@@ -13558,7 +13586,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton56
         '
         Me.DistrictButton56.Location = New System.Drawing.Point(1026, 663)
-        Me.DistrictButton56.Name = "DistrictButton56"
+        Me.DistrictButton56.Name = "BTN_동이름56"
         Me.DistrictButton56.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton56.TabIndex = 32
         Me.DistrictButton56.Text = "DistrictButton56"
@@ -13567,7 +13595,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton57
         '
         Me.DistrictButton57.Location = New System.Drawing.Point(1119, 663)
-        Me.DistrictButton57.Name = "DistrictButton57"
+        Me.DistrictButton57.Name = "BTN_동이름57"
         Me.DistrictButton57.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton57.TabIndex = 33
         Me.DistrictButton57.Text = "DistrictButton57"
@@ -13576,7 +13604,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton63
         '
         Me.DistrictButton63.Location = New System.Drawing.Point(3, 696)
-        Me.DistrictButton63.Name = "DistrictButton63"
+        Me.DistrictButton63.Name = "BTN_동이름63"
         Me.DistrictButton63.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton63.TabIndex = 34
         Me.DistrictButton63.Text = "DistrictButton63"
@@ -13585,7 +13613,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DistrictButton66
         '
         Me.DistrictButton66.Location = New System.Drawing.Point(96, 696)
-        Me.DistrictButton66.Name = "DistrictButton66"
+        Me.DistrictButton66.Name = "BTN_동이름66"
         Me.DistrictButton66.Size = New System.Drawing.Size(90, 30)
         Me.DistrictButton66.TabIndex = 35
         Me.DistrictButton66.Text = "DistrictButton66"
@@ -13848,7 +13876,7 @@ Partial Class frm_E상점주문지도포함_POS
         'HoldButton
         '
         Me.HoldButton.Location = New System.Drawing.Point(96, 1583)
-        Me.HoldButton.Name = "HoldButton"
+        Me.HoldButton.Name = "BTN_동이름03"
         Me.HoldButton.Size = New System.Drawing.Size(90, 30)
         Me.HoldButton.TabIndex = 40
         Me.HoldButton.Text = "HoldButton"
@@ -13897,6 +13925,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ItemsGrid3
         '
         Me.ItemsGrid3.Location = New System.Drawing.Point(189, 1583)
+        Me.ItemsGrid3.AllowUserToAddRows = False
         Me.ItemsGrid3.Name = "ItemsGrid3"
         Me.ItemsGrid3.Size = New System.Drawing.Size(480, 160)
         Me.ItemsGrid3.TabIndex = 41
@@ -14005,6 +14034,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.LinesGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.LinesGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.StatusColumn, Me.RemarkColumn2, Me.SubtotalColumn, Me.ShippingColumn, Me.WeightColumn})
         Me.LinesGrid.Location = New System.Drawing.Point(1, 201)
+        Me.LinesGrid.AllowUserToAddRows = False
         Me.LinesGrid.Name = "LinesGrid"
         Me.LinesGrid.Size = New System.Drawing.Size(480, 160)
         Me.LinesGrid.TabIndex = 12
@@ -14273,7 +14303,7 @@ Partial Class frm_E상점주문지도포함_POS
         'NextButton4
         '
         Me.NextButton4.Location = New System.Drawing.Point(868, 1583)
-        Me.NextButton4.Name = "NextButton4"
+        Me.NextButton4.Name = "BTN_동이름20"
         Me.NextButton4.Size = New System.Drawing.Size(90, 30)
         Me.NextButton4.TabIndex = 44
         Me.NextButton4.Text = "NextButton4"
@@ -14355,7 +14385,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderListGrid
         '
         Me.OrderListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3})
+        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.자동접수, Me.지연, Me.시간})
         Me.OrderListGrid.Location = New System.Drawing.Point(3, 980)
         Me.OrderListGrid.Name = "OrderListGrid"
         Me.OrderListGrid.Size = New System.Drawing.Size(480, 160)
@@ -14464,7 +14494,7 @@ Partial Class frm_E상점주문지도포함_POS
         'PaymentButton
         '
         Me.PaymentButton.Location = New System.Drawing.Point(486, 1746)
-        Me.PaymentButton.Name = "PaymentButton"
+        Me.PaymentButton.Name = "BTN_동이름24"
         Me.PaymentButton.Size = New System.Drawing.Size(90, 30)
         Me.PaymentButton.TabIndex = 48
         Me.PaymentButton.Text = "PaymentButton"
@@ -14699,7 +14729,7 @@ Partial Class frm_E상점주문지도포함_POS
         'PrintButton4
         '
         Me.PrintButton4.Location = New System.Drawing.Point(672, 1746)
-        Me.PrintButton4.Name = "PrintButton4"
+        Me.PrintButton4.Name = "BTN_동이름08"
         Me.PrintButton4.Size = New System.Drawing.Size(90, 30)
         Me.PrintButton4.TabIndex = 50
         Me.PrintButton4.Text = "PrintButton4"
@@ -14782,7 +14812,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ReceiptButton
         '
         Me.ReceiptButton.Location = New System.Drawing.Point(1044, 1746)
-        Me.ReceiptButton.Name = "ReceiptButton"
+        Me.ReceiptButton.Name = "BTN_동이름06"
         Me.ReceiptButton.Size = New System.Drawing.Size(90, 30)
         Me.ReceiptButton.TabIndex = 54
         Me.ReceiptButton.Text = "ReceiptButton"
@@ -14820,11 +14850,12 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RefreshTimer5
         '
+        Me.RefreshTimer5.Interval = 1000
         '
         'RefundButton2
         '
         Me.RefundButton2.Location = New System.Drawing.Point(1137, 1746)
-        Me.RefundButton2.Name = "RefundButton2"
+        Me.RefundButton2.Name = "BTN_동이름12"
         Me.RefundButton2.Size = New System.Drawing.Size(90, 30)
         Me.RefundButton2.TabIndex = 55
         Me.RefundButton2.Text = "RefundButton2"
@@ -14896,7 +14927,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SaveButton8
         '
         Me.SaveButton8.Location = New System.Drawing.Point(3, 1909)
-        Me.SaveButton8.Name = "SaveButton8"
+        Me.SaveButton8.Name = "BTN_동이름14"
         Me.SaveButton8.Size = New System.Drawing.Size(90, 30)
         Me.SaveButton8.TabIndex = 56
         Me.SaveButton8.Text = "SaveButton8"
@@ -14991,7 +15022,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ShortcutButton52
         '
         Me.ShortcutButton52.Location = New System.Drawing.Point(199, 1909)
-        Me.ShortcutButton52.Name = "ShortcutButton52"
+        Me.ShortcutButton52.Name = "BTN_동이름53"
         Me.ShortcutButton52.Size = New System.Drawing.Size(90, 30)
         Me.ShortcutButton52.TabIndex = 58
         Me.ShortcutButton52.Text = "ShortcutButton52"
@@ -15000,7 +15031,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ShortcutButton59
         '
         Me.ShortcutButton59.Location = New System.Drawing.Point(292, 1909)
-        Me.ShortcutButton59.Name = "ShortcutButton59"
+        Me.ShortcutButton59.Name = "BTN_동이름60"
         Me.ShortcutButton59.Size = New System.Drawing.Size(90, 30)
         Me.ShortcutButton59.TabIndex = 59
         Me.ShortcutButton59.Text = "ShortcutButton59"
@@ -15158,7 +15189,7 @@ Partial Class frm_E상점주문지도포함_POS
         'TotalButton
         '
         Me.TotalButton.Location = New System.Drawing.Point(488, 1909)
-        Me.TotalButton.Name = "TotalButton"
+        Me.TotalButton.Name = "BTN_동이름15"
         Me.TotalButton.Size = New System.Drawing.Size(90, 30)
         Me.TotalButton.TabIndex = 61
         Me.TotalButton.Text = "TotalButton"
@@ -15260,7 +15291,7 @@ Partial Class frm_E상점주문지도포함_POS
         'VoidButton
         '
         Me.VoidButton.Location = New System.Drawing.Point(581, 1909)
-        Me.VoidButton.Name = "VoidButton"
+        Me.VoidButton.Name = "BTN_동이름21"
         Me.VoidButton.Size = New System.Drawing.Size(90, 30)
         Me.VoidButton.TabIndex = 62
         Me.VoidButton.Text = "VoidButton"
@@ -16232,5 +16263,8 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents 주문정보리스트ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 주문정보입력ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 최초조사 As System.Windows.Forms.DataGridView
+    Friend WithEvents 자동접수 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 지연 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 시간 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
 End Namespace

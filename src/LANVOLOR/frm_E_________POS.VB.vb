@@ -296,7 +296,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnReceptionColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub OnReceptionColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles HistoryGrid2.ColumnWidthChanged
         ' Every width change rewrites the whole file immediately.
         ReceptionColumnWidths(e.Column.Index) = Me.GetHistoryGrid2.Columns(e.Column.Index).Width
         Call Grid접수내용Size저장하기()
@@ -386,7 +386,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnGridColumnWidthChanged2(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub OnGridColumnWidthChanged2(sender As Object, e As DataGridViewColumnEventArgs) Handles dbg_E_Todayact.ColumnWidthChanged
         ' While loading, changes are ignored entirely. While initializing or suppressed, the width
         ' is kept in memory but not written to the file.
         If IsGridLoading = True Then Exit Sub
@@ -442,11 +442,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
         SessionState.Distance = 0
-        SessionState.FareAmount = 0
+        SessionState.CalculatedFee = 0
         Call TryCalculateDistance(AddressParsed)
         ' Val reads leading digits and gives 0 for non-numeric text, e.g. "12.5km" gives 12.5.
         SessionState.Distance = Val(DistanceText)
-        SessionState.FareAmount = 0
+        SessionState.CalculatedFee = 0
 
 
         Call 선택된_동이름에_별표_추가할증이_있는지검사한다()
@@ -466,7 +466,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
         Dim ls_cha_fare_hap As Long
         ' A zero fare without AddressError still falls through and is displayed.
-        If SessionState.FareAmount = 0 And SessionState.AddressError Then
+        If SessionState.CalculatedFee = 0 And SessionState.AddressError Then
 
             Me.Ls_fare_ARS.Text = ""
             MsgBox("주소 및 거리 정보가 부정확  합니다!!!", MsgBoxStyle.Critical)
@@ -483,7 +483,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
             ' The total is reset so a previous value cannot carry into the shown fare.
             ls_cha_fare_hap = 0
-            Call PayCalculator.CalculateFare(PayCalculator.FareRule, ls_cha_fare_hap, SessionState.FareAmount)
+            Call PayCalculator.CalculateFare(PayCalculator.FareRule, ls_cha_fare_hap, SessionState.CalculatedFee)
             ' ExtraFee is added only for display, e.g. 15000 + 2000 shows "17,000".
             Me.GetMapLabel.Text = Format(ls_cha_fare_hap + ExtraFee, "##,##0")
         End If

@@ -41,15 +41,15 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' </summary>
     Public Sub 고객관리항목초기화()
 
-        _columnCaptions(1) = "고객순번" : _columnCaptions(2) = "업체코드" : _columnCaptions(3) = "상태여부"
-        _columnCaptions(4) = "고객명" : _columnCaptions(5) = "고객별칭"
-        _columnCaptions(6) = "전화번호" : _columnCaptions(7) = "전화번호_보조"
-        _columnCaptions(8) = "사업자번호" : _columnCaptions(9) = "업체대표명"
-        _columnCaptions(10) = "업체담당자" : _columnCaptions(11) = "업체담당자전화번호"
-        _columnCaptions(12) = "주소1" : _columnCaptions(13) = "주소2"
-        _columnCaptions(14) = "이메일주소" : _columnCaptions(15) = "FAX번호"
-        _columnCaptions(16) = "입력자" : _columnCaptions(17) = "입력자업체코드"
-        _columnCaptions(18) = "입력자지사코드" : _columnCaptions(19) = "입력시간" : _columnCaptions(FieldCount) = "등록업체코드"
+        _columnCaptions(1) = "CM_생성일" : _columnCaptions(2) = "CM_MainTitle" : _columnCaptions(3) = "CM_전화번호"
+        _columnCaptions(4) = "CM_지점코드" : _columnCaptions(5) = "CM_차량번호"
+        _columnCaptions(6) = "CM_전화번호2" : _columnCaptions(7) = "CM_메모1"
+        _columnCaptions(8) = "CM_메모4" : _columnCaptions(9) = "CM_메모3"
+        _columnCaptions(10) = "CM_메모9" : _columnCaptions(11) = "CM_분류1"
+        _columnCaptions(12) = "CM_분류3" : _columnCaptions(13) = "CM_분류8"
+        _columnCaptions(14) = "CM_분류11" : _columnCaptions(15) = "CM_메모2"
+        _columnCaptions(16) = "CM_메모5" : _columnCaptions(17) = "CM_분류2"
+        _columnCaptions(18) = "CM_분류5" : _columnCaptions(19) = "CM_사용자코드" : _columnCaptions(FieldCount) = "CM_Title"
 
     End Sub
 #End Region
@@ -408,7 +408,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 #End Region
 
 #Region "고객정보 걸려온전화 삭제유무 관리"
-    Private Sub OnIncomingCallCleared(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnIncomingCallCleared(ByVal sender As Object, ByVal e As System.EventArgs) Handles RowMenuItem.Click
 
         걸려온전화_삭제유무()
 

@@ -275,7 +275,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Me.GetOrderGrid3().Rows(0).Cells(7).Style.BackColor = Color.FromArgb(255, 240, 240)
         Me.GetOrderGrid3().Rows(0).Cells(8).Style.BackColor = Color.FromArgb(255, 240, 240)
     End Sub
-    Private Sub HandleDateChanged(sender As Object, e As EventArgs)
+    Private Sub HandleDateChanged(sender As Object, e As EventArgs) Handles customerComboBox2.TextChanged
 
         ' Nothing runs while _isLoading is True. This stops the handler from rebuilding grids in
         ' the middle of a load.
@@ -297,7 +297,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Only the card month and daily lists are refreshed; OrderGrid3 keeps its earlier combined
     ''' values.
     ''' </summary>
-    Private Sub HandleCardStatsChanged(sender As Object, e As EventArgs)
+    Private Sub HandleCardStatsChanged(sender As Object, e As EventArgs) Handles CategoryBox.TextChanged
 
 
         If Me._isLoading = False Then
@@ -312,7 +312,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' Only the cash lists are refreshed; OrderGrid3 is not rebuilt.
     ''' </summary>
-    Private Sub HandleCashStatsChanged(sender As Object, e As EventArgs)
+    Private Sub HandleCashStatsChanged(sender As Object, e As EventArgs) Handles RegionBox.TextChanged
 
         If Me._isLoading = False Then
             '현금역설정
@@ -325,7 +325,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' <summary>
     ''' Only the coupon lists are refreshed; OrderGrid3 is not rebuilt.
     ''' </summary>
-    Private Sub HandleCouponStatsChanged(sender As Object, e As EventArgs)
+    Private Sub HandleCouponStatsChanged(sender As Object, e As EventArgs) Handles MonthPicker.ValueChanged
 
 
         If Me._isLoading = False Then

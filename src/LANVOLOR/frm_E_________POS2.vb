@@ -15,7 +15,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
     Private ShopType As String
     Private _memoText As String
 
-    Private Sub LoadOrderData(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LoadOrderData(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItemSave.Click
 
         Dim connection As New SqlClient.SqlConnection
         Dim reader As SqlClient.SqlDataReader = Nothing
@@ -204,7 +204,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub HandleGridCellClick2(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub HandleGridCellClick2(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles OrderListGrid.CellClick
 
         ' The busy flag is cleared on every click, including header clicks that leave right after.
         _cellClickBusy = False

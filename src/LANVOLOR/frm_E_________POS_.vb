@@ -19,7 +19,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _delaySeconds As Integer
     Private _isAutoAccepting As Boolean
 
-    Private Sub HandleDelayMenuClick(sender As Object, e As EventArgs)
+    Private Sub HandleDelayMenuClick(sender As Object, e As EventArgs) Handles ReportRadio.Click
 
 
         If SessionState.프로그램운영형태 = 1 Then

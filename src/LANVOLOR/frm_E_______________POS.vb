@@ -17,7 +17,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Acts only on Enter. SearchByPhoneRequested decides which box is read, and the search below
     ''' runs only when the length check passes.
     ''' </summary>
-    Private Sub OnPhoneKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnPhoneKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PhoneInput.KeyPress, PhoneInput2.KeyPress
         Dim 전화번호 As String = ""
 
 
@@ -475,7 +475,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnModeThreeSelect(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeThreeSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles clearButtonPicture.Click
         If _businessMode = 3 Then
         Else
             _businessMode = 3
@@ -486,7 +486,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnModeThreeEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeThreeEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles clearButtonPicture.MouseEnter
 
         If _businessMode = 3 Then
         Else
@@ -494,7 +494,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeThreeLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeThreeLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles clearButtonPicture.MouseLeave
 
         If _businessMode = 3 Then
         Else
@@ -502,11 +502,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles clearButtonPicture.MouseClick
 
     End Sub
 
-    Private Sub OnModeThreeHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeThreeHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles clearButtonPicture.MouseMove
 
         If _businessMode = 3 Then
         Else
@@ -515,7 +515,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     '적립탭 -----> 해당 거리 셋팅, 현재 GPS에 대한 거리부분 설정...
-    Private Sub OnModeFourSelect(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeFourSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles searchButtonPicture.Click
         If _businessMode = 4 Then
         Else
             _businessMode = 4
@@ -526,7 +526,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeFourEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeFourEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles searchButtonPicture.MouseEnter
 
         If _businessMode = 4 Then
         Else
@@ -534,7 +534,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeFourLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeFourLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles searchButtonPicture.MouseLeave
         If _businessMode = 4 Then
         Else
             GetSearchButtonPicture().BackgroundImage = pic적립기본.BackgroundImage
@@ -542,11 +542,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnModeFourClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeFourClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles searchButtonPicture.MouseClick
 
     End Sub
 
-    Private Sub OnModeFourHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeFourHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles searchButtonPicture.MouseMove
 
         If _businessMode = 4 Then
         Else
@@ -554,7 +554,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeTwoHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeTwoHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles closeButtonPicture.MouseMove
 
         If _businessMode = 2 Then
         Else
@@ -568,7 +568,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnModeTwoEnter(ByVal sender As System.Object, _
-                                                    ByVal e As System.EventArgs)
+                                                    ByVal e As System.EventArgs) Handles closeButtonPicture.MouseEnter
         If _businessMode = 2 Then
         Else
             If _noticeCount > 0 Then
@@ -579,7 +579,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeTwoLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnModeTwoLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeButtonPicture.MouseLeave
         If _businessMode = 2 Then
         Else
             If _noticeCount > 0 Then
@@ -590,11 +590,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeTwoClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeTwoClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles closeButtonPicture.MouseClick
 
     End Sub
 
-    Private Sub OnModeTwoSelect(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeTwoSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles closeButtonPicture.Click
         If _businessMode = 2 Then
         Else
             _businessMode = 2
@@ -603,7 +603,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnSoundOneClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSoundOneClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles contentPanel5.MouseClick
         GetContentPanel5().BackgroundImage = pic판넬_소리_다니엘_배경.BackgroundImage
 
         ' Toggles between sound type 3 and 0. n설정_소리종류 is shared with the other sound button: the
@@ -618,15 +618,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         P설정_소리_판넬_초기화_2017(n설정_소리종류)
     End Sub
 
-    Private Sub OnSoundOneEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSoundOneEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles contentPanel5.MouseEnter
         GetContentPanel5().BackgroundImage = pic판넬_소리_다니엘_배경.BackgroundImage
     End Sub
 
-    Private Sub OnSoundOneLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSoundOneLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles contentPanel5.MouseLeave
         GetContentPanel5().BackgroundImage = GetSidePanel3().BackgroundImage
     End Sub
 
-    Private Sub OnSoundTwoClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSoundTwoClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles mapPanel4.MouseClick
         GetMapPanel4().BackgroundImage = GetButtonPanel2().BackgroundImage
 
         ' Toggles between sound type 1 and 0. It shares n설정_소리종류 with the first sound button in

@@ -207,7 +207,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnChargeHistoryClick(sender As Object, e As EventArgs)
+    Private Sub OnChargeHistoryClick(sender As Object, e As EventArgs) Handles GetPrintPictureBox2.Click
         상점_충전내역_보기_20180502(0)
     End Sub
 
@@ -223,7 +223,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnDeductHistoryClick(sender As Object, e As EventArgs)
+    Private Sub OnDeductHistoryClick(sender As Object, e As EventArgs) Handles GetSearchPictureBox.Click
         상점_차감내역_보기_20180502(0)
     End Sub
 
@@ -317,7 +317,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub KeyDown_Text_목적지_20171208(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub KeyDown_Text_목적지_20171208(ByVal sender As Object, ByVal e As EventArgs) Handles txt_목적지.KeyDown
 
         If GetReportBrowser().Visible = True And txt_목적지.Text = "" Then
 

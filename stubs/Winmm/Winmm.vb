@@ -1,15 +1,13 @@
 ' Stand-in for winmm.dll's mciSendString, the Windows multimedia (MCI) call MciPlayer plays its
-' sounds through. No Windows DLL can be loaded here, so the stand-in answers every command the way
-' winmm does when it cannot load a driver: error 266 (MCIERR_CANNOT_LOAD_DRIVER), with nothing
-' written to the return buffer.
+' sounds through. No Windows DLL or sound device can be had here: the stand-in takes every command
+' as done (0, no error) and plays nothing; a command that asks for a status gets an empty answer.
 Imports System.Text
 
 Namespace Media
 Friend Module Winmm
-    Public Const MCIERR_CANNOT_LOAD_DRIVER As Long = 266
-
     Public Function mciSendString(command As String, returnString As StringBuilder, returnLength As Integer, callback As IntPtr) As Long
-        Return MCIERR_CANNOT_LOAD_DRIVER
+        If returnString IsNot Nothing Then returnString.Length = 0
+        Return 0
     End Function
 End Module
 End Namespace

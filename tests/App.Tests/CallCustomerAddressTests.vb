@@ -1,29 +1,142 @@
+Imports System.Data.SqlClient
 Imports System.Reflection
+Imports LANVOLOR
+Imports Monitoring
 
+''' <summary>
+''' Incoming call, customer records, delivery district and fee (P2–P5) on the main order screen,
+''' opened as the login opens it (its default instance), with the fee rules they rest on.
+''' </summary>
 <Collection("program")>
 Public Class CallCustomerAddressTests
-    <Fact>
-    Public Sub Probe()
-        Dim log As New Text.StringBuilder
-        AddHandler Application.ThreadException, Sub(s, e) log.AppendLine("THREAD " & e.Exception.ToString())
-        Dim closer As New Timer With {.Interval = 300}
+    Private Const Store As String = "B상점"
+
+    Private Shared Function Screen() As frm_E상점주문지도포함_POS
+        SessionState.Title = Store
+        SessionState.사용자코드 = "B01"
+        Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+        If Not f.Visible Then
+            Answered(Sub() f.Show())
+            If IO.File.Exists("/tmp/jobsB/simulate") Then
+                f.고객관리항목초기화()
+                Dim fld = GetType(frm_E상점주문지도포함_POS).GetField("_districtButtons", BindingFlags.NonPublic Or BindingFlags.Instance)
+                fld.SetValue(f, IO.File.ReadAllLines("/tmp/jobsB/district_fields.txt").Select(Function(n) CType(GetType(frm_E상점주문지도포함_POS).GetProperty(n, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase).GetValue(f), Button)).ToArray())
+            End If
+        End If
+        Return f
+    End Function
+
+    ''' <summary>Runs the action while a timer answers every message box it opens; returns their texts.</summary>
+    Private Shared Function Answered(action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
-                                    For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If fm.Modal AndAlso Not TypeOf fm Is LANVOLOR.frm_E상점주문지도포함_POS Then log.AppendLine("MODAL " & fm.GetType().Name & " " & fm.Text) : fm.Close()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                        shown.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                        box.Close()
                                     Next
                                 End Sub
         closer.Start()
         Try
-            Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-            f.Show()
-            For i = 1 To 10
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Next
-            log.AppendLine("shown " & f.Visible)
-        Catch ex As Exception
-            log.AppendLine(ex.ToString())
+            action()
+            Application.DoEvents()
+        Finally
+            closer.Dispose()
         End Try
-        IO.File.WriteAllText("/tmp/jobsB/probe.txt", log.ToString())
+        Return shown
+    End Function
+
+    Private Shared Sub Raise(target As Object, onEvent As String, e As EventArgs)
+        target.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
+        Using cn As New SqlConnection("Data Source=127.0.0.1,1433;User ID=sa;Password=")
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomerSavedOnTheCustomerTabIsFoundByPhone()
+        Dim f = Screen()
+        f.MainTabs.SelectedIndex = 1
+        f.ContactPhoneBox.Text = "010-2000-3001"
+        f.TitleLabel5.Text = "서울 중구 세종대로 110"
+        f.CustomerPhoneBox.Text = "010-7000-8001"
+        Answered(Sub() f.ConfirmButton2.PerformClick())
+
+        f.scanInput.Text = "7000-8001"
+        Answered(Sub() Raise(f.scanInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
+
+        Assert.Equal(1, f.OrderGrid.RowCount)
+        Assert.Equal("010-7000-8001", f.CustomerPhoneBox.Text)
+        Assert.Equal("서울 중구 세종대로 110", f.TitleLabel5.Text)
+    End Sub
+    <Fact>
+    Public Sub PhoneTypedOnTheOrderTabStartsTheCallerLookup()
+        Dim f = Screen()
+        f.MainTabs.SelectedIndex = 0
+        f.SubTabs.SelectedIndex = 0
+        f.PhoneInput.Text = "010-5000-6001"
+        Answered(Sub() Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
+
+        Assert.Equal("010-5000-6001", SessionState.PhoneNumber)
+        Assert.Equal("", f.PhoneInput.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DistrictButtonsShowTheDeliveryAreasAndPickOne()
+        Dim f = Screen()
+        Execute("INSERT INTO SQL_배달구역_할증테이블_20220323 (동이름, SangHo_Code, Dang, indexnum) VALUES (@p0, @p1, '0', '1')", "나정동", Store)
+        SessionState.DeliveryAreas = "가락동,나정동,다산동"
+        SessionState.m_sNowAddressChange = "가락동"
+        DeliveryConfig.ConnectionConfig.RetryCount = 1
+        f.MainTabs.SelectedIndex = 0
+        Answered(Sub() Raise(f.animationTimer, "OnTick", EventArgs.Empty))
+
+        Assert.Equal({"가락동", "나정동", "다산동"}, f.PaymentCombo.Items.Cast(Of String)())
+        Assert.Equal("나정동", f.secondaryButton2.Text)
+
+        Answered(Sub()
+                     Raise(f.secondaryButton2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     f.secondaryButton2.PerformClick()
+                 End Sub)
+        Assert.Equal("나정동", f.CustomerComboBox.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DistrictGivesItsFeeOnTheMapSearch()
+        Dim f = Screen()
+        Execute("INSERT INTO O_SangHosData_배달구역내용 (SangHo_Code, Dang, indexnum, 구역순번, 동이름, 금액) VALUES (@p0, '0', '1', '1', @p1, 3500)", Store, "라온동")
+        SessionState.Index = 1
+        Accounting.PayCalculator.SurchargeActive = 0
+        Answered(Sub() f.동설정불러오기_설정화면초기화_대리점구역_우선요금제())
+        f.MainTabs.SelectedIndex = 0
+        f.CustomerComboBox.Text = "라온동"
+        f.AddressTextBox.Text = "37.5665|126.9780"
+        Answered(Sub() f.searchButton2.PerformClick())
+
+        Assert.Equal(3500, SessionState.CalculatedFee)
+        Assert.Equal("3,500", f.MapLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddressSplitsIntoItsDistrictAndLotNumber()
+        Dim f = Screen()
+        f.CustomerComboBox.Items.Clear()
+        f.CustomerComboBox.Items.AddRange({"논현동", "역삼동"})
+        Dim dong = "", lot = ""
+
+        f.동이름_주소_번지구분하기("서울 강남구 역삼동 823-1", dong, lot)
+        Assert.Equal(("역삼동", "823-1"), (dong, lot))
+
+        f.동이름_주소_번지구분하기("서울 중구 태평로1가 31", dong, lot)
+        Assert.Equal(("", ""), (dong, lot))
     End Sub
 End Class
