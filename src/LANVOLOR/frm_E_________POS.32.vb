@@ -210,7 +210,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 If reader.Read Then
                     L_상점현재잔액 = CLng(reader.Item("업체남은금액"))
-                    GetOrderDateLabel().Text = Format(lReceiveMoneySum, "#,##0")
+                    GetOrderDateLabel().Text = Format(L_상점현재잔액, "#,##0")
                 End If
 
                 SqlConnections.DbConnection1.CloseReader(connection_S_POS, reader)

@@ -77,6 +77,7 @@ Public Class AxSerialPortMonitorAx
     Private _stream As Stream
     Private _context As SynchronizationContext
     Private _sniffing As Boolean
+    Private _startLength As Long
 
     ''' <summary>Kept for the designer; the stand-in has no ActiveX state to restore.</summary>
     Public Property OcxState As System.Windows.Forms.AxHost.State
@@ -118,6 +119,7 @@ Public Class AxSerialPortMonitorAx
             _context = Nothing
         End If
 
+        _startLength = New FileInfo(watchPath).Length
         _sniffing = True
         _watchThread = New Thread(Sub() Watch(watchPath))
         _watchThread.IsBackground = True
@@ -155,7 +157,7 @@ Public Class AxSerialPortMonitorAx
             Dim buf(4095) As Byte
             If _stream.CanSeek Then
                 ' A plain file: only what is appended after Start is sent to the printer.
-                Dim position As Long = _stream.Length
+                Dim position As Long = _startLength
                 While _sniffing
                     Dim length As Long = _stream.Length
                     If length < position Then position = 0

@@ -146,9 +146,7 @@ Public Class CaptureTests
             Capture.GetDataXml()
         End While
         If withPort Then File.WriteAllBytes(PortFile, {}) Else File.Delete(PortFile)
-        Dim started = Capture.InitSerialOnly()
-        Pump(300)
-        Return started
+        Return Capture.InitSerialOnly()
     End Function
 
     ''' <summary>A receipt as a delivery app sends it: ESC @, the text in code page 949, a cut.</summary>

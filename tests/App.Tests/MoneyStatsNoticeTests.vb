@@ -1,106 +1,169 @@
+Imports System.Globalization
 Imports System.Reflection
-Imports System.Data.SqlClient
+Imports LANVOLOR
+Imports Monitoring
 
+''' <summary>
+''' The order screen's jobs P12 (prepaid money), P13 (payment statistics) and P14 (notices), each
+''' started at the control or timer the screen wires, on the main screen the login shows. The
+''' program writes and reads its date texts the way the Korean Windows it runs on formats them, so
+''' these tests run under ko-KR and put the thread's culture back afterwards.
+''' </summary>
 <Collection("program")>
 Public Class MoneyStatsNoticeTests
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    Implements IDisposable
+
+    Const Title As String = "5120"
+    Private ReadOnly _culture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Private ReadOnly _main As frm_E상점주문지도포함_POS
+
+    Public Sub New()
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ko-KR")
+        _main = LoginSteps.LogIn(Title, "e5120", "e5120pw")
+        SessionState.Title = Title
+        Bootstrap.Initializer.SecondCount = 0
     End Sub
 
-    Private Shared Sub Sql(text As String, ParamArray values As Object())
-        Using c As New SqlConnection("Data Source=127.0.0.1,1433;User ID=sa;Password=")
-            c.Open()
-            Using cmd As New SqlCommand(text, c)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Bootstrap.Initializer.SecondCount = 0
+        Threading.Thread.CurrentThread.CurrentCulture = _culture
     End Sub
 
-    ''' Closes the first dialog of the given type (or message box) that opens, after running act on it.
-    Private Shared Function OnDialog(typeName As String, act As Action(Of Form)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each o As Form In Application.OpenForms
-                                   If o.GetType().Name = typeName AndAlso o.Visible Then
-                                       t.Stop()
-                                       log.AppendLine("dialog " & typeName)
-                                       act(o)
-                                       Return
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
+    ''' <summary>Raises a control's or timer's event the way a click or tick does.</summary>
+    Private Shared Sub Raise(target As Object, onEvent As String, Optional args As EventArgs = Nothing)
+        args = If(args, EventArgs.Empty)
+        target.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action and lists the modal windows it opened (a message box as its text, any other
+    ''' window by its class); each is closed, or handed to answer first when answer takes it.
+    ''' </summary>
+    Private Shared Function Dialogs(action As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
+        Dim opened As New List(Of String)
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                        Dim isMessage = box.GetType().Name = "MessageBoxForm"
+                                        opened.Add(If(isMessage, "message: " & LoginSteps.BoxText(box), box.GetType().Name))
+                                        If isMessage OrElse answer Is Nothing OrElse Not answer(box) Then box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            action()
+            Application.DoEvents()
+        Finally
+            closer.Dispose()
+        End Try
+        Return opened
     End Function
 
-    Shared log As New Logger
+    Private Shared Function Today(Optional format As String = "yyyy-MM-dd") As String
+        Return Now.ToString(format, CultureInfo.InvariantCulture)
+    End Function
+
+    ' ---- P12 prepaid money ----
 
     <Fact>
-    Public Sub Probe()
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("ko-KR")
-        AddHandler Application.ThreadException, Sub(s, e) log.AppendLine("THREAD " & e.Exception.ToString())
-        Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        log.AppendLine("start " & CStr(Now))
-        Try
-            f.Show()
-            Application.DoEvents()
-            log.AppendLine("shown " & f.Visible)
-        Catch ex As Exception
-            log.AppendLine("SHOW " & ex.ToString())
-        End Try
-        Monitoring.SessionState.Title = "E12"
-        Monitoring.SessionState.AccountCode = "E12acct"
-        Monitoring.SessionState.gTALMETRA_Code = "TM"
-        Monitoring.SessionState.UserId = "u1"
-        Sql("INSERT INTO LGT_IN_MONEY_0000 (sbc, Save_Money) VALUES (@p0, @p1)", "E12acct", 50000)
-        Sql("INSERT INTO LGT_OUT_MONEY_0000 (sbc, out_Money, use_div, a_pay_send) VALUES (@p0, @p1, 'Y03', '1')", "E12acct", 12000)
-        Sql("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('admin', @p0, 'TM\E12', 'hello', 0)", Format(Now, "yyyy-MM-dd HH:mm:ss"))
-        Sql("INSERT INTO 업체잔액내역 (업체남은금액, 업체랜번호, 업체구분, 순번) VALUES ('77000', 5, 4712, '1')")
-        Sql("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G1', '4712', @p0, 'popup notice')", Format(Now, "yyyy-MM-dd HH:mm:ss"))
-        Sql("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('x')")
-        Sql("CREATE TABLE POS주문내역 (접수일자 NVARCHAR(20), 전체금액 INT, 신용카드금액 INT, 현금영수증금액 INT, 쿠폰금액 INT, 매장코드 NVARCHAR(20), 가맹번호 NVARCHAR(20), 접수일시 NVARCHAR(30))")
-        Sql("CREATE TABLE POS주문내역_이력 (접수일자 NVARCHAR(20), 전체금액 INT, 신용카드금액 INT, 현금영수증금액 INT, 쿠폰금액 INT, 매장코드 NVARCHAR(20), 가맹번호 NVARCHAR(20), 접수일시 NVARCHAR(30))")
-        Sql("INSERT INTO POS주문내역 VALUES (@p0, 10000, 0, 0, 2000, '4712', '', '')", Format(Now, "yyyy-MM-dd"))
-        Sql("INSERT INTO POS주문내역_이력 VALUES (@p0, 5000, 0, 0, 1000, '4712', '', '')", Format(Now, "yyyy-MM-dd"))
-        Dim steps As New List(Of KeyValuePair(Of String, Action)) From {
-            New KeyValuePair(Of String, Action)("Push", Sub()
-                                                            Monitoring.SessionState.Title = "4712"
-                                                            Monitoring.SessionState.gono_S = "5"
-                                                            Monitoring.SessionState.GBN_WebSmsSend = "G1"
-                                                            Bootstrap.Initializer.SecondCount = 0
-                                                            f.CodeMaskBox.Text = Format(Now, "yyyy-MM-dd")
-                                                            Raise(f.ClockTimer2, "OnTick", EventArgs.Empty)
-                                                            log.AppendLine("balance=" & f.OrderDateLabel.Text & " popup=" & f.HeaderPanel4.Visible & " text=" & f.NoticeTextBox.Text)
-                                                        End Sub),
-            New KeyValuePair(Of String, Action)("Badge", Sub()
-                                                             Raise(f.lbl_공지사항온갯수, "OnClick", EventArgs.Empty)
-                                                             log.AppendLine("count=" & f.lbl_공지사항온갯수.Text & " vis=" & f.lbl_공지사항온갯수.Visible)
-                                                         End Sub),
-            New KeyValuePair(Of String, Action)("Coupon", Sub()
-                                                              Monitoring.SessionState.RD_AREA_POSDB = ""
-                                                              f.DateTextBox.Text = Format(Now, "yyyy-MM")
-                                                              f.CouponMonthBox.Text = Format(Now, "yyyy-MM-")
-                                                              f.MonthPicker.Value = Now.AddDays(-1)
-                                                              log.AppendLine("shipping=" & f.ShippingGrid.RowCount & " daily=" & f.CouponSummaryGrid.RowCount)
-                                                              If f.ShippingGrid.RowCount > 0 Then log.AppendLine(String.Join("|", f.ShippingGrid.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))
-                                                          End Sub)
-        }
-        For Each s In steps
-            Try
-                s.Value.Invoke()
-                Application.DoEvents()
-                log.AppendLine(s.Key & " ok")
-            Catch ex As Exception
-                log.AppendLine(s.Key & " " & ex.ToString())
-            End Try
+    Public Sub TopUpFromTheBalanceLabelShowsTheAccountBalanceLessTheCountedUse()
+        Bootstrap.Initializer.SecondCount = 1
+        SessionState.AccountCode = "E5120ACC"
+        LoginSteps.Execute("INSERT INTO LGT_IN_MONEY_0000 (sbc, Save_Money) VALUES ('E5120ACC', 50000)")
+        ' Only use of kind Y03 sent as 1 or 4 counts, booked to the account or to the store title.
+        For Each use In {({"E5120ACC", "12000", "Y03", "1"}), ({"5120", "4000", "Y03", "4"}), ({"E5120ACC", "7000", "Y03", "2"}), ({"E5120ACC", "9000", "Y01", "1"}), ({"OTHER", "5000", "Y03", "1"})}
+            LoginSteps.Execute("INSERT INTO LGT_OUT_MONEY_0000 (sbc, out_Money, use_div, a_pay_send) VALUES (@p0, @p1, @p2, @p3)", use(0), CInt(use(1)), use(2), use(3))
         Next
+
+        Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
+
+        Assert.Equal({"FRM_25_상점포인트_페이링_카드충전2025"}, opened)
+        Assert.Equal("34,000", _main.TitleLabel3.Text)
     End Sub
-    Class Logger
-        Sub AppendLine(t As String)
-            IO.File.AppendAllText("/tmp/jobsE/probe/probe.txt", t & vbLf)
-        End Sub
-    End Class
+
+    <Fact>
+    Public Sub ChargeLabelWithoutPosLinkOrForANewCardOpensNoTopUp()
+        ' Not linked to the POS: only the contact message, no charge dialog.
+        Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
+        Assert.Single(opened)
+        Assert.Contains("포스(pos) 연결이 안되어있는 상태입니다", opened(0))
+
+        ' Adding a card in the top-up dialog leads to the card application; left unfinished, a message follows.
+        Bootstrap.Initializer.SecondCount = 1
+        opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"),
+                         Function(box)
+                             If box.GetType().Name <> "FRM_25_상점포인트_페이링_카드충전2025" Then Return False
+                             CType(box.Controls.Find("Btn_카드추가등록2", True).Single(), Button).PerformClick()
+                             Return True
+                         End Function)
+        Assert.Equal(3, opened.Count)
+        Assert.Equal("FRM_25_상점포인트_페이링_카드충전2025", opened(0))
+        Assert.Equal("Frm_25_상점카드충전_페이링_신청작성", opened(1))
+        Assert.StartsWith("message: ", opened(2))
+    End Sub
+
+    <Fact>
+    Public Sub StoreBalanceOutsideTheVirtualAccountIsTheLatestRemainderRead()
+        SessionState.gono_S = "77"
+        LoginSteps.Execute("INSERT INTO 업체잔액내역 (업체남은금액, 업체랜번호, 업체구분, 순번) VALUES ('40000', 77, 5120, '1'), ('52000', 77, 5120, '2'), ('99000', 78, 5120, '3')")
+
+        _main.상점잔액보기(0, 0)
+
+        Assert.Equal("52,000", _main.OrderDateLabel.Text)
+    End Sub
+
+    ' ---- P13 payment statistics ----
+
+    <Fact>
+    Public Sub KovanTotalsOpenFromTheStatisticsTabAndTheScreenReturnsToOrders()
+        Dim opened = Dialogs(Sub() _main.IntegratedManagerButton.PerformClick())
+
+        Assert.True(opened.Contains("Frm_KOvan통합관리"), String.Join(", ", opened))
+        Assert.Equal(0, _main.MainTabs.SelectedIndex)
+    End Sub
+
+    ' ---- P14 notices ----
+
+    <Fact>
+    Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirstAndCounted()
+        SessionState.gTALMETRA_Code = "TM"
+        SessionState.UserId = "e5120u"
+        Dim code = "TM\" & Title
+        ' From 0 to 7 o'clock the list starts at the very end of the box's date, otherwise at its start.
+        Dim at = Today() & If(Now.Hour <= 7, " 23:59:59.999", " 10:00:00")
+        LoginSteps.Execute("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('agency', @p0, @p1, 'read one', 1), ('agency', @p0, @p1, 'new one', 0), ('agency', @p0, 'TM\9999', 'other store', 0), ('agency', @p2, @p1, 'yesterday', 0)",
+                           at, code, Now.AddDays(-1).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & " 10:00:00")
+        ' The notice window is the date the start-up put into these boxes.
+        _main.PhoneTextBox.Text = Today()
+        _main.AmountTextBox2.Text = Today()
+
+        Dialogs(Sub() Raise(_main.IdleTimer, "OnTick"))
+
+        Dim listed = _main.OrderGrid4.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("u_message").Value)).ToList()
+        Assert.Equal({"new one", "read one"}, listed)
+        Assert.Equal(Color.FromArgb(192, 255, 192), _main.OrderGrid4.Rows(0).Cells(0).Style.BackColor)
+        Assert.Equal(Color.White, _main.OrderGrid4.Rows(1).Cells(0).Style.BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub NoticeBadgeShowsTheStoreNoticeMarksItReadAndCounts()
+        SessionState.GBN_WebSmsSend = "G5120"
+        LoginSteps.Execute("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G5120', @p0, @p1, 'closing early today')", Title, Today() & " 09:00:00")
+        LoginSteps.Execute("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('e5120')")
+        Dim lastNumber = New SqlClient.SqlCommand("SELECT MAX(번호) FROM OD_전화주문서", New SqlClient.SqlConnection(LoginSteps.ConnectionString))
+        lastNumber.Connection.Open()
+        Dim expected = CStr(lastNumber.ExecuteScalar())
+        lastNumber.Connection.Close()
+        _main.CodeMaskBox.Text = Today()
+
+        Dialogs(Sub() Raise(_main.lbl_공지사항온갯수, "OnClick"))
+
+        Assert.Equal("closing early today", _main.NoticeTextBox.Text)
+        Assert.Equal(expected, _main.lbl_공지사항온갯수.Text)
+        Dim marks = New SqlClient.SqlCommand("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @t AND 이름 = '공지확인'", New SqlClient.SqlConnection(LoginSteps.ConnectionString))
+        marks.Parameters.AddWithValue("@t", Title)
+        marks.Connection.Open()
+        Assert.True(CInt(marks.ExecuteScalar()) >= 1)
+        marks.Connection.Close()
+    End Sub
 End Class

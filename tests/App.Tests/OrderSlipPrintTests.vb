@@ -74,10 +74,17 @@ Public Class OrderSlipPrintTests
         AddHandler Application.ThreadException, Sub(s, e) LoopErrors.Add(e.Exception)
     End Sub
 
-    ''' <summary>The order screen as the login shows it: its default instance.</summary>
+    ''' <summary>
+    ''' The order screen as the login shows it: its default instance. Its start-up (P1) is tested
+    ''' elsewhere; an error it raises is kept with the others, and the screen is used as shown.
+    ''' </summary>
     Private Shared Function Screen() As frm_E상점주문지도포함_POS
         Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        If Not f.Visible Then f.Show()
+        Try
+            If Not f.Visible Then f.Show()
+        Catch ex As Exception
+            LoopErrors.Add(ex)
+        End Try
         Application.DoEvents()
         Return f
     End Function
@@ -101,13 +108,10 @@ Public Class OrderSlipPrintTests
     ''' Today's slip list as the screen shows it after loading (its SQL is hidden, so the test
     ''' binds the rows): the refresh that follows every slip change works on these columns.
     ''' </summary>
-    Private Shared Sub TodaysList(f As frm_E상점주문지도포함_POS, ParamArray rows As Object()())
+    Private Shared Sub TodaysList(f As frm_E상점주문지도포함_POS)
         Dim t As New DataTable
-        For Each c In {"번호", "순서", "상태", "마트고객번호", "마트상품고객매칭번호", "시간", "지연", "자동접수"}
+        For Each c In {"번호", "상태", "시간", "지연", "자동접수"}
             t.Columns.Add(c)
-        Next
-        For Each r In rows
-            t.Rows.Add(r)
         Next
         f.OrderListGrid.DataSource = t
         Application.DoEvents()
