@@ -5,7 +5,7 @@ Imports Monitoring
 
 ''' <summary>
 ''' Incoming call, customer records, delivery district and fee (P2–P5) on the main order screen,
-''' opened as the login opens it (its default instance), with the fee rules they rest on.
+''' opened as the login opens it (its default instance), and the address split they rest on.
 ''' </summary>
 <Collection("program")>
 Public Class CallCustomerAddressTests
@@ -17,22 +17,15 @@ Public Class CallCustomerAddressTests
         Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
         If Not f.Visible Then
             Answered(Sub() f.Show())
-            If IO.File.Exists("/tmp/jobsB/simulate") Then
-                f.고객관리항목초기화()
-                Dim fld = GetType(frm_E상점주문지도포함_POS).GetField("_districtButtons", BindingFlags.NonPublic Or BindingFlags.Instance)
-                fld.SetValue(f, IO.File.ReadAllLines("/tmp/jobsB/district_fields.txt").Select(Function(n) CType(GetType(frm_E상점주문지도포함_POS).GetProperty(n, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase).GetValue(f), Button)).ToArray())
-            End If
         End If
         Return f
     End Function
 
-    ''' <summary>Runs the action while a timer answers every message box it opens; returns their texts.</summary>
-    Private Shared Function Answered(action As Action) As List(Of String)
-        Dim shown As New List(Of String)
+    ''' <summary>Runs the action while a timer closes every message box it opens.</summary>
+    Private Shared Sub Answered(action As Action)
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
                                     For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                        shown.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                                         box.Close()
                                     Next
                                 End Sub
@@ -43,8 +36,7 @@ Public Class CallCustomerAddressTests
         Finally
             closer.Dispose()
         End Try
-        Return shown
-    End Function
+    End Sub
 
     Private Shared Sub Raise(target As Object, onEvent As String, e As EventArgs)
         target.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})

@@ -116,7 +116,7 @@ Public Class MoneyStatsNoticeTests
 
     <Fact>
     Public Sub KovanTotalsOpenFromTheStatisticsTabAndTheScreenReturnsToOrders()
-        Dim opened = Dialogs(Sub() _main.IntegratedManagerButton.PerformClick())
+        Dim opened = Dialogs(Sub() Raise(_main.IntegratedManagerButton, "OnClick"))
 
         Assert.True(opened.Contains("Frm_KOvan통합관리"), String.Join(", ", opened))
         Assert.Equal(0, _main.MainTabs.SelectedIndex)
@@ -125,7 +125,7 @@ Public Class MoneyStatsNoticeTests
     ' ---- P14 notices ----
 
     <Fact>
-    Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirstAndCounted()
+    Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirst()
         SessionState.gTALMETRA_Code = "TM"
         SessionState.UserId = "e5120u"
         Dim code = "TM\" & Title
@@ -150,20 +150,29 @@ Public Class MoneyStatsNoticeTests
         SessionState.GBN_WebSmsSend = "G5120"
         LoginSteps.Execute("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G5120', @p0, @p1, 'closing early today')", Title, Today() & " 09:00:00")
         LoginSteps.Execute("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('e5120')")
-        Dim lastNumber = New SqlClient.SqlCommand("SELECT MAX(번호) FROM OD_전화주문서", New SqlClient.SqlConnection(LoginSteps.ConnectionString))
-        lastNumber.Connection.Open()
-        Dim expected = CStr(lastNumber.ExecuteScalar())
-        lastNumber.Connection.Close()
+        Dim lastNumber = CStr(Scalar("SELECT MAX(번호) FROM OD_전화주문서"))
+        Dim marks = CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title))
         _main.CodeMaskBox.Text = Today()
+        ' No notice counted yet, so the badge reads the notice here instead of switching to the notice tab.
+        GetType(frm_E상점주문지도포함_POS).GetField("_noticeCount", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(_main, 0)
 
         Dialogs(Sub() Raise(_main.lbl_공지사항온갯수, "OnClick"))
 
         Assert.Equal("closing early today", _main.NoticeTextBox.Text)
-        Assert.Equal(expected, _main.lbl_공지사항온갯수.Text)
-        Dim marks = New SqlClient.SqlCommand("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @t AND 이름 = '공지확인'", New SqlClient.SqlConnection(LoginSteps.ConnectionString))
-        marks.Parameters.AddWithValue("@t", Title)
-        marks.Connection.Open()
-        Assert.True(CInt(marks.ExecuteScalar()) >= 1)
-        marks.Connection.Close()
+        Assert.Equal(marks + 1, CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title)))
+        ' The count shown is the number of the last notice row read.
+        Assert.Equal(lastNumber, _main.lbl_공지사항온갯수.Text)
     End Sub
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlClient.SqlConnection(LoginSteps.ConnectionString)
+            cn.Open()
+            Using cmd As New SqlClient.SqlCommand(sql, cn)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
 End Class
