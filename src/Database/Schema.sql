@@ -656,6 +656,30 @@ CREATE TABLE [POS_GRAC_E] (
 )
 GO
 
+CREATE TABLE [POS주문내역] (
+    [접수일자] NVARCHAR(255) NULL,
+    [접수일시] NVARCHAR(255) NULL,
+    [매장코드] NVARCHAR(255) NULL,
+    [가맹번호] NVARCHAR(255) NULL,
+    [전체금액] INT NULL,
+    [신용카드금액] INT NULL,
+    [현금영수증금액] INT NULL,
+    [쿠폰금액] INT NULL
+)
+GO
+
+CREATE TABLE [POS주문내역_이력] (
+    [접수일자] NVARCHAR(255) NULL,
+    [접수일시] NVARCHAR(255) NULL,
+    [매장코드] NVARCHAR(255) NULL,
+    [가맹번호] NVARCHAR(255) NULL,
+    [전체금액] INT NULL,
+    [신용카드금액] INT NULL,
+    [현금영수증금액] INT NULL,
+    [쿠폰금액] INT NULL
+)
+GO
+
 CREATE TABLE [push_mt_log] (
     [PUSH_USED_YN] NVARCHAR(255) NULL,
     [AGENT_CODE] NVARCHAR(255) NULL,

@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 #End Region
 #End Region
 
-    Private Sub OnCustomerRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinesGrid.DoubleClick
+    Private Sub OnCustomerRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinesGrid.CellDoubleClick
         Dim lv_index As Integer
 
         If GetPrintButton7().Visible = True Then GetPrintButton7().Visible = False

@@ -653,6 +653,8 @@ Public Class Frm_0_암호입력_상점
 
                 ValueConverter.IE종료()
             End If
+            ' The search above left 방식 at its last entry; the settings give it back for the next try.
+            환경설정자료읽기()
             Me.PasswordTextBox.Text = ""
             MsgBox("접속 코드 혹은 암호가 맞지않습니다", vbCritical)
 

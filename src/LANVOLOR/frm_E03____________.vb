@@ -242,7 +242,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub btn카드한달_Click(sender As Object, e As EventArgs)
+    Private Sub btn카드한달_Click(sender As Object, e As EventArgs) Handles RefreshInfoButton.Click
         결제내역_카드_한달_통계내역보기_()
         일자별_카드사용_통계리스트()
     End Sub

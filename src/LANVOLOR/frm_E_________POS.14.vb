@@ -169,7 +169,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnCashCardHistoryClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCashCardHistoryClick(ByVal sender As Object, ByVal e As EventArgs) Handles orderTabControl.SelectedIndexChanged
         현금카드_결재내역조회하기()
     End Sub
     Sub 현금_결재내역조회하기()

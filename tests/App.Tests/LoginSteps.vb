@@ -33,9 +33,13 @@ Public Module LoginSteps
         Inserted.Add(id)
     End Sub
 
-    ''' <summary>Inserts the store (once per id) and logs in with it; returns the main screen.</summary>
+    ''' <summary>
+    ''' Inserts the store (once per id) and logs in with it; returns the main screen the login made
+    ''' (a new one: an earlier default instance is disposed first).
+    ''' </summary>
     Public Function LogIn(title As String, id As String, password As String) As frm_E상점주문지도포함_POS
         If Not Inserted.Contains(id) Then InsertStore(title, id, password)
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim screen = OpenLogin()
         Answered(Sub() Confirm(screen, id, password))
         Return Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
@@ -43,6 +47,8 @@ Public Module LoginSteps
 
     ''' <summary>The login screen as the program's start shows it: a new default instance, loaded.</summary>
     Public Function OpenLogin() As Frm_0_암호입력_상점
+        ' The program starts in its folder, where the install folders are.
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Global.My.MyProject.Forms.Frm_0_암호입력_상점 = Nothing
         Dim screen = Global.My.MyProject.Forms.Frm_0_암호입력_상점
         Answered(Sub() screen.Show())
@@ -54,6 +60,8 @@ Public Module LoginSteps
         screen.IdTextBox.Text = id
         screen.PasswordTextBox.Text = password
         screen.ConfirmButton.PerformClick()
+        ' A login moves the working folder to the program's folder, here the test run's shadow copy.
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
     End Sub
 
     ''' <summary>

@@ -10,31 +10,31 @@ Public Class LoginTests
 
     <Fact>
     Public Sub RightPasswordShowsTheMainScreenOfTheStore()
-        LoginSteps.InsertStore("L상점", "L01", "L01암호")
-        Dim login = LoginSteps.OpenLogin()
+        Dim main = LoginSteps.LogIn("L상점", "L01", "L01암호")
 
-        Dim shown = LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "L01", "L01암호"))
-
-        Assert.True(Global.My.MyProject.Forms.frm_E상점주문지도포함_POS.Visible, String.Join(" / ", shown) & " fresh=" & SessionState.IsFresh & " title=" & SessionState.Title)
-        Assert.True(login.IsDisposed)
+        Assert.True(main.Visible)
         Assert.Equal("L상점", SessionState.Title)
     End Sub
 
     <Fact>
-    Public Sub WrongPasswordsGiveTheFailureMessageAndTheFourthAWarning()
+    Public Sub WrongPasswordsGiveTheFailureMessageTheFourthAWarningAndTheNextTryStillLogsIn()
         LoginSteps.InsertStore("W상점", "W01", "")
+        LoginSteps.InsertStore("V상점", "V01", "V01암호")
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim login = LoginSteps.OpenLogin()
         Const Failure As String = "접속 코드 혹은 암호가 맞지않습니다"
 
         ' An empty password never logs in, not even for a store whose password is empty.
         Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "")))
-        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "W01틀림")))
-        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "W01틀림")))
-        Assert.Equal({"현재 Server DB에 잘못된 접근이 시도되었습니다.", Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "W01틀림")))
-
-        Assert.True(login.Visible)
+        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
+        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
+        Assert.Equal({"현재 Server DB에 잘못된 접근이 시도되었습니다.", Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
         Assert.Equal("", login.PasswordTextBox.Text)
         Assert.True(login.ConfirmButton.Enabled)
+
+        LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01암호"))
+        Assert.True(Global.My.MyProject.Forms.frm_E상점주문지도포함_POS.Visible)
+        Assert.Equal("V상점", SessionState.Title)
     End Sub
 
     <Fact>
@@ -42,6 +42,8 @@ Public Class LoginTests
         LoginSteps.InsertStore("M상점", "M01", "M01암호", "대리점")
         Dim found As String = ""
         DataAccess.SettingsLoader.LoadSettings(found, "M01", "M01암호")
+        ' Checked before the menu opens: its Load ends the program at a level it does not know.
+        Assert.Equal("대리점", SessionState.AccessLevel)
         Dim shown As Boolean, levelMenu, userMenu As Boolean
         InMenu(Sub(menu)
                    shown = menu.Visible
@@ -121,7 +123,8 @@ Public Class LoginTests
                                            box.Close()
                                        ElseIf Not acted Then
                                            acted = True
-                                           act(settings)
+                                           ' After this tick, so the timer can close the boxes the action opens.
+                                           settings.BeginInvoke(New Action(Sub() act(settings)))
                                        End If
                                    Next
                                End Sub

@@ -164,6 +164,20 @@ Public Class MoneyStatsNoticeTests
         Assert.Equal(lastNumber, _main.lbl_공지사항온갯수.Text)
     End Sub
 
+    <Fact>
+    Public Sub NoticeWriterOpensFromTheMenuForTheBranchOnly()
+        Dim item = Global.My.MyProject.Forms.MDIMenu.대리점공지사항발송ToolStripMenuItem
+        Dim level = SessionState.AccessLevel
+        Try
+            SessionState.AccessLevel = "대리점"
+            Assert.Equal({"message: 접근 권한이 없습니다."}, Dialogs(Sub() item.PerformClick()))
+            SessionState.AccessLevel = "지사"
+            Assert.Equal({"frm_공지작성"}, Dialogs(Sub() item.PerformClick()))
+        Finally
+            SessionState.AccessLevel = level
+        End Try
+    End Sub
+
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
         Using cn As New SqlClient.SqlConnection(LoginSteps.ConnectionString)
             cn.Open()
