@@ -108,7 +108,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnNoticeRowSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles OrderGrid4.SelectionChanged
+    Private Sub OnNoticeRowSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles OrderGrid4.Click
         On Error Resume Next
         GetAddressTextBox().Text = OrderGrid4.CurrentRow.Cells(11).Value.ToString()
 

@@ -16,8 +16,12 @@ Public Class MoneyStatsNoticeTests
     Const Title As String = "5120"
     Private ReadOnly _culture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
     Private ReadOnly _main As frm_E상점주문지도포함_POS
+    ''' <summary>The session values these tests set, put back afterwards for the tests that follow.</summary>
+    Private Shared ReadOnly Kept As String() = {"Title", "AccountCode", "gono_S", "gTALMETRA_Code", "UserId", "GBN_WebSmsSend", "AccessLevel"}
+    Private ReadOnly _kept As Object()
 
     Public Sub New()
+        _kept = Kept.Select(Function(n) GetType(SessionState).GetField(n).GetValue(Nothing)).ToArray()
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ko-KR")
         _main = LoginSteps.LogIn(Title, "e5120", "e5120pw")
         SessionState.Title = Title
@@ -25,6 +29,9 @@ Public Class MoneyStatsNoticeTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For i = 0 To Kept.Length - 1
+            GetType(SessionState).GetField(Kept(i)).SetValue(Nothing, _kept(i))
+        Next
         Bootstrap.Initializer.SecondCount = 0
         Threading.Thread.CurrentThread.CurrentCulture = _culture
     End Sub
@@ -167,15 +174,10 @@ Public Class MoneyStatsNoticeTests
     <Fact>
     Public Sub NoticeWriterOpensFromTheMenuForTheBranchOnly()
         Dim item = Global.My.MyProject.Forms.MDIMenu.대리점공지사항발송ToolStripMenuItem
-        Dim level = SessionState.AccessLevel
-        Try
-            SessionState.AccessLevel = "대리점"
-            Assert.Equal({"message: 접근 권한이 없습니다."}, Dialogs(Sub() item.PerformClick()))
-            SessionState.AccessLevel = "지사"
-            Assert.Equal({"frm_공지작성"}, Dialogs(Sub() item.PerformClick()))
-        Finally
-            SessionState.AccessLevel = level
-        End Try
+        SessionState.AccessLevel = "대리점"
+        Assert.Equal({"message: 접근 권한이 없습니다."}, Dialogs(Sub() item.PerformClick()))
+        SessionState.AccessLevel = "지사"
+        Assert.Equal({"frm_공지작성"}, Dialogs(Sub() item.PerformClick()))
     End Sub
 
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
