@@ -6,137 +6,6 @@ Namespace Accounting
 ''' </summary>
 Partial Module PayCalculator
 
-    ''' <summary>
-    ''' The surcharge switch (0 or 1) that UpdateSurcharge, CalculateTimeSurcharge and the store
-    ''' path set and ApplySurcharge multiplies by SurchargeAmount.
-    ''' </summary>
-    Public Property CurrentSurchargeState As Integer
-        Get
-            Return SurchargeActive
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeActive = value
-        End Set
-    End Property
-
-    Public Property AdjustSign As Integer
-        Get
-            Return SurchargeActive
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeActive = value
-        End Set
-    End Property
-
-    Public Property PolicyMode As Integer
-        Get
-            Return SurchargeActive
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeActive = value
-        End Set
-    End Property
-
-    Public Property SurchargeRate As Integer
-        Get
-            Return SurchargeActive
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeActive = value
-        End Set
-    End Property
-
-    Public Property RateMode As Integer
-        Get
-            Return SurchargeActive
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeActive = value
-        End Set
-    End Property
-
-    ''' <summary>
-    ''' The surcharge amount (or summed percentage after CalculateTimeSurcharge) that goes with the
-    ''' switch above.
-    ''' </summary>
-    Public Property AdjustAmount As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    Public Property PolicyPoints As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    Public Property SurchargeUnit As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    Public Property BaseSurcharge As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    Public Property ExtraMinutes As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    Public Property SurchargeFee As Integer
-        Get
-            Return SurchargeAmount
-        End Get
-        Set(ByVal value As Integer)
-            SurchargeAmount = value
-        End Set
-    End Property
-
-    ''' <summary>
-    ''' The time-window state: 1 while a time window applies.
-    ''' </summary>
-    Public Property TimeSurchargeState As Integer
-        Get
-            Return RateState
-        End Get
-        Set(ByVal value As Integer)
-            RateState = value
-        End Set
-    End Property
-
-    ''' <summary>
-    ''' The amount ApplySurcharge last started from.
-    ''' </summary>
-    Public Property BaseFee As Long
-        Get
-            Return LastBaseAmount
-        End Get
-        Set(ByVal value As Long)
-            LastBaseAmount = value
-        End Set
-    End Property
-
     ' Call and rule numbers the screens hand to the fee calculation; ApplySurcharge logs them.
     Public FeeMode As Integer = 0
     Public Rate As Integer = 0
@@ -216,38 +85,12 @@ Partial Module PayCalculator
         Dim FlatSurcharge As Long
         Dim UseTimeSurcharge As Integer
         Dim TimeSurchargePerHour As Long
-
-        ''' <summary>
-        ''' The time window of the record is the start and end time it was loaded with.
-        ''' </summary>
-        Public ReadOnly Property TimeSurchargeStart As String
-            Get
-                Return StartTime
-            End Get
-        End Property
-
-        Public ReadOnly Property TimeSurchargeEnd As String
-            Get
-                Return EndTime
-            End Get
-        End Property
     End Structure
-
-    ''' <summary>
-    ''' The schedule of an account and campaign: LoadRates.
-    ''' </summary>
-    Public Sub LoadSurchargeSchedule(ByVal accountKey As String, ByVal campaignKey As String)
-        LoadRates(accountKey, campaignKey)
-    End Sub
 
     ''' <summary>
     ''' Night window, weekend and fixed units for a time of day: UpdateSurcharge.
     ''' </summary>
     Public Sub CheckSurchargeState(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
-        UpdateSurcharge(timeOfDay, callType, changed, count, units)
-    End Sub
-
-    Public Sub switch_orderConentBrandConfig(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
         UpdateSurcharge(timeOfDay, callType, changed, count, units)
     End Sub
 
@@ -258,42 +101,10 @@ Partial Module PayCalculator
         CalculateTimeSurcharge(changed, callType, applyBase)
     End Sub
 
-    Public Sub switch_orderConentDefaultConfig(ByRef changed As Boolean, ByVal callType As Integer, ByVal applyBase As Integer)
-        CalculateTimeSurcharge(changed, callType, applyBase)
-    End Sub
-
     ''' <summary>
     ''' An amount with the current surcharge applied: ApplySurcharge.
     ''' </summary>
     Public Sub AdjustFee(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub CalculateFee(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub CalculateDeduction(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub ApplyRate(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub ApplyExtraCharge(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub Calculate(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub CalculateFare(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
-    Public Sub ConvertAddDateTime(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
         ApplySurcharge(callId, finalAmount, amount)
     End Sub
 

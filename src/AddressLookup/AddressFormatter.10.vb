@@ -155,7 +155,7 @@ Partial Module AddressFormatter
                 End If
                 adjustedFee = 0
                 baseFee = SessionState.DeliveryFee
-                PayCalculator.Calculate(PayCalculator.Rate, adjustedFee, baseFee)
+                PayCalculator.ApplySurcharge(PayCalculator.Rate, adjustedFee, baseFee)
                 SessionState.DeliveryFee = adjustedFee
                 _rawAddress = StringTable.GetString(713326) & _pendingCount & _
                               StringTable.GetString(713332) & MatchIndex & _

@@ -149,15 +149,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         I_임시_할증상태 = 0
         I_임시_할증상태2 = 0
         '///////////////////////////////////////////////////
-        I_임시_할증상태 = Accounting.PayCalculator.CurrentSurchargeState
+        I_임시_할증상태 = Accounting.PayCalculator.SurchargeActive
         I_임시_할증상태2 = Accounting.PayCalculator.SurchargeState2
         I_임시_할증상태3 = Accounting.PayCalculator.SurchargeState3
         L_임시_할증금액 = Accounting.PayCalculator.SurchargeAmount
         '///////////////////////////////////////////////////
         '초기화
         '///////////////////////////////////////////////////
-        Accounting.PayCalculator.CurrentSurchargeState = 0
-        Accounting.PayCalculator.TimeSurchargeState = 0
+        Accounting.PayCalculator.SurchargeActive = 0
+        Accounting.PayCalculator.RateState = 0
         Accounting.PayCalculator.SurchargeAmount = 0
 
         Dim PL_임시_할증요금 As Long = Accounting.PayCalculator.SurchargeAmount
@@ -168,7 +168,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         '***********************************/************************************************
         If _reservationState.UseSaturday = 1 Then
             '///////////////////////////////////////////////////토요일시작
-            Accounting.PayCalculator.CurrentSurchargeState = 1
+            Accounting.PayCalculator.SurchargeActive = 1
             ' DayOfWeek counts Sunday as 0, Monday as 1 and Saturday as 6. The weekend surcharge
             ' runs from Saturday 07:00 until Monday 07:00.
             Dim WeekDay_int As Integer = DateTime.Now.DayOfWeek
@@ -196,7 +196,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ''전체 할증금액확인
         '***********************************/************************************************
         If _reservationState.UseFlatSurcharge = 1 Then
-            Accounting.PayCalculator.CurrentSurchargeState = 1
+            Accounting.PayCalculator.SurchargeActive = 1
             ' The flat surcharge is added on top of any weekend amount. Example: weekend 1000 plus
             ' flat 500 gives 1500.
             Accounting.PayCalculator.SurchargeAmount = Accounting.PayCalculator.SurchargeAmount + _reservationState.FlatSurcharge
@@ -206,12 +206,12 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' End earlier than start means the window crosses midnight. Example: with start 22:00
             ' and end 02:00, both 23:30 and 01:00 are surcharged, but 02:00 is not. In this branch
             ' the exact start time is not surcharged, because the test is > rather than >=.
-            If _reservationState.TimeSurchargeEnd < _reservationState.TimeSurchargeStart Then
+            If _reservationState.EndTime < _reservationState.StartTime Then
                 ' S_현재시간 is compared directly with the window bounds, so both must use the same
                 ' time format.
-                If S_현재시간 > _reservationState.TimeSurchargeStart Or S_현재시간 < _reservationState.TimeSurchargeEnd Then
-                    Accounting.PayCalculator.TimeSurchargeState = 1
-                    Accounting.PayCalculator.CurrentSurchargeState = 1
+                If S_현재시간 > _reservationState.StartTime Or S_현재시간 < _reservationState.EndTime Then
+                    Accounting.PayCalculator.RateState = 1
+                    Accounting.PayCalculator.SurchargeActive = 1
                     ' TimeSurchargePerHour is added once and is not multiplied by any number of
                     ' hours. Example: Sunday at 23:30 with 1000 weekend, 500 flat and 700 time
                     ' gives 2200.
@@ -220,9 +220,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
             Else
 
-                If S_현재시간 >= _reservationState.TimeSurchargeStart And S_현재시간 < _reservationState.TimeSurchargeEnd Then
-                    Accounting.PayCalculator.TimeSurchargeState = 1
-                    Accounting.PayCalculator.CurrentSurchargeState = 1
+                If S_현재시간 >= _reservationState.StartTime And S_현재시간 < _reservationState.EndTime Then
+                    Accounting.PayCalculator.RateState = 1
+                    Accounting.PayCalculator.SurchargeActive = 1
                     Accounting.PayCalculator.SurchargeAmount = Accounting.PayCalculator.SurchargeAmount + _reservationState.TimeSurchargePerHour
                 Else
 
@@ -230,7 +230,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
         End If
         '***********************************/************************************************
-        If Accounting.PayCalculator.CurrentSurchargeState <> I_임시_할증상태 Or I_임시_할증상태 <> Accounting.PayCalculator.CurrentSurchargeState Or L_임시_할증금액 <> Accounting.PayCalculator.SurchargeAmount Then
+        If Accounting.PayCalculator.SurchargeActive <> I_임시_할증상태 Or I_임시_할증상태 <> Accounting.PayCalculator.SurchargeActive Or L_임시_할증금액 <> Accounting.PayCalculator.SurchargeAmount Then
             PB_동읽기 = True
         End If
 

@@ -20,10 +20,11 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private IsResizing As Boolean
     Private ResizeStartY As Integer
 
-    <DllImport("urlmon.dll", EntryPoint:="CoInternetSetFeatureEnabled", ExactSpelling:=True)>
+    ' urlmon.dll can't be loaded here: the call goes through the stand-in in stubs/Urlmon/Urlmon.vb.
     <SuppressUnmanagedCodeSecurity>
     <SecurityCritical>
     Public Shared Function CoInternetSetFeatureEnabled(featureEntry As Integer, dwFlags As Integer, fEnable As Boolean) As Integer
+        Return Urlmon.CoInternetSetFeatureEnabled(featureEntry, dwFlags, fEnable)
     End Function
 
 #Region "묶음 콜 관련 코드"
@@ -112,8 +113,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If GetItemGrid.RowCount > 0 Then
             For r = 0 To GetItemGrid.RowCount - 1
-                strSuv = GetItemGrid.Rows(r).Cells("suv").Value.ToString.Trim
-                strCallName = GetItemGrid.Rows(r).Cells("call_name").Value.ToString.Trim
+                strSuv = GetItemGrid.Rows(r).Cells("콜번호").Value.ToString.Trim
+                strCallName = GetItemGrid.Rows(r).Cells("업체명").Value.ToString.Trim
                 strPay = Str(Val(GetItemGrid.Rows(r).Cells("pay").Value.ToString.Trim)).Trim & "원"
 
                 iFirst = False : If r = 0 Then iFirst = True
@@ -170,12 +171,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         For r = 0 To GetItemGrid.RowCount - 1
             If GetItemGrid.Rows(r).Cells(0).Value = True Then
                 iCnt = iCnt + 1
-                BundleCallIds(iCnt) = GetItemGrid.Rows(r).Cells("suv").Value
+                BundleCallIds(iCnt) = GetItemGrid.Rows(r).Cells("콜번호").Value
                 OrderNumbers(iCnt) = GetItemGrid.Rows(r).Cells("order_seq").Value '순서는 별도로 관리
 
-                iState = GetItemGrid.Rows(r).Cells("state").Value
+                iState = GetItemGrid.Rows(r).Cells("접수상태").Value
                 strCallTel = ""
-                lngSuv = GetItemGrid.Rows(r).Cells("suv").Value
+                lngSuv = GetItemGrid.Rows(r).Cells("콜번호").Value
 
                 strSQL = ""
                 If iState = 6 Then  'state

@@ -209,7 +209,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     '***************************************************************************************************************
     '***************************************************************************************************************
     '***************************************************************************************************************
-    Private Sub OnHistoryGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles SummaryGrid.CellMouseClick
+    Private Sub OnHistoryGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles SummaryGrid2.CellMouseClick
 
         Dim int_Select_X_ As Integer
         Dim int_Select_Y_ As Integer
@@ -225,10 +225,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Setting CurrentCell moves CurrentRow to the clicked row, so the next line reads the
         ' clicked row.
-        SummaryGrid.CurrentCell = SummaryGrid.Rows(int_Select_Y_).Cells(int_Select_X_)
+        SummaryGrid2.CurrentCell = SummaryGrid2.Rows(int_Select_Y_).Cells(int_Select_X_)
         ' Column 0 holds the date. Convert.ToString turns Nothing or DBNull into "", so blank rows
         ' stop at the next check.
-        Str선택된_일자 = Convert.ToString(SummaryGrid.CurrentRow.Cells(0).Value)
+        Str선택된_일자 = Convert.ToString(SummaryGrid2.CurrentRow.Cells(0).Value)
 
         If Str선택된_일자 = "" Then Return
 
@@ -263,7 +263,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         선택한_현금_일자_내역보기(Int일)
 
     End Sub
-    Private Sub OnCouponGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles FLX_선택_쿠폰지출_내역_보기.CellMouseClick
+    Private Sub OnCouponGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles CouponSummaryGrid.CellMouseClick
 
         Dim int_Select_X_ As Integer
         Dim int_Select_Y_ As Integer
@@ -277,8 +277,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         int_Select_Y_ = e.RowIndex
 
 
-        FLX_선택_쿠폰지출_내역_보기.CurrentCell = FLX_선택_쿠폰지출_내역_보기.Rows(int_Select_Y_).Cells(int_Select_X_)
-        Str선택된_일자 = Convert.ToString(FLX_선택_쿠폰지출_내역_보기.CurrentRow.Cells(0).Value)
+        CouponSummaryGrid.CurrentCell = CouponSummaryGrid.Rows(int_Select_Y_).Cells(int_Select_X_)
+        Str선택된_일자 = Convert.ToString(CouponSummaryGrid.CurrentRow.Cells(0).Value)
 
         ' Blank date cells stop here, as in the summary grid.
         If Str선택된_일자 = "" Then Return

@@ -88,7 +88,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 l_대표주소번호 = CLng(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392252)).Value)
                 ' l_주소번호 is not reset for each row, so a row keeps the previous value unless this
                 ' call changes it.
-                Accounting.PayCalculator.CalculateFee(Accounting.PayCalculator.FeeMode, l_주소번호, l_대표주소번호)
+                Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.FeeMode, l_주소번호, l_대표주소번호)
                 S_법정동명 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392260)).Value.ToString.Trim
                 S_업소좌표X값 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392280)).Value.ToString.Trim
 
@@ -108,7 +108,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetLinesGrid().Rows(i_시작).Cells(4).Value = S_업소좌표X값
 
                 ' The fee shows in red only when PolicyMode is 1 and PolicyPoints is positive.
-                If Accounting.PayCalculator.PolicyMode = 1 And Accounting.PayCalculator.PolicyPoints > 0 Then
+                If Accounting.PayCalculator.SurchargeActive = 1 And Accounting.PayCalculator.SurchargeAmount > 0 Then
                     GetLinesGrid().Rows(i_시작).Cells(1).Style.ForeColor = System.Drawing.Color.Red
                 Else
                     GetLinesGrid().Rows(i_시작).Cells(1).Style.ForeColor = System.Drawing.Color.Black
@@ -165,12 +165,12 @@ Partial Public Class frm_E상점주문지도포함_POS
             MsgBox(StringTable.GetString(392374), MsgBoxStyle.Critical, Monitoring.SessionState.Title & StringTable.GetString(392402) & Monitoring.SessionState.선택거리 & StringTable.GetString(392408))
         Else
             ' Red when PolicyMode times PolicyPoints is positive.
-            If Accounting.PayCalculator.PolicyMode * Accounting.PayCalculator.PolicyPoints > 0 Then
+            If Accounting.PayCalculator.SurchargeActive * Accounting.PayCalculator.SurchargeAmount > 0 Then
                 GetMapLabel().ForeColor = System.Drawing.Color.Red
             Else
                 GetMapLabel().ForeColor = System.Drawing.Color.Black
             End If
-            Accounting.PayCalculator.CalculateFee(Accounting.PayCalculator.FeeMode, _selectedCustomerId, Monitoring.SessionState.CalculatedFee) ''최종 요금 취득하는 것이다.
+            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.FeeMode, _selectedCustomerId, Monitoring.SessionState.CalculatedFee) ''최종 요금 취득하는 것이다.
 
             ' Shows _selectedCustomerId plus ExtraFee with group separators, for example 12000 +
             ' 3000 as "15,000".

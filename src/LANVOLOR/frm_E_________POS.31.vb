@@ -186,7 +186,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             프린트테스트20160818_COM(1)
         End If
     End Sub
-    Private Sub OnPrinterTwoSelected(sender As Object, e As EventArgs) Handles printButton6.Click
+    Private Sub OnPrinterTwoSelected(sender As Object, e As EventArgs) Handles CloseButton4.Click
 
         If GetRegionComboBox().Text = "USB 프린트" Then
             프린트테스트20160818_USB(2)

@@ -200,7 +200,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 sSql = "select top(1)  업체남은금액 from 업체잔액내역"
             End If
 
-            sSql = sSql & " where 업체랜번호=" & SessionState.gono_S & "  and (업체구분=" & SessionState.Title & ")"
+            sSql = sSql & " where 업체랜번호=" & SessionState.내아이디 & "  and (업체구분=" & SessionState.Title & ")"
             sSql = sSql & "  order by 순번 desc" & vbCrLf
 
             GetOrderDateLabel().Text = ""
@@ -257,9 +257,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         L_가맹점순번 = 0
 
         If UsesTotalAmount = True Then
-            Call DatabaseLogger.TraceDebugPrimary(L_선택배달지역금액, "배달금액", L_가맹점순번, sz_상호, SessionState.gono_S, SessionState.Title, "상점")
+            Call DatabaseLogger.TraceDebugPrimary(L_선택배달지역금액, "배달금액", L_가맹점순번, sz_상호, SessionState.내아이디, SessionState.Title, "상점")
         Else
-            Call DatabaseLogger.TraceDebugPrimary(L_상점설정수수료, "수수료선불차감", L_가맹점순번, sz_상호, SessionState.gono_S, SessionState.Title, "상점")
+            Call DatabaseLogger.TraceDebugPrimary(L_상점설정수수료, "수수료선불차감", L_가맹점순번, sz_상호, SessionState.내아이디, SessionState.Title, "상점")
         End If
 
         ' VAT gets its own entry only when it is above zero, with "부가세" put in front of the trade
@@ -267,9 +267,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         If L_상점_부가세차감금액 > 0 Then
             sz_상호 = "부가세" & sz_상호
             If UsesTotalAmount = True Then
-                Call DatabaseLogger.TraceDebugPrimary(L_상점_부가세차감금액, "부가세", L_가맹점순번, sz_상호, SessionState.gono_S, SessionState.Title, "상점")
+                Call DatabaseLogger.TraceDebugPrimary(L_상점_부가세차감금액, "부가세", L_가맹점순번, sz_상호, SessionState.내아이디, SessionState.Title, "상점")
             Else
-                Call DatabaseLogger.TraceDebugPrimary(L_상점_부가세차감금액, "부가세", L_가맹점순번, sz_상호, SessionState.gono_S, SessionState.Title, "상점")
+                Call DatabaseLogger.TraceDebugPrimary(L_상점_부가세차감금액, "부가세", L_가맹점순번, sz_상호, SessionState.내아이디, SessionState.Title, "상점")
             End If
         End If
     End Sub
@@ -303,7 +303,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         sz_상호 = "접수출금" & SessionState.sz_상점상호
         L_가맹점순번 = 0
-        Call DatabaseLogger.TraceDebugPrimary(SessionState.i_정액제선불차감금액, "접수출금", L_가맹점순번, sz_상호, SessionState.gono_S, SessionState.Title, "상점")
+        Call DatabaseLogger.TraceDebugPrimary(SessionState.i_정액제선불차감금액, "접수출금", L_가맹점순번, sz_상호, SessionState.내아이디, SessionState.Title, "상점")
     End Sub
 
     ''' <summary>

@@ -24,7 +24,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim ds_종료일자 As Date
 
         Dim di_리턴행수 As Integer = 0
-        SummaryGrid().RowCount = 0
+        SummaryGrid2().RowCount = 0
         Dim 현재시간 As String = Format(Now, "yyMMdd") '현재일이 종료일자에 포함되는지 확인
         Dim 현재일 As Integer = Format(Now, "dd")
         Dim di_전체건수 As Integer = 0
@@ -59,17 +59,17 @@ Partial Public Class frm_E상점주문지도포함_POS
             bo_ChckMotn = False
             di_리턴행수 = Format(ds_종료일자, "dd")
         End If
-        SummaryGrid().RowCount = di_리턴행수
+        SummaryGrid2().RowCount = di_리턴행수
         ' Day i+1 goes to row di_리턴행수-1-i, so with 30 rows day 1 lands in row 29 and day 30 in row
         ' 0.
         For i As Integer = 0 To di_리턴행수 - 1
             검색년월일 = CategoryBox().Text + "." + Mid(Trim(Str(100 + i + 1)), 2, 2)
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(0).Value = 검색년월일
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(1).Value = 0
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(2).Value = 0
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(0).Style.BackColor = Color.White
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(1).Style.BackColor = Color.White
-            SummaryGrid().Rows(di_리턴행수 - 1 - i).Cells(2).Style.BackColor = Color.White
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(0).Value = 검색년월일
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(1).Value = 0
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(2).Value = 0
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(0).Style.BackColor = Color.White
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(1).Style.BackColor = Color.White
+            SummaryGrid2().Rows(di_리턴행수 - 1 - i).Cells(2).Style.BackColor = Color.White
         Next
 
         검색행번호 = 0
@@ -89,8 +89,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' positive carries its counters into the next day.
                 If 행번호 <> 검색행번호 Then
                     If di_건수건수 > 0 Then
-                        SummaryGrid().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
-                        SummaryGrid().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
+                        SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
+                        SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
 
                         di_건수건수 = 0
                         di_전체금액건수 = 0
@@ -129,8 +129,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' The last day has no following day change, so it is flushed here; the index check
             ' stops a day past the last listed row from giving a negative row index.
             If (di_건수건수 > 0) And (di_리턴행수 - 검색행번호) >= 0 Then
-                SummaryGrid().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
-                SummaryGrid().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
+                SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
+                SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
 
                 row_num = row_num + 1 '일자별 루프
                 di_건수건수 = 0
@@ -142,21 +142,21 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         ' The total row goes in after the day rows are filled, so every day row moves down by one.
-        SummaryGrid().Rows.Insert(0, 1)
-        SummaryGrid().Rows(0).Cells(0).Style.BackColor = Color.FromArgb(255, 240, 240)
-        SummaryGrid().Rows(0).Cells(1).Style.BackColor = Color.FromArgb(255, 240, 240)
-        SummaryGrid().Rows(0).Cells(2).Style.BackColor = Color.FromArgb(255, 240, 240)
-        SummaryGrid().Rows(0).Cells(0).Value = "전체"
-        SummaryGrid().Rows(0).Cells(1).Value = di_전체건수
-        SummaryGrid().Rows(0).Cells(2).Value = di_전체금액
+        SummaryGrid2().Rows.Insert(0, 1)
+        SummaryGrid2().Rows(0).Cells(0).Style.BackColor = Color.FromArgb(255, 240, 240)
+        SummaryGrid2().Rows(0).Cells(1).Style.BackColor = Color.FromArgb(255, 240, 240)
+        SummaryGrid2().Rows(0).Cells(2).Style.BackColor = Color.FromArgb(255, 240, 240)
+        SummaryGrid2().Rows(0).Cells(0).Value = "전체"
+        SummaryGrid2().Rows(0).Cells(1).Value = di_전체건수
+        SummaryGrid2().Rows(0).Cells(2).Value = di_전체금액
         Dim 자료_일자 As String = ""
 
-        SummaryGrid().ClearSelection() '적용이 안됨
+        SummaryGrid2().ClearSelection() '적용이 안됨
         ' Rows(1) is the newest day once the total row is in row 0; it needs at least one day row
         ' below the total.
-        If SummaryGrid().RowCount > 0 Then '저장된 그리드의 첫번째 행에서 가장 최근 날자를 변수에 저장
-            자료_일자 = SummaryGrid().Rows(1).Cells(0).Value.ToString.Trim
-            SummaryGrid().Rows(1).Selected = True
+        If SummaryGrid2().RowCount > 0 Then '저장된 그리드의 첫번째 행에서 가장 최근 날자를 변수에 저장
+            자료_일자 = SummaryGrid2().Rows(1).Cells(0).Value.ToString.Trim
+            SummaryGrid2().Rows(1).Selected = True
         End If
 
         선택한_일자_내역보기(자료_일자)

@@ -227,7 +227,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If wst_data.ToString.IndexOf(ls_chk_dong) >= 0 Then
                     li_many = CLng(GetSummaryGrid().Rows(i_gijongedit1).Cells("계산").Value)
                     ll_order_time = CLng(GetSummaryGrid().Rows(i_gijongedit1).Cells("주문시간").Value)
-                    PayCalculator.ConvertAddDateTime(PayCalculator.DateTimeKind, wa_amt_sum, ll_order_time)
+                    PayCalculator.ApplySurcharge(PayCalculator.DateTimeKind, wa_amt_sum, ll_order_time)
 
                     wst_LineName = GetSummaryGrid().Rows(i_gijongedit1).Cells("담당자").Value.ToString.Trim
                     memoData = GetSummaryGrid().Rows(i_gijongedit1).Cells("메모").Value.ToString.Trim
@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     GetLinesGrid().Rows(i_cnt).Cells(2).Value = li_many
                     GetLinesGrid().Rows(i_cnt).Cells(3).Value = wst_LineName
                     GetLinesGrid().Rows(i_cnt).Cells(4).Value = memoData
-                    If PayCalculator.RateMode = 1 And PayCalculator.ExtraMinutes > 0 Then
+                    If PayCalculator.SurchargeActive = 1 And PayCalculator.SurchargeAmount > 0 Then
                         GetLinesGrid().Rows(i_cnt).Cells(1).Style.ForeColor = Color.Red
                     Else
                         GetLinesGrid().Rows(i_cnt).Cells(1).Style.ForeColor = Color.Black
@@ -364,7 +364,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetAnimationTimer().Start()
         GetAnimationTimer().Enabled = i_tryed_sec
 
-        PayCalculator.ConvertAddDateTime(PayCalculator.DateTimeKind, _selectedCustomerId, SessionState.DbDateValue)
+        PayCalculator.ApplySurcharge(PayCalculator.DateTimeKind, _selectedCustomerId, SessionState.DbDateValue)
 
     End Sub
 End Class

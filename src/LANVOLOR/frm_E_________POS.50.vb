@@ -57,7 +57,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 sql = sql & "" & CStr(SessionState.Size2) & ""
                 sql &= ""
                 SessionState.SurchargeAmount = CInt(CLng("" & Database.GetOneValue(sql)))
-                PayCalculator.LoadSurchargeSchedule(SessionState.Title, SessionState.StoreCode)
+                PayCalculator.LoadRates(SessionState.Title, SessionState.StoreCode)
                 ReceiptStartIndex = PayCalculator.NightStartDay
                 EndPage = PayCalculator.NightSurchargeNo
 
@@ -319,7 +319,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Else
 
-            If (PayCalculator.SurchargeRate * PayCalculator.SurchargeUnit) > 0 Then
+            If (PayCalculator.SurchargeActive * PayCalculator.SurchargeAmount) > 0 Then
                 GetMapLabel().ForeColor = Color.Red
             Else
                 GetMapLabel().ForeColor = Color.Black

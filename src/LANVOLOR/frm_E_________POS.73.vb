@@ -104,15 +104,15 @@ NEXT_STEP:
                 ' In price mode 2 the adjustment is a percentage of a second column. For example,
                 ' 10000 with sign 1 and amount 10 adds 1000. Int rounds down, so with sign -1 a
                 ' value of 10005 gives -1000.5, which becomes -1001.
-                TEMP_IPRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509370)).Value + Int((GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509378)).Value * (Accounting.PayCalculator.AdjustSign * Accounting.PayCalculator.AdjustAmount) / 100)) '지점 요금추가금액..1~99
+                TEMP_IPRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509370)).Value + Int((GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509378)).Value * (Accounting.PayCalculator.SurchargeActive * Accounting.PayCalculator.SurchargeAmount) / 100)) '지점 요금추가금액..1~99
             Else
                 ' In other modes the adjustment is a flat amount, so 8000 with sign -1 and amount
                 ' 500 gives 7500.
-                TEMP_IPRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509386)).Value + Accounting.PayCalculator.AdjustSign * Accounting.PayCalculator.AdjustAmount '지점 요금추가금액..1~99
+                TEMP_IPRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509386)).Value + Accounting.PayCalculator.SurchargeActive * Accounting.PayCalculator.SurchargeAmount '지점 요금추가금액..1~99
             End If
 
             ADD_PRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509394)).Value
-            Accounting.PayCalculator.ApplyExtraCharge(Accounting.PayCalculator.PriceMode, TEMP_IPRICE, ADD_PRICE)
+            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.PriceMode, TEMP_IPRICE, ADD_PRICE)
             TEMP_ADD = (GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509402)).Value.ToString().Trim()) '캄보디아대학교 302(getOLDpointID(getTelnumber)+첨가지명)
             지점코드 = (GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509422)).Value.ToString().Trim()) '지점코드(1)+절취전화번호
 
@@ -129,7 +129,7 @@ NEXT_STEP:
 
                     ' Red marks only a positive surcharge; a zero or negative adjustment stays
                     ' black.
-                    If Accounting.PayCalculator.AdjustSign = 1 And Accounting.PayCalculator.AdjustAmount > 0 Then
+                    If Accounting.PayCalculator.SurchargeActive = 1 And Accounting.PayCalculator.SurchargeAmount > 0 Then
                         GetLinesGrid().Rows(ff).Cells.Item(1).Style.ForeColor = Color.Red
                     Else
                         GetLinesGrid().Rows(ff).Cells.Item(1).Style.ForeColor = Color.Black
@@ -150,7 +150,7 @@ NEXT_STEP:
                     GetLinesGrid().Rows(ff).Cells.Item(3).Value = TEMP_ADD
                     GetLinesGrid().Rows(ff).Cells.Item(4).Value = 지점코드
 
-                    If Accounting.PayCalculator.AdjustSign = 1 And Accounting.PayCalculator.AdjustAmount > 0 Then
+                    If Accounting.PayCalculator.SurchargeActive = 1 And Accounting.PayCalculator.SurchargeAmount > 0 Then
                         GetLinesGrid().Rows(ff).Cells.Item(1).Style.ForeColor = Color.Red
                     Else
                         GetLinesGrid().Rows(ff).Cells.Item(1).Style.ForeColor = Color.Black

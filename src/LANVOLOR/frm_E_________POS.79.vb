@@ -151,7 +151,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         m = _expectedAmounts(0)
         If 전표번호겹침 = True Then
-            Accounting.PayCalculator.ApplyRate(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, m)
+            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, m)
         Else
             _selectedCustomerId = _expectedAmounts(0)
         End If

@@ -223,7 +223,7 @@ Namespace LANVOLOR
                     For op As Integer = 0 To GetSummaryGrid().RowCount - 1
                         If _selectedPhoneKey = GetSummaryGrid().Rows(op).Cells(0).Value.ToString Then
                             Dim temp_tell_money_value As Int64 = GetSummaryGrid().Rows(op).Cells(1).Value
-                            Accounting.PayCalculator.CalculateDeduction(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, temp_tell_money_value)
+                            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, temp_tell_money_value)
                             found = True
                             If _lastSelectedCustomerId = 0 Then
                             Else

@@ -198,11 +198,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 StringTable.StringTable.GetString(524568) & _orderTime &
                 StringTable.StringTable.GetString(524590) & _dispatchTime
             sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524606) & _selectedCustomerId &
-                StringTable.StringTable.GetString(524620) & PayCalculator.BaseFee &
+                StringTable.StringTable.GetString(524620) & PayCalculator.LastBaseAmount &
                 StringTable.StringTable.GetString(524640) & SessionState.OrderState &
                 StringTable.StringTable.GetString(524656) & PayCalculator.ExtraFee &
                 StringTable.StringTable.GetString(524672) & PayCalculator.CommissionFee &
-                StringTable.StringTable.GetString(524686) & PayCalculator.SurchargeFee
+                StringTable.StringTable.GetString(524686) & PayCalculator.SurchargeAmount
             sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524700) & SessionState.Index &
                 StringTable.StringTable.GetString(524728) & SessionState.StoreCode &
                 StringTable.StringTable.GetString(524756) & OrderId &
@@ -227,11 +227,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 StringTable.StringTable.GetString(524948) & _orderTime &
                 StringTable.StringTable.GetString(524970) & _dispatchTime
             sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524986) & _selectedCustomerId &
-                StringTable.StringTable.GetString(525000) & PayCalculator.BaseFee &
+                StringTable.StringTable.GetString(525000) & PayCalculator.LastBaseAmount &
                 StringTable.StringTable.GetString(525020) & SessionState.OrderState &
                 StringTable.StringTable.GetString(525036) & PayCalculator.ExtraFee &
                 StringTable.StringTable.GetString(525052) & PayCalculator.CommissionFee &
-                StringTable.StringTable.GetString(525066) & PayCalculator.SurchargeFee
+                StringTable.StringTable.GetString(525066) & PayCalculator.SurchargeAmount
             sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(525080) & SessionState.Index &
                 StringTable.StringTable.GetString(525108) & SessionState.StoreCode &
                 StringTable.StringTable.GetString(525136) & OrderId &

@@ -22,7 +22,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim L_가상계좌_상점현재잔액 As Long = 0
         Dim L_출력_건수 As Integer = 0
 
-        SummaryGrid().RowCount = 0
+        SummaryGrid2().RowCount = 0
 
         L_Today = Format(Now, "yyyyMMdd")
 

@@ -2,7 +2,9 @@ Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
-    ' Each Get accessor returns the control of the same name without the Get prefix.
+    ' Each Get accessor returns the control of the same name without the Get prefix, or the control
+    ' that the code shows under that name and another one (district buttons, the order list, the
+    ' coupon day list).
 
     Friend Function GetAccountDetailGrid() As System.Windows.Forms.DataGridView
         Return AccountDetailGrid
@@ -590,7 +592,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetCouponGrid() As System.Windows.Forms.DataGridView
-        Return CouponGrid
+        Return CouponSummaryGrid
     End Function
 
     Friend Function GetCreditRadio() As System.Windows.Forms.RadioButton
@@ -742,63 +744,63 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetDistrictButton27() As System.Windows.Forms.Button
-        Return DistrictButton27
+        Return BTN_동이름27
     End Function
 
     Friend Function GetDistrictButton30() As System.Windows.Forms.Button
-        Return DistrictButton30
+        Return BTN_동이름30
     End Function
 
     Friend Function GetDistrictButton33() As System.Windows.Forms.Button
-        Return DistrictButton33
+        Return BTN_동이름33
     End Function
 
     Friend Function GetDistrictButton36() As System.Windows.Forms.Button
-        Return DistrictButton36
+        Return BTN_동이름36
     End Function
 
     Friend Function GetDistrictButton39() As System.Windows.Forms.Button
-        Return DistrictButton39
+        Return BTN_동이름39
     End Function
 
     Friend Function GetDistrictButton42() As System.Windows.Forms.Button
-        Return DistrictButton42
+        Return BTN_동이름42
     End Function
 
     Friend Function GetDistrictButton45() As System.Windows.Forms.Button
-        Return DistrictButton45
+        Return BTN_동이름45
     End Function
 
     Friend Function GetDistrictButton47() As System.Windows.Forms.Button
-        Return DistrictButton47
+        Return BTN_동이름47
     End Function
 
     Friend Function GetDistrictButton48() As System.Windows.Forms.Button
-        Return DistrictButton48
+        Return BTN_동이름48
     End Function
 
     Friend Function GetDistrictButton51() As System.Windows.Forms.Button
-        Return DistrictButton51
+        Return BTN_동이름51
     End Function
 
     Friend Function GetDistrictButton54() As System.Windows.Forms.Button
-        Return DistrictButton54
+        Return BTN_동이름54
     End Function
 
     Friend Function GetDistrictButton56() As System.Windows.Forms.Button
-        Return DistrictButton56
+        Return BTN_동이름56
     End Function
 
     Friend Function GetDistrictButton57() As System.Windows.Forms.Button
-        Return DistrictButton57
+        Return BTN_동이름57
     End Function
 
     Friend Function GetDistrictButton63() As System.Windows.Forms.Button
-        Return DistrictButton63
+        Return BTN_동이름63
     End Function
 
     Friend Function GetDistrictButton66() As System.Windows.Forms.Button
-        Return DistrictButton66
+        Return BTN_동이름66
     End Function
 
     Friend Function GetDistrictInputBox() As TextBoxHint
@@ -1254,7 +1256,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetMainGrid() As System.Windows.Forms.DataGridView
-        Return MainGrid
+        Return ReceiveOverrun
     End Function
 
     Friend Function GetMainTabControl() As System.Windows.Forms.TabControl
@@ -2107,7 +2109,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetShortcutButton59() As System.Windows.Forms.Button
-        Return ShortcutButton59
+        Return BTN_동이름60
     End Function
 
     Friend Function GetShowDiscountCheck() As System.Windows.Forms.CheckBox
@@ -2224,10 +2226,6 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Friend Function GetSubtotalLabel4() As System.Windows.Forms.Label
         Return SubtotalLabel4
-    End Function
-
-    Friend Function GetSummaryGrid() As System.Windows.Forms.DataGridView
-        Return SummaryGrid
     End Function
 
     Friend Function GetSummaryLabel() As Label

@@ -13,7 +13,7 @@ Namespace LANVOLOR
             Dim 조회시작날짜 As Date
             Dim 조회종료날짜 As Date
             Dim intRowTop As Integer = 0
-            SummaryGrid().RowCount = 0
+            SummaryGrid2().RowCount = 0
 
             Dim intTodayNumber As Integer
             Dim NowDay As String = Format(Now, "yyyy-MM")

@@ -1286,6 +1286,44 @@ Partial Class frm_E상점주문지도포함_POS
         Me.searchButton6 = New System.Windows.Forms.Button()
         Me.totalLabel5 = New System.Windows.Forms.Label()
         Me.productNameColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.cSEQ = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Header1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Header2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column10 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column11 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column12 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column13 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column14 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column15 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column16 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column17 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column18 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column19 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column20 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column21 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column22 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column23 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column24 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column25 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column26 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column27 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column28 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column29 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column30 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column31 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column32 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column33 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column34 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column35 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.nextButton = New System.Windows.Forms.Button()
         Me.previousButton = New System.Windows.Forms.Button()
         Me.customerButton = New System.Windows.Forms.Button()
@@ -1322,7 +1360,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Button32 = New System.Windows.Forms.Button()
         Me.Button42 = New System.Windows.Forms.Button()
         Me.Button52 = New System.Windows.Forms.Button()
-        Me.CallCenterCheck = New System.Windows.Forms.CheckBox()
         Me.callGrid = New System.Windows.Forms.DataGridView()
         Me.CallListGrid = New System.Windows.Forms.DataGridView()
         Me.CancelButton12 = New System.Windows.Forms.Button()
@@ -1348,7 +1385,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.CopyDefaultImage = New System.Windows.Forms.PictureBox()
         Me.CopyHoverImage = New System.Windows.Forms.PictureBox()
         Me.CopyPressedImage = New System.Windows.Forms.PictureBox()
-        Me.CouponGrid = New System.Windows.Forms.DataGridView()
         Me.CouponMonthBox = New System.Windows.Forms.TextBox()
         Me.CouponSummaryGrid = New System.Windows.Forms.DataGridView()
         Me.CreditRadio = New System.Windows.Forms.RadioButton()
@@ -1375,27 +1411,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.DiscountButton2 = New System.Windows.Forms.Button()
         Me.DiscountButton3 = New System.Windows.Forms.Button()
         Me.DispatchGrid = New System.Windows.Forms.DataGridView()
-        Me.DistrictButton27 = New System.Windows.Forms.Button()
-        Me.DistrictButton30 = New System.Windows.Forms.Button()
-        Me.DistrictButton33 = New System.Windows.Forms.Button()
-        Me.DistrictButton36 = New System.Windows.Forms.Button()
-        Me.DistrictButton39 = New System.Windows.Forms.Button()
-        Me.DistrictButton42 = New System.Windows.Forms.Button()
-        Me.DistrictButton45 = New System.Windows.Forms.Button()
-        Me.DistrictButton47 = New System.Windows.Forms.Button()
-        Me.DistrictButton48 = New System.Windows.Forms.Button()
-        Me.DistrictButton51 = New System.Windows.Forms.Button()
-        Me.DistrictButton54 = New System.Windows.Forms.Button()
-        Me.DistrictButton56 = New System.Windows.Forms.Button()
-        Me.DistrictButton57 = New System.Windows.Forms.Button()
-        Me.DistrictButton63 = New System.Windows.Forms.Button()
-        Me.DistrictButton66 = New System.Windows.Forms.Button()
         Me.DistrictInputBox = New LANVOLOR.TextBoxHint()
         Me.DistrictSearchBox = New LANVOLOR.TextBoxHint()
         Me.DriverGrid = New System.Windows.Forms.DataGridView()
         Me.DriverPanel = New System.Windows.Forms.Panel()
-        Me.DriverSearchCheck = New System.Windows.Forms.CheckBox()
-        Me.EmergencyCheck = New System.Windows.Forms.CheckBox()
         Me.ExtraPrintCheck = New System.Windows.Forms.CheckBox()
         Me.FareInfoLabel = New System.Windows.Forms.Label()
         Me.FeeCalcButton = New System.Windows.Forms.Button()
@@ -1404,7 +1423,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FifthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FirstMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FixedFarePanel = New System.Windows.Forms.Panel()
-        Me.FLX_선택_쿠폰지출_내역_보기 = New System.Windows.Forms.DataGridView()
         Me.FooterPanel6 = New System.Windows.Forms.Panel()
         Me.FourthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.G_상점_계산내역_차감 = New System.Windows.Forms.DataGridView()
@@ -1449,7 +1467,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Main_CheckBox03 = New System.Windows.Forms.CheckBox()
         Me.Main_CheckBox04 = New System.Windows.Forms.CheckBox()
         Me.Main_CheckBox05 = New System.Windows.Forms.CheckBox()
-        Me.MainGrid = New System.Windows.Forms.DataGridView()
         Me.MainTabControl = New System.Windows.Forms.TabControl()
         Me.MapAddressBox = New System.Windows.Forms.TextBox()
         Me.MapInfoLabel = New System.Windows.Forms.Label()
@@ -1471,7 +1488,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.NinthButton2 = New System.Windows.Forms.Button()
         Me.NoticeBox = New System.Windows.Forms.TextBox()
         Me.NumberInput = New NumberInputControl.NumberInput()
-        Me.OperatorCheck = New System.Windows.Forms.CheckBox()
         Me.OrderBadgeLabel = New System.Windows.Forms.Label()
         Me.OrderButtonPicture = New System.Windows.Forms.PictureBox()
         Me.OrderDataGrid = New System.Windows.Forms.DataGridView()
@@ -1516,7 +1532,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.pic판넬_소리_다니엘_배경 = New System.Windows.Forms.PictureBox()
         Me.PlaceNameBox = New LANVOLOR.TextBoxHint()
         Me.pnl_거리요금제포함_가나다입력용_숫자키패드 = New System.Windows.Forms.Panel()
-        Me.PosOrderCheck = New System.Windows.Forms.CheckBox()
         Me.PreviousButton4 = New System.Windows.Forms.Button()
         Me.PrintButton4 = New System.Windows.Forms.Button()
         Me.PrintButton9 = New System.Windows.Forms.Button()
@@ -1556,12 +1571,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SequenceFilterCombo = New System.Windows.Forms.ComboBox()
         Me.SerialStatusLabel = New System.Windows.Forms.Label()
         Me.ShortcutButton52 = New System.Windows.Forms.Button()
-        Me.ShortcutButton59 = New System.Windows.Forms.Button()
         Me.ShowMemoCheck = New System.Windows.Forms.CheckBox()
         Me.SidePanel3 = New System.Windows.Forms.Panel()
         Me.SlipGrid = New System.Windows.Forms.DataGridView()
         Me.StaffMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.StartDateBox = New System.Windows.Forms.TextBox()
         Me.StatusGrid = New System.Windows.Forms.DataGridView()
         Me.StoreGrid = New System.Windows.Forms.DataGridView()
         Me.storeOrderGrid = New System.Windows.Forms.DataGridView()
@@ -1601,6 +1614,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.주문정보리스트ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.주문정보입력ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.최초조사 = New System.Windows.Forms.DataGridView()
+        Me.GetSummaryGrid = New System.Windows.Forms.DataGridView()
         CType(Me.ItemsGrid2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LogoPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ProductPicture, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1931,7 +1945,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.CopyDefaultImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CopyHoverImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CopyPressedImage, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.CouponGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CouponSummaryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dbg_E_Todayact, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DBG_동List, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1944,7 +1957,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.DispatchGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DriverGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.FeeListGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FLX_선택_쿠폰지출_내역_보기, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.G_상점_계산내역_차감, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.grdCallList, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.grd접수목록, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1958,7 +1970,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ItemsGrid3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ItemsGrid5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LinesGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.MainGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MapPictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MapPinImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.OrderButtonPicture, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1997,6 +2008,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ToolButtonPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.접수내역리스트_SourceDataGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.최초조사, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GetSummaryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.RowMenu.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.GridMenu.SuspendLayout()
@@ -2214,7 +2226,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MainTabPage.Controls.Add(Me.btn_ordercancell)
         Me.MainTabPage.Controls.Add(Me.dg_orderInputGoods)
         Me.MainTabPage.Controls.Add(Me.txtn_orderNum)
-        Me.MainTabPage.Controls.Add(Me.DataGridView2)
         Me.MainTabPage.Controls.Add(Me.lbl_bacno)
         Me.MainTabPage.Controls.Add(Me.lbl_change)
         Me.MainTabPage.Controls.Add(Me.lbl_date)
@@ -2258,10 +2269,37 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ItemsGrid2
         '
+        Me.ItemsGrid2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column7})
+        Me.ItemsGrid2.AllowUserToAddRows = False
         Me.ItemsGrid2.Location = New System.Drawing.Point(3, 3)
         Me.ItemsGrid2.Name = "ItemsGrid2"
         Me.ItemsGrid2.Size = New System.Drawing.Size(480, 160)
         Me.ItemsGrid2.TabIndex = 0
+        '
+        'Column7
+        '
+        Me.Column7.HeaderText = "Column7"
+        Me.Column7.Name = "Column7"
+        '
+        'Column6
+        '
+        Me.Column6.HeaderText = "Column6"
+        Me.Column6.Name = "Column6"
+        '
+        'Column5
+        '
+        Me.Column5.HeaderText = "Column5"
+        Me.Column5.Name = "Column5"
+        '
+        'Column4
+        '
+        Me.Column4.HeaderText = "Column4"
+        Me.Column4.Name = "Column4"
+        '
+        'Column3
+        '
+        Me.Column3.HeaderText = "Column3"
+        Me.Column3.Name = "Column3"
         '
         'SaveButton2
         '
@@ -2456,63 +2494,63 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'itemCodeColumn
         '
-        Me.itemCodeColumn.HeaderText = "itemCodeColumn"
-        Me.itemCodeColumn.Name = "itemCodeColumn"
+        Me.itemCodeColumn.HeaderText = "콜번호"
+        Me.itemCodeColumn.Name = "콜번호"
         '
         'itemNameColumn
         '
-        Me.itemNameColumn.HeaderText = "itemNameColumn"
-        Me.itemNameColumn.Name = "itemNameColumn"
+        Me.itemNameColumn.HeaderText = "업체명"
+        Me.itemNameColumn.Name = "업체명"
         '
         'itemQuantityColumn
         '
-        Me.itemQuantityColumn.HeaderText = "itemQuantityColumn"
-        Me.itemQuantityColumn.Name = "itemQuantityColumn"
+        Me.itemQuantityColumn.HeaderText = "지번주소"
+        Me.itemQuantityColumn.Name = "지번주소"
         '
         'itemPriceColumn
         '
-        Me.itemPriceColumn.HeaderText = "itemPriceColumn"
-        Me.itemPriceColumn.Name = "itemPriceColumn"
+        Me.itemPriceColumn.HeaderText = "pay"
+        Me.itemPriceColumn.Name = "pay"
         '
         'itemAmountColumn
         '
-        Me.itemAmountColumn.HeaderText = "itemAmountColumn"
-        Me.itemAmountColumn.Name = "itemAmountColumn"
+        Me.itemAmountColumn.HeaderText = "상세주소"
+        Me.itemAmountColumn.Name = "상세주소"
         '
         'itemRemarkColumn
         '
-        Me.itemRemarkColumn.HeaderText = "itemRemarkColumn"
-        Me.itemRemarkColumn.Name = "itemRemarkColumn"
+        Me.itemRemarkColumn.HeaderText = "전화번호"
+        Me.itemRemarkColumn.Name = "전화번호"
         '
         'itemDiscountColumn
         '
-        Me.itemDiscountColumn.HeaderText = "itemDiscountColumn"
-        Me.itemDiscountColumn.Name = "itemDiscountColumn"
+        Me.itemDiscountColumn.HeaderText = "기사번호"
+        Me.itemDiscountColumn.Name = "기사번호"
         '
         'itemTotalColumn
         '
-        Me.itemTotalColumn.HeaderText = "itemTotalColumn"
-        Me.itemTotalColumn.Name = "itemTotalColumn"
+        Me.itemTotalColumn.HeaderText = "기사이름"
+        Me.itemTotalColumn.Name = "기사이름"
         '
         'itemSeqColumn
         '
-        Me.itemSeqColumn.HeaderText = "itemSeqColumn"
-        Me.itemSeqColumn.Name = "itemSeqColumn"
+        Me.itemSeqColumn.HeaderText = "order_seq"
+        Me.itemSeqColumn.Name = "order_seq"
         '
         'itemUnitColumn
         '
-        Me.itemUnitColumn.HeaderText = "itemUnitColumn"
-        Me.itemUnitColumn.Name = "itemUnitColumn"
+        Me.itemUnitColumn.HeaderText = "접수상태"
+        Me.itemUnitColumn.Name = "접수상태"
         '
         'itemStockColumn
         '
-        Me.itemStockColumn.HeaderText = "itemStockColumn"
-        Me.itemStockColumn.Name = "itemStockColumn"
+        Me.itemStockColumn.HeaderText = "거리"
+        Me.itemStockColumn.Name = "거리"
         '
         'itemMemoColumn
         '
-        Me.itemMemoColumn.HeaderText = "itemMemoColumn"
-        Me.itemMemoColumn.Name = "itemMemoColumn"
+        Me.itemMemoColumn.HeaderText = "출발시간"
+        Me.itemMemoColumn.Name = "출발시간"
         '
         'mainGroup
         '
@@ -2711,7 +2749,7 @@ Partial Class frm_E상점주문지도포함_POS
         'itemGrid
         '
         Me.itemGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.itemGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.itemCodeColumn, Me.itemNameColumn, Me.itemQuantityColumn, Me.itemPriceColumn, Me.itemAmountColumn, Me.itemRemarkColumn, Me.itemDiscountColumn, Me.itemTotalColumn, Me.itemSeqColumn, Me.itemUnitColumn, Me.itemStockColumn, Me.itemMemoColumn, Me.selectColumn, Me.itemExtraColumn})
+        Me.itemGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.selectColumn, Me.itemCodeColumn, Me.itemNameColumn, Me.itemQuantityColumn, Me.itemAmountColumn, Me.itemRemarkColumn, Me.itemDiscountColumn, Me.itemTotalColumn, Me.itemUnitColumn, Me.itemStockColumn, Me.itemMemoColumn, Me.itemExtraColumn, Me.itemPriceColumn, Me.itemSeqColumn})
         Me.itemGrid.Location = New System.Drawing.Point(3, 36)
         Me.itemGrid.AllowUserToAddRows = False
         Me.itemGrid.Name = "itemGrid"
@@ -2720,13 +2758,13 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'selectColumn
         '
-        Me.selectColumn.HeaderText = "selectColumn"
-        Me.selectColumn.Name = "selectColumn"
+        Me.selectColumn.HeaderText = "선택"
+        Me.selectColumn.Name = "선택"
         '
         'itemExtraColumn
         '
-        Me.itemExtraColumn.HeaderText = "itemExtraColumn"
-        Me.itemExtraColumn.Name = "itemExtraColumn"
+        Me.itemExtraColumn.HeaderText = "완료보고시간"
+        Me.itemExtraColumn.Name = "완료보고시간"
         '
         'SaveButton7
         '
@@ -2741,16 +2779,15 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.OrderGrid3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrderGrid3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.NameColumn4, Me.QuantityColumn3, Me.PriceColumn5, Me.TotalColumn5, Me.DiscountColumn6, Me.TaxColumn3, Me.CodeColumn6, Me.UnitColumn4, Me.BarcodeColumn3})
-        Me.OrderGrid3.Location = New System.Drawing.Point(96, 3)
+        Me.OrderGrid3.Location = New System.Drawing.Point(3, 3)
         Me.OrderGrid3.AllowUserToAddRows = False
         Me.OrderGrid3.Name = "OrderGrid3"
-        Me.OrderGrid3.Size = New System.Drawing.Size(480, 160)
+        Me.OrderGrid3.Size = New System.Drawing.Size(1218, 262)
         Me.OrderGrid3.TabIndex = 1
         '
         'MainTab
         '
         Me.MainTab.Controls.Add(Me.SaveButton7)
-        Me.MainTab.Controls.Add(Me.OrderGrid3)
         Me.MainTab.AutoScroll = True
         Me.MainTab.Location = New System.Drawing.Point(4, 22)
         Me.MainTab.Name = "MainTab"
@@ -2762,7 +2799,6 @@ Partial Class frm_E상점주문지도포함_POS
         'SecondTab
         '
         Me.SecondTab.Controls.Add(Me.ConfirmButton8)
-        Me.SecondTab.Controls.Add(Me.SummaryGrid2)
         Me.SecondTab.Controls.Add(Me.DateLabel4)
         Me.SecondTab.Controls.Add(Me.CountLabel2)
         Me.SecondTab.Controls.Add(Me.HintLabel2)
@@ -2832,12 +2868,23 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SummaryGrid2
         '
+        Me.SummaryGrid2.AllowUserToAddRows = False
         Me.SummaryGrid2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.SummaryGrid2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn38})
-        Me.SummaryGrid2.Location = New System.Drawing.Point(96, 3)
+        Me.SummaryGrid2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn38, Me.Column1, Me.Column2})
+        Me.SummaryGrid2.Location = New System.Drawing.Point(3, 3)
         Me.SummaryGrid2.Name = "SummaryGrid2"
-        Me.SummaryGrid2.Size = New System.Drawing.Size(480, 160)
+        Me.SummaryGrid2.Size = New System.Drawing.Size(1218, 262)
         Me.SummaryGrid2.TabIndex = 1
+        '
+        'Column2
+        '
+        Me.Column2.HeaderText = "Column2"
+        Me.Column2.Name = "Column2"
+        '
+        'Column1
+        '
+        Me.Column1.HeaderText = "Column1"
+        Me.Column1.Name = "Column1"
         '
         'DateLabel4
         '
@@ -3062,10 +3109,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.orderTabControl.Controls.Add(Me.SecondTab2)
         Me.orderTabControl.Controls.Add(Me.ReportTab)
         Me.orderTabControl.Controls.Add(Me.detailTab)
-        Me.orderTabControl.Location = New System.Drawing.Point(3, 3)
+        Me.orderTabControl.Location = New System.Drawing.Point(3, 540)
         Me.orderTabControl.Name = "orderTabControl"
         Me.orderTabControl.SelectedIndex = 0
-        Me.orderTabControl.Size = New System.Drawing.Size(876, 262)
+        Me.orderTabControl.Size = New System.Drawing.Size(1234, 300)
         Me.orderTabControl.TabIndex = 0
         '
         'customerComboBox2
@@ -3188,6 +3235,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OrdersGrid
         '
+        Me.OrdersGrid.AllowUserToAddRows = False
         Me.OrdersGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrdersGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.PriceColumn2, Me.NameColumn2, Me.CodeColumn3, Me.UnitColumn2, Me.DateColumn2, Me.ExtraColumn, Me.gridColumn15, Me.gridColumn16, Me.FirstTextColumn, Me.SecondTextColumn, Me.ThirdTextColumn, Me.FourthTextColumn, Me.FifthTextColumn, Me.SixthTextColumn, Me.SeventhTextColumn, Me.EighthTextColumn, Me.NinthTextColumn, Me.DataColumn01, Me.DataColumn02, Me.DataColumn03, Me.DataColumn04, Me.DataColumn05, Me.DataColumn06, Me.DataColumn07, Me.DataColumn08, Me.DataColumn09, Me.DataColumn10, Me.DataColumn11, Me.DataColumn12, Me.DataColumn13, Me.DataColumn14, Me.DataColumn15, Me.DataColumn16, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn20, Me.DataColumn21, Me.DataColumn22, Me.DataColumn23, Me.DataColumn24, Me.DataColumn25, Me.DataColumn26, Me.DataColumn27, Me.DataColumn28})
         Me.OrdersGrid.Location = New System.Drawing.Point(611, 3)
@@ -3204,6 +3252,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HistoryGrid
         '
+        Me.HistoryGrid.AllowUserToAddRows = False
         Me.HistoryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.HistoryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.gridColumn4, Me.gridColumn5, Me.gridColumn6, Me.gridColumn7, Me.gridColumn8, Me.gridColumn9, Me.gridColumn10, Me.gridColumn11, Me.gridColumn12, Me.gridColumn13, Me.gridColumn14})
         Me.HistoryGrid.Location = New System.Drawing.Point(3, 166)
@@ -3222,6 +3271,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StockGrid
         '
+        Me.StockGrid.AllowUserToAddRows = False
         Me.StockGrid.Location = New System.Drawing.Point(3, 329)
         Me.StockGrid.Name = "StockGrid"
         Me.StockGrid.Size = New System.Drawing.Size(480, 160)
@@ -3237,6 +3287,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReturnsGrid
         '
+        Me.ReturnsGrid.AllowUserToAddRows = False
         Me.ReturnsGrid.Location = New System.Drawing.Point(3, 492)
         Me.ReturnsGrid.Name = "ReturnsGrid"
         Me.ReturnsGrid.Size = New System.Drawing.Size(480, 160)
@@ -3244,6 +3295,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DiscountGrid
         '
+        Me.DiscountGrid.AllowUserToAddRows = False
         Me.DiscountGrid.Location = New System.Drawing.Point(486, 492)
         Me.DiscountGrid.Name = "DiscountGrid"
         Me.DiscountGrid.Size = New System.Drawing.Size(480, 160)
@@ -3251,6 +3303,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TaxGrid
         '
+        Me.TaxGrid.AllowUserToAddRows = False
         Me.TaxGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.TaxGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn06, Me.ItemColumn07, Me.ItemColumn08, Me.ItemColumn09, Me.ItemColumn10, Me.ItemColumn11, Me.ItemColumn12, Me.ItemColumn13, Me.ItemColumn14, Me.ItemColumn15, Me.ItemColumn16})
         Me.TaxGrid.Location = New System.Drawing.Point(3, 655)
@@ -3269,10 +3322,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.ProductGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.ProductGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn29, Me.DataColumn30, Me.DataColumn31})
-        Me.ProductGrid.Location = New System.Drawing.Point(609, 655)
+        Me.ProductGrid.Location = New System.Drawing.Point(3, 3)
         Me.ProductGrid.AllowUserToAddRows = False
         Me.ProductGrid.Name = "ProductGrid"
-        Me.ProductGrid.Size = New System.Drawing.Size(480, 160)
+        Me.ProductGrid.Size = New System.Drawing.Size(1218, 262)
         Me.ProductGrid.TabIndex = 16
         '
         'MapTab2
@@ -3293,7 +3346,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTab2.Controls.Add(Me.DiscountGrid)
         Me.MapTab2.Controls.Add(Me.TaxGrid)
         Me.MapTab2.Controls.Add(Me.RegionBox)
-        Me.MapTab2.Controls.Add(Me.ProductGrid)
         Me.MapTab2.Controls.Add(Me.CustomerGrid)
         Me.MapTab2.Controls.Add(Me.CloseButton2)
         Me.MapTab2.Controls.Add(Me.ShippingGrid)
@@ -3302,7 +3354,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTab2.Controls.Add(Me.ContentPanel4)
         Me.MapTab2.Controls.Add(Me.ListPanel2)
         Me.MapTab2.Controls.Add(Me.Panel_Pay)
-        Me.MapTab2.Controls.Add(Me.MapHostPanel)
         Me.MapTab2.Controls.Add(Me.btt_Edit)
         Me.MapTab2.Controls.Add(Me.DateMaskBox)
         Me.MapTab2.Controls.Add(Me.dbg선택합계)
@@ -3325,6 +3376,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerGrid
         '
+        Me.CustomerGrid.AllowUserToAddRows = False
         Me.CustomerGrid.Location = New System.Drawing.Point(3, 818)
         Me.CustomerGrid.Name = "CustomerGrid"
         Me.CustomerGrid.Size = New System.Drawing.Size(480, 160)
@@ -3341,6 +3393,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ShippingGrid
         '
+        Me.ShippingGrid.AllowUserToAddRows = False
         Me.ShippingGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.ShippingGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataColumn32, Me.DataColumn33, Me.DataColumn34, Me.DataColumn35, Me.DataColumn36, Me.DataColumn37, Me.ItemColumn01, Me.ItemColumn02, Me.ItemColumn03, Me.ItemColumn04, Me.ItemColumn05})
         Me.ShippingGrid.Location = New System.Drawing.Point(579, 818)
@@ -3350,6 +3403,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'InvoiceGrid
         '
+        Me.InvoiceGrid.AllowUserToAddRows = False
         Me.InvoiceGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.InvoiceGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn21})
         Me.InvoiceGrid.Location = New System.Drawing.Point(3, 981)
@@ -3745,9 +3799,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetStoreComboBox2.Name = "GetStoreComboBox2"
         Me.GetStoreComboBox2.Size = New System.Drawing.Size(120, 20)
         Me.GetStoreComboBox2.TabIndex = 5
+        Me.GetStoreComboBox2.Tag = "주간_기준조회"
         '
         'GetItemsGrid4
         '
+        Me.GetItemsGrid4.AllowUserToAddRows = False
         Me.GetItemsGrid4.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.GetItemsGrid4.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.col태그, Me.GetProductColumn, Me.GetDiscountColumn3, Me.GetUnitPriceColumn, Me.GetTaxColumn, Me.GetTotalColumn4, Me.GetRemarkColumn, Me.GetUnitColumn, Me.GetBarcodeColumn2, Me.GetQtyColumn, Me.GetAmountColumn2, Me.GetIdColumn})
         Me.GetItemsGrid4.Location = New System.Drawing.Point(441, 3)
@@ -3757,6 +3813,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetTotalsGrid
         '
+        Me.GetTotalsGrid.AllowUserToAddRows = False
         Me.GetTotalsGrid.Location = New System.Drawing.Point(3, 166)
         Me.GetTotalsGrid.Name = "GetTotalsGrid"
         Me.GetTotalsGrid.Size = New System.Drawing.Size(480, 160)
@@ -3797,6 +3854,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetOrderGrid4
         '
+        Me.GetOrderGrid4.AllowUserToAddRows = False
         Me.GetOrderGrid4.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.GetOrderGrid4.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.GetSubtotalColumn, Me.GetCodeColumn, Me.GetNameColumn2, Me.GetStockColumn4, Me.GetCountColumn})
         Me.GetOrderGrid4.Location = New System.Drawing.Point(189, 3)
@@ -3806,6 +3864,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetHistoryGrid
         '
+        Me.GetHistoryGrid.AllowUserToAddRows = False
         Me.GetHistoryGrid.Location = New System.Drawing.Point(672, 3)
         Me.GetHistoryGrid.Name = "GetHistoryGrid"
         Me.GetHistoryGrid.Size = New System.Drawing.Size(480, 160)
@@ -3822,6 +3881,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetPaymentGrid
         '
+        Me.GetPaymentGrid.AllowUserToAddRows = False
         Me.GetPaymentGrid.Location = New System.Drawing.Point(3, 166)
         Me.GetPaymentGrid.Name = "GetPaymentGrid"
         Me.GetPaymentGrid.Size = New System.Drawing.Size(480, 160)
@@ -3889,6 +3949,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GetSummaryGrid3
         '
+        Me.GetSummaryGrid3.AllowUserToAddRows = False
         Me.GetSummaryGrid3.Location = New System.Drawing.Point(486, 166)
         Me.GetSummaryGrid3.Name = "GetSummaryGrid3"
         Me.GetSummaryGrid3.Size = New System.Drawing.Size(480, 160)
@@ -4077,7 +4138,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage4.Controls.Add(Me.lbl_전화온것1)
         Me.TabPage4.Controls.Add(Me.lbl_전화온것1의_2)
         Me.TabPage4.Controls.Add(Me.lbl_전화온것2)
-        Me.TabPage4.Controls.Add(Me.MainGrid)
         Me.TabPage4.Controls.Add(Me.MainTabControl)
         Me.TabPage4.Controls.Add(Me.PhoneTextBox)
         Me.TabPage4.Controls.Add(Me.Pic_공지사항접수배경2_최소컨트롤)
@@ -4185,17 +4245,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TabPage3
         '
-        Me.TabPage3.Controls.Add(Me.orderTabControl)
         Me.TabPage3.Controls.Add(Me.Panel8)
-        Me.TabPage3.Controls.Add(Me.PrimaryButton)
-        Me.TabPage3.Controls.Add(Me.ThirdButton2)
-        Me.TabPage3.Controls.Add(Me.FourthButton)
-        Me.TabPage3.Controls.Add(Me.FifthButton)
         Me.TabPage3.Controls.Add(Me.SixthButton2)
-        Me.TabPage3.Controls.Add(Me.SeventhButton2)
-        Me.TabPage3.Controls.Add(Me.EighthButton2)
-        Me.TabPage3.Controls.Add(Me.NinthButton)
-        Me.TabPage3.Controls.Add(Me.TenthButton2)
         Me.TabPage3.Controls.Add(Me.StatusLabel7)
         Me.TabPage3.Controls.Add(Me.FooterPanel8)
         Me.TabPage3.Controls.Add(Me.CustomerPanel)
@@ -4721,7 +4772,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'confirmButton
         '
-        Me.confirmButton.Location = New System.Drawing.Point(229, 653)
+        Me.confirmButton.Location = New System.Drawing.Point(3, 36)
         Me.confirmButton.Name = "BTN_동이름05"
         Me.confirmButton.Size = New System.Drawing.Size(90, 30)
         Me.confirmButton.TabIndex = 3
@@ -4733,7 +4784,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.mapPanel.Controls.Add(Me.bottomPanel)
         Me.mapPanel.Controls.Add(Me.mapIncludeCheckBox)
         Me.mapPanel.Controls.Add(Me.printOrderCheckBox)
-        Me.mapPanel.Controls.Add(Me.confirmButton)
         Me.mapPanel.Controls.Add(Me.orderLabel)
         Me.mapPanel.Controls.Add(Me.titleLabel2)
         Me.mapPanel.Controls.Add(Me.mapLabel)
@@ -4782,7 +4832,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.listPanel.Controls.Add(Me.autoRefreshCheckBox)
         Me.listPanel.Controls.Add(Me.itemDetailButton)
         Me.listPanel.Controls.Add(Me.countLabel)
-        Me.listPanel.Controls.Add(Me.cancelButton2)
         Me.listPanel.Controls.Add(Me.showAllCheckBox)
         Me.listPanel.Location = New System.Drawing.Point(373, 118)
         Me.listPanel.Name = "listPanel"
@@ -4827,7 +4876,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'cancelButton2
         '
-        Me.cancelButton2.Location = New System.Drawing.Point(435, 3)
+        Me.cancelButton2.Location = New System.Drawing.Point(96, 69)
         Me.cancelButton2.Name = "BTN_동이름10"
         Me.cancelButton2.Size = New System.Drawing.Size(90, 30)
         Me.cancelButton2.TabIndex = 4
@@ -4867,6 +4916,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'orderGrid2
         '
+        Me.orderGrid2.AllowUserToAddRows = False
         Me.orderGrid2.Location = New System.Drawing.Point(2, 49)
         Me.orderGrid2.Name = "orderGrid2"
         Me.orderGrid2.Size = New System.Drawing.Size(846, 592)
@@ -4901,6 +4951,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FirstTab
         '
+        Me.FirstTab.Controls.Add(Me.OrderGrid3)
         Me.FirstTab.Controls.Add(Me.FooterPanel3)
         Me.FirstTab.Controls.Add(Me.BodyPanel)
         Me.FirstTab.AutoScroll = True
@@ -4913,6 +4964,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SecondTab2
         '
+        Me.SecondTab2.Controls.Add(Me.SummaryGrid2)
         Me.SecondTab2.Controls.Add(Me.FilterGroup)
         Me.SecondTab2.Controls.Add(Me.LeftPanel)
         Me.SecondTab2.Controls.Add(Me.RightPanel)
@@ -4962,6 +5014,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RefreshTimer6
         '
+        Me.RefreshTimer6.Enabled = True
         '
         'HoverLabel
         '
@@ -4987,6 +5040,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReportTab
         '
+        Me.ReportTab.Controls.Add(Me.ProductGrid)
         Me.ReportTab.Controls.Add(Me.ToolbarPanel)
         Me.ReportTab.Controls.Add(Me.PaymentPanel)
         Me.ReportTab.Controls.Add(Me.DiscountPanel)
@@ -5154,6 +5208,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ItemGrid2
         '
+        Me.ItemGrid2.AllowUserToAddRows = False
         Me.ItemGrid2.Location = New System.Drawing.Point(671, 675)
         Me.ItemGrid2.Name = "ItemGrid2"
         Me.ItemGrid2.Size = New System.Drawing.Size(480, 160)
@@ -5161,6 +5216,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DetailGrid
         '
+        Me.DetailGrid.AllowUserToAddRows = False
         Me.DetailGrid.Location = New System.Drawing.Point(3, 838)
         Me.DetailGrid.Name = "DetailGrid"
         Me.DetailGrid.Size = New System.Drawing.Size(480, 160)
@@ -5173,7 +5229,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MainTabs.Controls.Add(Me.TabPage3)
         Me.MainTabs.Controls.Add(Me.TabPage4)
         Me.MainTabs.Controls.Add(Me.MapTabPage)
-        Me.MainTabs.Controls.Add(Me.ListTabPage)
         Me.MainTabs.Controls.Add(Me.ExtraTabPage)
         Me.MainTabs.Controls.Add(Me.MainTabPage)
         Me.MainTabs.Controls.Add(Me.MapTab2)
@@ -5191,6 +5246,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FirstTabPage
         '
+        Me.FirstTabPage.Controls.Add(Me.DataGridView2)
         Me.FirstTabPage.Controls.Add(Me.ShopPanel)
         Me.FirstTabPage.Controls.Add(Me.mapPanel)
         Me.FirstTabPage.Controls.Add(Me.listPanel)
@@ -5210,6 +5266,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FirstTabPage.Controls.Add(Me.InfoLabel8)
         Me.FirstTabPage.Controls.Add(Me.buttonPanel5)
         Me.FirstTabPage.Controls.Add(Me.UserLabel)
+        Me.FirstTabPage.Controls.Add(Me.ThirdPanel)
         Me.FirstTabPage.AutoScroll = True
         Me.FirstTabPage.Location = New System.Drawing.Point(4, 22)
         Me.FirstTabPage.Name = "FirstTabPage"
@@ -5228,6 +5285,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OrderGrid4
         '
+        Me.OrderGrid4.AllowUserToAddRows = False
         Me.OrderGrid4.Location = New System.Drawing.Point(589, 838)
         Me.OrderGrid4.Name = "OrderGrid4"
         Me.OrderGrid4.Size = New System.Drawing.Size(480, 160)
@@ -5235,6 +5293,15 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SecondTabPage
         '
+        Me.SecondTabPage.Controls.Add(Me.ReferenceHint)
+        Me.SecondTabPage.Controls.Add(Me.AddressHint)
+        Me.SecondTabPage.Controls.Add(Me.PhoneHint)
+        Me.SecondTabPage.Controls.Add(Me.NameHint)
+        Me.SecondTabPage.Controls.Add(Me.EmailTextBox)
+        Me.SecondTabPage.Controls.Add(Me.PhoneMaskBox)
+        Me.SecondTabPage.Controls.Add(Me.CustomerNameBox)
+        Me.SecondTabPage.Controls.Add(Me.OrderGrid)
+        Me.SecondTabPage.Controls.Add(Me.MapHostPanel)
         Me.SecondTabPage.Controls.Add(Me.StatusLabel5)
         Me.SecondTabPage.Controls.Add(Me.SearchButton)
         Me.SecondTabPage.Controls.Add(Me.TotalLabel4)
@@ -5242,21 +5309,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.ProductComboBox)
         Me.SecondTabPage.Controls.Add(Me.ImagePanel)
         Me.SecondTabPage.Controls.Add(Me.actionButton17)
-        Me.SecondTabPage.Controls.Add(Me.actionButton16)
         Me.SecondTabPage.Controls.Add(Me.actionButton22)
         Me.SecondTabPage.Controls.Add(Me.actionButton32)
-        Me.SecondTabPage.Controls.Add(Me.actionButton4)
-        Me.SecondTabPage.Controls.Add(Me.actionButton5)
-        Me.SecondTabPage.Controls.Add(Me.actionButton6)
         Me.SecondTabPage.Controls.Add(Me.actionButton7)
-        Me.SecondTabPage.Controls.Add(Me.actionButton8)
-        Me.SecondTabPage.Controls.Add(Me.actionButton9)
-        Me.SecondTabPage.Controls.Add(Me.actionButton10)
-        Me.SecondTabPage.Controls.Add(Me.actionButton11)
-        Me.SecondTabPage.Controls.Add(Me.actionButton12)
-        Me.SecondTabPage.Controls.Add(Me.actionButton13)
-        Me.SecondTabPage.Controls.Add(Me.actionButton14)
-        Me.SecondTabPage.Controls.Add(Me.actionButton15)
         Me.SecondTabPage.Controls.Add(Me.actionButton162)
         Me.SecondTabPage.Controls.Add(Me.ProductImage)
         Me.SecondTabPage.Controls.Add(Me.LogoImage)
@@ -5365,6 +5420,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ProductComboBox.Name = "ProductComboBox"
         Me.ProductComboBox.Size = New System.Drawing.Size(120, 20)
         Me.ProductComboBox.TabIndex = 4
+        Me.ProductComboBox.Tag = "조회일"
         '
         'ContentPanel3
         '
@@ -5377,6 +5433,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.SubTabs.Controls.Add(Me.ThirdTabPage)
         Me.SubTabs.Controls.Add(Me.FourthTabPage)
+        Me.SubTabs.Controls.Add(Me.ListTabPage)
         Me.SubTabs.Location = New System.Drawing.Point(0, 0)
         Me.SubTabs.Name = "SubTabs"
         Me.SubTabs.SelectedIndex = 0
@@ -5480,6 +5537,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ClockTimer
         '
+        Me.ClockTimer.Enabled = True
         '
         'quantityColumn2
         '
@@ -6217,6 +6275,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OrderGrid5
         '
+        Me.OrderGrid5.AllowUserToAddRows = False
         Me.OrderGrid5.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrderGrid5.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn20})
         Me.OrderGrid5.Location = New System.Drawing.Point(3, 3)
@@ -7001,6 +7060,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgv주문량
         '
+        Me.dgv주문량.AllowUserToAddRows = False
         Me.dgv주문량.Location = New System.Drawing.Point(3, 3)
         Me.dgv주문량.Name = "dgv주문량"
         Me.dgv주문량.Size = New System.Drawing.Size(480, 160)
@@ -7736,7 +7796,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(106, 3)
+        Me.Label1.Location = New System.Drawing.Point(3, 335)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(100, 20)
         Me.Label1.TabIndex = 1
@@ -7744,14 +7804,15 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DataGridView1
         '
-        Me.DataGridView1.Location = New System.Drawing.Point(209, 3)
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.Location = New System.Drawing.Point(3, 3)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.Size = New System.Drawing.Size(480, 160)
         Me.DataGridView1.TabIndex = 2
         '
         'SummaryGrid
         '
-        Me.SummaryGrid.Location = New System.Drawing.Point(692, 3)
+        Me.SummaryGrid.Location = New System.Drawing.Point(489, 3)
         Me.SummaryGrid.AllowUserToAddRows = False
         Me.SummaryGrid.Name = "SummaryGrid"
         Me.SummaryGrid.Size = New System.Drawing.Size(480, 160)
@@ -7783,13 +7844,9 @@ Partial Class frm_E상점주문지도포함_POS
         'TabPage1
         '
         Me.TabPage1.Controls.Add(Me.lb_lv2_Name)
-        Me.TabPage1.Controls.Add(Me.Label1)
-        Me.TabPage1.Controls.Add(Me.DataGridView1)
-        Me.TabPage1.Controls.Add(Me.SummaryGrid)
         Me.TabPage1.Controls.Add(Me.MaskedTextBox_TEMP)
         Me.TabPage1.Controls.Add(Me.MaskedTextBox1)
         Me.TabPage1.Controls.Add(Me.Button14)
-        Me.TabPage1.Controls.Add(Me.Label2)
         Me.TabPage1.Controls.Add(Me.P_DataGridView1)
         Me.TabPage1.Controls.Add(Me.Label15)
         Me.TabPage1.Controls.Add(Me.Label159)
@@ -7802,7 +7859,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage1.Controls.Add(Me.RadioButton6)
         Me.TabPage1.Controls.Add(Me.RadioButton7)
         Me.TabPage1.Controls.Add(Me.RadioButton8)
-        Me.TabPage1.Controls.Add(Me.DataGridView3)
         Me.TabPage1.Controls.Add(Me.Button6)
         Me.TabPage1.Controls.Add(Me.Button_Lord_Clear)
         Me.TabPage1.AutoScroll = True
@@ -7815,7 +7871,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(342, 166)
+        Me.Label2.Location = New System.Drawing.Point(109, 335)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(100, 20)
         Me.Label2.TabIndex = 7
@@ -7944,7 +8000,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DataGridView3
         '
-        Me.DataGridView3.Location = New System.Drawing.Point(3, 352)
+        Me.DataGridView3.Location = New System.Drawing.Point(489, 169)
         Me.DataGridView3.Name = "DataGridView3"
         Me.DataGridView3.Size = New System.Drawing.Size(480, 160)
         Me.DataGridView3.TabIndex = 20
@@ -7969,6 +8025,12 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TabPage2
         '
+        Me.TabPage2.Controls.Add(Me.DataGridView1)
+        Me.TabPage2.Controls.Add(Me.SummaryGrid)
+        Me.TabPage2.Controls.Add(Me.GetSummaryGrid)
+        Me.TabPage2.Controls.Add(Me.DataGridView3)
+        Me.TabPage2.Controls.Add(Me.Label1)
+        Me.TabPage2.Controls.Add(Me.Label2)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Size = New System.Drawing.Size(1237, 515)
@@ -7985,7 +8047,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름48
         '
-        Me.BTN_동이름48.Location = New System.Drawing.Point(777, 102)
+        Me.BTN_동이름48.Location = New System.Drawing.Point(282, 366)
         Me.BTN_동이름48.Name = "BTN_동이름48"
         Me.BTN_동이름48.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름48.TabIndex = 30
@@ -7994,7 +8056,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름57
         '
-        Me.BTN_동이름57.Location = New System.Drawing.Point(870, 102)
+        Me.BTN_동이름57.Location = New System.Drawing.Point(3, 465)
         Me.BTN_동이름57.Name = "BTN_동이름57"
         Me.BTN_동이름57.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름57.TabIndex = 31
@@ -8003,7 +8065,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름36
         '
-        Me.BTN_동이름36.Location = New System.Drawing.Point(963, 102)
+        Me.BTN_동이름36.Location = New System.Drawing.Point(282, 267)
         Me.BTN_동이름36.Name = "BTN_동이름36"
         Me.BTN_동이름36.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름36.TabIndex = 32
@@ -8012,7 +8074,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름60
         '
-        Me.BTN_동이름60.Location = New System.Drawing.Point(1056, 102)
+        Me.BTN_동이름60.Location = New System.Drawing.Point(282, 465)
         Me.BTN_동이름60.Name = "BTN_동이름60"
         Me.BTN_동이름60.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름60.TabIndex = 33
@@ -8021,7 +8083,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름39
         '
-        Me.BTN_동이름39.Location = New System.Drawing.Point(1149, 102)
+        Me.BTN_동이름39.Location = New System.Drawing.Point(189, 300)
         Me.BTN_동이름39.Name = "BTN_동이름39"
         Me.BTN_동이름39.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름39.TabIndex = 34
@@ -8030,7 +8092,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름27
         '
-        Me.BTN_동이름27.Location = New System.Drawing.Point(3, 135)
+        Me.BTN_동이름27.Location = New System.Drawing.Point(189, 201)
         Me.BTN_동이름27.Name = "BTN_동이름27"
         Me.BTN_동이름27.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름27.TabIndex = 35
@@ -8039,7 +8101,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름66
         '
-        Me.BTN_동이름66.Location = New System.Drawing.Point(96, 135)
+        Me.BTN_동이름66.Location = New System.Drawing.Point(96, 531)
         Me.BTN_동이름66.Name = "BTN_동이름66"
         Me.BTN_동이름66.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름66.TabIndex = 36
@@ -8048,7 +8110,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름45
         '
-        Me.BTN_동이름45.Location = New System.Drawing.Point(189, 135)
+        Me.BTN_동이름45.Location = New System.Drawing.Point(3, 366)
         Me.BTN_동이름45.Name = "BTN_동이름45"
         Me.BTN_동이름45.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름45.TabIndex = 37
@@ -8057,7 +8119,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름54
         '
-        Me.BTN_동이름54.Location = New System.Drawing.Point(282, 135)
+        Me.BTN_동이름54.Location = New System.Drawing.Point(96, 432)
         Me.BTN_동이름54.Name = "BTN_동이름54"
         Me.BTN_동이름54.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름54.TabIndex = 38
@@ -8066,7 +8128,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름33
         '
-        Me.BTN_동이름33.Location = New System.Drawing.Point(375, 135)
+        Me.BTN_동이름33.Location = New System.Drawing.Point(3, 267)
         Me.BTN_동이름33.Name = "BTN_동이름33"
         Me.BTN_동이름33.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름33.TabIndex = 39
@@ -8075,7 +8137,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름63
         '
-        Me.BTN_동이름63.Location = New System.Drawing.Point(468, 135)
+        Me.BTN_동이름63.Location = New System.Drawing.Point(189, 498)
         Me.BTN_동이름63.Name = "BTN_동이름63"
         Me.BTN_동이름63.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름63.TabIndex = 40
@@ -8084,7 +8146,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름42
         '
-        Me.BTN_동이름42.Location = New System.Drawing.Point(561, 135)
+        Me.BTN_동이름42.Location = New System.Drawing.Point(96, 333)
         Me.BTN_동이름42.Name = "BTN_동이름42"
         Me.BTN_동이름42.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름42.TabIndex = 41
@@ -8093,7 +8155,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름51
         '
-        Me.BTN_동이름51.Location = New System.Drawing.Point(654, 135)
+        Me.BTN_동이름51.Location = New System.Drawing.Point(189, 399)
         Me.BTN_동이름51.Name = "BTN_동이름51"
         Me.BTN_동이름51.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름51.TabIndex = 42
@@ -8102,7 +8164,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름30
         '
-        Me.BTN_동이름30.Location = New System.Drawing.Point(747, 135)
+        Me.BTN_동이름30.Location = New System.Drawing.Point(96, 234)
         Me.BTN_동이름30.Name = "BTN_동이름30"
         Me.BTN_동이름30.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름30.TabIndex = 43
@@ -8111,7 +8173,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름47
         '
-        Me.BTN_동이름47.Location = New System.Drawing.Point(840, 135)
+        Me.BTN_동이름47.Location = New System.Drawing.Point(189, 366)
         Me.BTN_동이름47.Name = "BTN_동이름47"
         Me.BTN_동이름47.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름47.TabIndex = 44
@@ -8120,7 +8182,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BTN_동이름56
         '
-        Me.BTN_동이름56.Location = New System.Drawing.Point(933, 135)
+        Me.BTN_동이름56.Location = New System.Drawing.Point(282, 432)
         Me.BTN_동이름56.Name = "BTN_동이름56"
         Me.BTN_동이름56.Size = New System.Drawing.Size(90, 30)
         Me.BTN_동이름56.TabIndex = 45
@@ -9346,7 +9408,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton1
         '
-        Me.actionButton1.Location = New System.Drawing.Point(0, 0)
+        Me.actionButton1.Location = New System.Drawing.Point(189, 267)
         Me.actionButton1.Name = "BTN_동이름35"
         Me.actionButton1.Size = New System.Drawing.Size(90, 30)
         Me.actionButton1.TabIndex = 0
@@ -9355,7 +9417,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton2
         '
-        Me.actionButton2.Location = New System.Drawing.Point(3, 33)
+        Me.actionButton2.Location = New System.Drawing.Point(189, 465)
         Me.actionButton2.Name = "BTN_동이름59"
         Me.actionButton2.Size = New System.Drawing.Size(90, 30)
         Me.actionButton2.TabIndex = 1
@@ -9364,7 +9426,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton3
         '
-        Me.actionButton3.Location = New System.Drawing.Point(96, 33)
+        Me.actionButton3.Location = New System.Drawing.Point(96, 300)
         Me.actionButton3.Name = "BTN_동이름38"
         Me.actionButton3.Size = New System.Drawing.Size(90, 30)
         Me.actionButton3.TabIndex = 2
@@ -9402,12 +9464,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'contentPanel
         '
-        Me.contentPanel.Controls.Add(Me.actionButton1)
-        Me.contentPanel.Controls.Add(Me.actionButton2)
-        Me.contentPanel.Controls.Add(Me.actionButton3)
         Me.contentPanel.Controls.Add(Me.statusLabel2)
         Me.contentPanel.Controls.Add(Me.optionCheckBox)
-        Me.contentPanel.Controls.Add(Me.secondaryButton)
         Me.contentPanel.Controls.Add(Me.footerButton)
         Me.contentPanel.Location = New System.Drawing.Point(1, 161)
         Me.contentPanel.Name = "contentPanel"
@@ -9419,7 +9477,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'secondaryButton
         '
-        Me.secondaryButton.Location = New System.Drawing.Point(405, 33)
+        Me.secondaryButton.Location = New System.Drawing.Point(3, 201)
         Me.secondaryButton.Name = "BTN_동이름25"
         Me.secondaryButton.Size = New System.Drawing.Size(90, 30)
         Me.secondaryButton.TabIndex = 5
@@ -9526,7 +9584,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton16
         '
-        Me.actionButton16.Location = New System.Drawing.Point(1121, 3)
+        Me.actionButton16.Location = New System.Drawing.Point(96, 465)
         Me.actionButton16.Name = "BTN_동이름58"
         Me.actionButton16.Size = New System.Drawing.Size(90, 30)
         Me.actionButton16.TabIndex = 7
@@ -9553,7 +9611,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton4
         '
-        Me.actionButton4.Location = New System.Drawing.Point(189, 181)
+        Me.actionButton4.Location = New System.Drawing.Point(96, 201)
         Me.actionButton4.Name = "BTN_동이름26"
         Me.actionButton4.Size = New System.Drawing.Size(90, 30)
         Me.actionButton4.TabIndex = 10
@@ -9562,7 +9620,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton5
         '
-        Me.actionButton5.Location = New System.Drawing.Point(282, 181)
+        Me.actionButton5.Location = New System.Drawing.Point(3, 531)
         Me.actionButton5.Name = "BTN_동이름65"
         Me.actionButton5.Size = New System.Drawing.Size(90, 30)
         Me.actionButton5.TabIndex = 11
@@ -9571,7 +9629,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton6
         '
-        Me.actionButton6.Location = New System.Drawing.Point(375, 181)
+        Me.actionButton6.Location = New System.Drawing.Point(282, 333)
         Me.actionButton6.Name = "BTN_동이름44"
         Me.actionButton6.Size = New System.Drawing.Size(90, 30)
         Me.actionButton6.TabIndex = 12
@@ -9589,7 +9647,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton8
         '
-        Me.actionButton8.Location = New System.Drawing.Point(561, 181)
+        Me.actionButton8.Location = New System.Drawing.Point(282, 234)
         Me.actionButton8.Name = "BTN_동이름32"
         Me.actionButton8.Size = New System.Drawing.Size(90, 30)
         Me.actionButton8.TabIndex = 14
@@ -9598,7 +9656,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton9
         '
-        Me.actionButton9.Location = New System.Drawing.Point(654, 181)
+        Me.actionButton9.Location = New System.Drawing.Point(96, 498)
         Me.actionButton9.Name = "BTN_동이름62"
         Me.actionButton9.Size = New System.Drawing.Size(90, 30)
         Me.actionButton9.TabIndex = 15
@@ -9607,7 +9665,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton10
         '
-        Me.actionButton10.Location = New System.Drawing.Point(747, 181)
+        Me.actionButton10.Location = New System.Drawing.Point(3, 333)
         Me.actionButton10.Name = "BTN_동이름41"
         Me.actionButton10.Size = New System.Drawing.Size(90, 30)
         Me.actionButton10.TabIndex = 16
@@ -9616,7 +9674,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton11
         '
-        Me.actionButton11.Location = New System.Drawing.Point(840, 181)
+        Me.actionButton11.Location = New System.Drawing.Point(96, 399)
         Me.actionButton11.Name = "BTN_동이름50"
         Me.actionButton11.Size = New System.Drawing.Size(90, 30)
         Me.actionButton11.TabIndex = 17
@@ -9625,7 +9683,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton12
         '
-        Me.actionButton12.Location = New System.Drawing.Point(933, 181)
+        Me.actionButton12.Location = New System.Drawing.Point(3, 234)
         Me.actionButton12.Name = "BTN_동이름29"
         Me.actionButton12.Size = New System.Drawing.Size(90, 30)
         Me.actionButton12.TabIndex = 18
@@ -9634,7 +9692,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton13
         '
-        Me.actionButton13.Location = New System.Drawing.Point(1026, 181)
+        Me.actionButton13.Location = New System.Drawing.Point(96, 366)
         Me.actionButton13.Name = "BTN_동이름46"
         Me.actionButton13.Size = New System.Drawing.Size(90, 30)
         Me.actionButton13.TabIndex = 19
@@ -9643,7 +9701,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton14
         '
-        Me.actionButton14.Location = New System.Drawing.Point(1119, 181)
+        Me.actionButton14.Location = New System.Drawing.Point(189, 432)
         Me.actionButton14.Name = "BTN_동이름55"
         Me.actionButton14.Size = New System.Drawing.Size(90, 30)
         Me.actionButton14.TabIndex = 20
@@ -9652,7 +9710,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton15
         '
-        Me.actionButton15.Location = New System.Drawing.Point(3, 214)
+        Me.actionButton15.Location = New System.Drawing.Point(96, 267)
         Me.actionButton15.Name = "BTN_동이름34"
         Me.actionButton15.Size = New System.Drawing.Size(90, 30)
         Me.actionButton15.TabIndex = 21
@@ -9670,7 +9728,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PrimaryButton
         '
-        Me.PrimaryButton.Location = New System.Drawing.Point(3, 268)
+        Me.PrimaryButton.Location = New System.Drawing.Point(3, 300)
         Me.PrimaryButton.Name = "BTN_동이름37"
         Me.PrimaryButton.Size = New System.Drawing.Size(90, 30)
         Me.PrimaryButton.TabIndex = 2
@@ -9679,7 +9737,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ThirdButton2
         '
-        Me.ThirdButton2.Location = New System.Drawing.Point(96, 268)
+        Me.ThirdButton2.Location = New System.Drawing.Point(282, 498)
         Me.ThirdButton2.Name = "BTN_동이름64"
         Me.ThirdButton2.Size = New System.Drawing.Size(90, 30)
         Me.ThirdButton2.TabIndex = 3
@@ -9688,7 +9746,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FourthButton
         '
-        Me.FourthButton.Location = New System.Drawing.Point(189, 268)
+        Me.FourthButton.Location = New System.Drawing.Point(189, 333)
         Me.FourthButton.Name = "BTN_동이름43"
         Me.FourthButton.Size = New System.Drawing.Size(90, 30)
         Me.FourthButton.TabIndex = 4
@@ -9697,7 +9755,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FifthButton
         '
-        Me.FifthButton.Location = New System.Drawing.Point(282, 268)
+        Me.FifthButton.Location = New System.Drawing.Point(282, 399)
         Me.FifthButton.Name = "BTN_동이름52"
         Me.FifthButton.Size = New System.Drawing.Size(90, 30)
         Me.FifthButton.TabIndex = 5
@@ -9715,7 +9773,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SeventhButton2
         '
-        Me.SeventhButton2.Location = New System.Drawing.Point(468, 268)
+        Me.SeventhButton2.Location = New System.Drawing.Point(3, 498)
         Me.SeventhButton2.Name = "BTN_동이름61"
         Me.SeventhButton2.Size = New System.Drawing.Size(90, 30)
         Me.SeventhButton2.TabIndex = 7
@@ -9724,7 +9782,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'EighthButton2
         '
-        Me.EighthButton2.Location = New System.Drawing.Point(561, 268)
+        Me.EighthButton2.Location = New System.Drawing.Point(282, 300)
         Me.EighthButton2.Name = "BTN_동이름40"
         Me.EighthButton2.Size = New System.Drawing.Size(90, 30)
         Me.EighthButton2.TabIndex = 8
@@ -9733,7 +9791,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'NinthButton
         '
-        Me.NinthButton.Location = New System.Drawing.Point(654, 268)
+        Me.NinthButton.Location = New System.Drawing.Point(3, 399)
         Me.NinthButton.Name = "BTN_동이름49"
         Me.NinthButton.Size = New System.Drawing.Size(90, 30)
         Me.NinthButton.TabIndex = 9
@@ -9742,7 +9800,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TenthButton2
         '
-        Me.TenthButton2.Location = New System.Drawing.Point(747, 268)
+        Me.TenthButton2.Location = New System.Drawing.Point(282, 201)
         Me.TenthButton2.Name = "BTN_동이름28"
         Me.TenthButton2.Size = New System.Drawing.Size(90, 30)
         Me.TenthButton2.TabIndex = 10
@@ -10641,6 +10699,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MapTabPage
         '
+        Me.MapTabPage.Controls.Add(Me.orderTabControl)
         Me.MapTabPage.Controls.Add(Me.orderGroupBox)
         Me.MapTabPage.Controls.Add(Me.Button01)
         Me.MapTabPage.Controls.Add(Me.Button02)
@@ -10671,22 +10730,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.Button28)
         Me.MapTabPage.Controls.Add(Me.Button29)
         Me.MapTabPage.Controls.Add(Me.cmb배달가능지역_지정요금제_BK)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름48)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름57)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름36)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름60)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름39)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름27)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름66)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름45)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름54)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름33)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름63)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름42)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름51)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름30)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름47)
-        Me.MapTabPage.Controls.Add(Me.BTN_동이름56)
         Me.MapTabPage.Controls.Add(Me.ChoiceRadio1)
         Me.MapTabPage.Controls.Add(Me.ChoiceRadio2)
         Me.MapTabPage.Controls.Add(Me.ChoiceRadio3)
@@ -10717,7 +10760,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.groupBox)
         Me.MapTabPage.Controls.Add(Me.AutoPrintCheck)
         Me.MapTabPage.Controls.Add(Me.CallListGrid)
-        Me.MapTabPage.Controls.Add(Me.CouponGrid)
         Me.MapTabPage.Controls.Add(Me.HintPanel)
         Me.MapTabPage.Controls.Add(Me.ItemButton)
         Me.MapTabPage.Controls.Add(Me.MapAddressBox)
@@ -10913,11 +10955,12 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DataGridView2
         '
+        Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.discountColumn2, Me.remarkColumn4, Me.lineNoColumn, Me.barcodeColumn, Me.stockColumn2, Me.priceColumn6, Me.vatColumn, Me.subtotalColumn2, Me.totalColumn, Me.quantityColumn2, Me.stockColumn, Me.amountColumn2, Me.TotalColumn3, Me.DiscountColumn5, Me.TaxColumn4, Me.NameColumn7, Me.RemarkColumn3, Me.CodeColumn, Me.NameColumn, Me.PriceColumn, Me.AmountColumn, Me.MemoColumn, Me.TaxColumn, Me.UnitColumn, Me.RemarkColumn, Me.GetGridColumn01, Me.GetGridColumn02, Me.GetGridColumn03, Me.GetGridColumn04, Me.GetGridColumn05, Me.GetGridColumn06, Me.GetGridColumn07, Me.GetGridColumn08, Me.GetGridColumn09, Me.GetGridColumn10, Me.GetGridColumn11, Me.GetGridColumn12, Me.GetGridColumn13, Me.GetGridColumn14, Me.GetGridColumn15, Me.GetGridColumn16, Me.GetGridColumn17})
-        Me.DataGridView2.Location = New System.Drawing.Point(795, 621)
+        Me.DataGridView2.Location = New System.Drawing.Point(0, 675)
         Me.DataGridView2.Name = "DataGridView2"
-        Me.DataGridView2.Size = New System.Drawing.Size(480, 160)
+        Me.DataGridView2.Size = New System.Drawing.Size(1237, 200)
         Me.DataGridView2.TabIndex = 31
         '
         'lbl_bacno
@@ -11031,28 +11074,28 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReferenceHint
         '
-        Me.ReferenceHint.Location = New System.Drawing.Point(372, 27)
+        Me.ReferenceHint.Location = New System.Drawing.Point(372, 466)
         Me.ReferenceHint.Name = "ReferenceHint"
         Me.ReferenceHint.Size = New System.Drawing.Size(120, 21)
         Me.ReferenceHint.TabIndex = 7
         '
         'NameHint
         '
-        Me.NameHint.Location = New System.Drawing.Point(3, 51)
+        Me.NameHint.Location = New System.Drawing.Point(3, 466)
         Me.NameHint.Name = "NameHint"
         Me.NameHint.Size = New System.Drawing.Size(120, 21)
         Me.NameHint.TabIndex = 8
         '
         'PhoneHint
         '
-        Me.PhoneHint.Location = New System.Drawing.Point(126, 51)
+        Me.PhoneHint.Location = New System.Drawing.Point(126, 466)
         Me.PhoneHint.Name = "PhoneHint"
         Me.PhoneHint.Size = New System.Drawing.Size(120, 21)
         Me.PhoneHint.TabIndex = 9
         '
         'AddressHint
         '
-        Me.AddressHint.Location = New System.Drawing.Point(249, 51)
+        Me.AddressHint.Location = New System.Drawing.Point(249, 466)
         Me.AddressHint.Name = "AddressHint"
         Me.AddressHint.Size = New System.Drawing.Size(120, 21)
         Me.AddressHint.TabIndex = 10
@@ -11066,19 +11109,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapHostPanel.Controls.Add(Me.ReferenceTextBox)
         Me.MapHostPanel.Controls.Add(Me.ReceiptTextBox)
         Me.MapHostPanel.Controls.Add(Me.StoreComboBox)
-        Me.MapHostPanel.Controls.Add(Me.ReferenceHint)
-        Me.MapHostPanel.Controls.Add(Me.NameHint)
-        Me.MapHostPanel.Controls.Add(Me.PhoneHint)
-        Me.MapHostPanel.Controls.Add(Me.AddressHint)
         Me.MapHostPanel.Controls.Add(Me.MapCaptionLabel)
-        Me.MapHostPanel.Controls.Add(Me.OrderGrid)
-        Me.MapHostPanel.Controls.Add(Me.CustomerNameBox)
         Me.MapHostPanel.Controls.Add(Me.StatusLabel4)
         Me.MapHostPanel.Controls.Add(Me.PriceLabel)
         Me.MapHostPanel.Controls.Add(Me.InfoLabel)
-        Me.MapHostPanel.Controls.Add(Me.PhoneMaskBox)
-        Me.MapHostPanel.Controls.Add(Me.EmailTextBox)
-        Me.MapHostPanel.Location = New System.Drawing.Point(3, 1249)
+        Me.MapHostPanel.Location = New System.Drawing.Point(265, 81)
         Me.MapHostPanel.Name = "MapHostPanel"
         Me.MapHostPanel.Size = New System.Drawing.Size(558, 286)
         Me.MapHostPanel.TabIndex = 25
@@ -11093,15 +11128,15 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OrderGrid
         '
-        Me.OrderGrid.Location = New System.Drawing.Point(3, 75)
+        Me.OrderGrid.Location = New System.Drawing.Point(3, 36)
         Me.OrderGrid.AllowUserToAddRows = False
         Me.OrderGrid.Name = "OrderGrid"
-        Me.OrderGrid.Size = New System.Drawing.Size(480, 160)
+        Me.OrderGrid.Size = New System.Drawing.Size(510, 400)
         Me.OrderGrid.TabIndex = 12
         '
         'CustomerNameBox
         '
-        Me.CustomerNameBox.Location = New System.Drawing.Point(3, 238)
+        Me.CustomerNameBox.Location = New System.Drawing.Point(3, 442)
         Me.CustomerNameBox.Name = "CustomerNameBox"
         Me.CustomerNameBox.Size = New System.Drawing.Size(120, 21)
         Me.CustomerNameBox.TabIndex = 13
@@ -11132,14 +11167,14 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PhoneMaskBox
         '
-        Me.PhoneMaskBox.Location = New System.Drawing.Point(435, 238)
+        Me.PhoneMaskBox.Location = New System.Drawing.Point(126, 442)
         Me.PhoneMaskBox.Name = "PhoneMaskBox"
         Me.PhoneMaskBox.Size = New System.Drawing.Size(120, 21)
         Me.PhoneMaskBox.TabIndex = 17
         '
         'EmailTextBox
         '
-        Me.EmailTextBox.Location = New System.Drawing.Point(3, 262)
+        Me.EmailTextBox.Location = New System.Drawing.Point(249, 442)
         Me.EmailTextBox.Name = "EmailTextBox"
         Me.EmailTextBox.Size = New System.Drawing.Size(120, 21)
         Me.EmailTextBox.TabIndex = 18
@@ -11808,6 +11843,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'detailTab
         '
+        Me.detailTab.Controls.Add(Me.CouponSummaryGrid)
         Me.detailTab.Controls.Add(Me.orderTypeCombo)
         Me.detailTab.Controls.Add(Me.stampPicture)
         Me.detailTab.Controls.Add(Me.signaturePicture)
@@ -12151,6 +12187,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StatusTimer
         '
+        Me.StatusTimer.Enabled = True
         '
         'HeaderPanel4
         '
@@ -12182,6 +12219,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'IdleTimer
         '
+        Me.IdleTimer.Enabled = True
         '
         'AmountTextBox
         '
@@ -12455,17 +12493,14 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ExtraTabPage.Controls.Add(Me.ThirdRadioButton)
         Me.ExtraTabPage.Controls.Add(Me.SecondPanel)
         Me.ExtraTabPage.Controls.Add(Me.FirstPanel)
-        Me.ExtraTabPage.Controls.Add(Me.ThirdPanel)
         Me.ExtraTabPage.Controls.Add(Me.AddressBox)
         Me.ExtraTabPage.Controls.Add(Me.btn_F11_Black)
         Me.ExtraTabPage.Controls.Add(Me.BTN_중앙아래)
         Me.ExtraTabPage.Controls.Add(Me.CancelButton5)
-        Me.ExtraTabPage.Controls.Add(Me.FLX_선택_쿠폰지출_내역_보기)
         Me.ExtraTabPage.Controls.Add(Me.ItemsGrid5)
         Me.ExtraTabPage.Controls.Add(Me.NoticeBox)
         Me.ExtraTabPage.Controls.Add(Me.OrderStatusLabel)
         Me.ExtraTabPage.Controls.Add(Me.SearchPanel)
-        Me.ExtraTabPage.Controls.Add(Me.StartDateBox)
         Me.ExtraTabPage.Controls.Add(Me.SummaryPanel5)
         Me.ExtraTabPage.AutoScroll = True
         Me.ExtraTabPage.Location = New System.Drawing.Point(4, 22)
@@ -12549,13 +12584,78 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ThirdPanel
         '
+        Me.ThirdPanel.Controls.Add(Me.returnButton2)
+        Me.ThirdPanel.Controls.Add(Me.secondaryButton2)
+        Me.ThirdPanel.Controls.Add(Me.HoldButton)
+        Me.ThirdPanel.Controls.Add(Me.clearButton5)
+        Me.ThirdPanel.Controls.Add(Me.confirmButton)
+        Me.ThirdPanel.Controls.Add(Me.ReceiptButton)
+        Me.ThirdPanel.Controls.Add(Me.removeItemButton)
+        Me.ThirdPanel.Controls.Add(Me.PrintButton4)
+        Me.ThirdPanel.Controls.Add(Me.DiscountButton3)
+        Me.ThirdPanel.Controls.Add(Me.cancelButton2)
+        Me.ThirdPanel.Controls.Add(Me.BackButton)
+        Me.ThirdPanel.Controls.Add(Me.RefundButton2)
+        Me.ThirdPanel.Controls.Add(Me.saveButton11)
+        Me.ThirdPanel.Controls.Add(Me.SaveButton8)
+        Me.ThirdPanel.Controls.Add(Me.TotalButton)
+        Me.ThirdPanel.Controls.Add(Me.addItemButton2)
+        Me.ThirdPanel.Controls.Add(Me.ClearButton6)
+        Me.ThirdPanel.Controls.Add(Me.customerButton)
+        Me.ThirdPanel.Controls.Add(Me.confirmButton6)
+        Me.ThirdPanel.Controls.Add(Me.NextButton4)
+        Me.ThirdPanel.Controls.Add(Me.VoidButton)
+        Me.ThirdPanel.Controls.Add(Me.printButton6)
+        Me.ThirdPanel.Controls.Add(Me.CancelButton8)
+        Me.ThirdPanel.Controls.Add(Me.PaymentButton)
+        Me.ThirdPanel.Controls.Add(Me.secondaryButton)
+        Me.ThirdPanel.Controls.Add(Me.actionButton4)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름27)
+        Me.ThirdPanel.Controls.Add(Me.TenthButton2)
+        Me.ThirdPanel.Controls.Add(Me.actionButton12)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름30)
         Me.ThirdPanel.Controls.Add(Me.SixthButton)
+        Me.ThirdPanel.Controls.Add(Me.actionButton8)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름33)
+        Me.ThirdPanel.Controls.Add(Me.actionButton15)
+        Me.ThirdPanel.Controls.Add(Me.actionButton1)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름36)
+        Me.ThirdPanel.Controls.Add(Me.PrimaryButton)
+        Me.ThirdPanel.Controls.Add(Me.actionButton3)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름39)
+        Me.ThirdPanel.Controls.Add(Me.EighthButton2)
+        Me.ThirdPanel.Controls.Add(Me.actionButton10)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름42)
+        Me.ThirdPanel.Controls.Add(Me.FourthButton)
+        Me.ThirdPanel.Controls.Add(Me.actionButton6)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름45)
+        Me.ThirdPanel.Controls.Add(Me.actionButton13)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름47)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름48)
+        Me.ThirdPanel.Controls.Add(Me.NinthButton)
+        Me.ThirdPanel.Controls.Add(Me.actionButton11)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름51)
+        Me.ThirdPanel.Controls.Add(Me.FifthButton)
+        Me.ThirdPanel.Controls.Add(Me.ShortcutButton52)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름54)
+        Me.ThirdPanel.Controls.Add(Me.actionButton14)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름56)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름57)
+        Me.ThirdPanel.Controls.Add(Me.actionButton16)
+        Me.ThirdPanel.Controls.Add(Me.actionButton2)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름60)
+        Me.ThirdPanel.Controls.Add(Me.SeventhButton2)
+        Me.ThirdPanel.Controls.Add(Me.actionButton9)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름63)
+        Me.ThirdPanel.Controls.Add(Me.ThirdButton2)
+        Me.ThirdPanel.Controls.Add(Me.actionButton5)
+        Me.ThirdPanel.Controls.Add(Me.BTN_동이름66)
         Me.ThirdPanel.Controls.Add(Me.SeventhButton)
         Me.ThirdPanel.Controls.Add(Me.EighthButton)
         Me.ThirdPanel.Controls.Add(Me.TenthButton)
-        Me.ThirdPanel.Location = New System.Drawing.Point(600, 403)
+        Me.ThirdPanel.Location = New System.Drawing.Point(862, 3)
         Me.ThirdPanel.Name = "ThirdPanel"
-        Me.ThirdPanel.Size = New System.Drawing.Size(375, 53)
+        Me.ThirdPanel.Size = New System.Drawing.Size(375, 600)
         Me.ThirdPanel.TabIndex = 56
         '
         'FourthLabel
@@ -12576,7 +12676,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SixthButton
         '
-        Me.SixthButton.Location = New System.Drawing.Point(3, 3)
+        Me.SixthButton.Location = New System.Drawing.Point(189, 234)
         Me.SixthButton.Name = "BTN_동이름31"
         Me.SixthButton.Size = New System.Drawing.Size(90, 30)
         Me.SixthButton.TabIndex = 0
@@ -12585,7 +12685,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SeventhButton
         '
-        Me.SeventhButton.Location = New System.Drawing.Point(96, 3)
+        Me.SeventhButton.Location = New System.Drawing.Point(3, 564)
         Me.SeventhButton.Name = "SeventhButton"
         Me.SeventhButton.Size = New System.Drawing.Size(90, 30)
         Me.SeventhButton.TabIndex = 1
@@ -12594,7 +12694,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'EighthButton
         '
-        Me.EighthButton.Location = New System.Drawing.Point(189, 3)
+        Me.EighthButton.Location = New System.Drawing.Point(96, 564)
         Me.EighthButton.Name = "EighthButton"
         Me.EighthButton.Size = New System.Drawing.Size(90, 30)
         Me.EighthButton.TabIndex = 2
@@ -12603,7 +12703,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TenthButton
         '
-        Me.TenthButton.Location = New System.Drawing.Point(282, 3)
+        Me.TenthButton.Location = New System.Drawing.Point(189, 564)
         Me.TenthButton.Name = "TenthButton"
         Me.TenthButton.Size = New System.Drawing.Size(90, 30)
         Me.TenthButton.TabIndex = 3
@@ -12630,7 +12730,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'addItemButton2
         '
-        Me.addItemButton2.Location = New System.Drawing.Point(189, 3)
+        Me.addItemButton2.Location = New System.Drawing.Point(282, 102)
         Me.addItemButton2.Name = "BTN_동이름16"
         Me.addItemButton2.Size = New System.Drawing.Size(90, 30)
         Me.addItemButton2.TabIndex = 2
@@ -12639,7 +12739,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'removeItemButton
         '
-        Me.removeItemButton.Location = New System.Drawing.Point(282, 3)
+        Me.removeItemButton.Location = New System.Drawing.Point(189, 36)
         Me.removeItemButton.Name = "BTN_동이름07"
         Me.removeItemButton.Size = New System.Drawing.Size(90, 30)
         Me.removeItemButton.TabIndex = 3
@@ -12648,7 +12748,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'saveButton11
         '
-        Me.saveButton11.Location = New System.Drawing.Point(375, 3)
+        Me.saveButton11.Location = New System.Drawing.Point(3, 102)
         Me.saveButton11.Name = "BTN_동이름13"
         Me.saveButton11.Size = New System.Drawing.Size(90, 30)
         Me.saveButton11.TabIndex = 4
@@ -12657,7 +12757,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'printButton6
         '
-        Me.printButton6.Location = New System.Drawing.Point(468, 3)
+        Me.printButton6.Location = New System.Drawing.Point(96, 168)
         Me.printButton6.Name = "BTN_동이름22"
         Me.printButton6.Size = New System.Drawing.Size(90, 30)
         Me.printButton6.TabIndex = 5
@@ -12666,7 +12766,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'clearButton5
         '
-        Me.clearButton5.Location = New System.Drawing.Point(3, 36)
+        Me.clearButton5.Location = New System.Drawing.Point(282, 3)
         Me.clearButton5.Name = "BTN_동이름04"
         Me.clearButton5.Size = New System.Drawing.Size(90, 30)
         Me.clearButton5.TabIndex = 6
@@ -12675,7 +12775,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'confirmButton6
         '
-        Me.confirmButton6.Location = New System.Drawing.Point(96, 36)
+        Me.confirmButton6.Location = New System.Drawing.Point(189, 135)
         Me.confirmButton6.Name = "BTN_동이름19"
         Me.confirmButton6.Size = New System.Drawing.Size(90, 30)
         Me.confirmButton6.TabIndex = 7
@@ -12684,7 +12784,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'returnButton2
         '
-        Me.returnButton2.Location = New System.Drawing.Point(189, 36)
+        Me.returnButton2.Location = New System.Drawing.Point(3, 3)
         Me.returnButton2.Name = "BTN_동이름01"
         Me.returnButton2.Size = New System.Drawing.Size(90, 30)
         Me.returnButton2.TabIndex = 8
@@ -12703,21 +12803,12 @@ Partial Class frm_E상점주문지도포함_POS
         'buttonPanel5
         '
         Me.buttonPanel5.Controls.Add(Me.primaryButton2)
-        Me.buttonPanel5.Controls.Add(Me.secondaryButton2)
-        Me.buttonPanel5.Controls.Add(Me.addItemButton2)
-        Me.buttonPanel5.Controls.Add(Me.removeItemButton)
-        Me.buttonPanel5.Controls.Add(Me.saveButton11)
-        Me.buttonPanel5.Controls.Add(Me.printButton6)
-        Me.buttonPanel5.Controls.Add(Me.clearButton5)
-        Me.buttonPanel5.Controls.Add(Me.confirmButton6)
-        Me.buttonPanel5.Controls.Add(Me.returnButton2)
         Me.buttonPanel5.Controls.Add(Me.discountButton)
         Me.buttonPanel5.Controls.Add(Me.resetButton)
         Me.buttonPanel5.Controls.Add(Me.searchButton6)
         Me.buttonPanel5.Controls.Add(Me.totalLabel5)
         Me.buttonPanel5.Controls.Add(Me.nextButton)
         Me.buttonPanel5.Controls.Add(Me.previousButton)
-        Me.buttonPanel5.Controls.Add(Me.customerButton)
         Me.buttonPanel5.Location = New System.Drawing.Point(862, 55)
         Me.buttonPanel5.Name = "buttonPanel5"
         Me.buttonPanel5.Size = New System.Drawing.Size(561, 102)
@@ -12774,7 +12865,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'customerButton
         '
-        Me.customerButton.Location = New System.Drawing.Point(292, 69)
+        Me.customerButton.Location = New System.Drawing.Point(96, 135)
         Me.customerButton.Name = "BTN_동이름18"
         Me.customerButton.Size = New System.Drawing.Size(90, 30)
         Me.customerButton.TabIndex = 15
@@ -12871,7 +12962,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BackButton
         '
-        Me.BackButton.Location = New System.Drawing.Point(609, 337)
+        Me.BackButton.Location = New System.Drawing.Point(189, 69)
         Me.BackButton.Name = "BTN_동이름11"
         Me.BackButton.Size = New System.Drawing.Size(90, 30)
         Me.BackButton.TabIndex = 4
@@ -12925,6 +13016,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'BundleGrid
         '
+        Me.BundleGrid.AllowUserToAddRows = False
         Me.BundleGrid.Location = New System.Drawing.Point(642, 515)
         Me.BundleGrid.Name = "BundleGrid"
         Me.BundleGrid.Size = New System.Drawing.Size(480, 160)
@@ -13056,17 +13148,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Button52.Text = "Button52"
         Me.Button52.UseVisualStyleBackColor = True
         '
-        'CallCenterCheck
-        '
-        Me.CallCenterCheck.Location = New System.Drawing.Point(3, 3)
-        Me.CallCenterCheck.Name = "CallCenterCheck"
-        Me.CallCenterCheck.Size = New System.Drawing.Size(110, 20)
-        Me.CallCenterCheck.TabIndex = 0
-        Me.CallCenterCheck.Text = "CallCenterCheck"
-        Me.CallCenterCheck.UseVisualStyleBackColor = True
-        '
         'callGrid
         '
+        Me.callGrid.AllowUserToAddRows = False
         Me.callGrid.Location = New System.Drawing.Point(3, 121)
         Me.callGrid.Name = "callGrid"
         Me.callGrid.Size = New System.Drawing.Size(480, 160)
@@ -13074,6 +13158,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CallListGrid
         '
+        Me.CallListGrid.AllowUserToAddRows = False
         Me.CallListGrid.Location = New System.Drawing.Point(222, 539)
         Me.CallListGrid.Name = "CallListGrid"
         Me.CallListGrid.Size = New System.Drawing.Size(480, 160)
@@ -13099,7 +13184,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CancelButton8
         '
-        Me.CancelButton8.Location = New System.Drawing.Point(1167, 337)
+        Me.CancelButton8.Location = New System.Drawing.Point(189, 168)
         Me.CancelButton8.Name = "BTN_동이름23"
         Me.CancelButton8.Size = New System.Drawing.Size(90, 30)
         Me.CancelButton8.TabIndex = 10
@@ -13205,7 +13290,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ClearButton6
         '
-        Me.ClearButton6.Location = New System.Drawing.Point(3, 500)
+        Me.ClearButton6.Location = New System.Drawing.Point(3, 135)
         Me.ClearButton6.Name = "BTN_동이름17"
         Me.ClearButton6.Size = New System.Drawing.Size(90, 30)
         Me.ClearButton6.TabIndex = 11
@@ -13272,13 +13357,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.CopyPressedImage.TabIndex = 16
         Me.CopyPressedImage.TabStop = False
         '
-        'CouponGrid
-        '
-        Me.CouponGrid.Location = New System.Drawing.Point(705, 539)
-        Me.CouponGrid.Name = "CouponGrid"
-        Me.CouponGrid.Size = New System.Drawing.Size(480, 160)
-        Me.CouponGrid.TabIndex = 76
-        '
         'CouponMonthBox
         '
         Me.CouponMonthBox.Location = New System.Drawing.Point(471, 500)
@@ -13288,11 +13366,12 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CouponSummaryGrid
         '
+        Me.CouponSummaryGrid.AllowUserToAddRows = False
         Me.CouponSummaryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.CouponSummaryGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn17, Me.ItemColumn18, Me.ItemColumn19})
-        Me.CouponSummaryGrid.Location = New System.Drawing.Point(594, 500)
+        Me.CouponSummaryGrid.Location = New System.Drawing.Point(3, 3)
         Me.CouponSummaryGrid.Name = "CouponSummaryGrid"
-        Me.CouponSummaryGrid.Size = New System.Drawing.Size(480, 160)
+        Me.CouponSummaryGrid.Size = New System.Drawing.Size(1218, 262)
         Me.CouponSummaryGrid.TabIndex = 18
         '
         'CreditRadio
@@ -13329,7 +13408,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerPanel
         '
-        Me.CustomerPanel.Controls.Add(Me.CallCenterCheck)
         Me.CustomerPanel.Location = New System.Drawing.Point(1062, 268)
         Me.CustomerPanel.Name = "CustomerPanel"
         Me.CustomerPanel.Size = New System.Drawing.Size(116, 53)
@@ -13374,6 +13452,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DBG_동List
         '
+        Me.DBG_동List.AllowUserToAddRows = False
         Me.DBG_동List.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DBG_동List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn22})
         Me.DBG_동List.Location = New System.Drawing.Point(3, 199)
@@ -13408,6 +13487,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DeliveryGrid
         '
+        Me.DeliveryGrid.AllowUserToAddRows = False
         Me.DeliveryGrid.Location = New System.Drawing.Point(3, 395)
         Me.DeliveryGrid.Name = "DeliveryGrid"
         Me.DeliveryGrid.Size = New System.Drawing.Size(480, 160)
@@ -13433,6 +13513,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgrdList5
         '
+        Me.dgrdList5.AllowUserToAddRows = False
         Me.dgrdList5.Location = New System.Drawing.Point(488, 237)
         Me.dgrdList5.Name = "dgrdList5"
         Me.dgrdList5.Size = New System.Drawing.Size(480, 160)
@@ -13440,6 +13521,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Dgv_S출력
         '
+        Me.Dgv_S출력.AllowUserToAddRows = False
         Me.Dgv_S출력.Location = New System.Drawing.Point(554, 313)
         Me.Dgv_S출력.Name = "Dgv_S출력"
         Me.Dgv_S출력.Size = New System.Drawing.Size(480, 160)
@@ -13447,6 +13529,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'dgv_전표
         '
+        Me.dgv_전표.AllowUserToAddRows = False
         Me.dgv_전표.Location = New System.Drawing.Point(3, 476)
         Me.dgv_전표.Name = "dgv_전표"
         Me.dgv_전표.Size = New System.Drawing.Size(480, 160)
@@ -13470,7 +13553,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DiscountButton3
         '
-        Me.DiscountButton3.Location = New System.Drawing.Point(1200, 500)
+        Me.DiscountButton3.Location = New System.Drawing.Point(3, 69)
         Me.DiscountButton3.Name = "BTN_동이름09"
         Me.DiscountButton3.Size = New System.Drawing.Size(90, 30)
         Me.DiscountButton3.TabIndex = 20
@@ -13479,145 +13562,11 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DispatchGrid
         '
+        Me.DispatchGrid.AllowUserToAddRows = False
         Me.DispatchGrid.Location = New System.Drawing.Point(609, 121)
         Me.DispatchGrid.Name = "DispatchGrid"
         Me.DispatchGrid.Size = New System.Drawing.Size(480, 160)
         Me.DispatchGrid.TabIndex = 11
-        '
-        'DistrictButton27
-        '
-        Me.DistrictButton27.Location = New System.Drawing.Point(3, 663)
-        Me.DistrictButton27.Name = "BTN_동이름27"
-        Me.DistrictButton27.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton27.TabIndex = 21
-        Me.DistrictButton27.Text = "DistrictButton27"
-        Me.DistrictButton27.UseVisualStyleBackColor = True
-        '
-        'DistrictButton30
-        '
-        Me.DistrictButton30.Location = New System.Drawing.Point(96, 663)
-        Me.DistrictButton30.Name = "BTN_동이름30"
-        Me.DistrictButton30.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton30.TabIndex = 22
-        Me.DistrictButton30.Text = "DistrictButton30"
-        Me.DistrictButton30.UseVisualStyleBackColor = True
-        '
-        'DistrictButton33
-        '
-        Me.DistrictButton33.Location = New System.Drawing.Point(189, 663)
-        Me.DistrictButton33.Name = "BTN_동이름33"
-        Me.DistrictButton33.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton33.TabIndex = 23
-        Me.DistrictButton33.Text = "DistrictButton33"
-        Me.DistrictButton33.UseVisualStyleBackColor = True
-        '
-        'DistrictButton36
-        '
-        Me.DistrictButton36.Location = New System.Drawing.Point(282, 663)
-        Me.DistrictButton36.Name = "BTN_동이름36"
-        Me.DistrictButton36.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton36.TabIndex = 24
-        Me.DistrictButton36.Text = "DistrictButton36"
-        Me.DistrictButton36.UseVisualStyleBackColor = True
-        '
-        'DistrictButton39
-        '
-        Me.DistrictButton39.Location = New System.Drawing.Point(375, 663)
-        Me.DistrictButton39.Name = "BTN_동이름39"
-        Me.DistrictButton39.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton39.TabIndex = 25
-        Me.DistrictButton39.Text = "DistrictButton39"
-        Me.DistrictButton39.UseVisualStyleBackColor = True
-        '
-        'DistrictButton42
-        '
-        Me.DistrictButton42.Location = New System.Drawing.Point(468, 663)
-        Me.DistrictButton42.Name = "BTN_동이름42"
-        Me.DistrictButton42.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton42.TabIndex = 26
-        Me.DistrictButton42.Text = "DistrictButton42"
-        Me.DistrictButton42.UseVisualStyleBackColor = True
-        '
-        'DistrictButton45
-        '
-        Me.DistrictButton45.Location = New System.Drawing.Point(561, 663)
-        Me.DistrictButton45.Name = "BTN_동이름45"
-        Me.DistrictButton45.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton45.TabIndex = 27
-        Me.DistrictButton45.Text = "DistrictButton45"
-        Me.DistrictButton45.UseVisualStyleBackColor = True
-        '
-        'DistrictButton47
-        '
-        Me.DistrictButton47.Location = New System.Drawing.Point(654, 663)
-        Me.DistrictButton47.Name = "BTN_동이름47"
-        Me.DistrictButton47.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton47.TabIndex = 28
-        Me.DistrictButton47.Text = "DistrictButton47"
-        Me.DistrictButton47.UseVisualStyleBackColor = True
-        '
-        'DistrictButton48
-        '
-        Me.DistrictButton48.Location = New System.Drawing.Point(747, 663)
-        Me.DistrictButton48.Name = "BTN_동이름48"
-        Me.DistrictButton48.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton48.TabIndex = 29
-        Me.DistrictButton48.Text = "DistrictButton48"
-        Me.DistrictButton48.UseVisualStyleBackColor = True
-        '
-        'DistrictButton51
-        '
-        Me.DistrictButton51.Location = New System.Drawing.Point(840, 663)
-        Me.DistrictButton51.Name = "BTN_동이름51"
-        Me.DistrictButton51.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton51.TabIndex = 30
-        Me.DistrictButton51.Text = "DistrictButton51"
-        Me.DistrictButton51.UseVisualStyleBackColor = True
-        '
-        'DistrictButton54
-        '
-        Me.DistrictButton54.Location = New System.Drawing.Point(933, 663)
-        Me.DistrictButton54.Name = "BTN_동이름54"
-        Me.DistrictButton54.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton54.TabIndex = 31
-        Me.DistrictButton54.Text = "DistrictButton54"
-        Me.DistrictButton54.UseVisualStyleBackColor = True
-        '
-        'DistrictButton56
-        '
-        Me.DistrictButton56.Location = New System.Drawing.Point(1026, 663)
-        Me.DistrictButton56.Name = "BTN_동이름56"
-        Me.DistrictButton56.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton56.TabIndex = 32
-        Me.DistrictButton56.Text = "DistrictButton56"
-        Me.DistrictButton56.UseVisualStyleBackColor = True
-        '
-        'DistrictButton57
-        '
-        Me.DistrictButton57.Location = New System.Drawing.Point(1119, 663)
-        Me.DistrictButton57.Name = "BTN_동이름57"
-        Me.DistrictButton57.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton57.TabIndex = 33
-        Me.DistrictButton57.Text = "DistrictButton57"
-        Me.DistrictButton57.UseVisualStyleBackColor = True
-        '
-        'DistrictButton63
-        '
-        Me.DistrictButton63.Location = New System.Drawing.Point(3, 696)
-        Me.DistrictButton63.Name = "BTN_동이름63"
-        Me.DistrictButton63.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton63.TabIndex = 34
-        Me.DistrictButton63.Text = "DistrictButton63"
-        Me.DistrictButton63.UseVisualStyleBackColor = True
-        '
-        'DistrictButton66
-        '
-        Me.DistrictButton66.Location = New System.Drawing.Point(96, 696)
-        Me.DistrictButton66.Name = "BTN_동이름66"
-        Me.DistrictButton66.Size = New System.Drawing.Size(90, 30)
-        Me.DistrictButton66.TabIndex = 35
-        Me.DistrictButton66.Text = "DistrictButton66"
-        Me.DistrictButton66.UseVisualStyleBackColor = True
         '
         'DistrictInputBox
         '
@@ -13635,6 +13584,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DriverGrid
         '
+        Me.DriverGrid.AllowUserToAddRows = False
         Me.DriverGrid.Location = New System.Drawing.Point(3, 558)
         Me.DriverGrid.Name = "DriverGrid"
         Me.DriverGrid.Size = New System.Drawing.Size(480, 160)
@@ -13642,33 +13592,11 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DriverPanel
         '
-        Me.DriverPanel.Controls.Add(Me.DriverSearchCheck)
-        Me.DriverPanel.Controls.Add(Me.EmergencyCheck)
-        Me.DriverPanel.Controls.Add(Me.OperatorCheck)
         Me.DriverPanel.Controls.Add(Me.PlaceNameBox)
-        Me.DriverPanel.Controls.Add(Me.PosOrderCheck)
         Me.DriverPanel.Location = New System.Drawing.Point(3, 324)
         Me.DriverPanel.Name = "DriverPanel"
         Me.DriverPanel.Size = New System.Drawing.Size(465, 53)
         Me.DriverPanel.TabIndex = 15
-        '
-        'DriverSearchCheck
-        '
-        Me.DriverSearchCheck.Location = New System.Drawing.Point(3, 3)
-        Me.DriverSearchCheck.Name = "DriverSearchCheck"
-        Me.DriverSearchCheck.Size = New System.Drawing.Size(110, 20)
-        Me.DriverSearchCheck.TabIndex = 0
-        Me.DriverSearchCheck.Text = "DriverSearchCheck"
-        Me.DriverSearchCheck.UseVisualStyleBackColor = True
-        '
-        'EmergencyCheck
-        '
-        Me.EmergencyCheck.Location = New System.Drawing.Point(116, 3)
-        Me.EmergencyCheck.Name = "EmergencyCheck"
-        Me.EmergencyCheck.Size = New System.Drawing.Size(110, 20)
-        Me.EmergencyCheck.TabIndex = 1
-        Me.EmergencyCheck.Text = "EmergencyCheck"
-        Me.EmergencyCheck.UseVisualStyleBackColor = True
         '
         'ExtraPrintCheck
         '
@@ -13698,6 +13626,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'FeeListGrid
         '
+        Me.FeeListGrid.AllowUserToAddRows = False
         Me.FeeListGrid.Location = New System.Drawing.Point(465, 817)
         Me.FeeListGrid.Name = "FeeListGrid"
         Me.FeeListGrid.Size = New System.Drawing.Size(480, 160)
@@ -13733,13 +13662,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FixedFarePanel.Size = New System.Drawing.Size(306, 53)
         Me.FixedFarePanel.TabIndex = 30
         '
-        'FLX_선택_쿠폰지출_내역_보기
-        '
-        Me.FLX_선택_쿠폰지출_내역_보기.Location = New System.Drawing.Point(96, 459)
-        Me.FLX_선택_쿠폰지출_내역_보기.Name = "FLX_선택_쿠폰지출_내역_보기"
-        Me.FLX_선택_쿠폰지출_내역_보기.Size = New System.Drawing.Size(480, 160)
-        Me.FLX_선택_쿠폰지출_내역_보기.TabIndex = 61
-        '
         'FooterPanel6
         '
         Me.FooterPanel6.Controls.Add(Me.CancelButton12)
@@ -13763,6 +13685,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'G_상점_계산내역_차감
         '
+        Me.G_상점_계산내역_차감.AllowUserToAddRows = False
         Me.G_상점_계산내역_차감.Location = New System.Drawing.Point(592, 678)
         Me.G_상점_계산내역_차감.Name = "G_상점_계산내역_차감"
         Me.G_상점_계산내역_차감.Size = New System.Drawing.Size(480, 160)
@@ -13770,6 +13693,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'grdCallList
         '
+        Me.grdCallList.AllowUserToAddRows = False
         Me.grdCallList.Location = New System.Drawing.Point(3, 400)
         Me.grdCallList.Name = "grdCallList"
         Me.grdCallList.Size = New System.Drawing.Size(480, 160)
@@ -13784,6 +13708,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'grid
         '
+        Me.grid.AllowUserToAddRows = False
         Me.grid.Location = New System.Drawing.Point(3, 841)
         Me.grid.Name = "grid"
         Me.grid.Size = New System.Drawing.Size(480, 160)
@@ -13791,6 +13716,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'grid_new
         '
+        Me.grid_new.AllowUserToAddRows = False
         Me.grid_new.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.grid_new.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn23})
         Me.grid_new.Location = New System.Drawing.Point(3, 721)
@@ -13806,6 +13732,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GridView1
         '
+        Me.GridView1.AllowUserToAddRows = False
         Me.GridView1.Location = New System.Drawing.Point(471, 324)
         Me.GridView1.Name = "GridView1"
         Me.GridView1.Size = New System.Drawing.Size(480, 160)
@@ -13861,6 +13788,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HistoryGrid2
         '
+        Me.HistoryGrid2.AllowUserToAddRows = False
         Me.HistoryGrid2.Location = New System.Drawing.Point(405, 1538)
         Me.HistoryGrid2.Name = "HistoryGrid2"
         Me.HistoryGrid2.Size = New System.Drawing.Size(480, 160)
@@ -13868,6 +13796,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HistoryGrid3
         '
+        Me.HistoryGrid3.AllowUserToAddRows = False
         Me.HistoryGrid3.Location = New System.Drawing.Point(362, 1597)
         Me.HistoryGrid3.Name = "HistoryGrid3"
         Me.HistoryGrid3.Size = New System.Drawing.Size(480, 160)
@@ -13875,7 +13804,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HoldButton
         '
-        Me.HoldButton.Location = New System.Drawing.Point(96, 1583)
+        Me.HoldButton.Location = New System.Drawing.Point(189, 3)
         Me.HoldButton.Name = "BTN_동이름03"
         Me.HoldButton.Size = New System.Drawing.Size(90, 30)
         Me.HoldButton.TabIndex = 40
@@ -13901,6 +13830,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'InputGrid
         '
+        Me.InputGrid.AllowUserToAddRows = False
         Me.InputGrid.Location = New System.Drawing.Point(3, 36)
         Me.InputGrid.Name = "InputGrid"
         Me.InputGrid.Size = New System.Drawing.Size(480, 160)
@@ -13932,6 +13862,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ItemsGrid5
         '
+        Me.ItemsGrid5.AllowUserToAddRows = False
         Me.ItemsGrid5.Location = New System.Drawing.Point(579, 459)
         Me.ItemsGrid5.Name = "ItemsGrid5"
         Me.ItemsGrid5.Size = New System.Drawing.Size(480, 160)
@@ -14045,72 +13976,41 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ListTabPage.Controls.Add(Me.pnlOrderTable)
         Me.ListTabPage.Controls.Add(Me.AccountDetailGrid)
         Me.ListTabPage.Controls.Add(Me.AddressLabel)
-        Me.ListTabPage.Controls.Add(Me.BackButton)
         Me.ListTabPage.Controls.Add(Me.Button132)
         Me.ListTabPage.Controls.Add(Me.Button142)
         Me.ListTabPage.Controls.Add(Me.Button152)
         Me.ListTabPage.Controls.Add(Me.Button162)
         Me.ListTabPage.Controls.Add(Me.Button242)
-        Me.ListTabPage.Controls.Add(Me.CancelButton8)
-        Me.ListTabPage.Controls.Add(Me.ClearButton6)
         Me.ListTabPage.Controls.Add(Me.ConfirmOrderButton)
         Me.ListTabPage.Controls.Add(Me.CopyButton)
         Me.ListTabPage.Controls.Add(Me.CopyDefaultImage)
         Me.ListTabPage.Controls.Add(Me.CopyHoverImage)
         Me.ListTabPage.Controls.Add(Me.CopyPressedImage)
         Me.ListTabPage.Controls.Add(Me.CouponMonthBox)
-        Me.ListTabPage.Controls.Add(Me.CouponSummaryGrid)
         Me.ListTabPage.Controls.Add(Me.DateComboBox)
-        Me.ListTabPage.Controls.Add(Me.DiscountButton3)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton27)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton30)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton33)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton36)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton39)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton42)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton45)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton47)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton48)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton51)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton54)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton56)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton57)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton63)
-        Me.ListTabPage.Controls.Add(Me.DistrictButton66)
         Me.ListTabPage.Controls.Add(Me.FareInfoLabel)
         Me.ListTabPage.Controls.Add(Me.FooterPanel6)
         Me.ListTabPage.Controls.Add(Me.HeaderPanel2)
         Me.ListTabPage.Controls.Add(Me.HelpButton)
-        Me.ListTabPage.Controls.Add(Me.HoldButton)
         Me.ListTabPage.Controls.Add(Me.ItemsGrid3)
         Me.ListTabPage.Controls.Add(Me.MapInfoLabel)
         Me.ListTabPage.Controls.Add(Me.MapToggleButton)
-        Me.ListTabPage.Controls.Add(Me.NextButton4)
         Me.ListTabPage.Controls.Add(Me.NextButton5)
         Me.ListTabPage.Controls.Add(Me.NinthButton2)
         Me.ListTabPage.Controls.Add(Me.OrderDataGrid)
-        Me.ListTabPage.Controls.Add(Me.PaymentButton)
         Me.ListTabPage.Controls.Add(Me.PreviousButton4)
-        Me.ListTabPage.Controls.Add(Me.PrintButton4)
         Me.ListTabPage.Controls.Add(Me.PrintButton9)
         Me.ListTabPage.Controls.Add(Me.QuickButton15)
         Me.ListTabPage.Controls.Add(Me.QuickButton2)
-        Me.ListTabPage.Controls.Add(Me.ReceiptButton)
-        Me.ListTabPage.Controls.Add(Me.RefundButton2)
-        Me.ListTabPage.Controls.Add(Me.SaveButton8)
         Me.ListTabPage.Controls.Add(Me.SerialStatusLabel)
-        Me.ListTabPage.Controls.Add(Me.ShortcutButton52)
-        Me.ListTabPage.Controls.Add(Me.ShortcutButton59)
         Me.ListTabPage.Controls.Add(Me.SubtotalLabel4)
-        Me.ListTabPage.Controls.Add(Me.TotalButton)
-        Me.ListTabPage.Controls.Add(Me.VoidButton)
         Me.ListTabPage.Controls.Add(Me.전화검색_패널)
         Me.ListTabPage.Controls.Add(Me.주문접수_지역선택버턴)
         Me.ListTabPage.AutoScroll = True
         Me.ListTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ListTabPage.Name = "ListTabPage"
-        Me.ListTabPage.Size = New System.Drawing.Size(1306, 795)
-        Me.ListTabPage.TabIndex = 5
+        Me.ListTabPage.Size = New System.Drawing.Size(852, 646)
+        Me.ListTabPage.TabIndex = 2
         Me.ListTabPage.Text = "ListTabPage"
         Me.ListTabPage.UseVisualStyleBackColor = True
         '
@@ -14173,13 +14073,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Main_CheckBox05.TabIndex = 6
         Me.Main_CheckBox05.Text = "Main_CheckBox05"
         Me.Main_CheckBox05.UseVisualStyleBackColor = True
-        '
-        'MainGrid
-        '
-        Me.MainGrid.Location = New System.Drawing.Point(415, 284)
-        Me.MainGrid.Name = "MainGrid"
-        Me.MainGrid.Size = New System.Drawing.Size(480, 160)
-        Me.MainGrid.TabIndex = 17
         '
         'MainTabControl
         '
@@ -14302,7 +14195,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'NextButton4
         '
-        Me.NextButton4.Location = New System.Drawing.Point(868, 1583)
+        Me.NextButton4.Location = New System.Drawing.Point(282, 135)
         Me.NextButton4.Name = "BTN_동이름20"
         Me.NextButton4.Size = New System.Drawing.Size(90, 30)
         Me.NextButton4.TabIndex = 44
@@ -14341,15 +14234,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.NumberInput.Size = New System.Drawing.Size(120, 21)
         Me.NumberInput.TabIndex = 50
         '
-        'OperatorCheck
-        '
-        Me.OperatorCheck.Location = New System.Drawing.Point(229, 3)
-        Me.OperatorCheck.Name = "OperatorCheck"
-        Me.OperatorCheck.Size = New System.Drawing.Size(110, 20)
-        Me.OperatorCheck.TabIndex = 2
-        Me.OperatorCheck.Text = "OperatorCheck"
-        Me.OperatorCheck.UseVisualStyleBackColor = True
-        '
         'OrderBadgeLabel
         '
         Me.OrderBadgeLabel.Location = New System.Drawing.Point(94, 10)
@@ -14384,6 +14268,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'OrderListGrid
         '
+        Me.OrderListGrid.AllowUserToAddRows = False
         Me.OrderListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.자동접수, Me.지연, Me.시간})
         Me.OrderListGrid.Location = New System.Drawing.Point(3, 980)
@@ -14493,7 +14378,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PaymentButton
         '
-        Me.PaymentButton.Location = New System.Drawing.Point(486, 1746)
+        Me.PaymentButton.Location = New System.Drawing.Point(282, 168)
         Me.PaymentButton.Name = "BTN_동이름24"
         Me.PaymentButton.Size = New System.Drawing.Size(90, 30)
         Me.PaymentButton.TabIndex = 48
@@ -14516,6 +14401,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PaymentGrid2
         '
+        Me.PaymentGrid2.AllowUserToAddRows = False
         Me.PaymentGrid2.Location = New System.Drawing.Point(3, 1143)
         Me.PaymentGrid2.Name = "PaymentGrid2"
         Me.PaymentGrid2.Size = New System.Drawing.Size(480, 160)
@@ -14708,15 +14594,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.pnl_거리요금제포함_가나다입력용_숫자키패드.Size = New System.Drawing.Size(103, 53)
         Me.pnl_거리요금제포함_가나다입력용_숫자키패드.TabIndex = 22
         '
-        'PosOrderCheck
-        '
-        Me.PosOrderCheck.Location = New System.Drawing.Point(3, 27)
-        Me.PosOrderCheck.Name = "PosOrderCheck"
-        Me.PosOrderCheck.Size = New System.Drawing.Size(110, 20)
-        Me.PosOrderCheck.TabIndex = 4
-        Me.PosOrderCheck.Text = "PosOrderCheck"
-        Me.PosOrderCheck.UseVisualStyleBackColor = True
-        '
         'PreviousButton4
         '
         Me.PreviousButton4.Location = New System.Drawing.Point(579, 1746)
@@ -14728,7 +14605,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PrintButton4
         '
-        Me.PrintButton4.Location = New System.Drawing.Point(672, 1746)
+        Me.PrintButton4.Location = New System.Drawing.Point(282, 36)
         Me.PrintButton4.Name = "BTN_동이름08"
         Me.PrintButton4.Size = New System.Drawing.Size(90, 30)
         Me.PrintButton4.TabIndex = 50
@@ -14811,7 +14688,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReceiptButton
         '
-        Me.ReceiptButton.Location = New System.Drawing.Point(1044, 1746)
+        Me.ReceiptButton.Location = New System.Drawing.Point(96, 36)
         Me.ReceiptButton.Name = "BTN_동이름06"
         Me.ReceiptButton.Size = New System.Drawing.Size(90, 30)
         Me.ReceiptButton.TabIndex = 54
@@ -14820,6 +14697,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReceiptGrid
         '
+        Me.ReceiptGrid.AllowUserToAddRows = False
         Me.ReceiptGrid.Location = New System.Drawing.Point(512, 563)
         Me.ReceiptGrid.Name = "ReceiptGrid"
         Me.ReceiptGrid.Size = New System.Drawing.Size(480, 160)
@@ -14836,13 +14714,171 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReceiveOverrun
         '
+        Me.ReceiveOverrun.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cSEQ, Me.Header1, Me.Header2, Me.Column8, Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column14, Me.Column15, Me.Column16, Me.Column17, Me.Column18, Me.Column19, Me.Column20, Me.Column21, Me.Column22, Me.Column23, Me.Column24, Me.Column25, Me.Column26, Me.Column27, Me.Column28, Me.Column29, Me.Column30, Me.Column31, Me.Column32, Me.Column33, Me.Column34, Me.Column35})
+        Me.ReceiveOverrun.AllowUserToAddRows = False
         Me.ReceiveOverrun.Location = New System.Drawing.Point(3, 682)
         Me.ReceiveOverrun.Name = "ReceiveOverrun"
         Me.ReceiveOverrun.Size = New System.Drawing.Size(480, 160)
         Me.ReceiveOverrun.TabIndex = 79
         '
+        'Column35
+        '
+        Me.Column35.HeaderText = "Column35"
+        Me.Column35.Name = "Column35"
+        '
+        'Column34
+        '
+        Me.Column34.HeaderText = "Column34"
+        Me.Column34.Name = "Column34"
+        '
+        'Column33
+        '
+        Me.Column33.HeaderText = "Column33"
+        Me.Column33.Name = "Column33"
+        '
+        'Column32
+        '
+        Me.Column32.HeaderText = "Column32"
+        Me.Column32.Name = "Column32"
+        '
+        'Column31
+        '
+        Me.Column31.HeaderText = "Column31"
+        Me.Column31.Name = "Column31"
+        '
+        'Column30
+        '
+        Me.Column30.HeaderText = "Column30"
+        Me.Column30.Name = "Column30"
+        '
+        'Column29
+        '
+        Me.Column29.HeaderText = "Column29"
+        Me.Column29.Name = "Column29"
+        '
+        'Column28
+        '
+        Me.Column28.HeaderText = "Column28"
+        Me.Column28.Name = "Column28"
+        '
+        'Column27
+        '
+        Me.Column27.HeaderText = "Column27"
+        Me.Column27.Name = "Column27"
+        '
+        'Column26
+        '
+        Me.Column26.HeaderText = "Column26"
+        Me.Column26.Name = "Column26"
+        '
+        'Column25
+        '
+        Me.Column25.HeaderText = "Column25"
+        Me.Column25.Name = "Column25"
+        '
+        'Column24
+        '
+        Me.Column24.HeaderText = "Column24"
+        Me.Column24.Name = "Column24"
+        '
+        'Column23
+        '
+        Me.Column23.HeaderText = "Column23"
+        Me.Column23.Name = "Column23"
+        '
+        'Column22
+        '
+        Me.Column22.HeaderText = "Column22"
+        Me.Column22.Name = "Column22"
+        '
+        'Column21
+        '
+        Me.Column21.HeaderText = "Column21"
+        Me.Column21.Name = "Column21"
+        '
+        'Column20
+        '
+        Me.Column20.HeaderText = "Column20"
+        Me.Column20.Name = "Column20"
+        '
+        'Column19
+        '
+        Me.Column19.HeaderText = "Column19"
+        Me.Column19.Name = "Column19"
+        '
+        'Column18
+        '
+        Me.Column18.HeaderText = "Column18"
+        Me.Column18.Name = "Column18"
+        '
+        'Column17
+        '
+        Me.Column17.HeaderText = "Column17"
+        Me.Column17.Name = "Column17"
+        '
+        'Column16
+        '
+        Me.Column16.HeaderText = "Column16"
+        Me.Column16.Name = "Column16"
+        '
+        'Column15
+        '
+        Me.Column15.HeaderText = "Column15"
+        Me.Column15.Name = "Column15"
+        '
+        'Column14
+        '
+        Me.Column14.HeaderText = "Column14"
+        Me.Column14.Name = "Column14"
+        '
+        'Column13
+        '
+        Me.Column13.HeaderText = "Column13"
+        Me.Column13.Name = "Column13"
+        '
+        'Column12
+        '
+        Me.Column12.HeaderText = "Column12"
+        Me.Column12.Name = "Column12"
+        '
+        'Column11
+        '
+        Me.Column11.HeaderText = "Column11"
+        Me.Column11.Name = "Column11"
+        '
+        'Column10
+        '
+        Me.Column10.HeaderText = "Column10"
+        Me.Column10.Name = "Column10"
+        '
+        'Column9
+        '
+        Me.Column9.HeaderText = "Column9"
+        Me.Column9.Name = "Column9"
+        '
+        'Column8
+        '
+        Me.Column8.HeaderText = "Column8"
+        Me.Column8.Name = "Column8"
+        '
+        'Header2
+        '
+        Me.Header2.HeaderText = "Header2"
+        Me.Header2.Name = "Header2"
+        '
+        'Header1
+        '
+        Me.Header1.HeaderText = "Header1"
+        Me.Header1.Name = "Header1"
+        '
+        'cSEQ
+        '
+        Me.cSEQ.HeaderText = "cSEQ"
+        Me.cSEQ.Name = "cSEQ"
+        '
         'RecentOrderGrid
         '
+        Me.RecentOrderGrid.AllowUserToAddRows = False
         Me.RecentOrderGrid.Location = New System.Drawing.Point(486, 1143)
         Me.RecentOrderGrid.Name = "RecentOrderGrid"
         Me.RecentOrderGrid.Size = New System.Drawing.Size(480, 160)
@@ -14854,7 +14890,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RefundButton2
         '
-        Me.RefundButton2.Location = New System.Drawing.Point(1137, 1746)
+        Me.RefundButton2.Location = New System.Drawing.Point(282, 69)
         Me.RefundButton2.Name = "BTN_동이름12"
         Me.RefundButton2.Size = New System.Drawing.Size(90, 30)
         Me.RefundButton2.TabIndex = 55
@@ -14877,6 +14913,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReservationGrid
         '
+        Me.ReservationGrid.AllowUserToAddRows = False
         Me.ReservationGrid.Location = New System.Drawing.Point(1, 0)
         Me.ReservationGrid.Name = "ReservationGrid"
         Me.ReservationGrid.Size = New System.Drawing.Size(410, 650)
@@ -14884,6 +14921,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'RiderGrid
         '
+        Me.RiderGrid.AllowUserToAddRows = False
         Me.RiderGrid.Location = New System.Drawing.Point(3, 1306)
         Me.RiderGrid.Name = "RiderGrid"
         Me.RiderGrid.Size = New System.Drawing.Size(480, 160)
@@ -14926,7 +14964,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SaveButton8
         '
-        Me.SaveButton8.Location = New System.Drawing.Point(3, 1909)
+        Me.SaveButton8.Location = New System.Drawing.Point(96, 102)
         Me.SaveButton8.Name = "BTN_동이름14"
         Me.SaveButton8.Size = New System.Drawing.Size(90, 30)
         Me.SaveButton8.TabIndex = 56
@@ -14999,6 +15037,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SelectedOrderGrid
         '
+        Me.SelectedOrderGrid.AllowUserToAddRows = False
         Me.SelectedOrderGrid.Location = New System.Drawing.Point(222, 487)
         Me.SelectedOrderGrid.Name = "SelectedOrderGrid"
         Me.SelectedOrderGrid.Size = New System.Drawing.Size(480, 160)
@@ -15021,21 +15060,12 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ShortcutButton52
         '
-        Me.ShortcutButton52.Location = New System.Drawing.Point(199, 1909)
+        Me.ShortcutButton52.Location = New System.Drawing.Point(3, 432)
         Me.ShortcutButton52.Name = "BTN_동이름53"
         Me.ShortcutButton52.Size = New System.Drawing.Size(90, 30)
         Me.ShortcutButton52.TabIndex = 58
         Me.ShortcutButton52.Text = "ShortcutButton52"
         Me.ShortcutButton52.UseVisualStyleBackColor = True
-        '
-        'ShortcutButton59
-        '
-        Me.ShortcutButton59.Location = New System.Drawing.Point(292, 1909)
-        Me.ShortcutButton59.Name = "BTN_동이름60"
-        Me.ShortcutButton59.Size = New System.Drawing.Size(90, 30)
-        Me.ShortcutButton59.TabIndex = 59
-        Me.ShortcutButton59.Text = "ShortcutButton59"
-        Me.ShortcutButton59.UseVisualStyleBackColor = True
         '
         'ShowMemoCheck
         '
@@ -15056,6 +15086,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SlipGrid
         '
+        Me.SlipGrid.AllowUserToAddRows = False
         Me.SlipGrid.Location = New System.Drawing.Point(3, 75)
         Me.SlipGrid.Name = "SlipGrid"
         Me.SlipGrid.Size = New System.Drawing.Size(480, 160)
@@ -15067,15 +15098,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.StaffMenuItem.Size = New System.Drawing.Size(180, 22)
         Me.StaffMenuItem.Text = "StaffMenuItem"
         '
-        'StartDateBox
-        '
-        Me.StartDateBox.Location = New System.Drawing.Point(1095, 622)
-        Me.StartDateBox.Name = "StartDateBox"
-        Me.StartDateBox.Size = New System.Drawing.Size(120, 21)
-        Me.StartDateBox.TabIndex = 66
-        '
         'StatusGrid
         '
+        Me.StatusGrid.AllowUserToAddRows = False
         Me.StatusGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.StatusGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn37})
         Me.StatusGrid.Location = New System.Drawing.Point(3, 1004)
@@ -15085,6 +15110,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StoreGrid
         '
+        Me.StoreGrid.AllowUserToAddRows = False
         Me.StoreGrid.Location = New System.Drawing.Point(23, 3)
         Me.StoreGrid.Name = "StoreGrid"
         Me.StoreGrid.Size = New System.Drawing.Size(480, 160)
@@ -15092,6 +15118,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'storeOrderGrid
         '
+        Me.storeOrderGrid.AllowUserToAddRows = False
         Me.storeOrderGrid.Location = New System.Drawing.Point(697, 702)
         Me.storeOrderGrid.Name = "storeOrderGrid"
         Me.storeOrderGrid.Size = New System.Drawing.Size(480, 160)
@@ -15188,7 +15215,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TotalButton
         '
-        Me.TotalButton.Location = New System.Drawing.Point(488, 1909)
+        Me.TotalButton.Location = New System.Drawing.Point(189, 102)
         Me.TotalButton.Name = "BTN_동이름15"
         Me.TotalButton.Size = New System.Drawing.Size(90, 30)
         Me.TotalButton.TabIndex = 61
@@ -15290,7 +15317,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'VoidButton
         '
-        Me.VoidButton.Location = New System.Drawing.Point(581, 1909)
+        Me.VoidButton.Location = New System.Drawing.Point(3, 168)
         Me.VoidButton.Name = "BTN_동이름21"
         Me.VoidButton.Size = New System.Drawing.Size(90, 30)
         Me.VoidButton.TabIndex = 62
@@ -15329,6 +15356,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         '접수내역리스트_SourceDataGrid
         '
+        Me.접수내역리스트_SourceDataGrid.AllowUserToAddRows = False
         Me.접수내역리스트_SourceDataGrid.Location = New System.Drawing.Point(3, 1469)
         Me.접수내역리스트_SourceDataGrid.Name = "접수내역리스트_SourceDataGrid"
         Me.접수내역리스트_SourceDataGrid.Size = New System.Drawing.Size(480, 160)
@@ -15361,6 +15389,15 @@ Partial Class frm_E상점주문지도포함_POS
         Me.최초조사.Name = "최초조사"
         Me.최초조사.Size = New System.Drawing.Size(480, 160)
         Me.최초조사.TabIndex = 26
+        '
+        'GetSummaryGrid
+        '
+        Me.GetSummaryGrid.AllowUserToAddRows = False
+        Me.GetSummaryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.GetSummaryGrid.Location = New System.Drawing.Point(3, 169)
+        Me.GetSummaryGrid.Name = "GetSummaryGrid"
+        Me.GetSummaryGrid.Size = New System.Drawing.Size(480, 160)
+        Me.GetSummaryGrid.TabIndex = 20
         '
         'frm_E상점주문지도포함_POS
         '
@@ -15420,7 +15457,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.OrderButtonPicture, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MapPinImage, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MapPictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.MainGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LinesGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ItemsGrid5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ItemsGrid3, System.ComponentModel.ISupportInitialize).EndInit()
@@ -15434,7 +15470,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.grd접수목록, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.grdCallList, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.G_상점_계산내역_차감, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FLX_선택_쿠폰지출_내역_보기, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FeeListGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DriverGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DispatchGrid, System.ComponentModel.ISupportInitialize).EndInit()
@@ -15447,7 +15482,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.DBG_동List, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dbg_E_Todayact, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CouponSummaryGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.CouponGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CopyPressedImage, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CopyHoverImage, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CopyDefaultImage, System.ComponentModel.ISupportInitialize).EndInit()
@@ -15778,6 +15812,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ProductPicture, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LogoPicture, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ItemsGrid2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GetSummaryGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.RowMenu.ResumeLayout(False)
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.GridMenu.ResumeLayout(False)
@@ -15983,7 +16018,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents Button32 As System.Windows.Forms.Button
     Friend WithEvents Button42 As System.Windows.Forms.Button
     Friend WithEvents Button52 As System.Windows.Forms.Button
-    Friend WithEvents CallCenterCheck As System.Windows.Forms.CheckBox
     Friend WithEvents callGrid As System.Windows.Forms.DataGridView
     Friend WithEvents CallListGrid As System.Windows.Forms.DataGridView
     Friend WithEvents CancelButton12 As System.Windows.Forms.Button
@@ -16009,7 +16043,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents CopyDefaultImage As System.Windows.Forms.PictureBox
     Friend WithEvents CopyHoverImage As System.Windows.Forms.PictureBox
     Friend WithEvents CopyPressedImage As System.Windows.Forms.PictureBox
-    Friend WithEvents CouponGrid As System.Windows.Forms.DataGridView
     Friend WithEvents CouponMonthBox As System.Windows.Forms.TextBox
     Friend WithEvents CouponSummaryGrid As System.Windows.Forms.DataGridView
     Friend WithEvents CreditRadio As System.Windows.Forms.RadioButton
@@ -16036,27 +16069,10 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents DiscountButton2 As System.Windows.Forms.Button
     Friend WithEvents DiscountButton3 As System.Windows.Forms.Button
     Friend WithEvents DispatchGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents DistrictButton27 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton30 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton33 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton36 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton39 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton42 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton45 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton47 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton48 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton51 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton54 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton56 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton57 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton63 As System.Windows.Forms.Button
-    Friend WithEvents DistrictButton66 As System.Windows.Forms.Button
     Friend WithEvents DistrictInputBox As TextBoxHint
     Friend WithEvents DistrictSearchBox As TextBoxHint
     Friend WithEvents DriverGrid As System.Windows.Forms.DataGridView
     Friend WithEvents DriverPanel As System.Windows.Forms.Panel
-    Friend WithEvents DriverSearchCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents EmergencyCheck As System.Windows.Forms.CheckBox
     Friend WithEvents ExtraPrintCheck As System.Windows.Forms.CheckBox
     Friend WithEvents FareInfoLabel As System.Windows.Forms.Label
     Friend WithEvents FeeCalcButton As System.Windows.Forms.Button
@@ -16065,7 +16081,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents FifthMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FirstMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FixedFarePanel As System.Windows.Forms.Panel
-    Friend WithEvents FLX_선택_쿠폰지출_내역_보기 As System.Windows.Forms.DataGridView
     Friend WithEvents FooterPanel6 As System.Windows.Forms.Panel
     Friend WithEvents FourthMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents G_상점_계산내역_차감 As System.Windows.Forms.DataGridView
@@ -16110,7 +16125,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents Main_CheckBox03 As System.Windows.Forms.CheckBox
     Friend WithEvents Main_CheckBox04 As System.Windows.Forms.CheckBox
     Friend WithEvents Main_CheckBox05 As System.Windows.Forms.CheckBox
-    Friend WithEvents MainGrid As System.Windows.Forms.DataGridView
     Friend WithEvents MainTabControl As System.Windows.Forms.TabControl
     Friend WithEvents MapAddressBox As System.Windows.Forms.TextBox
     Friend WithEvents MapInfoLabel As System.Windows.Forms.Label
@@ -16133,7 +16147,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents NinthButton2 As System.Windows.Forms.Button
     Friend WithEvents NoticeBox As System.Windows.Forms.TextBox
     Friend WithEvents NumberInput As NumberInputControl.NumberInput
-    Friend WithEvents OperatorCheck As System.Windows.Forms.CheckBox
     Friend WithEvents OrderBadgeLabel As System.Windows.Forms.Label
     Friend WithEvents OrderButtonPicture As System.Windows.Forms.PictureBox
     Friend WithEvents OrderDataGrid As System.Windows.Forms.DataGridView
@@ -16178,7 +16191,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents pic판넬_소리_다니엘_배경 As System.Windows.Forms.PictureBox
     Friend WithEvents PlaceNameBox As TextBoxHint
     Friend WithEvents pnl_거리요금제포함_가나다입력용_숫자키패드 As System.Windows.Forms.Panel
-    Friend WithEvents PosOrderCheck As System.Windows.Forms.CheckBox
     Friend WithEvents PreviousButton4 As System.Windows.Forms.Button
     Friend WithEvents PrintButton4 As System.Windows.Forms.Button
     Friend WithEvents PrintButton9 As System.Windows.Forms.Button
@@ -16218,12 +16230,10 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents SequenceFilterCombo As System.Windows.Forms.ComboBox
     Friend WithEvents SerialStatusLabel As System.Windows.Forms.Label
     Friend WithEvents ShortcutButton52 As System.Windows.Forms.Button
-    Friend WithEvents ShortcutButton59 As System.Windows.Forms.Button
     Friend WithEvents ShowMemoCheck As System.Windows.Forms.CheckBox
     Friend WithEvents SidePanel3 As System.Windows.Forms.Panel
     Friend WithEvents SlipGrid As System.Windows.Forms.DataGridView
     Friend WithEvents StaffMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents StartDateBox As System.Windows.Forms.TextBox
     Friend WithEvents StatusGrid As System.Windows.Forms.DataGridView
     Friend WithEvents StoreGrid As System.Windows.Forms.DataGridView
     Friend WithEvents storeOrderGrid As System.Windows.Forms.DataGridView
@@ -16266,5 +16276,44 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents 자동접수 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents 지연 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents 시간 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GetSummaryGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cSEQ As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Header1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Header2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column22 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column23 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column24 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column25 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column26 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column27 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column28 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column29 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column30 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column31 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column32 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column33 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column34 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column35 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
 End Namespace

@@ -476,14 +476,14 @@ Partial Public Class frm_E상점주문지도포함_POS
             Me.AmountLabel.Text = Format(SessionState.Distance, "##,##0.0")
             ' The label turns red when the product is positive, which is also the case when both
             ' factors are negative.
-            If (PayCalculator.BaseSurcharge * PayCalculator.SurchargeRate) > 0 Then
+            If (PayCalculator.SurchargeAmount * PayCalculator.SurchargeActive) > 0 Then
                 Me.GetMapLabel.ForeColor = Color.Red
             Else
                 Me.GetMapLabel.ForeColor = Color.Black
             End If
             ' The total is reset so a previous value cannot carry into the shown fare.
             ls_cha_fare_hap = 0
-            Call PayCalculator.CalculateFare(PayCalculator.FareRule, ls_cha_fare_hap, SessionState.CalculatedFee)
+            Call PayCalculator.ApplySurcharge(PayCalculator.FareRule, ls_cha_fare_hap, SessionState.CalculatedFee)
             ' ExtraFee is added only for display, e.g. 15000 + 2000 shows "17,000".
             Me.GetMapLabel.Text = Format(ls_cha_fare_hap + ExtraFee, "##,##0")
         End If

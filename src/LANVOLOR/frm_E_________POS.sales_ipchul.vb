@@ -19,7 +19,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim monthdays As Integer, T월마지막날짜 As String '해당월의 자료수
         '// '/// 달력의 이번날자가 포함되어 있는지 살펴본다. 
         monthdays = 0
-        Me.SummaryGrid().RowCount = 0
+        Me.SummaryGrid2().RowCount = 0
         '// 특정일의 월의 마지막날짜를 구한다.
         Dim PP_THISMON, PP_DAY, I, i_start_year, start_count, today_count As Integer
 
@@ -240,16 +240,16 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim i As Integer
         ' All three daily lists must be rebuilt before this point, because the loop reads
-        ' SummaryGrid, ProductGrid and CouponGrid together.
-        Me.GetOrderGrid3().RowCount = Me.SummaryGrid().RowCount
+        ' SummaryGrid2, ProductGrid and CouponGrid together.
+        Me.GetOrderGrid3().RowCount = Me.SummaryGrid2().RowCount
         ' Rows are paired by position, not by the value in column 0. ProductGrid and CouponGrid
-        ' need at least as many rows as SummaryGrid, or indexing raises, since no error handler is
+        ' need at least as many rows as SummaryGrid2, or indexing raises, since no error handler is
         ' active here.
         For i = 0 To Me.GetOrderGrid3().RowCount - 1
-            Me.GetOrderGrid3().Rows(i).Cells(0).Value = Me.SummaryGrid().Rows(i).Cells(0).Value
+            Me.GetOrderGrid3().Rows(i).Cells(0).Value = Me.SummaryGrid2().Rows(i).Cells(0).Value
 
-            Me.GetOrderGrid3().Rows(i).Cells(3).Value = Me.SummaryGrid().Rows(i).Cells(1).Value
-            Me.GetOrderGrid3().Rows(i).Cells(4).Value = Me.SummaryGrid().Rows(i).Cells(2).Value
+            Me.GetOrderGrid3().Rows(i).Cells(3).Value = Me.SummaryGrid2().Rows(i).Cells(1).Value
+            Me.GetOrderGrid3().Rows(i).Cells(4).Value = Me.SummaryGrid2().Rows(i).Cells(2).Value
 
             Me.GetOrderGrid3().Rows(i).Cells(5).Value = Me.ProductGrid().Rows(i).Cells(1).Value
             Me.GetOrderGrid3().Rows(i).Cells(6).Value = Me.ProductGrid().Rows(i).Cells(2).Value
@@ -258,13 +258,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             Me.GetOrderGrid3().Rows(i).Cells(8).Value = Me.GetCouponGrid().Rows(i).Cells(2).Value
 
             '전체합산
-            Me.GetOrderGrid3().Rows(i).Cells(1).Value = Me.SummaryGrid().Rows(i).Cells(1).Value + Me.ProductGrid().Rows(i).Cells(1).Value + Me.GetCouponGrid().Rows(i).Cells(1).Value
-            Me.GetOrderGrid3().Rows(i).Cells(2).Value = Me.SummaryGrid().Rows(i).Cells(2).Value + Me.ProductGrid().Rows(i).Cells(2).Value + Me.GetCouponGrid().Rows(i).Cells(2).Value
+            Me.GetOrderGrid3().Rows(i).Cells(1).Value = Me.SummaryGrid2().Rows(i).Cells(1).Value + Me.ProductGrid().Rows(i).Cells(1).Value + Me.GetCouponGrid().Rows(i).Cells(1).Value
+            Me.GetOrderGrid3().Rows(i).Cells(2).Value = Me.SummaryGrid2().Rows(i).Cells(2).Value + Me.ProductGrid().Rows(i).Cells(2).Value + Me.GetCouponGrid().Rows(i).Cells(2).Value
 
         Next
         Me.GetOrderGrid3().ClearSelection()
 
-        ' Only row 0 is tinted. If SummaryGrid is empty, Rows(0) raises here.
+        ' Only row 0 is tinted. If SummaryGrid2 is empty, Rows(0) raises here.
         Me.GetOrderGrid3().Rows(0).Cells(0).Style.BackColor = Color.FromArgb(255, 240, 240)
         Me.GetOrderGrid3().Rows(0).Cells(1).Style.BackColor = Color.FromArgb(255, 240, 240)
         Me.GetOrderGrid3().Rows(0).Cells(2).Style.BackColor = Color.FromArgb(255, 240, 240)

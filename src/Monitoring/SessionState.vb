@@ -722,7 +722,6 @@ Module SessionState
     Public NetKilos As Double
     Public PokeCode As String = ""
     Public PlantId As Integer
-    Public Qualification As String = ""
     Public HologramAtReception As Boolean
     Public IsFresh As Boolean
     Public PrintFlag As Integer
@@ -967,7 +966,6 @@ Module SessionState
     Public KindId As String = ""
     Public DeviceId As String = ""
 
-    Public FormResult As Integer
     Public UserCode As String = ""
     Public SelectResult As Integer
 
@@ -1011,7 +1009,6 @@ Module SessionState
     Public 방식내용 As String = ""
     Public 내취급번호 As Integer
     Public T대리점확인 As Integer
-    Public T지정암호 As Boolean
     Public 그리드설정 As Integer
     Public 그리드크기 As Integer
     Public 기본그리드크기 As Integer
@@ -1021,7 +1018,6 @@ Module SessionState
 
     Public STNum As String = ""
 
-    Public isDialoged As Integer
 
     Public PayRingMerchantId As String = ""
 
@@ -1149,7 +1145,6 @@ Module SessionState
     Public ConnectionState As Integer
     Public IpAddress As String = ""
 
-    Public g사용자종류 As String = ""
     Public g공지보내기시작번호 As Integer
     Public g운영모드 As String = ""
     Public gServerSetting As String = ""
@@ -1313,7 +1308,6 @@ Module SessionState
     Public AA030_권장검색리스트_사용 As Boolean
     Public 정식프로그램_등급 As Integer
     Public 공업지역_여부 As Integer
-    Public 계산요금 As Integer
     Public 거리요금구간설정 As Integer
     Public 후불_여부 As Boolean
     Public 선택거리 As String = ""
@@ -1396,7 +1390,6 @@ Module SessionState
     Public Login사번ID As String = ""
     Public GV_INTEGER_유료OPTION_전체금액 As Integer
     Public GV_Long_고정요금제사전결제_결제금액 As Integer
-    Public 고정요금제사전결제_결제금액범위이내 As Boolean
     Public 카드식별여부 As Integer
     Public 스마트콜구분 As Integer
     Public 카드사용불가 As Boolean
@@ -1446,12 +1439,8 @@ Module SessionState
     Public 요금제구분 As Integer
     Public 거리요금금액 As Integer
     Public 기존요금제사용 As Integer
-    Public 카드결제금액 As Integer
-    Public 금액입력하기전전화번호저장 As Boolean
     Public 요금제 As Integer
-    Public 쿠폰결제 As Boolean
     Public 배달시간 As Integer
-    Public 지연대기 As Boolean
     Public 기본지불구분 As String = ""
     Public 지불구분 As String = ""
     Public 선결제플레그 As Integer
@@ -1576,34 +1565,17 @@ Module SessionState
     Public CustomerPhone As String = ""
     Public gs전화번호미등록전화건경우 As Boolean
     Public DelayAlertActive As Boolean
-    Public ShowStockOption As Integer
-    Public ShowTaxOption As Integer
     Public ExtraPrintOption As Integer
-    Public IncludeMapOption As Integer
     Public ShowMemoOption As Integer
-    Public ShowDiscountOption As Integer
-    Public ShowNotesOption As Integer
-    Public CardPaymentMode As Integer
-    Public CheckOneOption As Integer
-    Public PrintOrderOption As Integer
     Public AnimationEnabled As Integer
     Public StandaloneMode As Integer
-    Public OptionLevel As Integer
     Public OrderTypeText As String = ""
     Public UpdateProgramName As String = ""
     Public UpdateServer As String = ""
     Public CurrentVersion As String = ""
     Public LatestVersion As String = ""
     Public UpdateCode As String = ""
-    Public AutoAcceptOption As Integer
-    Public MapIncludeOption As Integer
-    Public ShowNoticeOption As Integer
     Public PickupMinutes As Integer
-    Public AutoRefreshOption As Integer
-    Public DiscountByAmount As Integer
-    Public ExtraOption As Integer
-    Public DineInDefault As Integer
-    Public CardDefault As Integer
     Public DefaultFontSize As Integer
     Public BusinessDate As String = ""
     Public RegionName As String = ""
@@ -2034,7 +2006,6 @@ Module SessionState
     Public CustomerMapY As String = ""
     Public CustomerGuideFlag As Integer
     Public Distance As Double
-    Public FareAmount As Integer
     Public FareCalcMode As Integer
     Public AddressError As Boolean
 
@@ -2072,11 +2043,6 @@ Module SessionState
     Public n설정_GPS제어점좌표_X As Integer
     Public n설정_GPS제어점좌표_Y As Integer
 
-    Public OrgAddPlainNum As String = ""
-    Public OrgSelectedAddress As String = ""
-    Public OrgPhonNumber As String = ""
-    Public CheckPhonNumber As Boolean
-    Public CheckAdd As Boolean
 
     Public CenterCode As String = ""
     Public ReservationMode As Integer
@@ -2109,15 +2075,7 @@ Module SessionState
     Public G_int처리상점갯수 As Integer
 
     Public m_bS_IS_AGENT_AB As Boolean
-    Public m_bS_ABON_P_SAVE_OK As Boolean
-    Public m_lIRS_SELECTMONEY_FITNISHED As Integer
-    Public m_tiSelectMenuButton As String = ""
-    Public m_saveMoney1 As Integer
-    Public l_DS_MODENAME As String = ""
 
-    Public IsAmountConfirmed As Boolean
-    Public CardPaymentAmount As Long
-    Public AmountInputMode As Integer
     Public SkipForToday As Boolean
     Public OrderDelayMinutes As Integer
     Public CanChangeDelay As Boolean

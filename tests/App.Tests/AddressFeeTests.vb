@@ -25,19 +25,23 @@ Public Class AddressFeeTests
 
     <Fact>
     Public Sub DistrictIsFoundInTheAddress()
-        LoadDistricts("역삼동", "논현동")
-        Dim address = "서울 강남구 역삼동 123-4", dong = "", region = ""
-        AddressFormatter.ParseDongSegment(address, dong, region, 0)
-        Assert.Equal("역삼", region)
-        Assert.Equal("역삼동 123-4", address)
+        UiThread.Run(Sub()
+            LoadDistricts("역삼동", "논현동")
+            Dim address = "서울 강남구 역삼동 123-4", dong = "", region = ""
+            AddressFormatter.ParseDongSegment(address, dong, region, 0)
+            Assert.Equal("역삼", region)
+            Assert.Equal("역삼동 123-4", address)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub RoadNamedAfterADistrictIsNoDistrict()
-        LoadDistricts("역삼동")
-        Dim address = "역삼로 12", dong = "", region = ""
-        AddressFormatter.ParseDongSegment(address, dong, region, 0)
-        Assert.Equal("", region)
+        UiThread.Run(Sub()
+            LoadDistricts("역삼동")
+            Dim address = "역삼로 12", dong = "", region = ""
+            AddressFormatter.ParseDongSegment(address, dong, region, 0)
+            Assert.Equal("", region)
+        End Sub)
     End Sub
 
     Private Shared Sub ResetSurcharges()

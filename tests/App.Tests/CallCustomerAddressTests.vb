@@ -14,14 +14,13 @@ Public Class CallCustomerAddressTests
     Private Shared Function Screen() As frm_E상점주문지도포함_POS
         SessionState.Title = Store
         SessionState.사용자코드 = "B01"
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        If Not f.Visible Then
-            ' A fault of the start-up itself is the start-up's tests' to catch; these jobs need its end state.
-            Try
-                Answered(Sub() f.Show())
-            Catch ex As Exception
-            End Try
-        End If
+        ' A fault of the start-up itself is the start-up's tests' to catch; these jobs need its end state.
+        Try
+            Answered(Sub() f.Show())
+        Catch ex As Exception
+        End Try
         Return f
     End Function
 
@@ -60,85 +59,95 @@ Public Class CallCustomerAddressTests
 
     <Fact>
     Public Sub CustomerSavedOnTheCustomerTabIsFoundByPhone()
-        Dim f = Screen()
-        f.MainTabs.SelectedIndex = 1
-        f.actionButton17.PerformClick()
-        f.ContactPhoneBox.Text = "010-2000-3001"
-        f.TitleLabel5.Text = "서울 중구 세종대로 110"
-        f.CustomerPhoneBox.Text = "010-7000-8001"
-        ' The list is read again after the save, narrowed by the phone in the search box.
-        f.scanInput.Text = "7000-8001"
-        Answered(Sub() f.ConfirmButton2.PerformClick())
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            f.MainTabs.SelectedIndex = 1
+            f.actionButton17.PerformClick()
+            f.ContactPhoneBox.Text = "010-2000-3001"
+            f.TitleLabel5.Text = "서울 중구 세종대로 110"
+            f.CustomerPhoneBox.Text = "010-7000-8001"
+            ' The list is read again after the save, narrowed by the phone in the search box.
+            f.scanInput.Text = "7000-8001"
+            Answered(Sub() f.ConfirmButton2.PerformClick())
 
-        Assert.Equal(1, f.OrderGrid.RowCount)
-        Assert.Equal("010-7000-8001", f.CustomerPhoneBox.Text)
-        Assert.Equal("서울 중구 세종대로 110", f.TitleLabel5.Text)
+            Assert.Equal(1, f.OrderGrid.RowCount)
+            Assert.Equal("010-7000-8001", f.CustomerPhoneBox.Text)
+            Assert.Equal("서울 중구 세종대로 110", f.TitleLabel5.Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub PhoneTypedOnTheOrderTabStartsTheCallerLookup()
-        Dim f = Screen()
-        f.MainTabs.SelectedIndex = 0
-        f.SubTabs.SelectedIndex = 0
-        f.PhoneInput.Text = "010-5000-6001"
-        Answered(Sub() Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            f.MainTabs.SelectedIndex = 0
+            f.SubTabs.SelectedIndex = 0
+            f.PhoneInput.Text = "010-5000-6001"
+            Answered(Sub() Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
 
-        Assert.Equal("010-5000-6001", SessionState.PhoneNumber)
-        Assert.Equal("", f.PhoneInput.Text)
+            Assert.Equal("010-5000-6001", SessionState.PhoneNumber)
+            Assert.Equal("", f.PhoneInput.Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub DistrictButtonsShowTheDeliveryAreasAndPickOne()
-        Dim f = Screen()
-        Execute("INSERT INTO SQL_배달구역_할증테이블_20220323 (동이름, SangHo_Code, Dang, indexnum) VALUES (@p0, @p1, '0', '1')", "나정동", Store)
-        SessionState.DeliveryAreas = "가락동,나정동,다산동"
-        SessionState.m_sNowAddressChange = "가락동"
-        DeliveryConfig.ConnectionConfig.RetryCount = 1
-        f.MainTabs.SelectedIndex = 0
-        Answered(Sub() Raise(f.animationTimer, "OnTick", EventArgs.Empty))
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            Execute("INSERT INTO SQL_배달구역_할증테이블_20220323 (동이름, SangHo_Code, Dang, indexnum) VALUES (@p0, @p1, '0', '1')", "나정동", Store)
+            SessionState.DeliveryAreas = "가락동,나정동,다산동"
+            SessionState.m_sNowAddressChange = "가락동"
+            DeliveryConfig.ConnectionConfig.RetryCount = 1
+            f.MainTabs.SelectedIndex = 0
+            Answered(Sub() Raise(f.animationTimer, "OnTick", EventArgs.Empty))
 
-        Assert.Equal({"가락동", "나정동", "다산동"}, f.PaymentCombo.Items.Cast(Of String)())
-        Assert.Equal("나정동", f.secondaryButton2.Text)
+            Assert.Equal({"가락동", "나정동", "다산동"}, f.PaymentCombo.Items.Cast(Of String)())
+            Assert.Equal("나정동", f.secondaryButton2.Text)
 
-        Answered(Sub()
-                     Raise(f.secondaryButton2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                     f.secondaryButton2.PerformClick()
-                 End Sub)
-        Assert.Equal("나정동", f.CustomerComboBox.Text)
+            Answered(Sub()
+                         Raise(f.secondaryButton2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                         f.secondaryButton2.PerformClick()
+                     End Sub)
+            Assert.Equal("나정동", f.CustomerComboBox.Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub DistrictGivesItsFeeOnTheMapSearch()
-        Dim f = Screen()
-        Execute("INSERT INTO O_SangHosData_배달구역내용 (SangHo_Code, Dang, indexnum, 구역순번, 동이름, 금액) VALUES (@p0, '0', '1', '1', @p1, 3500)", Store, "라온동")
-        Dim index = SessionState.Index
-        SessionState.Index = 1
-        Accounting.PayCalculator.SurchargeActive = 0
-        Try
-            Answered(Sub() f.동설정불러오기_설정화면초기화_대리점구역_우선요금제())
-            f.MainTabs.SelectedIndex = 0
-            f.CustomerComboBox.Text = "라온동"
-            f.AddressTextBox.Text = "37.5665|126.9780"
-            Answered(Sub() f.searchButton2.PerformClick())
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            Execute("INSERT INTO O_SangHosData_배달구역내용 (SangHo_Code, Dang, indexnum, 구역순번, 동이름, 금액) VALUES (@p0, '0', '1', '1', @p1, 3500)", Store, "라온동")
+            Dim index = SessionState.Index
+            SessionState.Index = 1
+            Accounting.PayCalculator.SurchargeActive = 0
+            Try
+                Answered(Sub() f.동설정불러오기_설정화면초기화_대리점구역_우선요금제())
+                f.MainTabs.SelectedIndex = 0
+                f.CustomerComboBox.Text = "라온동"
+                f.AddressTextBox.Text = "37.5665|126.9780"
+                Answered(Sub() f.searchButton2.PerformClick())
 
-            Assert.Equal(3500, SessionState.CalculatedFee)
-            Assert.Equal("3,500", f.MapLabel.Text)
-        Finally
-            SessionState.Index = index
-        End Try
+                Assert.Equal(3500, SessionState.CalculatedFee)
+                Assert.Equal("3,500", f.MapLabel.Text)
+            Finally
+                SessionState.Index = index
+            End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub AddressSplitsIntoItsDistrictAndLotNumber()
-        Dim f = Screen()
-        f.CustomerComboBox.Items.Clear()
-        f.CustomerComboBox.Items.AddRange({"논현동", "역삼동"})
-        Dim dong = "", lot = ""
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            f.CustomerComboBox.Items.Clear()
+            f.CustomerComboBox.Items.AddRange({"논현동", "역삼동"})
+            Dim dong = "", lot = ""
 
-        f.동이름_주소_번지구분하기("서울 강남구 역삼동 823-1", dong, lot)
-        Assert.Equal(("역삼동", "823-1"), (dong, lot))
+            f.동이름_주소_번지구분하기("서울 강남구 역삼동 823-1", dong, lot)
+            Assert.Equal(("역삼동", "823-1"), (dong, lot))
 
-        f.동이름_주소_번지구분하기("서울 중구 태평로1가 31", dong, lot)
-        Assert.Equal(("", ""), (dong, lot))
+            f.동이름_주소_번지구분하기("서울 중구 태평로1가 31", dong, lot)
+            Assert.Equal(("", ""), (dong, lot))
+        End Sub)
     End Sub
 End Class

@@ -19,34 +19,38 @@ Public Class CaptureChatPrefsTests
     ''' <summary>Captions of the modal dialogs and message boxes closed while a test ran.</summary>
     Private Shared ReadOnly _dialogs As New List(Of String)
     Private Shared ReadOnly _closer As New Timer With {.Interval = 100}
-    Private ReadOnly _main As frm_E상점주문지도포함_POS
+    Private _main As frm_E상점주문지도포함_POS
     ''' <summary>Exceptions that reached the message loop (timers, workers, the form's Load).</summary>
     Private Shared ReadOnly _loopErrors As New List(Of Exception)
     Private Shared _listening As Boolean
 
     Public Sub New()
-        SessionState.MuteMode = 1
-        If Not _listening Then
-            _listening = True
-            AddHandler Application.ThreadException, Sub(s, e) _loopErrors.Add(e.Exception)
-            AddHandler _closer.Tick, Sub()
-                                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                             If f.Modal OrElse f.GetType().Name = "MessageBoxForm" Then
-                                                 _dialogs.Add(f.GetType().Name)
-                                                 f.Close()
-                                             End If
-                                         Next
-                                     End Sub
-        End If
-        _closer.Start()
-        _main = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        ' The screen's own start-up (P1) is not under test here; what it throws is left to it.
-        Try
-            If Not _main.Visible Then _main.Show()
-        Catch ex As Exception
-        End Try
-        Pump(300)
-        _dialogs.Clear()
+        UiThread.Run(Sub()
+            SessionState.MuteMode = 1
+            If Not _listening Then
+                _listening = True
+                AddHandler Application.ThreadException, Sub(s, e) _loopErrors.Add(e.Exception)
+                AddHandler _closer.Tick, Sub()
+                                             For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                                 If f.Modal OrElse f.GetType().Name = "MessageBoxForm" Then
+                                                     _dialogs.Add(f.GetType().Name)
+                                                     f.Close()
+                                                 End If
+                                             Next
+                                         End Sub
+            End If
+            _closer.Start()
+            ' A new screen for each test, as the login shows it.
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            _main = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+            ' The screen's own start-up (P1) is not under test here; what it throws is left to it.
+            Try
+                _main.Show()
+            Catch ex As Exception
+            End Try
+            Pump(300)
+            _dialogs.Clear()
+        End Sub)
     End Sub
 
     Private Shared Sub Pump(ms As Integer)
@@ -97,148 +101,160 @@ Public Class CaptureChatPrefsTests
 
     <Fact>
     Public Sub WmCopyDataTextReachesTheCapture()
-        Dim bytes = Text.Encoding.Default.GetBytes("배달 010-9876-5432 서울시 중구 세종대로 110" & ChrW(0))
-        Dim data = Marshal.AllocHGlobal(bytes.Length)
-        Marshal.Copy(bytes, 0, data, bytes.Length)
-        Dim cds = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(SerialMonitorSupport.COPYDATASTRUCT)))
-        Marshal.StructureToPtr(New SerialMonitorSupport.COPYDATASTRUCT With {.cbData = bytes.Length, .lpData = data}, cds, False)
-        SessionState.ConnectionManager.GetDataXml()
+        UiThread.Run(Sub()
+            Dim bytes = Text.Encoding.Default.GetBytes("배달 010-9876-5432 서울시 중구 세종대로 110" & ChrW(0))
+            Dim data = Marshal.AllocHGlobal(bytes.Length)
+            Marshal.Copy(bytes, 0, data, bytes.Length)
+            Dim cds = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(SerialMonitorSupport.COPYDATASTRUCT)))
+            Marshal.StructureToPtr(New SerialMonitorSupport.COPYDATASTRUCT With {.cbData = bytes.Length, .lpData = data}, cds, False)
+            While SessionState.ConnectionManager.CheckDataCount() > 0
+                SessionState.ConnectionManager.GetDataXml()
+            End While
 
-        _main.GetType().GetMethod("WndProc", Flags).Invoke(_main, {Message.Create(_main.Handle, SerialMonitorSupport.WM_COPYDATA, IntPtr.Zero, cds)})
+            _main.GetType().GetMethod("WndProc", Flags).Invoke(_main, {Message.Create(_main.Handle, SerialMonitorSupport.WM_COPYDATA, IntPtr.Zero, cds)})
 
-        Assert.Equal(1, SessionState.ConnectionManager.CheckDataCount())
-        Assert.Contains("<TEL>010-9876-5432</TEL>", SessionState.ConnectionManager.GetDataXml())
-    End Sub
-
-    <Fact>
-    Public Sub BaeminReportFileIsHandedInAsANewCall()
-        Dim folder = Path.Combine(Path.GetTempPath(), "baemin" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Environment.SetEnvironmentVariable("BAEMIN_REPORT_PATH", folder)
-        SessionState.ConnectionManager.InitSerialOnly()
-        SessionState.ConnectionManager.GetDataXml()
-
-        File.WriteAllText(Path.Combine(folder, "Sales20250101.csv"), "B1-77,1,2025-01-01 12:00,2025-01-02,13:00,OWNER,짜장면[1],면류,배민,7000[1],1", Text.Encoding.UTF8)
-        Pump(2500)
-
-        Assert.Contains("[테이블:2025-01-01 12:00]", SessionState.ConnectionManager.GetDataXml())
+            Assert.Equal(1, SessionState.ConnectionManager.CheckDataCount())
+            Assert.Contains("<TEL>010-9876-5432</TEL>", SessionState.ConnectionManager.GetDataXml())
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub BaeminDirectLinkCheckboxConnectsThroughTheWorker()
-        Ctl(Of CheckBox)("CheckBox2").Checked = False
-        Raise(Ctl(Of CheckBox)("CheckBox2"))
-        Pump(2000)
+        UiThread.Run(Sub()
+            Ctl(Of CheckBox)("CheckBox2").Checked = False
+            Raise(Ctl(Of CheckBox)("CheckBox2"))
+            Pump(2000)
 
-        Assert.Equal(1, SessionState.gPosBaeFlag)
-        Assert.Equal("연결됨", Ctl(Of Label)("Label7").Text)
+            Assert.Equal(1, SessionState.gPosBaeFlag)
+            Assert.Equal("연결됨", Ctl(Of Label)("Label7").Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ExceptionListButtonOpensTheRegistryAndRelistsTheAreas()
-        Ctl(Of Label)("LabelFour").Text = "stale"
+        UiThread.Run(Sub()
+            Ctl(Of Label)("LabelFour").Text = "stale"
 
-        Raise(Ctl(Of Button)("ButtonNineteen"))
+            Raise(Ctl(Of Button)("ButtonNineteen"))
 
-        Assert.Contains("frm_POS예외등록", _dialogs)
-        Assert.Equal("", Ctl(Of Label)("LabelFour").Text)
+            Assert.Contains("frm_POS예외등록", _dialogs)
+            Assert.Equal("", Ctl(Of Label)("LabelFour").Text)
+        End Sub)
     End Sub
 
     ' ---------------------------------------------------------------- P15
 
     <Fact>
     Public Sub OrderMemoIsSentToTheAgencyAndPublished()
-        Dim size2 = SessionState.Size2
-        SessionState.Size2 = 4711
-        Using broker As New MqttProbe("4711")
-            Ctl(Of TextBox)("NoteTextBox").Text = "memo-" & Guid.NewGuid().ToString("N")
-            Dim memo = Ctl(Of TextBox)("NoteTextBox").Text
+        UiThread.Run(Sub()
+            Dim size2 = SessionState.Size2
+            SessionState.Size2 = 4711
+            Using broker As New MqttProbe("4711")
+                Ctl(Of TextBox)("NoteTextBox").Text = "memo-" & Guid.NewGuid().ToString("N")
+                Dim memo = Ctl(Of TextBox)("NoteTextBox").Text
 
-            Raise(Ctl(Of Button)("주문메모전송"))
+                Raise(Ctl(Of Button)("주문메모전송"))
 
-            Assert.Equal(1, CInt(Scalar("select count(*) from t_message_list where 기존메세지 = @p0", memo)))
-            Assert.Equal("", Ctl(Of TextBox)("NoteTextBox").Text)
-            Assert.EndsWith("||b", broker.NextMessage(8000))
-        End Using
-        SessionState.Size2 = size2
+                Assert.Equal(1, CInt(Scalar("select count(*) from t_message_list where 기존메세지 = @p0", memo)))
+                Assert.Equal("", Ctl(Of TextBox)("NoteTextBox").Text)
+                Assert.EndsWith("||b", broker.NextMessage(8000))
+            End Using
+            SessionState.Size2 = size2
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub EmptyMemoIsRefused()
-        Ctl(Of TextBox)("NoteTextBox").Text = "   "
-        Dim before = CInt(Scalar("select count(*) from t_message_list"))
+        UiThread.Run(Sub()
+            Ctl(Of TextBox)("NoteTextBox").Text = "   "
+            Dim before = CInt(Scalar("select count(*) from t_message_list"))
 
-        Raise(Ctl(Of Button)("주문메모전송"))
+            Raise(Ctl(Of Button)("주문메모전송"))
 
-        Assert.Contains("MessageBoxForm", _dialogs)
-        Assert.Equal(before, CInt(Scalar("select count(*) from t_message_list")))
+            Assert.Contains("MessageBoxForm", _dialogs)
+            Assert.Equal(before, CInt(Scalar("select count(*) from t_message_list")))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub StoreMenuOpensTheMessageWriter()
-        Raise(Ctl(Of ToolStripMenuItem)("ShopMenuItem"))
+        UiThread.Run(Sub()
+            ' As the slip menu leaves it for a row of the store itself (the row's number is its title).
+            _main.GetType().GetField("_memoText", Flags).SetValue(_main, SessionState.Title)
+            Raise(Ctl(Of ToolStripMenuItem)("ShopMenuItem"))
 
-        Dim writer = Application.OpenForms.OfType(Of frm_상점메세지작성)().Single()
-        Assert.True(writer.Visible)
-        writer.Hide()
+            Dim writer = Application.OpenForms.OfType(Of frm_상점메세지작성)().Single()
+            Assert.True(writer.Visible)
+            writer.Hide()
+        End Sub)
     End Sub
 
     ' ---------------------------------------------------------------- P17
 
     <Fact>
     Public Sub SavedSettingsAreReadBack()
-        Ctl(Of CheckBox)("AutoRefreshCheckBox").Checked = True
-        Ctl(Of CheckBox)("CheckBox1").Checked = True
-        Ctl(Of CheckBox)("CheckBoxOne").Checked = False
-        Ctl(Of TextBox)("quantityTextBox").Text = ""
+        UiThread.Run(Sub()
+            Ctl(Of CheckBox)("AutoRefreshCheckBox").Checked = True
+            Ctl(Of CheckBox)("CheckBox1").Checked = True
+            Ctl(Of CheckBox)("CheckBoxOne").Checked = False
+            Ctl(Of TextBox)("quantityTextBox").Text = ""
 
-        Raise(Ctl(Of Button)("CloseButton"))
+            Raise(Ctl(Of Button)("CloseButton"))
 
-        Assert.Equal(1, SessionState.AutoMsgPrint)
-        Assert.True(Ctl(Of CheckBox)("AutoRefreshCheckBox").Checked)
-        Assert.True(Ctl(Of CheckBox)("CheckBox1").Checked)
-        Assert.False(Ctl(Of CheckBox)("CheckBoxOne").Checked)
-        Assert.True(Global.My.MyProject.Forms.frmWidget.Visible)
+            Assert.Equal(1, SessionState.AutoMsgPrint)
+            Assert.True(Ctl(Of CheckBox)("AutoRefreshCheckBox").Checked)
+            Assert.True(Ctl(Of CheckBox)("CheckBox1").Checked)
+            Assert.False(Ctl(Of CheckBox)("CheckBoxOne").Checked)
+            Assert.True(Global.My.MyProject.Forms.frmWidget.Visible)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub StoreIdAndPasswordAreCheckedOnSave()
-        Dim id = "id" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Sql("insert into 콜센터상세환경설정 (가맹점아이디, 가맹점비번, 전국가맹점UID) values (@p0, 'pw1', 'U-1')", id)
-        Ctl(Of TextBox)("quantityTextBox").Text = id
-        Ctl(Of TextBox)("codeTextBox").Text = "pw1"
+        UiThread.Run(Sub()
+            Dim id = "id" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Sql("insert into 콜센터상세환경설정 (가맹점아이디, 가맹점비번, 전국가맹점UID) values (@p0, 'pw1', 'U-1')", id)
+            Ctl(Of TextBox)("quantityTextBox").Text = id
+            Ctl(Of TextBox)("codeTextBox").Text = "pw1"
 
-        Raise(Ctl(Of Button)("CloseButton"))
+            Raise(Ctl(Of Button)("CloseButton"))
 
-        Assert.Equal(id, SessionState.가맹점아이디)
-        Assert.Equal("U-1", SessionState.전국가맹점UID)
+            Assert.Equal(id, SessionState.가맹점아이디)
+            Assert.Equal("U-1", SessionState.전국가맹점UID)
+        End Sub)
     End Sub
 
     <Fact(Skip:="The settings panels read 31 columns of MainGrid, which the screen's designer code does not create yet")>
     Public Sub WrongStorePasswordIsRefused()
-        Ctl(Of TextBox)("quantityTextBox").Text = "nobody"
-        Ctl(Of TextBox)("codeTextBox").Text = "wrong"
+        UiThread.Run(Sub()
+            Ctl(Of TextBox)("quantityTextBox").Text = "nobody"
+            Ctl(Of TextBox)("codeTextBox").Text = "wrong"
 
-        Raise(Ctl(Of Button)("CloseButton"))
+            Raise(Ctl(Of Button)("CloseButton"))
 
-        Assert.Contains("MessageBoxForm", _dialogs)
-        Assert.Equal("", Ctl(Of TextBox)("codeTextBox").Text)
+            Assert.Contains("MessageBoxForm", _dialogs)
+            Assert.Equal("", Ctl(Of TextBox)("codeTextBox").Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub VolumeScrollBarSetsTheLevelBox()
-        Ctl(Of VScrollBar)("ScrollBar").Value = 37
+        UiThread.Run(Sub()
+            Ctl(Of VScrollBar)("ScrollBar").Value = 37
 
-        Ctl(Of VScrollBar)("ScrollBar").GetType().GetMethod("OnScroll", Flags).Invoke(Ctl(Of VScrollBar)("ScrollBar"), {New ScrollEventArgs(ScrollEventType.EndScroll, 37)})
+            Ctl(Of VScrollBar)("ScrollBar").GetType().GetMethod("OnScroll", Flags).Invoke(Ctl(Of VScrollBar)("ScrollBar"), {New ScrollEventArgs(ScrollEventType.EndScroll, 37)})
 
-        Assert.Equal("37", Ctl(Of Control)("quantityInput").Text)
+            Assert.Equal("37", Ctl(Of Control)("quantityInput").Text)
+        End Sub)
     End Sub
 
     <Fact(Skip:="frm_2_동순서_변경하기 reads the screen's DBG_동List, whose designer code leaves the new-row line on")>
     Public Sub DistrictOrderMenuOpensTheDialog()
-        Raise(Ctl(Of ToolStripMenuItem)("변경ToolStripMenuItem"))
+        UiThread.Run(Sub()
+            Raise(Ctl(Of ToolStripMenuItem)("변경ToolStripMenuItem"))
 
-        Assert.Contains("frm_2_동순서_변경하기", _dialogs)
+            Assert.Contains("frm_2_동순서_변경하기", _dialogs)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -300,7 +316,9 @@ Public Class CaptureChatPrefsTests
     End Class
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        _closer.Stop()
-        SessionState.MuteMode = 0
+        UiThread.Run(Sub()
+            _closer.Stop()
+            SessionState.MuteMode = 0
+        End Sub)
     End Sub
 End Class

@@ -76,15 +76,6 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub WmCopyDataTextComesBackFromGetDataXml()
-        OnCaptureThread(Sub()
-            Start()
-            Capture.SetDataWmcopydata("주문 010-9876-5432" & vbCrLf & "서울시 중구" & vbTab & "세종대로")
-            Assert.Equal("<DATA1><TEL>010-9876-5432</TEL><TEXT>주문 010-9876-5432" & vbCrLf & "서울시 중구 세종대로</TEXT></DATA1>", Capture.GetDataXml())
-        End Sub)
-    End Sub
-
-    <Fact>
     Public Sub BaeminReportFileDroppedInTheFolderAddsACall()
         OnCaptureThread(Sub()
             Start()

@@ -10,89 +10,99 @@ Public Class LoginTests
 
     <Fact>
     Public Sub RightPasswordShowsTheMainScreenOfTheStore()
-        Dim main = LoginSteps.LogIn("L상점", "L01", "L01암호")
+        UiThread.Run(Sub()
+            Dim main = LoginSteps.LogIn("L상점", "L01", "L01암호")
 
-        Assert.True(main.Visible)
-        Assert.Equal("L상점", SessionState.Title)
+            Assert.True(main.Visible)
+            Assert.Equal("L상점", SessionState.Title)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub WrongPasswordsGiveTheFailureMessageTheFourthAWarningAndTheNextTryStillLogsIn()
-        LoginSteps.InsertStore("W상점", "W01", "")
-        LoginSteps.InsertStore("V상점", "V01", "V01암호")
-        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
-        Dim login = LoginSteps.OpenLogin()
-        Const Failure As String = "접속 코드 혹은 암호가 맞지않습니다"
+        UiThread.Run(Sub()
+            LoginSteps.InsertStore("W상점", "W01", "")
+            LoginSteps.InsertStore("V상점", "V01", "V01암호")
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            Dim login = LoginSteps.OpenLogin()
+            Const Failure As String = "접속 코드 혹은 암호가 맞지않습니다"
 
-        ' An empty password never logs in, not even for a store whose password is empty.
-        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "")))
-        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
-        Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
-        Assert.Equal({"현재 Server DB에 잘못된 접근이 시도되었습니다.", Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
-        Assert.Equal("", login.PasswordTextBox.Text)
-        Assert.True(login.ConfirmButton.Enabled)
+            ' An empty password never logs in, not even for a store whose password is empty.
+            Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "W01", "")))
+            Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
+            Assert.Equal({Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
+            Assert.Equal({"현재 Server DB에 잘못된 접근이 시도되었습니다.", Failure}, LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01틀림")))
+            Assert.Equal("", login.PasswordTextBox.Text)
+            Assert.True(login.ConfirmButton.Enabled)
 
-        LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01암호"))
-        Assert.True(Global.My.MyProject.Forms.frm_E상점주문지도포함_POS.Visible)
-        Assert.Equal("V상점", SessionState.Title)
+            LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "V01", "V01암호"))
+            Assert.True(Global.My.MyProject.Forms.frm_E상점주문지도포함_POS.Visible)
+            Assert.Equal("V상점", SessionState.Title)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub MdiMenuShowsTheMenusOfTheAccessLevelTheStoreRowGives()
-        LoginSteps.InsertStore("M상점", "M01", "M01암호", "대리점")
-        Dim found As String = ""
-        DataAccess.SettingsLoader.LoadSettings(found, "M01", "M01암호")
-        ' Checked before the menu opens: its Load ends the program at a level it does not know.
-        Assert.Equal("대리점", SessionState.AccessLevel)
-        Dim shown As Boolean, levelMenu, userMenu As Boolean
-        InMenu(Sub(menu)
-                   shown = menu.Visible
-                   levelMenu = menu.ToolStripMenuItem1.Available
-                   userMenu = menu.사용자권한설정ToolStripMenuItem.Available
-               End Sub)
+        UiThread.Run(Sub()
+            LoginSteps.InsertStore("M상점", "M01", "M01암호", "대리점")
+            Dim found As String = ""
+            DataAccess.SettingsLoader.LoadSettings(found, "M01", "M01암호")
+            ' Checked before the menu opens: its Load ends the program at a level it does not know.
+            Assert.Equal("대리점", SessionState.AccessLevel)
+            Dim shown As Boolean, levelMenu, userMenu As Boolean
+            InMenu(Sub(menu)
+                       shown = menu.Visible
+                       levelMenu = menu.ToolStripMenuItem1.Available
+                       userMenu = menu.사용자권한설정ToolStripMenuItem.Available
+                   End Sub)
 
-        Assert.Equal("M01암호", found)
-        Assert.True(shown)
-        Assert.True(levelMenu)
-        Assert.False(userMenu)
+            Assert.Equal("M01암호", found)
+            Assert.True(shown)
+            Assert.True(levelMenu)
+            Assert.False(userMenu)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub SettingsSavedFromTheMenuAreReadWhenTheScreenOpensAgain()
-        Dim userName = ""
-        SessionState.AccessLevel = "대리점"
-        InMenu(Sub(menu)
-                   InSettings(menu, Sub(f)
-                                        f.UserNameBox.Text = "S설정사용자"
-                                        f.PasswordBox.Text = "설정암호"
-                                        Raise(f.SavePanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                                    End Sub)
-                   Global.My.MyProject.Forms.frm_환경설정 = Nothing
-                   InSettings(menu, Sub(f)
-                                        userName = f.UserNameBox.Text
-                                        Raise(f.CancelPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                                    End Sub)
-               End Sub)
+        UiThread.Run(Sub()
+            Dim userName = ""
+            SessionState.AccessLevel = "대리점"
+            InMenu(Sub(menu)
+                       InSettings(menu, Sub(f)
+                                            f.UserNameBox.Text = "S설정사용자"
+                                            f.PasswordBox.Text = "설정암호"
+                                            Raise(f.SavePanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                        End Sub)
+                       Global.My.MyProject.Forms.frm_환경설정 = Nothing
+                       InSettings(menu, Sub(f)
+                                            userName = f.UserNameBox.Text
+                                            Raise(f.CancelPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                        End Sub)
+                   End Sub)
 
-        Assert.Equal("S설정사용자", userName)
+            Assert.Equal("S설정사용자", userName)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub SettingsAreNotSavedWithoutTheSettingsPassword()
-        Dim before = SessionState.UserName
-        Dim shown As List(Of String) = Nothing
-        SessionState.AccessLevel = "대리점"
-        InMenu(Sub(menu)
-                   shown = InSettings(menu, Sub(f)
-                                                f.UserNameBox.Text = before & "X"
-                                                f.PasswordBox.Text = ""
-                                                Raise(f.SavePanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                                                Raise(f.CancelPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                                            End Sub)
-               End Sub)
+        UiThread.Run(Sub()
+            Dim before = SessionState.UserName
+            Dim shown As List(Of String) = Nothing
+            SessionState.AccessLevel = "대리점"
+            InMenu(Sub(menu)
+                       shown = InSettings(menu, Sub(f)
+                                                    f.UserNameBox.Text = before & "X"
+                                                    f.PasswordBox.Text = ""
+                                                    Raise(f.SavePanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                                    Raise(f.CancelPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                                End Sub)
+                   End Sub)
 
-        Assert.Equal({"환경설정 암호는 필수 입력입니다."}, shown)
-        Assert.Equal(before, SessionState.UserName)
+            Assert.Equal({"환경설정 암호는 필수 입력입니다."}, shown)
+            Assert.Equal(before, SessionState.UserName)
+        End Sub)
     End Sub
 
     ''' <summary>Shows the MDI menu as the login does, and disposes it afterwards.</summary>

@@ -15,25 +15,29 @@ Public Class MoneyStatsNoticeTests
 
     Const Title As String = "5120"
     Private ReadOnly _culture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-    Private ReadOnly _main As frm_E상점주문지도포함_POS
+    Private _main As frm_E상점주문지도포함_POS
     ''' <summary>The session values these tests set, put back afterwards for the tests that follow.</summary>
     Private Shared ReadOnly Kept As String() = {"Title", "AccountCode", "gono_S", "gTALMETRA_Code", "UserId", "GBN_WebSmsSend", "AccessLevel"}
-    Private ReadOnly _kept As Object()
+    Private _kept As Object()
 
     Public Sub New()
-        _kept = Kept.Select(Function(n) GetType(SessionState).GetField(n).GetValue(Nothing)).ToArray()
-        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ko-KR")
-        _main = LoginSteps.LogIn(Title, "e5120", "e5120pw")
-        SessionState.Title = Title
-        Bootstrap.Initializer.SecondCount = 0
+        UiThread.Run(Sub()
+            _kept = Kept.Select(Function(n) GetType(SessionState).GetField(n).GetValue(Nothing)).ToArray()
+            Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ko-KR")
+            _main = LoginSteps.LogIn(Title, "e5120", "e5120pw")
+            SessionState.Title = Title
+            Bootstrap.Initializer.SecondCount = 0
+        End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For i = 0 To Kept.Length - 1
-            GetType(SessionState).GetField(Kept(i)).SetValue(Nothing, _kept(i))
-        Next
-        Bootstrap.Initializer.SecondCount = 0
-        Threading.Thread.CurrentThread.CurrentCulture = _culture
+        UiThread.Run(Sub()
+            For i = 0 To Kept.Length - 1
+                GetType(SessionState).GetField(Kept(i)).SetValue(Nothing, _kept(i))
+            Next
+            Bootstrap.Initializer.SecondCount = 0
+            Threading.Thread.CurrentThread.CurrentCulture = _culture
+        End Sub)
     End Sub
 
     ''' <summary>Raises a control's or timer's event the way a click or tick does.</summary>
@@ -74,110 +78,124 @@ Public Class MoneyStatsNoticeTests
 
     <Fact>
     Public Sub TopUpFromTheBalanceLabelShowsTheAccountBalanceLessTheCountedUse()
-        Bootstrap.Initializer.SecondCount = 1
-        SessionState.AccountCode = "E5120ACC"
-        LoginSteps.Execute("INSERT INTO LGT_IN_MONEY_0000 (sbc, Save_Money) VALUES ('E5120ACC', 50000)")
-        ' Only use of kind Y03 sent as 1 or 4 counts, booked to the account or to the store title.
-        For Each use In {({"E5120ACC", "12000", "Y03", "1"}), ({"5120", "4000", "Y03", "4"}), ({"E5120ACC", "7000", "Y03", "2"}), ({"E5120ACC", "9000", "Y01", "1"}), ({"OTHER", "5000", "Y03", "1"})}
-            LoginSteps.Execute("INSERT INTO LGT_OUT_MONEY_0000 (sbc, out_Money, use_div, a_pay_send) VALUES (@p0, @p1, @p2, @p3)", use(0), CInt(use(1)), use(2), use(3))
-        Next
+        UiThread.Run(Sub()
+            Bootstrap.Initializer.SecondCount = 1
+            SessionState.AccountCode = "E5120ACC"
+            LoginSteps.Execute("INSERT INTO LGT_IN_MONEY_0000 (sbc, Save_Money) VALUES ('E5120ACC', 50000)")
+            ' Only use of kind Y03 sent as 1 or 4 counts, booked to the account or to the store title.
+            For Each use In {({"E5120ACC", "12000", "Y03", "1"}), ({"5120", "4000", "Y03", "4"}), ({"E5120ACC", "7000", "Y03", "2"}), ({"E5120ACC", "9000", "Y01", "1"}), ({"OTHER", "5000", "Y03", "1"})}
+                LoginSteps.Execute("INSERT INTO LGT_OUT_MONEY_0000 (sbc, out_Money, use_div, a_pay_send) VALUES (@p0, @p1, @p2, @p3)", use(0), CInt(use(1)), use(2), use(3))
+            Next
 
-        Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
+            Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
 
-        Assert.Equal({"FRM_25_상점포인트_페이링_카드충전2025"}, opened)
-        Assert.Equal("34,000", _main.TitleLabel3.Text)
+            Assert.Equal({"FRM_25_상점포인트_페이링_카드충전2025"}, opened)
+            Assert.Equal("34,000", _main.TitleLabel3.Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ChargeLabelWithoutPosLinkOrForANewCardOpensNoTopUp()
-        ' Not linked to the POS: only the contact message, no charge dialog.
-        Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
-        Assert.Single(opened)
-        Assert.Contains("포스(pos) 연결이 안되어있는 상태입니다", opened(0))
+        UiThread.Run(Sub()
+            ' Not linked to the POS: only the contact message, no charge dialog.
+            Dim opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"))
+            Assert.Single(opened)
+            Assert.Contains("포스(pos) 연결이 안되어있는 상태입니다", opened(0))
 
-        ' Adding a card in the top-up dialog leads to the card application; left unfinished, a message follows.
-        Bootstrap.Initializer.SecondCount = 1
-        opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"),
-                         Function(box)
-                             If box.GetType().Name <> "FRM_25_상점포인트_페이링_카드충전2025" Then Return False
-                             CType(box.Controls.Find("Btn_카드추가등록2", True).Single(), Button).PerformClick()
-                             Return True
-                         End Function)
-        Assert.Equal(3, opened.Count)
-        Assert.Equal("FRM_25_상점포인트_페이링_카드충전2025", opened(0))
-        Assert.Equal("Frm_25_상점카드충전_페이링_신청작성", opened(1))
-        Assert.StartsWith("message: ", opened(2))
+            ' Adding a card in the top-up dialog leads to the card application; left unfinished, a message follows.
+            Bootstrap.Initializer.SecondCount = 1
+            opened = Dialogs(Sub() Raise(_main.OrderDateLabel, "OnClick"),
+                             Function(box)
+                                 If box.GetType().Name <> "FRM_25_상점포인트_페이링_카드충전2025" Then Return False
+                                 CType(box.Controls.Find("Btn_카드추가등록2", True).Single(), Button).PerformClick()
+                                 Return True
+                             End Function)
+            Assert.Equal(3, opened.Count)
+            Assert.Equal("FRM_25_상점포인트_페이링_카드충전2025", opened(0))
+            Assert.Equal("Frm_25_상점카드충전_페이링_신청작성", opened(1))
+            Assert.StartsWith("message: ", opened(2))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub StoreBalanceOutsideTheVirtualAccountIsTheLatestRemainderRead()
-        SessionState.gono_S = "77"
-        LoginSteps.Execute("INSERT INTO 업체잔액내역 (업체남은금액, 업체랜번호, 업체구분, 순번) VALUES ('40000', 77, 5120, '1'), ('52000', 77, 5120, '2'), ('99000', 78, 5120, '3')")
+        UiThread.Run(Sub()
+            SessionState.gono_S = "77"
+            LoginSteps.Execute("INSERT INTO 업체잔액내역 (업체남은금액, 업체랜번호, 업체구분, 순번) VALUES ('40000', 77, 5120, '1'), ('52000', 77, 5120, '2'), ('99000', 78, 5120, '3')")
 
-        _main.상점잔액보기(0, 0)
+            _main.상점잔액보기(0, 0)
 
-        Assert.Equal("52,000", _main.OrderDateLabel.Text)
+            Assert.Equal("52,000", _main.OrderDateLabel.Text)
+        End Sub)
     End Sub
 
     ' ---- P13 payment statistics ----
 
     <Fact>
     Public Sub KovanTotalsOpenFromTheStatisticsTabAndTheScreenReturnsToOrders()
-        Dim opened = Dialogs(Sub() Raise(_main.IntegratedManagerButton, "OnClick"))
+        UiThread.Run(Sub()
+            Dim opened = Dialogs(Sub() Raise(_main.IntegratedManagerButton, "OnClick"))
 
-        Assert.True(opened.Contains("Frm_KOvan통합관리"), String.Join(", ", opened))
-        Assert.Equal(0, _main.MainTabs.SelectedIndex)
+            Assert.True(opened.Contains("Frm_KOvan통합관리"), String.Join(", ", opened))
+            Assert.Equal(0, _main.MainTabs.SelectedIndex)
+        End Sub)
     End Sub
 
     ' ---- P14 notices ----
 
     <Fact>
     Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirst()
-        SessionState.gTALMETRA_Code = "TM"
-        SessionState.UserId = "e5120u"
-        Dim code = "TM\" & Title
-        ' From 0 to 7 o'clock the list starts at the very end of the box's date, otherwise at its start.
-        Dim at = Today() & If(Now.Hour <= 7, " 23:59:59.999", " 10:00:00")
-        LoginSteps.Execute("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('agency', @p0, @p1, 'read one', 1), ('agency', @p0, @p1, 'new one', 0), ('agency', @p0, 'TM\9999', 'other store', 0), ('agency', @p2, @p1, 'yesterday', 0)",
-                           at, code, Now.AddDays(-1).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & " 10:00:00")
-        ' The notice window is the date the start-up put into these boxes.
-        _main.PhoneTextBox.Text = Today()
-        _main.AmountTextBox2.Text = Today()
+        UiThread.Run(Sub()
+            SessionState.gTALMETRA_Code = "TM"
+            SessionState.UserId = "e5120u"
+            Dim code = "TM\" & Title
+            ' From 0 to 7 o'clock the list starts at the very end of the box's date, otherwise at its start.
+            Dim at = Today() & If(Now.Hour <= 7, " 23:59:59.999", " 10:00:00")
+            LoginSteps.Execute("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('agency', @p0, @p1, 'read one', 1), ('agency', @p0, @p1, 'new one', 0), ('agency', @p0, 'TM\9999', 'other store', 0), ('agency', @p2, @p1, 'yesterday', 0)",
+                               at, code, Now.AddDays(-1).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & " 10:00:00")
+            ' The notice window is the date the start-up put into these boxes.
+            _main.PhoneTextBox.Text = Today()
+            _main.AmountTextBox2.Text = Today()
 
-        Dialogs(Sub() Raise(_main.IdleTimer, "OnTick"))
+            Dialogs(Sub() Raise(_main.IdleTimer, "OnTick"))
 
-        Dim listed = _main.OrderGrid4.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("u_message").Value)).ToList()
-        Assert.Equal({"new one", "read one"}, listed)
-        Assert.Equal(Color.FromArgb(192, 255, 192), _main.OrderGrid4.Rows(0).Cells(0).Style.BackColor)
-        Assert.Equal(Color.White, _main.OrderGrid4.Rows(1).Cells(0).Style.BackColor)
+            Dim listed = _main.OrderGrid4.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("u_message").Value)).ToList()
+            Assert.Equal({"new one", "read one"}, listed)
+            Assert.Equal(Color.FromArgb(192, 255, 192), _main.OrderGrid4.Rows(0).Cells(0).Style.BackColor)
+            Assert.Equal(Color.White, _main.OrderGrid4.Rows(1).Cells(0).Style.BackColor)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub NoticeBadgeShowsTheStoreNoticeMarksItReadAndCounts()
-        SessionState.GBN_WebSmsSend = "G5120"
-        LoginSteps.Execute("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G5120', @p0, @p1, 'closing early today')", Title, Today() & " 09:00:00")
-        LoginSteps.Execute("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('e5120')")
-        Dim lastNumber = CStr(Scalar("SELECT MAX(번호) FROM OD_전화주문서"))
-        Dim marks = CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title))
-        _main.CodeMaskBox.Text = Today()
-        ' No notice counted yet, so the badge reads the notice here instead of switching to the notice tab.
-        GetType(frm_E상점주문지도포함_POS).GetField("_noticeCount", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(_main, 0)
+        UiThread.Run(Sub()
+            SessionState.GBN_WebSmsSend = "G5120"
+            LoginSteps.Execute("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G5120', @p0, @p1, 'closing early today')", Title, Today() & " 09:00:00")
+            LoginSteps.Execute("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('e5120')")
+            Dim lastNumber = CStr(Scalar("SELECT MAX(번호) FROM OD_전화주문서"))
+            Dim marks = CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title))
+            _main.CodeMaskBox.Text = Today()
+            ' No notice counted yet, so the badge reads the notice here instead of switching to the notice tab.
+            GetType(frm_E상점주문지도포함_POS).GetField("_noticeCount", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(_main, 0)
 
-        Dialogs(Sub() Raise(_main.lbl_공지사항온갯수, "OnClick"))
+            Dialogs(Sub() Raise(_main.lbl_공지사항온갯수, "OnClick"))
 
-        Assert.Equal("closing early today", _main.NoticeTextBox.Text)
-        Assert.Equal(marks + 1, CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title)))
-        ' The count shown is the number of the last notice row read.
-        Assert.Equal(lastNumber, _main.lbl_공지사항온갯수.Text)
+            Assert.Equal("closing early today", _main.NoticeTextBox.Text)
+            Assert.Equal(marks + 1, CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title)))
+            ' The count shown is the number of the last notice row read.
+            Assert.Equal(lastNumber, _main.lbl_공지사항온갯수.Text)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub NoticeWriterOpensFromTheMenuForTheBranchOnly()
-        Dim item = Global.My.MyProject.Forms.MDIMenu.대리점공지사항발송ToolStripMenuItem
-        SessionState.AccessLevel = "대리점"
-        Assert.Equal({"message: 접근 권한이 없습니다."}, Dialogs(Sub() item.PerformClick()))
-        SessionState.AccessLevel = "지사"
-        Assert.Equal({"frm_공지작성"}, Dialogs(Sub() item.PerformClick()))
+        UiThread.Run(Sub()
+            Dim item = Global.My.MyProject.Forms.MDIMenu.대리점공지사항발송ToolStripMenuItem
+            SessionState.AccessLevel = "대리점"
+            Assert.Equal({"message: 접근 권한이 없습니다."}, Dialogs(Sub() item.PerformClick()))
+            SessionState.AccessLevel = "지사"
+            Assert.Equal({"frm_공지작성"}, Dialogs(Sub() item.PerformClick()))
+        End Sub)
     End Sub
 
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object

@@ -17,11 +17,13 @@ Public Class OrderSlipPrintTests
         SessionState.IsVoucherEnabled, SessionState.strCallType, Bootstrap.Initializer.SecondCount}
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        SessionState.Title = CStr(_saved(0)) : SessionState.ContractType = CStr(_saved(1)) : SessionState.CallHistoryMode = CInt(_saved(2))
-        SessionState.IsVoucherEnabled = CBool(_saved(3)) : SessionState.strCallType = CStr(_saved(4)) : Bootstrap.Initializer.SecondCount = CInt(_saved(5))
-        Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        f.OrderGrid.DataSource = Nothing
-        f.OrderListGrid.DataSource = Nothing
+        UiThread.Run(Sub()
+            SessionState.Title = CStr(_saved(0)) : SessionState.ContractType = CStr(_saved(1)) : SessionState.CallHistoryMode = CInt(_saved(2))
+            SessionState.IsVoucherEnabled = CBool(_saved(3)) : SessionState.strCallType = CStr(_saved(4)) : Bootstrap.Initializer.SecondCount = CInt(_saved(5))
+            Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+            f.OrderGrid.DataSource = Nothing
+            f.OrderListGrid.DataSource = Nothing
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -75,13 +77,14 @@ Public Class OrderSlipPrintTests
     End Sub
 
     ''' <summary>
-    ''' The order screen as the login shows it: its default instance. Its start-up (P1) is tested
+    ''' The order screen as the login shows it: a new default instance. Its start-up (P1) is tested
     ''' elsewhere; an error it raises is kept with the others, and the screen is used as shown.
     ''' </summary>
     Private Shared Function Screen() As frm_E상점주문지도포함_POS
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
         Try
-            If Not f.Visible Then f.Show()
+            f.Show()
         Catch ex As Exception
             LoopErrors.Add(ex)
         End Try
@@ -137,144 +140,160 @@ Public Class OrderSlipPrintTests
     ' of 상점정보 stop.
     <Fact>
     Public Sub OrderButtonSavesTheSlipOnlyAfterTheCardAmountIsConfirmed()
-        Using d As New Dialogs
-            Dim f = Screen()
-            SessionState.Title = "jobsC-지사"
-            SessionState.ContractType = "jobsC-상점"
-            SessionState.CallHistoryMode = 1
-            SessionState.IsVoucherEnabled = True
-            Bootstrap.Initializer.SecondCount = 1
-            Sql("insert into 상점정보 (지사, 상호, 결제방식_선불후불) values (@p0, @p1, '후불')", SessionState.Title, SessionState.ContractType)
-            f.GetMemoTextBox().Text = "문앞"
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                SessionState.Title = "jobsC-지사"
+                SessionState.ContractType = "jobsC-상점"
+                SessionState.CallHistoryMode = 1
+                SessionState.IsVoucherEnabled = True
+                Bootstrap.Initializer.SecondCount = 1
+                Sql("insert into 상점정보 (지사, 상호, 결제방식_선불후불) values (@p0, @p1, '후불')", SessionState.Title, SessionState.ContractType)
+                f.GetMemoTextBox().Text = "문앞"
 
-            For Each confirmed As Boolean In {False, True}
-                d.Messages.Clear()
-                f.GetSearchBox2().Text = "12000"
-                d.Answer(Of frm_카드결제금액입력)(Sub(w)
-                                                 w.AmountInput.Text = "15000"
-                                                 If confirmed Then w.ConfirmButton.PerformClick() Else w.CancelButton.PerformClick()
-                                             End Sub)
-                Raise(f.SubmitButton, "OnClick", EventArgs.Empty)
+                For Each confirmed As Boolean In {False, True}
+                    d.Messages.Clear()
+                    f.GetSearchBox2().Text = "12000"
+                    d.Answer(Of frm_카드결제금액입력)(Sub(w)
+                                                     w.AmountInput.Text = "15000"
+                                                     If confirmed Then w.ConfirmButton.PerformClick() Else w.CancelButton.PerformClick()
+                                                 End Sub)
+                    Raise(f.SubmitButton, "OnClick", EventArgs.Empty)
 
-                Assert.Contains("frm_카드결제금액입력", d.Opened)
-                Assert.Equal(confirmed, d.Messages.Contains("상점 성격 정보 읽기에 실패하였습니다. 관리자에게 문의하십시요."))
-                If confirmed Then Assert.Equal(15000L, SessionState.CardPayAmount)
-            Next
-        End Using
+                    Assert.Contains("frm_카드결제금액입력", d.Opened)
+                    Assert.True(confirmed = d.Messages.Contains("상점 성격 정보 읽기에 실패하였습니다. 관리자에게 문의하십시요."), "DBG " & String.Join("/", d.Messages) & " opened " & String.Join("/", d.Opened))
+                    If confirmed Then Assert.Equal(15000L, SessionState.CardPayAmount)
+                Next
+            End Using
+        End Sub)
     End Sub
 
     ' P7: 요금변경 on a slip's menu opens the amount dialog and writes the new price, with the
     ' change noted in the slip's state.
     <Fact>
     Public Sub ChangingTheAmountFromTheSlipMenuUpdatesTheSlip()
-        Using d As New Dialogs
-            Dim f = Screen()
-            Sql("insert into Call_Slip (Bill_Price, Call_State, Call_Number) values ('12,000', '접수', 7701)")
-            TodaysList(f)
-            RightClickSlip(f, 7701, "12,000")
-            d.Answer(Of frm_카드결제요청금액변경_201512)(Sub(w)
-                                                       w.txt변경금액.Text = "15000"
-                                                       w.btn확인.PerformClick()
-                                                   End Sub)
-            Raise(f.saveMenuItem, "OnClick", EventArgs.Empty)
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                Sql("insert into Call_Slip (Bill_Price, Call_State, Call_Number) values ('12,000', '접수', 7701)")
+                TodaysList(f)
+                RightClickSlip(f, 7701, "12,000")
+                d.Answer(Of frm_카드결제요청금액변경_201512)(Sub(w)
+                                                           w.txt변경금액.Text = "15000"
+                                                           w.btn확인.PerformClick()
+                                                       End Sub)
+                Raise(f.saveMenuItem, "OnClick", EventArgs.Empty)
 
-            Assert.Equal("15000|접수(12000颺15000)", Sql("select Bill_Price + '|' + Call_State from Call_Slip where Call_Number = 7701"))
-        End Using
+                Assert.Equal("15000|접수(12000颺15000)", Sql("select Bill_Price + '|' + Call_State from Call_Slip where Call_Number = 7701"))
+            End Using
+        End Sub)
     End Sub
 
     ' P7: 추가요금 on a slip's menu adds the fee chosen in Frm_배달요금_추가 to that slip.
     <Fact>
     Public Sub AddingADeliveryFeeFromTheSlipMenuChargesTheSlip()
-        Using d As New Dialogs
-            Dim f = Screen()
-            TodaysList(f)
-            Dim slip = CLng(Sql("insert into TERMINAL_TIME_ (DK_report_Number, Bank_code) values ('0', 0); select max(Number_) from TERMINAL_TIME_"))
-            RightClickSlip(f, slip, "0")
-            d.Answer(Of Frm_배달요금_추가)(Sub(w)
-                                          w.PlusThousandButton.PerformClick()
-                                          w.PlusFiveHundredButton.PerformClick()
-                                          w.ConfirmButton.PerformClick()
-                                      End Sub)
-            Raise(f.FifthMenuItem, "OnClick", EventArgs.Empty)
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                TodaysList(f)
+                Dim slip = CLng(Sql("insert into TERMINAL_TIME_ (DK_report_Number, Bank_code) values ('0', 0); select max(Number_) from TERMINAL_TIME_"))
+                RightClickSlip(f, slip, "0")
+                d.Answer(Of Frm_배달요금_추가)(Sub(w)
+                                              w.PlusThousandButton.PerformClick()
+                                              w.PlusFiveHundredButton.PerformClick()
+                                              w.ConfirmButton.PerformClick()
+                                          End Sub)
+                Raise(f.FifthMenuItem, "OnClick", EventArgs.Empty)
 
-            Assert.Equal("1500|1500", Sql("select cast(Bank_code as nvarchar) + '|' + DK_report_Number from TERMINAL_TIME_ where Number_ = @p0", slip))
-        End Using
+                Assert.Equal("1500|1500", Sql("select cast(Bank_code as nvarchar) + '|' + DK_report_Number from TERMINAL_TIME_ where Number_ = @p0", slip))
+            End Using
+        End Sub)
     End Sub
 
     ' P10: the bundle check needs at least two delivery calls; the hide button closes the panel.
     <Fact>
     Public Sub BundleNeedsTwoDeliveryCallsAndItsPanelCloses()
-        Using d As New Dialogs
-            Dim f = Screen()
-            Raise(f.BundleCallCheckBox, "OnClick", EventArgs.Empty)
-            Assert.Equal({"배달상태상황에서 멈춤콜, 배달콜, 주문중, 완료만 선택 할수 잇습니다."}, d.Messages)
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                Raise(f.BundleCallCheckBox, "OnClick", EventArgs.Empty)
+                Assert.Equal({"배달상태상황에서 멈춤콜, 배달콜, 주문중, 완료만 선택 할수 잇습니다."}, d.Messages)
 
-            f.GetBottomPanel().Visible = True
-            Raise(f.hideOverlayButton, "OnClick", EventArgs.Empty)
-            Assert.False(f.GetBottomPanel().Visible)
-        End Using
+                f.GetBottomPanel().Visible = True
+                Raise(f.hideOverlayButton, "OnClick", EventArgs.Empty)
+                Assert.False(f.GetBottomPanel().Visible)
+            End Using
+        End Sub)
     End Sub
 
     ' P16: the test print of each printer slot sends an ESC/POS job to the USB printer named in
     ' that slot's own boxes.
     <Fact>
     Public Sub UsbTestPrintSendsAnEscPosJobToThatSlotsPrinter()
-        Dim file = IO.Path.GetTempFileName()
-        Environment.SetEnvironmentVariable("USB_PRINTER_RAW_PATH", file)
-        Try
-            Using d As New Dialogs
-                Dim f = Screen()
-                f.GetProductComboBox2().Text = "USB 프린트"
-                f.GetPaymentComboBox().Text = "영수증프린터"
-                f.GetRegionComboBox().Text = "USB 프린트"
-                f.GetCategoryComboBox().Text = "주방프린터"
-                Raise(f.PrintButton, "OnClick", EventArgs.Empty)
-                Raise(f.printButton6, "OnClick", EventArgs.Empty)
-            End Using
-            Dim job = Text.Encoding.UTF8.GetString(IO.File.ReadAllBytes(file))
-            Assert.StartsWith(Chr(27) & "@", job)
-            Assert.Contains("USB 프린트" & vbCrLf & "영수증프린터" & vbCrLf, job)
-            Assert.Contains("USB 프린트" & vbCrLf & "주방프린터" & vbCrLf, job)
-            Assert.EndsWith(Chr(27) & "d" & Chr(14), job)
-        Finally
-            Environment.SetEnvironmentVariable("USB_PRINTER_RAW_PATH", Nothing)
-            IO.File.Delete(file)
-        End Try
+        UiThread.Run(Sub()
+            Dim file = IO.Path.GetTempFileName()
+            Environment.SetEnvironmentVariable("USB_PRINTER_RAW_PATH", file)
+            Try
+                Using d As New Dialogs
+                    Dim f = Screen()
+                    f.GetProductComboBox2().Text = "USB 프린트"
+                    f.GetPaymentComboBox().Text = "영수증프린터"
+                    f.GetRegionComboBox().Text = "USB 프린트"
+                    f.GetCategoryComboBox().Text = "주방프린터"
+                    Raise(f.PrintButton, "OnClick", EventArgs.Empty)
+                    Raise(f.printButton6, "OnClick", EventArgs.Empty)
+                End Using
+                ' The job is in the system code page (Encoding.Default), as the program sends it.
+                Dim job = Text.Encoding.Default.GetString(IO.File.ReadAllBytes(file))
+                Dim sent = Function(t As String) Text.Encoding.Default.GetString(Text.Encoding.Default.GetBytes(t))
+                Assert.StartsWith(Chr(27) & "@", job)
+                Assert.Contains(sent("USB 프린트" & vbCrLf & "영수증프린터" & vbCrLf), job)
+                Assert.Contains(sent("USB 프린트" & vbCrLf & "주방프린터" & vbCrLf), job)
+                Assert.EndsWith(Chr(27) & "d" & Chr(14), job)
+            Finally
+                Environment.SetEnvironmentVariable("USB_PRINTER_RAW_PATH", Nothing)
+                IO.File.Delete(file)
+            End Try
+        End Sub)
     End Sub
 
     ' P16: a serial test print on a port the system does not have says so and sends nothing.
     <Fact>
     Public Sub SerialTestPrintOnAMissingPortSaysSo()
-        Using d As New Dialogs
-            Dim f = Screen()
-            f.GetProductComboBox2().Text = "/dev/jobsC-no-port"
-            f.GetPaymentComboBox().Text = "9600"
-            Raise(f.PrintButton, "OnClick", EventArgs.Empty)
-            Assert.Single(d.Messages)
-            Assert.StartsWith("현재 시스템이 인식하고 있는 COM포트번호가 아닙니다.", d.Messages(0))
-            Assert.False(f.GetScalePort().IsOpen)
-        End Using
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                f.GetProductComboBox2().Text = "/dev/jobsC-no-port"
+                f.GetPaymentComboBox().Text = "9600"
+                Raise(f.PrintButton, "OnClick", EventArgs.Empty)
+                Assert.Single(d.Messages)
+                Assert.StartsWith("현재 시스템이 인식하고 있는 COM포트번호가 아닙니다.", d.Messages(0))
+                Assert.False(f.GetScalePort().IsOpen)
+            End Using
+        End Sub)
     End Sub
 
     ' P16: switching the receipt printer on stores its port in Table_main and writes the six
     ' printer fields, in order, to the settings file.
     <Fact>
     Public Sub ReceiptPrinterChoiceIsStoredInTableMainAndTheSettingsFile()
-        Using d As New Dialogs
-            Dim f = Screen()
-            SessionState.Title = "jobsC-프린트"
-            SessionState.strCallType = "영수증"
-            Sql("insert into Table_main (P_Data, p_subumu, p_main, p_name) values ('', @p0, 'something', @p1)", SessionState.Title, SessionState.strCallType)
-            f.나머지_세팅_자료읽어오기()
-            f.GetChequeRadioButton().Checked = True
-            f.GetFirstRadioButton().Checked = False
-            f.GetProductComboBox2().Text = "COM3"
-            f.GetPaymentComboBox().Text = "19200"
-            f.GetCreditRadioButton().Checked = True
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                SessionState.Title = "jobsC-프린트"
+                SessionState.strCallType = "영수증"
+                Sql("insert into Table_main (P_Data, p_subumu, p_main, p_name) values ('', @p0, 'something', @p1)", SessionState.Title, SessionState.strCallType)
+                f.나머지_세팅_자료읽어오기()
+                f.GetChequeRadioButton().Checked = True
+                f.GetFirstRadioButton().Checked = False
+                f.GetProductComboBox2().Text = "COM3"
+                f.GetPaymentComboBox().Text = "19200"
+                f.GetCreditRadioButton().Checked = True
 
-            Assert.Equal("COM3", Sql("select P_Data from Table_main where p_subumu = @p0", SessionState.Title))
-            Dim settings = IO.File.ReadAllText(IO.Path.Combine(Global.My.MyProject.Application.Info.DirectoryPath, "Default_RCPT_KICH_Print.Txt"))
-            Assert.StartsWith("1,""COM3"",""19200"",0,", settings)
-        End Using
+                Assert.Equal("COM3", Sql("select P_Data from Table_main where p_subumu = @p0", SessionState.Title))
+                Dim settings = IO.File.ReadAllText(IO.Path.Combine(Global.My.MyProject.Application.Info.DirectoryPath, "Default_RCPT_KICH_Print.Txt"))
+                Assert.StartsWith("1,""COM3"",""19200"",0,", settings)
+            End Using
+        End Sub)
     End Sub
 End Class

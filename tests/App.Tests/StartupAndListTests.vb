@@ -32,6 +32,7 @@ Friend NotInheritable Class OrderScreen
         AddHandler _answerer.Tick, AddressOf AnswerDialogs
         AddHandler Application.ThreadException, AddressOf OnThreadError
         _answerer.Start()
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Form = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
         Try
             Form.Show()
@@ -49,6 +50,7 @@ Friend NotInheritable Class OrderScreen
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        IO.File.AppendAllText("/tmp/suite/dbg.txt", Now.ToString("HH:mm:ss.fff") & " tick " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Visible & ":" & x.Modal)) & vbLf)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.GetType().Name.Contains("MessageBox") Then Continue For
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -95,43 +97,6 @@ Friend NotInheritable Class OrderScreen
         End If
         _answerer.Dispose()
         RemoveHandler Application.ThreadException, AddressOf OnThreadError
-    End Sub
-End Class
-
-''' <summary>
-''' The program has one user-interface thread; xunit may run each test on another. Every test here
-''' runs its body on this one thread, as the program would.
-''' </summary>
-Friend NotInheritable Class UiThread
-    Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
-    Private Shared ReadOnly Worker As Threading.Thread = StartWorker()
-
-    Private Shared Function StartWorker() As Threading.Thread
-        Dim t As New Threading.Thread(Sub()
-                                          For Each a In Work.GetConsumingEnumerable()
-                                              a()
-                                          Next
-                                      End Sub) With {.IsBackground = True}
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start()
-        Return t
-    End Function
-
-    Public Shared Sub Run(body As Action)
-        Dim failure As Exception = Nothing
-        Using done As New Threading.ManualResetEventSlim()
-            Work.Add(Sub()
-                         Try
-                             body()
-                         Catch ex As Exception
-                             failure = ex
-                         Finally
-                             done.Set()
-                         End Try
-        End Sub)
-            done.Wait()
-        End Using
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 End Class
 
@@ -236,9 +201,14 @@ Public Class StoreStatusTests
                 Assert.StartsWith("영업시간 외: ", screen.Form.Text)
             End Using
             OrderScreen.Execute("INSERT INTO TB_지점정보 (국세청사업자등록번호, Nint_영업시간_사용, Nint_영업시작_시간, Nint_영업시작_분, Nint_영업마감_시간, Nint_영업마감_분) VALUES (@p0, '1', '9', '30', '21', '5')", "9001")
-            Using screen As New OrderScreen()
-                Assert.StartsWith("평일 영업시간:09:30 ~ 21:05", screen.Form.Text)
-            End Using
+            Try
+                Using screen As New OrderScreen()
+                    Assert.StartsWith("평일 영업시간:09:30 ~ 21:05", screen.Form.Text)
+                End Using
+            Finally
+                ' The other screens of store 9001 open without business hours.
+                OrderScreen.Execute("DELETE FROM TB_지점정보 WHERE 국세청사업자등록번호 = @p0", "9001")
+            End Try
         End Sub)
     End Sub
 End Class
