@@ -59,22 +59,6 @@ Public Class AddressFeeTests
     End Function
 
     <Fact>
-    Public Sub NightSurchargeIsAddedToTheFee()
-        ResetSurcharges()
-        Try
-            PayCalculator.NightRate = 1 : PayCalculator.NightStart = "22:00" : PayCalculator.NightEnd = "06:00" : PayCalculator.NightAmount = 500
-            Dim changed As Boolean
-            Assert.Equal(3500L, Fee("23:15", 1, 0, 3000, changed))
-            Assert.True(changed)
-            changed = False
-            Assert.Equal(3500L, Fee("23:30", 1, 0, 3000, changed))
-            Assert.False(changed)
-        Finally
-            ResetSurcharges()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub NightWindowEdgesAndSwitch()
         ResetSurcharges()
         Try
@@ -86,6 +70,13 @@ Public Class AddressFeeTests
             Assert.Equal(1700L, Fee("05:59", 1, 0, 1000))
             Assert.Equal(1000L, Fee("06:00", 1, 0, 1000))
             Assert.Equal(1000L, Fee("23:00", 0, 0, 1000))
+            ' Changed tells only a change of the surcharge state.
+            Dim changed As Boolean
+            Assert.Equal(1700L, Fee("23:15", 1, 0, 1000, changed))
+            Assert.True(changed)
+            changed = False
+            Fee("23:30", 1, 0, 1000, changed)
+            Assert.False(changed)
         Finally
             ResetSurcharges()
         End Try

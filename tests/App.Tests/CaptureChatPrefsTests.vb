@@ -149,7 +149,7 @@ Public Class CaptureChatPrefsTests
         UiThread.Run(Sub()
             Dim size2 = SessionState.Size2
             SessionState.Size2 = 4711
-            Using broker As New MqttProbe("4711")
+            Using broker As New MqttSubscriber("4711")
                 Ctl(Of TextBox)("NoteTextBox").Text = "memo-" & Guid.NewGuid().ToString("N")
                 Dim memo = Ctl(Of TextBox)("NoteTextBox").Text
 
@@ -224,7 +224,7 @@ Public Class CaptureChatPrefsTests
         End Sub)
     End Sub
 
-    <Fact(Skip:="The settings panels read 31 columns of MainGrid, which the screen's designer code does not create yet")>
+    <Fact>
     Public Sub WrongStorePasswordIsRefused()
         UiThread.Run(Sub()
             Ctl(Of TextBox)("quantityTextBox").Text = "nobody"
@@ -248,26 +248,33 @@ Public Class CaptureChatPrefsTests
         End Sub)
     End Sub
 
-    <Fact(Skip:="frm_2_동순서_변경하기 reads the screen's DBG_동List, whose designer code leaves the new-row line on")>
+    <Fact>
     Public Sub DistrictOrderMenuOpensTheDialog()
         UiThread.Run(Sub()
+            ' The dialog lists the screen's districts and closes at once when there are none; no
+            ' code of this build fills that list, so the test does.
+            _main.DBG_동List.RowCount = 2
+            _main.DBG_동List.Rows(0).SetValues("가락동", "1")
+            _main.DBG_동List.Rows(1).SetValues("나정동", "2")
+
             Raise(Ctl(Of ToolStripMenuItem)("변경ToolStripMenuItem"))
 
             Assert.Contains("frm_2_동순서_변경하기", _dialogs)
+            Assert.Equal("나정동", Global.My.MyProject.Forms.frm_2_동순서_변경하기.DBG_동순서변.Rows(1).Cells(0).Value)
         End Sub)
     End Sub
 
     ''' <summary>
     ''' A bare MQTT 3.1.1 subscriber on the test broker (127.0.0.1:1883).
     ''' </summary>
-    Private Class MqttProbe
+    Private Class MqttSubscriber
         Implements IDisposable
         Private ReadOnly _client As New TcpClient("127.0.0.1", 1883)
         Private ReadOnly _s As NetworkStream
 
         Public Sub New(topic As String)
             _s = _client.GetStream()
-            Dim id = Text.Encoding.UTF8.GetBytes("probe" & Guid.NewGuid().ToString("N").Substring(0, 8))
+            Dim id = Text.Encoding.UTF8.GetBytes("sub" & Guid.NewGuid().ToString("N").Substring(0, 8))
             Dim connect As New List(Of Byte)({0, 4, 77, 81, 84, 84, 4, 2, 0, 60, 0, CByte(id.Length)})
             connect.AddRange(id)
             Send(&H10, connect)

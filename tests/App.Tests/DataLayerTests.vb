@@ -78,7 +78,7 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
-    Public Sub SettingsFileIsWrittenAndReadBackAndTokensParsed()
+    Public Sub SettingsFileIsWrittenAndReadBack()
         ClearSlots()
         Try
             SessionState.StoredValues(0) = "A-1"
@@ -90,7 +90,6 @@ Public Class DataLayerTests
         Finally
             ClearSlots()
         End Try
-        Assert.Equal("MAIN ST", SettingsLoader.ExtractTokenValue("<r><STREET>MAIN ST</STREET><DIR_STRIP>N</DIR_STRIP></r>", "STREET", "-"))
     End Sub
 
     <Fact>
@@ -108,6 +107,7 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub TokenFormsAndTheDefault()
+        Assert.Equal("MAIN ST", SettingsLoader.ExtractTokenValue("<r><STREET>MAIN ST</STREET><DIR_STRIP>N</DIR_STRIP></r>", "STREET", "-"))
         Assert.Equal("N", SettingsLoader.ExtractTokenValue("<a0:DIR_STRIP>N</a0:DIR_STRIP>", "DIR_STRIP", "-"))
         Assert.Equal("S", SettingsLoader.ExtractTokenValue("<a1:DIR_STRIP>S</a1:DIR_STRIP>", "DIR_STRIP", "-"))
         Assert.Equal("-", SettingsLoader.ExtractTokenValue("<STREET>MAIN</STREET>", "DIR_STRIP", "-"))

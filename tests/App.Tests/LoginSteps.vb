@@ -12,7 +12,7 @@ Imports LANVOLOR
 ''' types the id and password, presses the confirm button and returns the main screen the login
 ''' showed. Use your own store title and id so your rows stay yours. Message boxes opened on the way
 ''' are closed; Answered does the same around any step of yours and returns their texts. Call it in
-''' a test of the collection "program" (the stand-ins must run).
+''' a test of the collection "program" (the stand-ins must run), inside UiThread.Run.
 ''' </summary>
 Public Module LoginSteps
 

@@ -14,15 +14,12 @@ Public Class MoneyStatsNoticeTests
     Implements IDisposable
 
     Const Title As String = "5120"
-    Private ReadOnly _culture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Private _culture As CultureInfo
     Private _main As frm_E상점주문지도포함_POS
-    ''' <summary>The session values these tests set, put back afterwards for the tests that follow.</summary>
-    Private Shared ReadOnly Kept As String() = {"Title", "AccountCode", "gono_S", "gTALMETRA_Code", "UserId", "GBN_WebSmsSend", "AccessLevel"}
-    Private _kept As Object()
 
     Public Sub New()
         UiThread.Run(Sub()
-            _kept = Kept.Select(Function(n) GetType(SessionState).GetField(n).GetValue(Nothing)).ToArray()
+            _culture = Threading.Thread.CurrentThread.CurrentCulture
             Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ko-KR")
             _main = LoginSteps.LogIn(Title, "e5120", "e5120pw")
             SessionState.Title = Title
@@ -31,13 +28,7 @@ Public Class MoneyStatsNoticeTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        UiThread.Run(Sub()
-            For i = 0 To Kept.Length - 1
-                GetType(SessionState).GetField(Kept(i)).SetValue(Nothing, _kept(i))
-            Next
-            Bootstrap.Initializer.SecondCount = 0
-            Threading.Thread.CurrentThread.CurrentCulture = _culture
-        End Sub)
+        UiThread.Run(Sub() Threading.Thread.CurrentThread.CurrentCulture = _culture)
     End Sub
 
     ''' <summary>Raises a control's or timer's event the way a click or tick does.</summary>
@@ -120,7 +111,7 @@ Public Class MoneyStatsNoticeTests
     <Fact>
     Public Sub StoreBalanceOutsideTheVirtualAccountIsTheLatestRemainderRead()
         UiThread.Run(Sub()
-            SessionState.gono_S = "77"
+            SessionState.내아이디 = "77"
             LoginSteps.Execute("INSERT INTO 업체잔액내역 (업체남은금액, 업체랜번호, 업체구분, 순번) VALUES ('40000', 77, 5120, '1'), ('52000', 77, 5120, '2'), ('99000', 78, 5120, '3')")
 
             _main.상점잔액보기(0, 0)

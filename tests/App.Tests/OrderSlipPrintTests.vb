@@ -9,22 +9,7 @@ Imports Monitoring
 ''' </summary>
 <Collection("program")>
 Public Class OrderSlipPrintTests
-    Implements IDisposable
     Private Const Db As String = "Data Source=127.0.0.1,1433;User ID=sa;Password="
-
-    ' The session values these tests set, put back after each test.
-    Private ReadOnly _saved As Object() = {SessionState.Title, SessionState.ContractType, SessionState.CallHistoryMode,
-        SessionState.IsVoucherEnabled, SessionState.strCallType, Bootstrap.Initializer.SecondCount}
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        UiThread.Run(Sub()
-            SessionState.Title = CStr(_saved(0)) : SessionState.ContractType = CStr(_saved(1)) : SessionState.CallHistoryMode = CInt(_saved(2))
-            SessionState.IsVoucherEnabled = CBool(_saved(3)) : SessionState.strCallType = CStr(_saved(4)) : Bootstrap.Initializer.SecondCount = CInt(_saved(5))
-            Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-            f.OrderGrid.DataSource = Nothing
-            f.OrderListGrid.DataSource = Nothing
-        End Sub)
-    End Sub
 
     ''' <summary>
     ''' Answers the modal windows the screen opens: message boxes are read and closed, a dialog of
@@ -161,7 +146,7 @@ Public Class OrderSlipPrintTests
                     Raise(f.SubmitButton, "OnClick", EventArgs.Empty)
 
                     Assert.Contains("frm_카드결제금액입력", d.Opened)
-                    Assert.True(confirmed = d.Messages.Contains("상점 성격 정보 읽기에 실패하였습니다. 관리자에게 문의하십시요."), "DBG " & String.Join("/", d.Messages) & " opened " & String.Join("/", d.Opened))
+                    Assert.Equal(confirmed, d.Messages.Contains("상점 성격 정보 읽기에 실패하였습니다. 관리자에게 문의하십시요."))
                     If confirmed Then Assert.Equal(15000L, SessionState.CardPayAmount)
                 Next
             End Using
@@ -241,7 +226,7 @@ Public Class OrderSlipPrintTests
                     f.GetRegionComboBox().Text = "USB 프린트"
                     f.GetCategoryComboBox().Text = "주방프린터"
                     Raise(f.PrintButton, "OnClick", EventArgs.Empty)
-                    Raise(f.printButton6, "OnClick", EventArgs.Empty)
+                    Raise(f.CloseButton4, "OnClick", EventArgs.Empty)
                 End Using
                 ' The job is in the system code page (Encoding.Default), as the program sends it.
                 Dim job = Text.Encoding.Default.GetString(IO.File.ReadAllBytes(file))

@@ -20,11 +20,12 @@ Public Class StandIns
         Dim server = Metadata("SqlServerStandIn")
         Start("dotnet", """" & server & """ --port 1433 --user sa --user """" --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
         If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)
-        ' The user-interface thread of all tests starts before any test makes a control, and the
+        ' The user-interface thread of all tests starts before any test makes a control, with its
+        ' message queue (Mono never ticks a timer started on a thread without one), and the
         ' program's shared values are taken as the run starts, for every test to start from.
         UiThread.Run(Sub()
                          Application.DoEvents()
-                         'RestoresSharedStateAttribute.Keep()
+                         RestoresSharedStateAttribute.Keep()
                      End Sub)
     End Sub
 

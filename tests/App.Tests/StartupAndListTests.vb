@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Reflection
 Imports LANVOLOR
@@ -26,7 +25,7 @@ Friend NotInheritable Class OrderScreen
         Monitoring.SessionState.Title = "9001"
         Monitoring.SessionState.StoreCode = "S9001"
         Monitoring.SessionState.BranchCode = "B1"
-        Monitoring.SessionState.gono_S = "1"
+        Monitoring.SessionState.내아이디 = "1"
         Monitoring.SessionState.Description = ""
         Monitoring.SessionState.bFMS_ClearDone = False
         AddHandler _answerer.Tick, AddressOf AnswerDialogs
@@ -50,12 +49,13 @@ Friend NotInheritable Class OrderScreen
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
-        IO.File.AppendAllText("/tmp/suite/dbg.txt", Now.ToString("HH:mm:ss.fff") & " tick " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Visible & ":" & x.Modal)) & vbLf)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.GetType().Name.Contains("MessageBox") Then Continue For
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dialogs.Add(f.Text & "|" & If(text Is Nothing, "", CStr(text.GetValue(f))))
-            f.DialogResult = Answer
+            ' A box with only OK (MsgBox's default) keeps itself open for any other answer.
+            Dim buttons = f.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
+            f.DialogResult = If(buttons IsNot Nothing AndAlso CType(buttons.GetValue(f), MessageBoxButtons) = MessageBoxButtons.OK, DialogResult.OK, Answer)
         Next
     End Sub
 
@@ -75,18 +75,6 @@ Friend NotInheritable Class OrderScreen
     Public Function Field(Of T)(name As String) As T
         Return CType(GetType(frm_E상점주문지도포함_POS).GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static).GetValue(Form), T)
     End Function
-
-    Public Shared Sub Execute(sql As String, ParamArray values As Object())
-        Using cn As New SqlConnection("Data Source=127.0.0.1,1433;User ID=sa;Password=")
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not Form.IsDisposed Then
@@ -178,14 +166,14 @@ Public Class StoreStatusTests
     Public Sub StatusTickReadsTheStoreState()
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
-                OrderScreen.Execute("DELETE FROM Store WHERE Store_no = @p0", "9001")
-                OrderScreen.Execute("INSERT INTO Store (Store_no, Store_Code, P_State, JijumNo) VALUES (@p0, @p1, @p2, @p3)", "9001", "S9001", "1", "77")
+                LoginSteps.Execute("DELETE FROM Store WHERE Store_no = @p0", "9001")
+                LoginSteps.Execute("INSERT INTO Store (Store_no, Store_Code, P_State, JijumNo) VALUES (@p0, @p1, @p2, @p3)", "9001", "S9001", "1", "77")
                 OrderScreen.Tick(screen.Form.GetAnimationTimer())
                 Assert.False(Monitoring.SessionState.StoreEnabled)
                 Assert.Equal("77", Monitoring.SessionState.BranchNo)
                 Assert.True(screen.Form.GetAnimationTimer().Enabled)
 
-                OrderScreen.Execute("UPDATE Store SET P_State = @p1 WHERE Store_no = @p0", "9001", "0")
+                LoginSteps.Execute("UPDATE Store SET P_State = @p1 WHERE Store_no = @p0", "9001", "0")
                 OrderScreen.Tick(screen.Form.GetAnimationTimer())
                 Assert.True(Monitoring.SessionState.StoreEnabled)
             End Using
@@ -196,18 +184,18 @@ Public Class StoreStatusTests
     <Fact>
     Public Sub LoadShowsTheBusinessHoursOfTheBranch()
         UiThread.Run(Sub()
-            OrderScreen.Execute("DELETE FROM TB_지점정보 WHERE 국세청사업자등록번호 = @p0", "9001")
+            LoginSteps.Execute("DELETE FROM TB_지점정보 WHERE 국세청사업자등록번호 = @p0", "9001")
             Using screen As New OrderScreen()
                 Assert.StartsWith("영업시간 외: ", screen.Form.Text)
             End Using
-            OrderScreen.Execute("INSERT INTO TB_지점정보 (국세청사업자등록번호, Nint_영업시간_사용, Nint_영업시작_시간, Nint_영업시작_분, Nint_영업마감_시간, Nint_영업마감_분) VALUES (@p0, '1', '9', '30', '21', '5')", "9001")
+            LoginSteps.Execute("INSERT INTO TB_지점정보 (국세청사업자등록번호, Nint_영업시간_사용, Nint_영업시작_시간, Nint_영업시작_분, Nint_영업마감_시간, Nint_영업마감_분) VALUES (@p0, '1', '9', '30', '21', '5')", "9001")
             Try
                 Using screen As New OrderScreen()
                     Assert.StartsWith("평일 영업시간:09:30 ~ 21:05", screen.Form.Text)
                 End Using
             Finally
                 ' The other screens of store 9001 open without business hours.
-                OrderScreen.Execute("DELETE FROM TB_지점정보 WHERE 국세청사업자등록번호 = @p0", "9001")
+                LoginSteps.Execute("DELETE FROM TB_지점정보 WHERE 국세청사업자등록번호 = @p0", "9001")
             End Try
         End Sub)
     End Sub
