@@ -173,17 +173,17 @@ Partial Module AddressFormatter
             TypeText = CurrentAddress
             If Not DetailText.Equals("") Or Not LastSearch.Equals("") Then
                 If Not DetailText.Equals("") Then
-                    TypeText = TOMAN(DetailText, FormattedAddress)
+                    TypeText = TrimSharedPrefix(DetailText, FormattedAddress)
                     If Not LastSearch.Equals("") Then
-                        TypeText = TypeText & StringTable.GetString(713458) & TrimMatchingSuffix(TOMAN(LastSearch, FormattedAddress), TypeText) & StringTable.GetString(713464)
+                        TypeText = TypeText & StringTable.GetString(713458) & TrimMatchingSuffix(TrimSharedPrefix(LastSearch, FormattedAddress), TypeText) & StringTable.GetString(713464)
                     End If
                 Else
-                    TypeText = TOMAN(LastSearch, FormattedAddress)
+                    TypeText = TrimSharedPrefix(LastSearch, FormattedAddress)
                 End If
                 If Not FormattedAddress.Equals("") Then
                     TypeText = TypeText & StringTable.GetString(713470) & FormattedAddress
                 End If
-                TypeText = TOMAN(TypeText, BestMatch)
+                TypeText = TrimSharedPrefix(TypeText, BestMatch)
             End If
             If TypeText.Trim <> "" Then
                 TypeText = TypeText.Replace(StringTable.GetString(713476), "")

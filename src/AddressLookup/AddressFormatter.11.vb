@@ -83,7 +83,7 @@ Partial Module AddressFormatter
         ' when the order is dropped later.
         If SessionState.StartPrintThread Then
             Dim Thn As Threading.Thread
-            Thn = frm_E상점주문지도포함_POS.CreatePrintThread()
+            Thn = My.Forms.frm_E상점주문지도포함_POS.CreatePrintThread()
             Thn.Start()
         End If
         If _fallbackAddress.Trim = "" Then
@@ -126,14 +126,14 @@ Partial Module AddressFormatter
 
         InsertCount = 0
         Dim nArrInsert As Integer
-        ' PendingIds is read as exactly 20 slots and blank slots are ignored. A trimmed match on
+        ' g_POS예외목록 is read as exactly 20 slots and blank slots are ignored. A trimmed match on
         ' BuildingNumber means the order is already pending.
         For nArrInsert = 0 To 19
 
-            If SessionState.PendingIds(nArrInsert).Trim = "" Then
+            If SessionState.g_POS예외목록(nArrInsert).Trim = "" Then
 
-            ElseIf SessionState.PendingIds(nArrInsert).Trim = BuildingNumber.Trim _
-            And SessionState.PendingIds(nArrInsert).Trim <> "" Then
+            ElseIf SessionState.g_POS예외목록(nArrInsert).Trim = BuildingNumber.Trim _
+            And SessionState.g_POS예외목록(nArrInsert).Trim <> "" Then
                 InsertCount = InsertCount + 1
                 Exit For
             End If
@@ -173,8 +173,8 @@ Partial Module AddressFormatter
             strGusuk2 = ""
             strGusuk1 = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716326)))
             strGusuk2 = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716344)))
-            strGusukAddress1 = CStr(ValueConverter.ConvertAddress(strGusuk1))
-            strGusukAddress2 = CStr(ValueConverter.ConvertAddress(strGusuk2))
+            strGusukAddress1 = CStr(ValueConverter.Normalize(strGusuk1))
+            strGusukAddress2 = CStr(ValueConverter.Normalize(strGusuk2))
             isConverted = True
             _primaryZoneDefault = strGusukAddress1
             _bindingText = strGusukAddress2
@@ -255,8 +255,8 @@ Partial Module AddressFormatter
                         ResetState()
                         SqlConnections.DbConnection1.ExecuteSQL(StringTable.StringTable.GetString(717764))
                         secStrDate = SqlConnections.DbConnection1.GetSqlDateTime2()
-                        frm_E상점주문지도포함_POS.전표Push2015(secStrDate)
-                        frm_E상점주문지도포함_POS.전표_접수내역다시보기_20170720()
+                        My.Forms.frm_E상점주문지도포함_POS.전표Push2015(secStrDate)
+                        My.Forms.frm_E상점주문지도포함_POS.전표_접수내역다시보기_20170720()
                         ' DoEvents lets the form repaint the refreshed slip list before returning.
                         Application.DoEvents()
                     End If

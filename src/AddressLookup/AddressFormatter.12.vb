@@ -63,43 +63,6 @@ Partial Module AddressFormatter
     End Enum
 
     ''' <summary>
-    ''' The order screen these lookups read and refresh: its default instance.
-    ''' </summary>
-    Private ReadOnly Property frm_E상점주문지도포함_POS As LANVOLOR.frm_E상점주문지도포함_POS
-        Get
-            Return My.Forms.frm_E상점주문지도포함_POS
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Removes from the first text the run of leading words it shares with the second.
-    ''' </summary>
-    Private Function TOMAN(ByVal text As String, ByVal other As String) As String
-        Return TrimSharedPrefix(text, other)
-    End Function
-
-    ''' <summary>
-    ''' Rewrites the address with the matched district: ConvertAddress.
-    ''' </summary>
-    Private Sub ApplyMatch(ByVal mode As Integer, ByVal district As String, ByVal detail As String, ByVal address As String)
-        ConvertAddress(mode, district, detail, address)
-    End Sub
-
-    ''' <summary>
-    ''' The text left over after the district match is resolved into the current address.
-    ''' </summary>
-    Private Sub ProcessRemainder(ByVal remainder As String)
-        ResolveCurrentAddress(remainder)
-    End Sub
-
-    ''' <summary>
-    ''' Looks the address up in the district comparison grid: MatchGridRow.
-    ''' </summary>
-    Private Sub FindGridRow(ByRef found As Boolean, ByVal address As String)
-        MatchGridRow(found, address)
-    End Sub
-
-    ''' <summary>
     ''' found is True when the delivery area list holds an item for the name (FindMatchingItem).
     ''' </summary>
     Private Sub FindListItem(ByVal name As String, ByRef found As Boolean)

@@ -58,7 +58,7 @@ Partial Module AddressFormatter
             command = (command & StringTable.StringTable.GetString(708468)).Replace(StringTable.StringTable.GetString(708478), "").Trim
             DataAccess.SettingsLoader.ElapsedTicks = 0
             If MatchStage = 1 Then
-                Call ApplyMatch(1, BestMatch, CurrentAddress, SecondaryAddress)
+                Call ConvertAddress(1, BestMatch, CurrentAddress, SecondaryAddress)
                 ' ApplyMatch may change the stage; only a stage that stays 1 ends here.
                 If MatchStage = 1 Then Exit Sub
             End If
@@ -66,7 +66,7 @@ Partial Module AddressFormatter
         MatchStage = 0
         DefaultAddress = DataAccess.SettingsLoader.BatchName
         BestMatch = ""
-        Call ApplyMatch(2, BestMatch, CurrentAddress, DefaultAddress)
+        Call ConvertAddress(2, BestMatch, CurrentAddress, DefaultAddress)
         If MatchStage <> 0 Then Exit Sub
         If FirstPart <> "" And ExtraInfo <> "" And BestMatch <> "" Then Exit Sub
         MatchStage = 0
@@ -82,7 +82,7 @@ Partial Module AddressFormatter
         ' first.
         Select Case BestMatch
             Case ""
-                Call ProcessRemainder(DefaultAddress)
+                Call ResolveCurrentAddress(DefaultAddress)
             Case Else
                 Dim adtmp As String = BestMatch
                 Dim dublicmp As String = BestMatch
@@ -98,7 +98,7 @@ Partial Module AddressFormatter
                 If DefaultAddress.IndexOf(StringTable.StringTable.GetString(708484)) = 0 Then
                     add1 = add1.Replace(StringTable.StringTable.GetString(708494), "").Trim
                 End If
-                Call ProcessRemainder(add1)
+                Call ResolveCurrentAddress(add1)
         End Select
     End Sub
 

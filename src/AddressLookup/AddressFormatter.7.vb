@@ -123,16 +123,16 @@ Partial Module AddressFormatter
         h = ""
         g = False
 
-        If frm_E상점주문지도포함_POS.StoreGrid.RowCount > 0 Then
+        If My.Forms.frm_E상점주문지도포함_POS.StoreGrid.RowCount > 0 Then
             n = ""
             j = ""
 
             ' Only the first row whose name occurs in the text and differs from its code is used;
             ' rows whose name equals their code are skipped and the scan goes on.
-            For k = 0 To frm_E상점주문지도포함_POS.StoreGrid.RowCount - 1
-                n = frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710214)).Value.ToString.Trim
+            For k = 0 To My.Forms.frm_E상점주문지도포함_POS.StoreGrid.RowCount - 1
+                n = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710214)).Value.ToString.Trim
                 If e.IndexOf(n) >= 0 Then
-                    j = frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710224)).Value.ToString.Trim
+                    j = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710224)).Value.ToString.Trim
                     If n.Trim = j.Trim Then
 
                     Else
@@ -305,7 +305,7 @@ Partial Module AddressFormatter
 
         Else
 
-            answerstr = "" & Fix(ApplicationExit.ValueConverter.GetDistance(ApplicationExit.ValueConverter.ParseCoordinate(szTranCode), ApplicationExit.ValueConverter.ParseCoordinate(strCMPCode), ApplicationExit.ValueConverter.ParseCoordinate(strCmpName), ApplicationExit.ValueConverter.ParseCoordinate(strDongLo)))
+            answerstr = "" & Fix(My.Forms.frm_E상점주문지도포함_POS.MapGetDistance(ApplicationExit.ValueConverter.ParseCoordinate(szTranCode), ApplicationExit.ValueConverter.ParseCoordinate(strCMPCode), ApplicationExit.ValueConverter.ParseCoordinate(strCmpName), ApplicationExit.ValueConverter.ParseCoordinate(strDongLo)))
         End If
 
         ' ServiceName is written only for a nonzero distance; otherwise it keeps its earlier
@@ -383,7 +383,7 @@ Partial Module AddressFormatter
         Dim found As Boolean = False
         ' Cleared before each lookup so a value from an earlier call does not carry over.
         SharedUpdateStyle = False
-        If Not MapHelper.OrderSubmitter.LookupCharge(SessionState.Category, SessionState.Title, ConnectionConfig.FilePath, ConnectionConfig.LogPath, ConnectionConfig.ErrorCount, resultValue, otherValue, otherCode, resultCode, SharedUpdateStyle, found) Then
+        If Not MapHelper.OrderSubmitter.요금제검색해서_적용금액을돌려주기_20170202_변경(SessionState.Category, SessionState.Title, ConnectionConfig.FilePath, ConnectionConfig.LogPath, ConnectionConfig.ErrorCount, resultValue, otherValue, otherCode, resultCode, SharedUpdateStyle, found) Then
 
             resultValue = 0
             otherValue = 0
@@ -404,7 +404,7 @@ Partial Module AddressFormatter
 
             ' When the lookup fails but a record was found, the amount comes from the form's
             ' lookup by BestMatch.
-            frm_E상점주문지도포함_POS.해당동에_설정된_금액을_읽어오기(w2, amount)
+            My.Forms.frm_E상점주문지도포함_POS.해당동에_설정된_금액을_읽어오기(w2, amount)
             resultValue = amount
 
         Else

@@ -240,7 +240,7 @@ Namespace AddressLookup
                 ' Holds loc as it is passed to FindGridRow. It is the key for the non-JST lookup
                 ' retry below.
                 _legacyCode = loc
-                FindGridRow(bDelete, loc)
+                MatchGridRow(bDelete, loc)
                 If bDelete Then
                     strStreet = FirstPart
                     strDirStrip = ExtraInfo

@@ -9,19 +9,19 @@ Partial Module AddressFormatter
         ' Reset first, so the flag is true only when a date was actually inserted.
         flag_주의요함 = False
 
-        If Forms2.Forms2.FormRegistry.frm_E상점주문지도포함_POS.grid_new().RowCount > 0 Then
+        If My.Forms.frm_E상점주문지도포함_POS.grid_new().RowCount > 0 Then
             previously_dispatched_hp = ""
             sangjum_senddate = ""
             Dim r As Integer
-            For r = 0 To Forms2.Forms2.FormRegistry.frm_E상점주문지도포함_POS.grid_new().RowCount - 1
+            For r = 0 To My.Forms.frm_E상점주문지도포함_POS.grid_new().RowCount - 1
 
-                previously_dispatched_hp = Forms2.Forms2.FormRegistry.frm_E상점주문지도포함_POS.grid_new().Rows(r).Cells("대리점폰").Value.ToString().Trim()
+                previously_dispatched_hp = My.Forms.frm_E상점주문지도포함_POS.grid_new().Rows(r).Cells("대리점폰").Value.ToString().Trim()
 
                 ' An agent phone counts only if it starts within the first three characters of
                 ' currHP.
                 If currHP.IndexOf(previously_dispatched_hp) >= 0 And currHP.IndexOf(previously_dispatched_hp) < 3 Then
 
-                    sangjum_senddate = Forms2.Forms2.FormRegistry.frm_E상점주문지도포함_POS.grid_new().Rows(r).Cells("대리점상담날짜").Value.ToString().Trim()
+                    sangjum_senddate = My.Forms.frm_E상점주문지도포함_POS.grid_new().Rows(r).Cells("대리점상담날짜").Value.ToString().Trim()
 
                     If previously_dispatched_hp.Trim() = sangjum_senddate.Trim() Then
                     Else

@@ -126,7 +126,7 @@ Module AddressBuilder
     ''' "A (B)": A and B; text without brackets is all A. With Standard A is the road address and B
     ''' the lot address; with Alternate the other way round. True when either part is found.
     ''' </summary>
-    Private Function 도로지번나누기(ByVal address As String, ByVal mode As SplitMode, ByRef road As String, ByRef lot As String) As Boolean
+    Public Function SplitAddress(ByVal address As String, ByVal mode As SplitMode, ByRef road As String, ByRef lot As String) As Boolean
         Dim s As String = ("" & address).Trim
         Dim outside As String = s
         Dim inside As String = ""
@@ -147,23 +147,13 @@ Module AddressBuilder
         Return road <> "" Or lot <> ""
     End Function
 
-    Private Function 모드별(ByVal address As String, ByVal mode As LookupMode, ByRef first As String, ByRef second As String) As Boolean
+    ''' <summary>
+    ''' The dong of the address (LookupMode.Dong), or the address up to its building or lot number
+    ''' (LookupMode.Detailed), and the text after it.
+    ''' </summary>
+    Public Function TryGetDong(ByVal address As String, ByVal mode As LookupMode, ByRef first As String, ByRef second As String) As Boolean
         If mode = LookupMode.Dong Then Return 동찾기(address, first, second)
         Return 주소상세나누기(address, first, second)
-    End Function
-
-    ''' <summary>
-    ''' The dong of the address (LookupMode.Dong) and the text after it.
-    ''' </summary>
-    Public Function TryGetDong(ByVal address As String, ByVal mode As LookupMode, ByRef dong As String, ByRef rest As String) As Boolean
-        Return 모드별(address, mode, dong, rest)
-    End Function
-
-    ''' <summary>
-    ''' The address up to its building or lot number (LookupMode.Detailed) and the detail after it.
-    ''' </summary>
-    Public Function FindDetailAddress(ByVal address As String, ByVal mode As LookupMode, ByRef mainPart As String, ByRef detail As String) As Boolean
-        Return 모드별(address, mode, mainPart, detail)
     End Function
 
     ''' <summary>
@@ -180,34 +170,23 @@ Module AddressBuilder
         Return 주소상세나누기(address, mainPart, detail)
     End Function
 
-    ''' <summary>
-    ''' Road and lot address of "road (lot)".
-    ''' </summary>
-    Public Function SplitAddress(ByVal address As String, ByVal mode As SplitMode, ByRef road As String, ByRef lot As String) As Boolean
-        Return 도로지번나누기(address, mode, road, lot)
-    End Function
-
     Public Function TrySplitAddress(ByVal address As String, ByVal kind As LookupKind, ByRef road As String, ByRef lot As String) As Boolean
-        Return 도로지번나누기(address, SplitMode.Standard, road, lot)
+        Return SplitAddress(address, SplitMode.Standard, road, lot)
     End Function
 
     Public Function TrySplitAddress(ByVal address As String, ByVal kind As LookupType, ByRef road As String, ByRef lot As String) As Boolean
-        Return 도로지번나누기(address, SplitMode.Standard, road, lot)
+        Return SplitAddress(address, SplitMode.Standard, road, lot)
     End Function
 
     Public Function TryConvertAddress(ByVal address As String, ByVal kind As AddressKind, ByRef road As String, ByRef lot As String) As Boolean
-        Return 도로지번나누기(address, SplitMode.Standard, road, lot)
-    End Function
-
-    Public Function TryBuildRoadAddress(ByVal address As String, ByVal kind As AddressKind, ByRef road As String, ByRef lot As String) As Boolean
-        Return 도로지번나누기(address, SplitMode.Standard, road, lot)
+        Return SplitAddress(address, SplitMode.Standard, road, lot)
     End Function
 
     ''' <summary>
     ''' The road address of "road (reference)" and the reference in brackets.
     ''' </summary>
     Public Function ConvertAddress(ByVal address As String, ByVal kind As AddressType, ByRef road As String, ByRef reference As String) As Boolean
-        Return 도로지번나누기(address, SplitMode.Standard, road, reference)
+        Return SplitAddress(address, SplitMode.Standard, road, reference)
     End Function
 
 #End Region

@@ -14,7 +14,7 @@ Module ValueConverter
     ''' <summary>
     ''' Text between &lt;tag&gt; and &lt;/tag&gt;, or "" when the tag is missing.
     ''' </summary>
-    Private Function 태그값(ByVal source As String, ByVal tag As String) As String
+    Public Function Parsing_Tag(ByVal source As String, ByVal tag As String) As String
         If source Is Nothing OrElse tag Is Nothing OrElse tag = "" Then Return ""
         Dim openTag As String = "<" & tag & ">"
         Dim closeTag As String = "</" & tag & ">"
@@ -49,29 +49,8 @@ Module ValueConverter
     ''' </summary>
     Public Function ExtractValue(ByVal source As String, ByVal key As String) As String
         If source Is Nothing OrElse key Is Nothing OrElse key = "" Then Return ""
-        If source.IndexOf("<" & key & ">") >= 0 Then Return 태그값(source, key)
+        If source.IndexOf("<" & key & ">") >= 0 Then Return Parsing_Tag(source, key)
         Return 표시뒤값(source, key, "")
-    End Function
-
-    ''' <summary>
-    ''' One field of the tagged order text that the capture produces (GetDataXml).
-    ''' </summary>
-    Public Function ParseField(ByVal dataXml As String, ByVal tag As String) As String
-        Return 태그값(dataXml, tag)
-    End Function
-
-    ''' <summary>
-    ''' One field of the tagged order text (GetDataXml), read by the address parser.
-    ''' </summary>
-    Public Function Parsing_Tag(ByVal strXmlData As String, ByVal tag As String) As String
-        Return 태그값(strXmlData, tag)
-    End Function
-
-    ''' <summary>
-    ''' One element of the address-search result XML (sido, sigungu, bname, jibun, fullAddress).
-    ''' </summary>
-    Public Function sXmlCheck(ByVal sXml As String, ByVal tag As String) As String
-        Return 태그값(sXml, tag)
     End Function
 
     ''' <summary>
@@ -213,20 +192,6 @@ Module ValueConverter
     End Function
 
     ''' <summary>
-    ''' The province or city part of an address, made uniform like Normalize.
-    ''' </summary>
-    Public Function FormatValue(ByVal value As String) As String
-        Return Normalize(value)
-    End Function
-
-    ''' <summary>
-    ''' An address part read from the order tags, made uniform like Normalize.
-    ''' </summary>
-    Public Function ConvertAddress(ByVal value As String) As String
-        Return Normalize(value)
-    End Function
-
-    ''' <summary>
     ''' A value for use inside a quoted SQL literal: single quotes are doubled.
     ''' </summary>
     Public Function ToSqlText(ByVal value As String) As String
@@ -246,13 +211,6 @@ Module ValueConverter
         Return CDbl(My.Forms.frm_E상점주문지도포함_POS.MAPNormalizeCoordinates(coordinate))
     End Function
 
-    ''' <summary>
-    ''' Straight-line distance in metres, computed by the main screen's MapGetDistance.
-    ''' </summary>
-    Public Function GetDistance(ByVal dLat1 As Double, ByVal dLng1 As Double, ByVal dLat2 As Double, ByVal dLng2 As Double) As Double
-        Return My.Forms.frm_E상점주문지도포함_POS.MapGetDistance(dLat1, dLng1, dLat2, dLng2)
-    End Function
-
 #End Region
 
 #Region "현재 일시"
@@ -263,40 +221,16 @@ Module ValueConverter
     ''' The database server's time as "yyyy-MM-dd HH:mm:ss"; this PC's time when the server gives
     ''' none.
     ''' </summary>
-    Private Function 서버일시() As String
+    Public Function GetServerNow() As String
         Dim s As String = DataAccess.Connections.SqlConnections.DbConnection1.GetSqlDateTime()
         If IsDate(s) Then Return Format(CDate(s), 일시형식)
         Return Format(Now, 일시형식)
-    End Function
-
-    Public Function GetServerDateTime() As String
-        Return 서버일시()
-    End Function
-
-    Public Function GetServerNow() As String
-        Return 서버일시()
     End Function
 
     ''' <summary>
     ''' This PC's time as "yyyy-MM-dd HH:mm:ss".
     ''' </summary>
     Public Function GetNowText() As String
-        Return Format(Now, 일시형식)
-    End Function
-
-    Public Function GetDateTimeText() As String
-        Return Format(Now, 일시형식)
-    End Function
-
-    Public Function GetDateTimeString() As String
-        Return Format(Now, 일시형식)
-    End Function
-
-    Public Function GetNowString() As String
-        Return Format(Now, 일시형식)
-    End Function
-
-    Public Function 현재일시_문자열() As String
         Return Format(Now, 일시형식)
     End Function
 
@@ -345,7 +279,7 @@ Module ValueConverter
     ''' Lets go of what the program holds open outside itself: the MQTT session and the capture
     ''' channels.
     ''' </summary>
-    Private Sub 연결해제()
+    Public Sub fbs_Release_Remove()
         Try
             MqttClientService.MqttSessionManager.RequestStop()
         Catch ex As Exception
@@ -359,48 +293,11 @@ Module ValueConverter
     End Sub
 
     ''' <summary>
-    ''' (Re)connects the TCP link to the message server. Nothing happens while it is connected.
-    ''' </summary>
-    Public Sub Tcp_start()
-        MqttClientService.MqttSessionManager.IsClientConnected()
-    End Sub
-
-    ''' <summary>
-    ''' Called when the main screen closes: releases the message session and capture channels.
-    ''' The program keeps running.
-    ''' </summary>
-    Public Sub fbs_Release_Remove()
-        연결해제()
-    End Sub
-
-    ''' <summary>
-    ''' Releases the program's connections; the caller ends the process after it.
-    ''' </summary>
-    Public Sub ProgramClose2()
-        연결해제()
-    End Sub
-
-    ''' <summary>
-    ''' Hangs up the session with the server and ends the program (menu exit and MDI close).
+    ''' Hangs up the session with the server and ends the program (menu exit, MDI close, too many
+    ''' failed logins).
     ''' </summary>
     Public Sub DmsHangUp()
-        연결해제()
-        End
-    End Sub
-
-    ''' <summary>
-    ''' Ends the program after releasing its connections.
-    ''' </summary>
-    Public Sub ExitProgram()
-        연결해제()
-        End
-    End Sub
-
-    ''' <summary>
-    ''' Ends the program after too many failed logins.
-    ''' </summary>
-    Public Sub Terminate()
-        연결해제()
+        fbs_Release_Remove()
         End
     End Sub
 
@@ -408,7 +305,7 @@ Module ValueConverter
     ''' Restarts the program: a new copy is started and this one ends.
     ''' </summary>
     Public Sub Run()
-        연결해제()
+        fbs_Release_Remove()
         Process.Start(Application.ExecutablePath)
         End
     End Sub

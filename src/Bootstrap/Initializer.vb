@@ -44,26 +44,9 @@ Module Initializer
     Public AccountNumber As String = ""
     Public StageId As Integer
     ''' <summary>
-    ''' The discount in percent (3 means 3 %). The order screens compute the same discount,
-    ''' Int(amount * percent / 100), under three names, so DiscountRate and CommissionRate read and
-    ''' write this one field.
+    ''' The discount in percent (3 means 3 %). The order screens compute the discount as
+    ''' Int(amount * percent / 100).
     ''' </summary>
     Public DiscountPercent As Integer
-    Public Property DiscountRate As Integer
-        Get
-            Return DiscountPercent
-        End Get
-        Set(value As Integer)
-            DiscountPercent = value
-        End Set
-    End Property
-    Public Property CommissionRate As Integer
-        Get
-            Return DiscountPercent
-        End Get
-        Set(value As Integer)
-            DiscountPercent = value
-        End Set
-    End Property
 End Module
 End Namespace

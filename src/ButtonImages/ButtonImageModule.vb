@@ -1005,7 +1005,7 @@ Module ButtonImageModule
         ' Taken from the database server rather than the local clock, and only after the row has
         ' been written.
         requestTime = SqlConnections.DbConnection1.GetSqlDateTime2()
-        SettingsLoader.ExportRowsByQuery(requestTime)
+        SettingsLoader.QueueNoticeAlt(requestTime)
     End Sub
 
     Public Sub UpdateDailyRecord()

@@ -122,7 +122,7 @@ Namespace DataAccess
 
             ' Only non-empty entries are written, so reading the file back compacts the list. If
             ' StoredValues(3) is empty, entries 4-19 move down one slot.
-            FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & "\bieDatav1.txt", OpenMode.Output, , )
+            FileOpen(1, My.Application.Info.DirectoryPath & "\bieDatav1.txt", OpenMode.Output, , )
 
             For i As Integer = 0 To 19
                 If SessionState.StoredValues(i) = "" Then
@@ -147,7 +147,7 @@ Namespace DataAccess
             Next
 
 
-            FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & "\bieDatav1.txt", OpenMode.Input, , )
+            FileOpen(1, My.Application.Info.DirectoryPath & "\bieDatav1.txt", OpenMode.Input, , )
             ' Reads up to 21 entries. Once the file runs out, or if it is missing, each failing
             ' Input is skipped and its slot stays "".
             For i = 0 To 20

@@ -41,7 +41,7 @@ Partial Module SettingsLoader
 
         Monitoring.SessionState.RefreshCount = 0
         FileClose(1)
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & StringTable.StringTable.GetString(760970), OpenMode.Input)
+        FileOpen(1, My.Application.Info.DirectoryPath & StringTable.StringTable.GetString(760970), OpenMode.Input)
         Input(1, Monitoring.SessionState.FileVersion)
         Input(1, Monitoring.SessionState.FileHeader)
         Input(1, Monitoring.SessionState.CurrentName)
@@ -107,7 +107,7 @@ Partial Module SettingsLoader
     End Sub
     Public Sub WriteSettingsFiles()
         'Rewrite the option vars file
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & StringTable.StringTable.GetString(761004), OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath & StringTable.StringTable.GetString(761004), OpenMode.Output)
         Write(1, Monitoring.SessionState.ServerName)
         Write(1, Monitoring.SessionState.DatabaseName)
         Write(1, Monitoring.SessionState.LoginName)
@@ -139,7 +139,7 @@ Partial Module SettingsLoader
         Write(1, Monitoring.SessionState.ExtraSetting4)
         FileClose(1)
 
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & StringTable.StringTable.GetString(761050) & ExportFormat, OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath & StringTable.StringTable.GetString(761050) & ExportFormat, OpenMode.Output)
         Write(1, Monitoring.SessionState.ServerName)
         Write(1, Monitoring.SessionState.DatabaseName)
         Write(1, Monitoring.SessionState.LoginName)

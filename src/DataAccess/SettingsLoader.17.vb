@@ -7,7 +7,7 @@ Partial Friend Module SettingsLoader
     '自动升级，软件开启自动检查网络版本信息是否有已知版本，当前版本是否需要升级
     Public Sub RunAutoUpgrade(Data As String)
         '判断是否需要更新APP
-        frmAutoUpgrade.HttpAutoUpgrade("UPDATE_ACCOUNT_PLACEHOLDER", "AppUpdataVersion.xml", "updates.example", "ICCP", Data)
+        My.Forms.frmAutoUpgrade.HttpAutoUpgrade("UPDATE_ACCOUNT_PLACEHOLDER", "AppUpdataVersion.xml", "updates.example", "ICCP", Data)
 
         ' The relative path resolves against the current directory; a missing updater is only
         ' logged and startup continues.

@@ -36,12 +36,4 @@ Module DistanceCalculator
         If unit = DistanceUnit.Kilometers Then Return km
         Return km * 1000
     End Function
-
-    ''' <summary>
-    ''' The delivery distance between the two points in the unit asked (the straight-line
-    ''' distance; no road network is available to the program).
-    ''' </summary>
-    Public Function GetDistance(ByVal dLat1 As Double, ByVal dLng1 As Double, ByVal dLat2 As Double, ByVal dLng2 As Double, ByVal unit As DistanceUnit) As Double
-        Return CalculateDistance(dLat1, dLng1, dLat2, dLng2, unit)
-    End Function
 End Module

@@ -3,15 +3,6 @@
 ''' </summary>
 Module TALMETRA_E_Module
     ''' <summary>
-    ''' The ID of the user logged in to the program.
-    ''' </summary>
-    Public ReadOnly Property CurrentUserID As String
-        Get
-            Return Monitoring.SessionState.UserId
-        End Get
-    End Property
-
-    ''' <summary>
     ''' This PC's first IPv4 address, or "" when it has none.
     ''' </summary>
     Public ReadOnly Property CurrentUserIP As String

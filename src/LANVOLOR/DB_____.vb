@@ -1,5 +1,4 @@
 Imports DataAccess.Connections
-Imports Forms2
 Imports Monitoring
 
 Namespace LANVOLOR
@@ -16,7 +15,7 @@ Public Class Frm_송금확인_임시_20250912
         Dim sText As String
 
         sText = ""
-        sLogFName = AppEnvironment.Info.DirectoryPath & "\송금정보.txt"
+        sLogFName = My.Application.Info.DirectoryPath & "\송금정보.txt"
 
 
         If System.IO.File.Exists(sLogFName) = True Then
@@ -72,7 +71,7 @@ Public Class Frm_송금확인_임시_20250912
 
             Dim sLogFName As String
 
-            sLogFName = AppEnvironment.Info.DirectoryPath & "\송금정보.txt"
+            sLogFName = My.Application.Info.DirectoryPath & "\송금정보.txt"
 
 
             FileOpen(1, sLogFName, OpenMode.Output)

@@ -22,39 +22,39 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     Private Sub OnFirstGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호1.KeyUp
         ' Focus moves on once a group holds four digits.
-        If Text결제번호_1.Text.Length = 4 Then
-            Text결제번호_2.Focus()
+        If TXT_카드번호1.Text.Length = 4 Then
+            TXT_카드번호2.Focus()
         End If
     End Sub
 
     Private Sub OnSecondGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호2.KeyUp
-        If Text결제번호_2.Text.Length = 4 Then
-            Text결제번호_3.Focus()
+        If TXT_카드번호2.Text.Length = 4 Then
+            TXT_카드번호3.Focus()
         End If
     End Sub
 
     Private Sub OnThirdGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호3.KeyUp
-        If Text결제번호_3.Text.Length = 4 Then
-            Text결제번호_4.Focus()
+        If TXT_카드번호3.Text.Length = 4 Then
+            TXT_카드번호4.Focus()
         End If
     End Sub
 
     Private Sub OnFourthGroupKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_카드번호4.KeyUp
-        If Text결제번호_4.Text.Length = 4 Then
-            Text유효기간_월.Focus()
+        If TXT_카드번호4.Text.Length = 4 Then
+            TXT_유효기간월.Focus()
         End If
     End Sub
 
     Private Sub OnMonthKeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TXT_유효기간월.KeyUp
-        If Text유효기간_월.Text.Length = 2 Then
+        If TXT_유효기간월.Text.Length = 2 Then
             ' Only months 1 to 12 move on to the year. Anything else is cleared so it can be typed
             ' again.
-            If (Val(Text유효기간_월.Text) > 0) And (Val(Text유효기간_월.Text) < 13) Then
-                Text유효기간_년.Focus()
+            If (Val(TXT_유효기간월.Text) > 0) And (Val(TXT_유효기간월.Text) < 13) Then
+                TXT_유효기간년.Focus()
             Else
                 MsgBox(">>월은 '01월~12월'까지 입력바랍니다.", MsgBoxStyle.Critical)
-                Text유효기간_월.Text = ""
-                Text유효기간_월.Focus()
+                TXT_유효기간월.Text = ""
+                TXT_유효기간월.Focus()
             End If
         End If
     End Sub
@@ -133,12 +133,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Public Sub 카드내역표시하기(I_선택카드 As Integer)
         Dim i As Integer
 
-        Me.Text유효기간_년.Text = ""
-        Me.Text유효기간_월.Text = ""
-        Me.Text결제번호_1.Text = ""
-        Me.Text결제번호_2.Text = ""
-        Me.Text결제번호_3.Text = ""
-        Me.Text결제번호_4.Text = ""
+        Me.TXT_유효기간년.Text = ""
+        Me.TXT_유효기간월.Text = ""
+        Me.TXT_카드번호1.Text = ""
+        Me.TXT_카드번호2.Text = ""
+        Me.TXT_카드번호3.Text = ""
+        Me.TXT_카드번호4.Text = ""
         Me.Label카드번호.Text = ""
 
         ' The paid-card label always starts masked, whatever is loaded below.
@@ -163,42 +163,42 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Initializer.ThirteenthText = Initializer.ThirteenthText & "|||||||||||"  '문자취소 길이가 0보다 크게 하여 에러를 방지
             ' Only the first and last four digits are shown: "1234567812345678" becomes
             ' "1234-●●●●-●●●●-5678".
-            Me.Text결제번호_1.Text = Mid(Initializer.ThirteenthText, 1, 4)
-            Me.Text결제번호_2.Text = "●●●●"
-            Me.Text결제번호_3.Text = "●●●●"
-            Me.Text결제번호_4.Text = Mid(Initializer.ThirteenthText, 13, 4)
-            Me.Text유효기간_년.Text = Initializer.FourteenthText
-            Me.Text유효기간_월.Text = Initializer.FifteenthText
-            Me.Label보호카드번호.Text = Text결제번호_1.Text & "-" & Text결제번호_2.Text & "-" & Text결제번호_3.Text & "-" & Text결제번호_4.Text
+            Me.TXT_카드번호1.Text = Mid(Initializer.ThirteenthText, 1, 4)
+            Me.TXT_카드번호2.Text = "●●●●"
+            Me.TXT_카드번호3.Text = "●●●●"
+            Me.TXT_카드번호4.Text = Mid(Initializer.ThirteenthText, 13, 4)
+            Me.TXT_유효기간년.Text = Initializer.FourteenthText
+            Me.TXT_유효기간월.Text = Initializer.FifteenthText
+            Me.Label보호카드번호.Text = TXT_카드번호1.Text & "-" & TXT_카드번호2.Text & "-" & TXT_카드번호3.Text & "-" & TXT_카드번호4.Text
         End If
 
         '카드사 선택 색칠
-        Me.btn카드1.ForeColor = Color.FromArgb(255, 255, 192)
-        Me.btn카드2.ForeColor = Color.FromArgb(255, 255, 192)
-        Me.btn카드3.ForeColor = Color.FromArgb(255, 255, 192)
-        Me.btn카드4.ForeColor = Color.FromArgb(255, 255, 192)
+        Me.btn_카드선택1.ForeColor = Color.FromArgb(255, 255, 192)
+        Me.btn_카드선택2.ForeColor = Color.FromArgb(255, 255, 192)
+        Me.btn_카드선택3.ForeColor = Color.FromArgb(255, 255, 192)
+        Me.btn_카드선택4.ForeColor = Color.FromArgb(255, 255, 192)
 
         ' The image of btn카드5 serves as the unselected look and Button7's image as the selected
         ' look.
-        Me.btn카드1.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
-        Me.btn카드2.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
-        Me.btn카드3.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
-        Me.btn카드4.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
+        Me.btn_카드선택1.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
+        Me.btn_카드선택2.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
+        Me.btn_카드선택3.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
+        Me.btn_카드선택4.BackgroundImage = Me.btn카드5.BackgroundImage  '=> 기본색 표시
 
         ' Any value outside 1 to 4 leaves every card button unselected.
         Select Case I_선택카드
             Case 1
-                Me.btn카드1.ForeColor = Color.FromArgb(192, 0, 0)
-                Me.btn카드1.BackgroundImage = Me.Button7.BackgroundImage
+                Me.btn_카드선택1.ForeColor = Color.FromArgb(192, 0, 0)
+                Me.btn_카드선택1.BackgroundImage = Me.Button7.BackgroundImage
             Case 2
-                Me.btn카드2.BackgroundImage = Me.Button7.BackgroundImage
-                Me.btn카드2.ForeColor = Color.FromArgb(192, 0, 0)
+                Me.btn_카드선택2.BackgroundImage = Me.Button7.BackgroundImage
+                Me.btn_카드선택2.ForeColor = Color.FromArgb(192, 0, 0)
             Case 3
-                Me.btn카드3.BackgroundImage = Me.Button7.BackgroundImage
-                Me.btn카드3.ForeColor = Color.FromArgb(192, 0, 0)
+                Me.btn_카드선택3.BackgroundImage = Me.Button7.BackgroundImage
+                Me.btn_카드선택3.ForeColor = Color.FromArgb(192, 0, 0)
             Case 4
-                Me.btn카드4.BackgroundImage = Me.Button7.BackgroundImage
-                Me.btn카드4.ForeColor = Color.FromArgb(192, 0, 0)
+                Me.btn_카드선택4.BackgroundImage = Me.Button7.BackgroundImage
+                Me.btn_카드선택4.ForeColor = Color.FromArgb(192, 0, 0)
         End Select
 
 
@@ -228,14 +228,14 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             End If
             SqlConnections.DbConnection1.CloseReader(sqlconn2, ds2)
 
-            CType(TextBox자동충전액, TextBox).Text = CStr(_autoChargeAmount)
-            CType(TextBox자동충전비율, TextBox).Text = CStr(_autoChargeMaximum)
+            CType(NUM_자동추가금액, TextBox).Text = CStr(_autoChargeAmount)
+            CType(num_대리점포인트유지잔액, TextBox).Text = CStr(_autoChargeMaximum)
 
             ' Only 1 counts as enabled. Any other stored value leaves the box unchecked.
             If _autoChargeFlag = 1 Then
-                CheckBox자동충전.Checked = True
+                CHK_자동충전설.Checked = True
             Else
-                CheckBox자동충전.Checked = False
+                CHK_자동충전설.Checked = False
             End If
 
         Catch ex As Exception
@@ -265,7 +265,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         End If
 
         ' When unchecked, the method stops after the delete, which clears the setting.
-        If CheckBox자동충전.Checked = True Then
+        If CHK_자동충전설.Checked = True Then
 
         Else
             Exit Sub
@@ -277,8 +277,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         sqlstr = sqlstr & " VALUES ('03',"
         sqlstr = sqlstr & "'" & SqlQuote(SessionState.Title) & "',"   'pid2
         sqlstr = sqlstr & "'" & SqlQuote(SessionState.UserCode) & "','',"   'pid3, pid4
-        sqlstr = sqlstr & "'" & SqlQuote(Me.TextBox자동충전액.TextNoComma) & "',"   'detail_info
-        sqlstr = sqlstr & "'" & SqlQuote(Me.TextBox자동충전비율.TextNoComma) & "',"   'description
+        sqlstr = sqlstr & "'" & SqlQuote(Me.NUM_자동추가금액.TextNoComma) & "',"   'detail_info
+        sqlstr = sqlstr & "'" & SqlQuote(Me.num_대리점포인트유지잔액.TextNoComma) & "',"   'description
         sqlstr = sqlstr & "'" & SqlQuote(ms_상점아이디) & "',"   'etc10
         sqlstr = sqlstr & "'1' )"   'etc99 자동충전 사용상태
 
@@ -300,12 +300,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         ' The shared card number is cleared too, not just the boxes on this form.
         Initializer.SixteenthText = ""
         PicCircle2.Visible = False
-        Text유효기간_년.Text = ""
-        Text유효기간_월.Text = ""
-        Text결제번호_1.Text = ""
-        Text결제번호_2.Text = ""
-        Text결제번호_3.Text = ""
-        Text결제번호_4.Text = ""
+        TXT_유효기간년.Text = ""
+        TXT_유효기간월.Text = ""
+        TXT_카드번호1.Text = ""
+        TXT_카드번호2.Text = ""
+        TXT_카드번호3.Text = ""
+        TXT_카드번호4.Text = ""
         Label카드번호_아이폰위.Visible = True
     End Sub
 

@@ -27,23 +27,6 @@ Public Class Frm_0_암호입력_상점
     ' The text frm_환경설정 writes in place of a password that is not to be kept.
     Const gstr_초기화 As String = "풀어공백즈"
 
-    ' Other screens name the login's boxes by these names.
-    Friend ReadOnly Property tb_아이디 As TextBox
-        Get
-            Return IdTextBox
-        End Get
-    End Property
-    Friend ReadOnly Property tb_상점입력 As TextBox
-        Get
-            Return PasswordTextBox
-        End Get
-    End Property
-    Friend ReadOnly Property chk_사용 As CheckBox
-        Get
-            Return RememberCheckBox
-        End Get
-    End Property
-
     Public Sub 서버기본읽기()
         환경설정자료읽기()
         If SessionState.방식 = "" Then
@@ -519,7 +502,7 @@ Public Class Frm_0_암호입력_상점
 
             SessionState.addname = 1
             암호저장()
-            SettingsLoader.RunAll()
+            SettingsLoader.LoadSettings()
 
             Dim strtmp회사구분 As String = ""
 

@@ -60,7 +60,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim str_sql_끝 As String
         Dim str_SQL As String
         Dim new_datestring As String
-        new_datestring = ApplicationExit.ValueConverter.GetDateTimeString().Substring(0, 10)
+        new_datestring = ApplicationExit.ValueConverter.GetNowText().Substring(0, 10)
 
         ' Between 00:00 and 07:59 the window starts at 07:00 the previous day, using the date in
         ' GetCodeMaskBox. It always ends at 01:00 the next day.
@@ -261,7 +261,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnIntegratedManagerClick(sender As Object, e As EventArgs) Handles IntegratedManagerButton.Click
         ' ShowDialog blocks until the manager closes, and only then does the screen return to tab
         ' 0.
-        Forms2.Forms2.FormRegistry.Frm_KOvan통합관리.ShowDialog()
+        My.Forms.Frm_KOvan통합관리.ShowDialog()
         _businessMode = 0
         해당선택업무방식에따른버턴변경_2017(_businessMode)
         MainTabs.SelectedIndex = 0

@@ -483,11 +483,11 @@ Namespace LANVOLOR
             Dim TERMINAL_TIME As String
             Dim Log_Status As String
 
-            If Initializer.CommissionRate > 0 Then
+            If Initializer.DiscountPercent > 0 Then
                 ' Int rounds down, so a fee of 4500 at CommissionRate 3 gives 135. This runs
                 ' before the _recordId check, so DiscountAmount changes even when nothing is
                 ' written.
-                DiscountAmount = CLng(Int(_selectedCustomerId * Initializer.CommissionRate / 100))
+                DiscountAmount = CLng(Int(_selectedCustomerId * Initializer.DiscountPercent / 100))
             Else
 
                 DiscountAmount = 0

@@ -3,13 +3,6 @@ Imports Bootstrap
 Namespace LANVOLOR
 Public Class Frm_가상계좌번경_공지
 
-    ' The store's virtual account number, as loaded into SessionState.
-    Private ReadOnly Property global_가상계좌 As String
-        Get
-            Return CStr(Monitoring.SessionState.AccountNumber)
-        End Get
-    End Property
-
     Private Sub lab_가상계좌_Click(sender As Object, e As EventArgs) Handles lab_가상계좌.Click
 
     End Sub
@@ -20,14 +13,14 @@ Public Class Frm_가상계좌번경_공지
 
         ' Values longer than 10 characters are split 4-5-rest, so 12345678901 becomes
         ' 1234-56789-01. Shorter or empty values are shown unformatted.
-        If Len(global_가상계좌) > 10 Then
-            Dim 가상계좌 = Mid(global_가상계좌, 1, 4) & "-" & _
-                                Mid(global_가상계좌, 5, 5) & "-" & _
-                                Mid(global_가상계좌, 10, Len(global_가상계좌) - 9)
+        If Len(Monitoring.SessionState.AccountNumber) > 10 Then
+            Dim 가상계좌 = Mid(Monitoring.SessionState.AccountNumber, 1, 4) & "-" & _
+                                Mid(Monitoring.SessionState.AccountNumber, 5, 5) & "-" & _
+                                Mid(Monitoring.SessionState.AccountNumber, 10, Len(Monitoring.SessionState.AccountNumber) - 9)
 
             lab_가상계좌.Text = msg & SecondText & "변경된 일정 :" & 가상계좌
         Else
-            lab_가상계좌.Text = msg & SecondText & "변경된 일정 :" & global_가상계좌
+            lab_가상계좌.Text = msg & SecondText & "변경된 일정 :" & Monitoring.SessionState.AccountNumber
         End If
 
 

@@ -127,7 +127,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' This needs _currentTimeText to hold at least 10 characters, or Substring throws.
             GetStatusLabel7().Text = _currentTimeText.Substring(0, 10)
             SettingsLoader.SaveEntry(SessionState.Title, SessionState.ServerPort, 5)
-            ApplicationExit.ValueConverter.Tcp_start()
+            MqttClientService.MqttSessionManager.IsClientConnected()
         End If
 
         ' More than 99 minutes is shown as immediate dispatch, and both adjust buttons are

@@ -42,7 +42,7 @@ Public Class frm_환경설정
         SessionState.ProgramType = ServerTypeBox.Text
         SessionState.ConfigPassword = PasswordBox.Text
         SessionState.RefreshInterval = RefreshIntervalBox.Value
-        If My.Forms.Frm_0_암호입력_상점.chk_사용.Checked Then
+        If My.Forms.Frm_0_암호입력_상점.RememberCheckBox.Checked Then
             SessionState.UsePassword = 1
         Else
             SessionState.UsePassword = 0
@@ -192,9 +192,9 @@ Public Class frm_환경설정
         ' The password checkbox lives on another form's default instance. Touching it here creates
         ' that instance if it does not exist yet.
         If SessionState.UsePassword = 1 Then
-            My.Forms.Frm_0_암호입력_상점.chk_사용.Checked = True
+            My.Forms.Frm_0_암호입력_상점.RememberCheckBox.Checked = True
         Else
-            My.Forms.Frm_0_암호입력_상점.chk_사용.Checked = False
+            My.Forms.Frm_0_암호입력_상점.RememberCheckBox.Checked = False
         End If
 
         If SessionState.SoundNotify = 1 Then

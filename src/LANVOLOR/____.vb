@@ -196,7 +196,7 @@ Public Class frm_공지작성
         On Error Resume Next
         ' If the file is absent or short, the error is skipped and the remaining widths stay 0
         ' until raised to 20.
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & "\gse.dtf", OpenMode.Input)
+        FileOpen(1, My.Application.Info.DirectoryPath & "\gse.dtf", OpenMode.Input)
         For Nloopi = 0 To daivColCount
             Input(1, daivColWidth(Nloopi))
         Next Nloopi
@@ -208,7 +208,7 @@ Public Class frm_공지작성
         On Error Resume Next
         ' Output mode replaces the whole file; Write here must match the Input order in
         ' GridSize읽어오기.
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & "\gse.dtf", OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath & "\gse.dtf", OpenMode.Output)
         For Nloopi = 0 To daivColCount
             Write(1, daivColWidth(Nloopi))
         Next Nloopi
@@ -248,9 +248,9 @@ Public Class frm_공지작성
                     ' queued for the store ID.
                     If (SessionState.g공지보내기시작번호 = 1) Then
                         lng공지SN = lngSN
-                        SettingsLoader.QueueRecordNotice(gcurDate, lngSN)
+                        SettingsLoader.WaitAndWriteLog(gcurDate, lngSN)
                         lngSN = lng공지SN
-                        SettingsLoader.QueueRecordAlert(gcurDate, lngSN)
+                        SettingsLoader.WaitAndWriteLog(gcurDate, lngSN)
 
 
                     Else
@@ -258,7 +258,7 @@ Public Class frm_공지작성
                             공지신규전송(s쿼리)
                             ' Notification follows the insert, so it is sent only for stores with
                             ' a non-blank name.
-                            SettingsLoader.NotifyRecordId(gcurDate, lngSN)
+                            SettingsLoader.WaitAndWriteLog(gcurDate, lngSN)
                         End If
                     End If
                 Else
@@ -364,7 +364,7 @@ Public Class frm_공지작성
             SessionState.g운영모드 = ServerBox.Text
             ServerSetup.ConnectionSetup.ConfigureConnection()
             ApplicationHelpers.AppConfig.ServerSetting = SessionState.gServerSetting
-            SettingsLoader.RunAll()
+            SettingsLoader.LoadSettings()
             ' 대리점콤보박스 
             대리점읽어오기()
 

@@ -36,48 +36,6 @@ Public Class frmWidget
 
     Dim mCliClk As Object = False
 
-    ' The widget's size, position and opacity are the same values frm_이미지조정 keeps in
-    ' SessionState (WidgetWidth/Height/Top/Left/Opacity); these names point at them.
-    Private Property g_int_VSize As Integer
-        Get
-            Return SessionState.WidgetWidth
-        End Get
-        Set(value As Integer)
-            SessionState.WidgetWidth = value
-        End Set
-    End Property
-    Private Property g_int_HSize As Integer
-        Get
-            Return SessionState.WidgetHeight
-        End Get
-        Set(value As Integer)
-            SessionState.WidgetHeight = value
-        End Set
-    End Property
-    Private Property g_int_VTop As Integer
-        Get
-            Return SessionState.WidgetTop
-        End Get
-        Set(value As Integer)
-            SessionState.WidgetTop = value
-        End Set
-    End Property
-    Private Property g_int_VLeft As Integer
-        Get
-            Return SessionState.WidgetLeft
-        End Get
-        Set(value As Integer)
-            SessionState.WidgetLeft = value
-        End Set
-    End Property
-    Private Property g_int_VABL As Integer
-        Get
-            Return SessionState.WidgetOpacity
-        End Get
-        Set(value As Integer)
-            SessionState.WidgetOpacity = value
-        End Set
-    End Property
     Dim g_bln_화면_최대화 As Boolean
     Dim g_bln_StartUp As Boolean
     Dim g_bln_작업위젯사용 As Boolean
@@ -91,9 +49,9 @@ Public Class frmWidget
         Me.TransparencyKey = System.Drawing.Color.White
 
         Me.BackColor = Color.White
-        Me.SetSize(g_int_VSize, g_int_HSize)
-        Me.SetPosition(g_int_VLeft, g_int_VTop)
-        Me.SetOpacity(g_int_VABL)
+        Me.SetSize(SessionState.WidgetWidth, SessionState.WidgetHeight)
+        Me.SetPosition(SessionState.WidgetLeft, SessionState.WidgetTop)
+        Me.SetOpacity(SessionState.WidgetOpacity)
     End Sub
 
     Private Sub ReSizeM()
@@ -217,11 +175,11 @@ Public Class frmWidget
         Dim bln_ChangeZapSo As Boolean = False
 
 
-        If g_int_VSize = Me.Width Then
+        If SessionState.WidgetWidth = Me.Width Then
         Else
             bln_ChangeZapSo = True
         End If
-        If g_int_HSize = Me.Height Then
+        If SessionState.WidgetHeight = Me.Height Then
         Else
             bln_ChangeZapSo = True
         End If
@@ -231,11 +189,11 @@ Public Class frmWidget
         Else
             g_int_ReSizeM_X = Me.Left
             g_int_ReSizeM_Y = Me.Top
-            If g_int_VTop = Me.Top Then
+            If SessionState.WidgetTop = Me.Top Then
             Else
                 bln_ChangeZapSo = True
             End If
-            If g_int_VLeft = Me.Left Then
+            If SessionState.WidgetLeft = Me.Left Then
             Else
                 bln_ChangeZapSo = True
             End If
@@ -243,7 +201,7 @@ Public Class frmWidget
 
         ' Opacity is a fraction, so it is scaled to the whole percent kept in g_int_VABL. At 0.5
         ' that gives 50.
-        If g_int_VABL = Me.Opacity * 100 Then
+        If SessionState.WidgetOpacity = Me.Opacity * 100 Then
         Else
             bln_ChangeZapSo = True
         End If
@@ -262,19 +220,19 @@ Public Class frmWidget
 
 
         If bln_ChangeZapSo Then
-            g_int_VSize = Me.Width
-            g_int_HSize = Me.Height
-            g_int_VTop = Me.Top
-            g_int_VLeft = Me.Left
-            g_int_VABL = CInt(Fix(Me.Opacity * 100))
+            SessionState.WidgetWidth = Me.Width
+            SessionState.WidgetHeight = Me.Height
+            SessionState.WidgetTop = Me.Top
+            SessionState.WidgetLeft = Me.Left
+            SessionState.WidgetOpacity = CInt(Fix(Me.Opacity * 100))
             ' Output mode overwrites the file. The five values are written as size, size, top,
             ' left and opacity, and must be read back in that order.
             FileOpen(1, My.Application.Info.DirectoryPath & "\AA\zf.me", OpenMode.Output)
-            Write(1, g_int_VSize)
-            Write(1, g_int_HSize)
-            Write(1, g_int_VTop)
-            Write(1, g_int_VLeft)
-            Write(1, g_int_VABL)
+            Write(1, SessionState.WidgetWidth)
+            Write(1, SessionState.WidgetHeight)
+            Write(1, SessionState.WidgetTop)
+            Write(1, SessionState.WidgetLeft)
+            Write(1, SessionState.WidgetOpacity)
             FileClose(1)
         Else
             If frm_E상점주문지도포함_POS.WindowState = FormWindowState.Minimized Then

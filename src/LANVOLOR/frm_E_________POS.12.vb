@@ -43,7 +43,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' not move the current cell by itself.
             ItemGrid.CurrentCell = ItemGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
             _selectedCustomerId2 = CLng(ItemGrid.CurrentRow.Cells(StringTable.StringTable.GetString(371038)).Value)
-            Tools.GridHelper.ShowRowContextMenu(sender, e, ItemGrid, RowMenu)
+            Tools.GridHelper.ShowCellContextMenu(sender, e, ItemGrid, RowMenu)
         End If
     End Sub
 

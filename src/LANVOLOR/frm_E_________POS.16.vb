@@ -17,7 +17,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim temp_temp_str As String
         ' The date text must be at least 10 characters, or Substring throws before anything loads.
-        Dim SearchDateSTR As String = ApplicationExit.ValueConverter.GetDateTimeText().Substring(0, 10)
+        Dim SearchDateSTR As String = ApplicationExit.ValueConverter.GetNowText().Substring(0, 10)
 
         Dim S1 As String
 

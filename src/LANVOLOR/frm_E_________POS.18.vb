@@ -299,7 +299,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim 시작시간, 종료시간, 오늘날짜, 비교검색문 As String
         If I_읽기분류 = 2 Then
         Else
-            오늘날짜 = ValueConverter.현재일시_문자열().Substring(0, 10)
+            오늘날짜 = ValueConverter.GetNowText().Substring(0, 10)
             ' Calls from midnight to 7 o'clock use a different start-time suffix than calls later
             ' in the day.
             If Hour(Now) >= 0 And Hour(Now) <= 7 Then

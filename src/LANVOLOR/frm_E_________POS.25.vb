@@ -162,7 +162,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 AddressParsed = True
                 mode = 0
                 If mode <> 1 Then
-                    If AddressService.AddressBuilder.TryBuildRoadAddress(lookupText, AddressService.AddressBuilder.AddressKind.Default, roadResult, lotResult) Then
+                    If AddressService.AddressBuilder.TryConvertAddress(lookupText, AddressService.AddressBuilder.AddressKind.Default, roadResult, lotResult) Then
                         If roadResult = StringTable.StringTable.GetString(389300) Then
                             roadResult = ""
                         End If

@@ -82,7 +82,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' listed.
         For i = i_검색시작 To _searchMode - 1
             l_거리계산시간 = 0
-            If MatchHelpers.KeywordMatcher.S_문자포함되었는가(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392228)).Value.ToString(), S_검색단어, l_거리계산시간) = True Then
+            If MatchHelpers.KeywordMatcher.ContainsKeyword(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392228)).Value.ToString(), S_검색단어, l_거리계산시간) = True Then
                 S_지번주소 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392236)).Value.ToString()
                 l_건물번호본번 = CLng(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392244)).Value)
                 l_대표주소번호 = CLng(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392252)).Value)

@@ -87,7 +87,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetItemGrid3().Visible = False
                 GetPaymentPanel2().Visible = True
                 GetSummaryPanel6().Visible = False
-                If AddressService.AddressBuilder.FindDetailAddress(searchAddress, AddressService.AddressBuilder.LookupMode.Detailed, AddressResult, detailText) Then
+                If AddressService.AddressBuilder.TryGetDong(searchAddress, AddressService.AddressBuilder.LookupMode.Detailed, AddressResult, detailText) Then
                     InfoLabel5.Text = AddressResult
                     ' OptionCheck1 follows AddressMode 0, as set above. When it is checked,
                     ' HostName becomes the region prefix plus the detailed result, or falls back
@@ -148,7 +148,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     GetSummaryPanel6().Visible = False
                     GetMapPanel().Visible = False
                     GetPaymentPanel2().Visible = True
-                    If AddressService.AddressBuilder.FindDetailAddress(searchAddress, AddressService.AddressBuilder.LookupMode.Detailed, AddressResult, detailText) Then
+                    If AddressService.AddressBuilder.TryGetDong(searchAddress, AddressService.AddressBuilder.LookupMode.Detailed, AddressResult, detailText) Then
                         InfoLabel5.Text = AddressResult
                         If OptionCheck1.Checked Then
                             If AddressResult = "" Then

@@ -198,11 +198,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
             ' Fix truncates toward zero, so 1234.9 m becomes "1234".
-            DistanceText = "" & Fix(DistanceCalculator.GetDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY)), DistanceCalculator.DistanceUnit.Meters))
+            DistanceText = "" & Fix(DistanceCalculator.CalculateDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY)), DistanceCalculator.DistanceUnit.Meters))
             If Val(DistanceText) = 0 Then
                 ' This is reached only when the meter result truncated to 0. It is not sent to
                 ' SubmitReport.
-                DistanceText = "" & Fix(DistanceCalculator.GetDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY)), DistanceCalculator.DistanceUnit.Kilometers))
+                DistanceText = "" & Fix(DistanceCalculator.CalculateDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY)), DistanceCalculator.DistanceUnit.Kilometers))
                 If Val(DistanceText) = 0 Then
                     isNewOrder = False
                     MsgBox("[MESSAGE]", MsgBoxStyle.Critical, Monitoring.SessionState.Title & "[SEPARATOR1]" & Monitoring.SessionState.접속단말기_고유식별키_대문자 & "[SEPARATOR2]")

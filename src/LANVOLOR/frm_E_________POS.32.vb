@@ -323,7 +323,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If sz_설정문구 <> "" Then SessionState.sz_기존저장된_프린터이름 = sz_설정문구
         SessionState.i_기존저장된_고객콜번호 = L_기존순번
-        SettingsLoader.환경설정_변수_읽어오기_2020()
+        SettingsLoader.LoadConfiguration()
 
         ' Stays True while the boxes below are filled by code. With errors resumed, it is still
         ' reset at the end even if a step fails.
@@ -396,8 +396,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' settings are written, current values are swapped back to the administrator and default
         ' ones, the login form is shown and this form closes.
         If SessionState.Title <> SessionState.sz_변경전_상점구분 Or SessionState.sz_매장비번 <> SessionState.sz_관리자비번 Then
-            Frm_0_암호입력_상점.tb_상점입력.Text = SessionState.sz_관리자비번
-            Frm_0_암호입력_상점.tb_아이디.Text = SessionState.sz_관리자아이디
+            Frm_0_암호입력_상점.PasswordTextBox.Text = SessionState.sz_관리자비번
+            Frm_0_암호입력_상점.IdTextBox.Text = SessionState.sz_관리자아이디
             SessionState.sz_환경설정_선택값 = SessionState.sz_환경설정_기본값
             SessionState.g_선택_프로그램코드 = "후레쉬콜상점"
             SessionState.sz_관리자비번_변경 = SessionState.sz_관리자비번

@@ -151,17 +151,17 @@ Partial Public Class frm_E상점주문지도포함_POS
             POS_선택변수_초기화_202004020_1()
             _kakaoOrderSource = dataxmlprint
 
-            _orderSlipNo = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413622))
-            ExtraNote = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413634))
+            _orderSlipNo = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413622))
+            ExtraNote = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413634))
 
-            RawPhoneNumber = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413648))
-            _mapDetail = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413664))
+            RawPhoneNumber = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413648))
+            _mapDetail = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413664))
 
-            _buildingNumber = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413678))
+            _buildingNumber = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413678))
             '' 번지로 수정
 
-            _deliveryType = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413696))
-            _complexName = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413714))
+            _deliveryType = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413696))
+            _complexName = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413714))
 
             If ExtraNote = "" Then  '' 전화가 없을경우
                 Exit Sub
@@ -184,8 +184,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 Dim MA2 As String = ""
                 Dim MA1 As String = ""
-                MA2 = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413776))
-                MA1 = ApplicationExit.ValueConverter.ParseField(dataxmlprint, StringTable.StringTable.GetString(413794))
+                MA2 = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413776))
+                MA1 = ApplicationExit.ValueConverter.Parsing_Tag(dataxmlprint, StringTable.StringTable.GetString(413794))
 
                 전화위도 = MAPCoordinate520(MA2)
                 전화경도 = MAPCoordinate520(MA1)

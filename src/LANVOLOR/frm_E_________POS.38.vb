@@ -139,7 +139,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             SQL = SQL & vbCrLf & " [접수방법]='',"
         End If
 
-        SQL = SQL & vbCrLf & " 주문전표생성완료자직원아이디='" & Replace(TALMETRA_E_Module.CurrentUserID, "'", "''") & "',"
+        SQL = SQL & vbCrLf & " 주문전표생성완료자직원아이디='" & Replace(Monitoring.SessionState.UserId, "'", "''") & "',"
         ' This is the last SET item, so it has no trailing comma. A column added after it needs
         ' one.
         SQL = SQL & vbCrLf & " 주문전표생성완료자아이피='" & Replace(TALMETRA_E_Module.CurrentUserIP, "'", "''") & "'"
@@ -156,7 +156,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         SQL = SQL & vbCrLf : SQL = SQL & " INSERT  ORDERCHANGE01(주문전표번호,주문내역,상점주문번호,업체번호,[전화번호],[주문내역변경한시간],주문전표생성완료자직원아이디,주문전표생성완료자아이피)  "
         ' This inserts one log row per row the SELECT finds. Single quotes in the text become
         ' backticks, and the cart number is prefixed with the string '10000'.
-        SQL = SQL & vbCrLf : SQL = SQL & " SELECT " & DataAccess.SettingsLoader.ElapsedTicks & ", REPLACE('" & Replace(RemainderAddress, "'", "''") & "',char(39),'`'),'10000' + [카트번호],'" & Replace(Monitoring.SessionState.Title, "'", "''") & "','" & Replace(Monitoring.SessionState.Title, "'", "''") & "',GETDATE(),'" & Replace(TALMETRA_E_Module.CurrentUserID, "'", "''") & "','" & Replace(TALMETRA_E_Module.CurrentUserIP, "'", "''") & "' FROM XXX_한방간편_주문전표_상점 "
+        SQL = SQL & vbCrLf : SQL = SQL & " SELECT " & DataAccess.SettingsLoader.ElapsedTicks & ", REPLACE('" & Replace(RemainderAddress, "'", "''") & "',char(39),'`'),'10000' + [카트번호],'" & Replace(Monitoring.SessionState.Title, "'", "''") & "','" & Replace(Monitoring.SessionState.Title, "'", "''") & "',GETDATE(),'" & Replace(Monitoring.SessionState.UserId, "'", "''") & "','" & Replace(TALMETRA_E_Module.CurrentUserIP, "'", "''") & "' FROM XXX_한방간편_주문전표_상점 "
         SQL = SQL & vbCrLf : SQL = SQL & " WHERE [카트번호]='" & Replace(_lastInput, "'", "''") & "'"
 
         ' A result of -1 counts as failure, so the import and the push are skipped.

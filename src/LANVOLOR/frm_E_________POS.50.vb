@@ -85,7 +85,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Case 0, 2
                 할증변경여부 = False
 
-                PayCalculator.CheckSurchargeState(임시시간, 1, 할증변경여부, ReceiptStartIndex, EndPage)
+                PayCalculator.UpdateSurcharge(임시시간, 1, 할증변경여부, ReceiptStartIndex, EndPage)
                 If SessionState.ForceReload Or 할증변경여부 Then
                     가나다_주소즐겨찾기_읽어오기(CurrentGroup)
                 End If
@@ -143,7 +143,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             Case Else
                 Dim 할증변경여부DB As Boolean = False
-                PayCalculator.할증상태점검하기_2020_2_7_DB(할증변경여부DB, ReceiptStartIndex, EndPage)
+                PayCalculator.CalculateTimeSurcharge(할증변경여부DB, ReceiptStartIndex, EndPage)
                 If SessionState.ForceReload Or 할증변경여부DB Then
                     가나다_주소즐겨찾기_읽어오기(CurrentGroup)
                 End If
@@ -326,7 +326,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
 
-            PayCalculator.AdjustFee(PayCalculator.RoundingMode, _selectedCustomerId, SessionState.CalculatedFee)
+            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _selectedCustomerId, SessionState.CalculatedFee)
             GetMapLabel().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
 
             ' A zero fee falls back to the first grid row whose trimmed columns 8 and 9 equal MapX
@@ -342,7 +342,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                             비교금액 = GetSummaryGrid().Rows(행).Cells(5).Value
 
-                            PayCalculator.AdjustFee(PayCalculator.RoundingMode, _selectedCustomerId, 비교금액)
+                            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _selectedCustomerId, 비교금액)
                             GetMapLabel().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
 
                             _selectedPhoneKey = GetSummaryGrid().Rows(행).Cells(0).Value.ToString()

@@ -148,7 +148,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The flag is set before closing, and End then stops the process without further events.
         If _exitAfterSave = True Then
             _appExiting = True
-            ApplicationExit.ValueConverter.ProgramClose2()
+            ApplicationExit.ValueConverter.fbs_Release_Remove()
             End
         End If
 

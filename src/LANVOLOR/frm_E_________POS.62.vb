@@ -284,7 +284,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetScrollBar().Value = CInt(GetQuantityInput().TextNoComma)
         _volumeLevel = GetScrollBar().Value
 
-        SelectedValueStore.SetSelectedValue(GetScrollBar().Value)
+        SelectedValueStore.SetValue(GetScrollBar().Value)
 
         MciPlayer.PlayIfNotBlocked("int지도사용", "0")
 
@@ -294,7 +294,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Write(1, _volumeLevel)
         FileClose(1)
 
-        SelectedValueStore.SetSelectedValue(_volumeLevel)
+        SelectedValueStore.SetValue(_volumeLevel)
 
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim P_MCLNAME() As String '저장할 컬럼순서, 컬럼이름.
     Public Sub 컬럼순서읽어오기()
         On Error Resume Next
-        FileOpen(1, Forms2.Forms2.AppEnvironment.Info.DirectoryPath & StringTable.StringTable.GetString(490666), OpenMode.Input)
+        FileOpen(1, My.Application.Info.DirectoryPath & StringTable.StringTable.GetString(490666), OpenMode.Input)
         ' Pairs are applied by column name, so every saved name must match a current column.
         For i As Integer = 0 To 최초조사().ColumnCount - 1
             Input(1, P_MCLNAME(i)) : Input(1, _columnDisplayIndexes(i))

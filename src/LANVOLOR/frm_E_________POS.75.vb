@@ -390,7 +390,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Pairs with SuspendLayout at the start of the block.
             Me.ResumeLayout()
             InfoLabel6.BringToFront()
-            Call SettingsLoader.고객정보불러오기()
+            Call SettingsLoader.GetNotAllocatedCustomer()
             SessionState.진행로그 &= "" & Format(Now, "")
 
             If SessionState.카카오내역표시 Then

@@ -37,7 +37,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim sTemp As String
         Dim sTemp2 As String
         ' The first 10 characters of the server date-time are used as the date part.
-        Dim sStartDate As String = ApplicationExit.ValueConverter.GetServerDateTime().Substring(0, 10)
+        Dim sStartDate As String = ApplicationExit.ValueConverter.GetServerNow().Substring(0, 10)
         Dim sEndDate As String
         Dim sNow As String
 

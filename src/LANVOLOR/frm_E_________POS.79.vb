@@ -161,8 +161,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         '20201110
         DiscountAmount = 0
-        If Bootstrap.Initializer.DiscountRate > 0 Then
-            DiscountAmount = Int(_selectedCustomerId * Bootstrap.Initializer.DiscountRate / 100)
+        If Bootstrap.Initializer.DiscountPercent > 0 Then
+            DiscountAmount = Int(_selectedCustomerId * Bootstrap.Initializer.DiscountPercent / 100)
         Else
             DiscountAmount = 0
         End If

@@ -178,7 +178,7 @@ Namespace LANVOLOR
                 MsgBox("현재 값과 상점 매장 성격 정보 값과 일치하지 않습니다. 프로그램이 재점검 됩니다. 정상 접속후 다시 시도하십시요.", vbCritical)
                 Shell(Application.ExecutablePath, AppWinStyle.NormalFocus)
                 Call DataAccess.SettingsLoader.SaveEntry(Monitoring.SessionState.Title, Monitoring.SessionState.ContractType, 5)
-                ApplicationExit.ValueConverter.ExitProgram()
+                ApplicationExit.ValueConverter.DmsHangUp()
                 Exit Sub
             End If
 

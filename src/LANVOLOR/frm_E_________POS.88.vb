@@ -30,7 +30,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 If _loginFailCount > 2 Then
                     SettingsLoader.SaveEntry(SessionState.Title, SessionState.Edition, 5)
-                    ApplicationExit.ValueConverter.Terminate()
+                    ApplicationExit.ValueConverter.DmsHangUp()
                 End If
 
                 P설정_소리_판넬_초기화_2017(0)

@@ -28,7 +28,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         strCmd &= "'" & SessionState.g거점코드 & "', '" & SessionState.g상점코드 & "', '스피드피_포스_신규주문자료동기화')"
 
         ' Whatever single value comes back is shown as-is in the address box.
-        R_포스조회자료연결url = SqlConnections.ScalarQuery.GetOneValue(strCmd)
+        R_포스조회자료연결url = SqlConnections.DbConnection1.GetOneValue(strCmd)
 
         AddressTextBox.Text = R_포스조회자료연결url
     End Sub

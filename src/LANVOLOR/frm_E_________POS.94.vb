@@ -28,7 +28,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Call 배너공지_읽어오기()
 
-        Dim 초기화일자 As String = ValueConverter.GetNowString().Substring(0, 10)
+        Dim 초기화일자 As String = ValueConverter.GetNowText().Substring(0, 10)
 
         If Hour(Now()) >= 0 And Hour(Now()) <= 7 Then
             읽기시작일 = DateAdd("d", -1, GetCodeMaskBox().Text) & " 00:00:00"

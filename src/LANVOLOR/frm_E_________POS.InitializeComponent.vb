@@ -1324,6 +1324,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Column33 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column34 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column35 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column36 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.nextButton = New System.Windows.Forms.Button()
         Me.previousButton = New System.Windows.Forms.Button()
         Me.customerButton = New System.Windows.Forms.Button()
@@ -13454,11 +13455,16 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.DBG_동List.AllowUserToAddRows = False
         Me.DBG_동List.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DBG_동List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn22})
+        Me.DBG_동List.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn22, Me.Column36})
         Me.DBG_동List.Location = New System.Drawing.Point(3, 199)
         Me.DBG_동List.Name = "DBG_동List"
         Me.DBG_동List.Size = New System.Drawing.Size(480, 160)
         Me.DBG_동List.TabIndex = 2
+        '
+        'Column36
+        '
+        Me.Column36.HeaderText = "Column36"
+        Me.Column36.Name = "Column36"
         '
         'dbg선택합계
         '
@@ -16315,5 +16321,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents Column33 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column34 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column35 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column36 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
 End Namespace

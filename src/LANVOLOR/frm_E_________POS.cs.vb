@@ -400,7 +400,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _selectedCustomerId2 = CLng(GetItemsGrid().CurrentRow.Cells("고객순번").Value)
 
         '컨텍스트 메뉴 보여 주기
-        Tools.GridHelper.예시_컨텍스트메뉴_보여주기(sender, e, GetItemsGrid(), GetRowMenu())
+        Tools.GridHelper.ShowCellContextMenu(sender, e, GetItemsGrid(), GetRowMenu())
 
 
     End Sub

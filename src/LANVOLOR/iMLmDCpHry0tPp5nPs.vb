@@ -53,22 +53,22 @@ Partial Public Class frm_E상점주문지도포함_POS
             If (Monitoring.SessionState.AddressSearchMode = 1) Then
                 frm_E상점주문지도포함_POS.GetListPanel().Visible = False
                 '////////////////////////////////////////////////////////////////////////////////////////////
-                Monitoring.SessionState.SearchAddress = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "sido")
-                Monitoring.SessionState.Sigungu = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "sigungu")
-                Monitoring.SessionState.BName = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "bname")
-                Monitoring.SessionState.Jibun = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "jibun")
+                Monitoring.SessionState.SearchAddress = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "sido")
+                Monitoring.SessionState.Sigungu = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "sigungu")
+                Monitoring.SessionState.BName = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "bname")
+                Monitoring.SessionState.Jibun = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "jibun")
                 '////////////////////////////////////////////////////////////////////////////////////////////
                 frm_E상점주문지도포함_POS.고객관리에서_주소읽어왔을경우()
             Else
-                Monitoring.SessionState.SearchAddress = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "fullAddress")
+                Monitoring.SessionState.SearchAddress = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "fullAddress")
 
                 sNextFindAddr = Monitoring.SessionState.SearchAddress
                 '////////////////////////////////////////////////////////////////////////////////////////////
-                Monitoring.SessionState.Sigungu = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "sigungu")
-                Monitoring.SessionState.BName = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "bname")
-                Monitoring.SessionState.Jibun = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, "jibun")
+                Monitoring.SessionState.Sigungu = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "sigungu")
+                Monitoring.SessionState.BName = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "bname")
+                Monitoring.SessionState.Jibun = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, "jibun")
 
-                sNextFindAddrNo = ApplicationExit.ValueConverter.sXmlCheck(sXmlResult, StringTable.StringTable.GetString(570436))
+                sNextFindAddrNo = ApplicationExit.ValueConverter.Parsing_Tag(sXmlResult, StringTable.StringTable.GetString(570436))
                 ' Sigungu is stripped before BName, as it comes first in the text. If Sigungu is
                 ' empty, the pattern is a single space and every space is removed.
                 sNextFindAddrNo = sNextFindAddrNo.Replace(Monitoring.SessionState.Sigungu & " ", "").Trim

@@ -185,15 +185,6 @@ Module OrderSubmitter
         Return False
     End Function
 
-    ''' <summary>
-    ''' The same fee-plan lookup, for the address parser.
-    ''' </summary>
-    Public Function LookupCharge(ByVal storeNumber As String, ByVal storeCode As String, ByVal pointX As String, ByVal pointY As String,
-                                 ByVal dongName As String, ByRef amount As Long, ByRef distance As Long, ByRef distanceFee As Integer,
-                                 ByRef feeMode As Integer, ByRef agencyPlan As Boolean, ByRef readOk As Boolean) As Boolean
-        Return 요금제검색해서_적용금액을돌려주기_20170202_변경(storeNumber, storeCode, pointX, pointY, dongName, amount, distance, distanceFee, feeMode, agencyPlan, readOk)
-    End Function
-
 #End Region
 
 End Module

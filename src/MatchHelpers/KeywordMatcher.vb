@@ -40,12 +40,5 @@ Module KeywordMatcher
         Next
         Return False
     End Function
-
-    ''' <summary>
-    ''' Same test as ContainsKeyword (문자 포함 여부), for the favourite address list.
-    ''' </summary>
-    Public Function S_문자포함되었는가(ByVal text As String, ByVal word As String, ByRef matchState As Integer) As Boolean
-        Return ContainsKeyword(text, word, matchState)
-    End Function
 End Module
 End Namespace

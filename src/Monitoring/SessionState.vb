@@ -1354,7 +1354,6 @@ Module SessionState
     Public nStep3_완료전표출력 As String = ""
 
     Public sz_기존저장된_프린터이름 As String = ""
-    Public gono_S As String = ""
     Public sz_상점상호 As String = ""
     Public i_선불차감방식 As Integer
     Public i_정액제선불차감금액 As Long
@@ -2115,171 +2114,15 @@ Module SessionState
     Public ConnectionString As String = ""
 
     ''' <summary>
-    ''' One list of 21 slots (0 to 20) under three names: the POS exception screen fills
-    ''' g_POS예외목록, ExportStringsToFile and ImportStringsFromFile write and read it as
-    ''' StoredValues, and the order check reads it as PendingIds. The slots start as ""
-    ''' because the readers call Trim on them.
+    ''' One list of 21 slots (0 to 20) under two names: the POS exception screen fills
+    ''' g_POS예외목록 and the order check reads it, ExportStringsToFile and ImportStringsFromFile
+    ''' write and read it as StoredValues. The slots start as "" because the readers call Trim on
+    ''' them.
     ''' </summary>
     Public g_POS예외목록() As String = Enumerable.Repeat("", 21).ToArray()
     Public StoredValues() As String = g_POS예외목록
-    Public PendingIds() As String = g_POS예외목록
 
-    ''' <summary>
-    ''' WriteReportFile writes, in this order, the file that ReadSettingsFile reads back:
-    ''' Setting01 to Setting32 are the names the writer uses for the fields the reader fills
-    ''' (ColorMode and SelectedDelayMinutes stand at places 21 and 29 in both). Setting33 and
-    ''' Setting34 are written but not read back.
-    ''' </summary>
-    Public ReadOnly Property Setting01 As Integer
-        Get
-            Return FileVersion
-        End Get
-    End Property
-    Public ReadOnly Property Setting02 As String
-        Get
-            Return FileHeader
-        End Get
-    End Property
-    Public ReadOnly Property Setting03 As String
-        Get
-            Return CurrentName
-        End Get
-    End Property
-    Public ReadOnly Property Setting04 As String
-        Get
-            Return PreviousName
-        End Get
-    End Property
-    Public ReadOnly Property Setting05 As String
-        Get
-            Return CurrentTitle
-        End Get
-    End Property
-    Public ReadOnly Property Setting06 As String
-        Get
-            Return PreviousTitle
-        End Get
-    End Property
-    Public ReadOnly Property Setting07 As String
-        Get
-            Return CurrentDate
-        End Get
-    End Property
-    Public ReadOnly Property Setting08 As String
-        Get
-            Return PreviousDate
-        End Get
-    End Property
-    Public ReadOnly Property Setting09 As String
-        Get
-            Return CurrentCode
-        End Get
-    End Property
-    Public ReadOnly Property Setting10 As String
-        Get
-            Return PreviousCode
-        End Get
-    End Property
-    Public ReadOnly Property Setting11 As Integer
-        Get
-            Return Option1
-        End Get
-    End Property
-    Public ReadOnly Property Setting12 As Integer
-        Get
-            Return Option2
-        End Get
-    End Property
-    Public ReadOnly Property Setting13 As Integer
-        Get
-            Return Option3
-        End Get
-    End Property
-    Public ReadOnly Property Setting14 As Integer
-        Get
-            Return Option4
-        End Get
-    End Property
-    Public ReadOnly Property Setting15 As Integer
-        Get
-            Return Option5
-        End Get
-    End Property
-    Public ReadOnly Property Setting16 As Integer
-        Get
-            Return Option6
-        End Get
-    End Property
-    Public ReadOnly Property Setting17 As Integer
-        Get
-            Return Option7
-        End Get
-    End Property
-    Public ReadOnly Property Setting18 As Integer
-        Get
-            Return ViewMode
-        End Get
-    End Property
-    Public ReadOnly Property Setting19 As Integer
-        Get
-            Return SortMode
-        End Get
-    End Property
-    Public ReadOnly Property Setting20 As Integer
-        Get
-            Return FontSize
-        End Get
-    End Property
-    Public ReadOnly Property Setting22 As Integer
-        Get
-            Return SortMode
-        End Get
-    End Property
-    Public ReadOnly Property Setting23 As Integer
-        Get
-            Return ShowGrid
-        End Get
-    End Property
-    Public ReadOnly Property Setting24 As Integer
-        Get
-            Return AutoRefresh
-        End Get
-    End Property
-    Public ReadOnly Property Setting25 As Integer
-        Get
-            Return RefreshCount
-        End Get
-    End Property
-    Public ReadOnly Property Setting26 As Decimal
-        Get
-            Return RefreshInterval
-        End Get
-    End Property
-    Public ReadOnly Property Setting27 As Integer
-        Get
-            Return WindowState
-        End Get
-    End Property
-    Public ReadOnly Property Setting28 As Integer
-        Get
-            Return WindowLeft
-        End Get
-    End Property
-    Public ReadOnly Property Setting30 As Integer
-        Get
-            Return WindowTop
-        End Get
-    End Property
-    Public ReadOnly Property Setting31 As Integer
-        Get
-            Return WindowWidth
-        End Get
-    End Property
-    Public ReadOnly Property Setting32 As Integer
-        Get
-            Return WindowHeight
-        End Get
-    End Property
+    ' WriteReportFile writes these last; ReadSettingsFile does not read them back.
     Public Setting33 As String = ""
     Public Setting34 As String = ""
 

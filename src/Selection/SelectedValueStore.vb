@@ -12,12 +12,5 @@ Module SelectedValueStore
     Public Sub SetValue(ByVal value As Integer)
         _selectedValue = value
     End Sub
-
-    ''' <summary>
-    ''' Stores the chosen value (same as SetValue).
-    ''' </summary>
-    Public Sub SetSelectedValue(ByVal value As Integer)
-        SetValue(value)
-    End Sub
 End Module
 End Namespace

@@ -5,37 +5,19 @@ Namespace Tools
 ''' project's import of Tools.
 ''' </summary>
 Module GridHelper
-    Private Sub 메뉴보이기(ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        If grid Is Nothing OrElse menu Is Nothing Then Exit Sub
-        menu.Show(grid, grid.PointToClient(Cursor.Position))
-    End Sub
-
     ''' <summary>
-    ''' Opens the menu for a right-clicked cell of the order grid.
+    ''' Opens the menu for a right-clicked cell or row of the order, customer and items grids.
     ''' </summary>
     Public Sub ShowCellContextMenu(ByVal sender As Object, ByVal e As EventArgs, ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        메뉴보이기(grid, menu)
-    End Sub
-
-    ''' <summary>
-    ''' Opens the menu for a right-clicked row of a customer grid.
-    ''' </summary>
-    Public Sub ShowRowContextMenu(ByVal sender As Object, ByVal e As EventArgs, ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        메뉴보이기(grid, menu)
-    End Sub
-
-    ''' <summary>
-    ''' Opens the row menu of the items grid.
-    ''' </summary>
-    Public Sub 예시_컨텍스트메뉴_보여주기(ByVal sender As Object, ByVal e As EventArgs, ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        메뉴보이기(grid, menu)
+        If grid Is Nothing OrElse menu Is Nothing Then Exit Sub
+        menu.Show(grid, grid.PointToClient(Cursor.Position))
     End Sub
 
     ''' <summary>
     ''' Opens the menu of the order list grid.
     ''' </summary>
     Public Sub ShowGridMenu(ByVal sender As Object, ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        메뉴보이기(grid, menu)
+        ShowCellContextMenu(sender, Nothing, grid, menu)
     End Sub
 End Module
 End Namespace

@@ -18,15 +18,9 @@ Module SqlConnections
 
     ''' <summary>
     ''' The program's main connection, the one ServerSetup.ConnectionSetup.ConfigureConnection sets up;
-    ''' callers that name Database or ScalarQuery mean DbConnection1.
+    ''' callers that name Database mean DbConnection1.
     ''' </summary>
     Public ReadOnly Property Database As LANVOLOR.DBClass
-        Get
-            Return DbConnection1
-        End Get
-    End Property
-
-    Public ReadOnly Property ScalarQuery As LANVOLOR.DBClass
         Get
             Return DbConnection1
         End Get
