@@ -87,26 +87,5 @@ Partial Module PayCalculator
         Dim TimeSurchargePerHour As Long
     End Structure
 
-    ''' <summary>
-    ''' Night window, weekend and fixed units for a time of day: UpdateSurcharge.
-    ''' </summary>
-    Public Sub CheckSurchargeState(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
-        UpdateSurcharge(timeOfDay, callType, changed, count, units)
-    End Sub
-
-    ''' <summary>
-    ''' Base, window and weekday percentages for now: CalculateTimeSurcharge.
-    ''' </summary>
-    Public Sub 할증상태점검하기_2020_2_7_DB(ByRef changed As Boolean, ByVal callType As Integer, ByVal applyBase As Integer)
-        CalculateTimeSurcharge(changed, callType, applyBase)
-    End Sub
-
-    ''' <summary>
-    ''' An amount with the current surcharge applied: ApplySurcharge.
-    ''' </summary>
-    Public Sub AdjustFee(ByVal callId As Integer, ByRef finalAmount As Long, ByVal amount As Long)
-        ApplySurcharge(callId, finalAmount, amount)
-    End Sub
-
 End Module
 End Namespace

@@ -53,8 +53,8 @@ Public Class AddressFeeTests
 
     Private Shared Function Fee(timeOfDay As String, count As Integer, units As Integer, amount As Long, Optional ByRef changed As Boolean = False) As Long
         Dim result As Long
-        PayCalculator.CheckSurchargeState(timeOfDay, 1, changed, count, units)
-        PayCalculator.AdjustFee(PayCalculator.RoundingMode, result, amount)
+        PayCalculator.UpdateSurcharge(timeOfDay, 1, changed, count, units)
+        PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, result, amount)
         Return result
     End Function
 
@@ -103,14 +103,14 @@ Public Class AddressFeeTests
             PayCalculator.Surcharge1Start = "" : PayCalculator.Surcharge1End = "~"
             PayCalculator.Total = 5 : PayCalculator.CalculationMode = 1
             Dim result As Long
-            PayCalculator.할증상태점검하기_2020_2_7_DB(False, 0, 1)
+            PayCalculator.CalculateTimeSurcharge(False, 0, 1)
             Assert.Equal(11, PayCalculator.SurchargeCode)
-            PayCalculator.AdjustFee(0, result, 999)
+            PayCalculator.ApplySurcharge(0, result, 999)
             Assert.Equal(1147L, result)
 
             PayCalculator.BaseActive = 0 : PayCalculator.SurchargesEnabled = 0
-            PayCalculator.할증상태점검하기_2020_2_7_DB(False, 0, 1)
-            PayCalculator.AdjustFee(0, result, 999)
+            PayCalculator.CalculateTimeSurcharge(False, 0, 1)
+            PayCalculator.ApplySurcharge(0, result, 999)
             Assert.Equal(999L, result)
         Finally
             ResetSurcharges()
