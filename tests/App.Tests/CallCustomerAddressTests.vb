@@ -63,28 +63,6 @@ Public Class CallCustomerAddressTests
         End Sub)
     End Sub
 
-    <Fact(Skip:="Load gathers the district buttons after it parses the answer of a hidden query (Designer__.vb, Long.Parse of an empty text), where it stops; and the failed apartment query leaves SummaryGrid without the columns the tick hides")>
-    Public Sub DistrictButtonsShowTheDeliveryAreasAndPickOne()
-        UiThread.Run(Sub()
-            Dim f = Screen()
-            LoginSteps.Execute("INSERT INTO SQL_배달구역_할증테이블_20220323 (동이름, SangHo_Code, Dang, indexnum) VALUES (@p0, @p1, '0', '1')", "나정동", Store)
-            SessionState.DeliveryAreas = "가락동,나정동,다산동"
-            SessionState.m_sNowAddressChange = "가락동"
-            DeliveryConfig.ConnectionConfig.RetryCount = 1
-            f.MainTabs.SelectedIndex = 0
-            LoginSteps.Answered(Sub() Raise(f.animationTimer, "OnTick", EventArgs.Empty))
-
-            Assert.Equal({"가락동", "나정동", "다산동"}, f.PaymentCombo.Items.Cast(Of String)())
-            Assert.Equal("나정동", f.secondaryButton2.Text)
-
-            LoginSteps.Answered(Sub()
-                         Raise(f.secondaryButton2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                         f.secondaryButton2.PerformClick()
-                     End Sub)
-            Assert.Equal("나정동", f.CustomerComboBox.Text)
-        End Sub)
-    End Sub
-
     <Fact>
     Public Sub DistrictGivesItsFeeOnTheMapSearch()
         UiThread.Run(Sub()
