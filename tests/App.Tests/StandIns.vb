@@ -17,6 +17,9 @@ Public Class StandIns
         For Each folder In {"c:\POS_DB_Temp\", "c:\SPS_Server\", "c:\POS_DB\"}
             Directory.CreateDirectory(folder)
         Next
+        ' What an installed machine already holds, so that the main screen's start-up finds it and
+        ' downloads nothing from the maker's server (a name lookup that waits where there is no network).
+        Process.Start("touch", """C:\DB\dummy.txt"" ""C:\DB\FALearn.exe"" ""C:\DB\fALearn.exe"" ""C:\DB\ScaleX.exe"" ""C:\Windows\syswow64\MSCOMCTL.OCX"" ""C:\Windows\system32\MSCOMCTL.OCX""").WaitForExit()
         Dim server = Metadata("SqlServerStandIn")
         Start("dotnet", """" & server & """ --port 1433 --user sa --user """" --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
         If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)

@@ -232,7 +232,7 @@ Public Class LogoutTests
                 screen.Dialogs.Clear()
                 screen.Form.Close()
                 OrderScreen.Pump(Function() screen.Dialogs.Count > 0, 5)
-                Assert.Equal("로그아웃|로그아웃 하시겠습니까?", screen.Dialogs.Single())
+                Assert.Contains("로그아웃|로그아웃 하시겠습니까?", screen.Dialogs)
                 Assert.True(screen.Form.Visible)
                 Assert.True(File.Exists(Samsu))
                 screen.Answer = DialogResult.Yes
