@@ -74,9 +74,10 @@ Public Module LoginSteps
         Dim shown As New List(Of String)
         Dim failed As Threading.ThreadExceptionEventHandler = Sub(s, e) shown.Add("exception: " & e.Exception.Message)
         Dim closer As New Timer With {.Interval = 100}
+        Dim seen As New HashSet(Of Form)
         AddHandler closer.Tick, Sub()
                                     For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                        shown.Add(BoxText(box))
+                                        If seen.Add(box) Then shown.Add(BoxText(box))
                                         box.Close()
                                     Next
                                 End Sub

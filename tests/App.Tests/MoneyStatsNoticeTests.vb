@@ -44,10 +44,11 @@ Public Class MoneyStatsNoticeTests
     Private Shared Function Dialogs(action As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim opened As New List(Of String)
         Dim closer As New Timer With {.Interval = 100}
+        Dim seen As New HashSet(Of Form)
         AddHandler closer.Tick, Sub()
                                     For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
                                         Dim isMessage = box.GetType().Name = "MessageBoxForm"
-                                        opened.Add(If(isMessage, "message: " & LoginSteps.BoxText(box), box.GetType().Name))
+                                        If seen.Add(box) Then opened.Add(If(isMessage, "message: " & LoginSteps.BoxText(box), box.GetType().Name))
                                         If isMessage OrElse answer Is Nothing OrElse Not answer(box) Then box.Close()
                                     Next
                                 End Sub
