@@ -9,7 +9,6 @@ Module GridHelper
     ''' Opens the menu for a right-clicked cell or row of the order, customer and items grids.
     ''' </summary>
     Public Sub ShowCellContextMenu(ByVal sender As Object, ByVal e As EventArgs, ByVal grid As DataGridView, ByVal menu As ContextMenuStrip)
-        If grid Is Nothing OrElse menu Is Nothing Then Exit Sub
         menu.Show(grid, grid.PointToClient(Cursor.Position))
     End Sub
 

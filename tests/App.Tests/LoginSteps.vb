@@ -60,7 +60,7 @@ Public Module LoginSteps
         screen.IdTextBox.Text = id
         screen.PasswordTextBox.Text = password
         screen.ConfirmButton.PerformClick()
-        ' A login moves the working folder to the program's folder, here the test run's shadow copy.
+        ' A login moves the working folder to the program's folder.
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
     End Sub
 
