@@ -71,14 +71,14 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub HandleKeyPressFocusDestination(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleKeyPressFocusDestination(sender As Object, e As KeyPressEventArgs) Handles FaxPhoneBox.KeyPress
         If CStr(e.KeyChar) = StringTable.StringTable.GetString(401600) Then
             GetEighthButton().Focus()
             Exit Sub
         End If
     End Sub
 
-    Private Sub HandleKeyPressFocusAlternate(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleKeyPressFocusAlternate(sender As Object, e As KeyPressEventArgs) Handles InputTextBox.KeyPress
         If CStr(e.KeyChar) = StringTable.StringTable.GetString(401606) Then
             If GetFaxPhoneBox().Visible = True Then
                 GetFaxPhoneBox().Focus()
@@ -313,7 +313,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' Clicking a phrase toggles it. If it is already in the note, every occurrence is removed.
     ''' Otherwise it is appended with no separator. Header clicks (row -1) are ignored.
     ''' </summary>
-    Private Sub HandleGridCellMouseToggle(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub HandleGridCellMouseToggle(sender As Object, e As DataGridViewCellMouseEventArgs) Handles OrderGrid5.CellMouseClick
         Dim S_선택값 As String
         If e.RowIndex < 0 Then
         Else

@@ -320,7 +320,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnBlankPanelClick(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub OnTimeLabelEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnTimeLabelEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseEnter
         GetCustomerLabel2().BackColor = Color.FromArgb(192, 255, 255)
         ' Two digits each, y before x: y=3, x=12 gives "0312". A value above 99 keeps all its
         ' digits, so the text grows past four characters.
@@ -329,7 +329,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetCustomerLabel2().Text = _enterLabelText
     End Sub
 
-    Private Sub OnTimeLabelLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnTimeLabelLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseLeave
         GetCustomerLabel2().BackColor = Color.White
         ' Same two-digit padding as on enter, but X comes before Y, the reverse of the enter
         ' order.
@@ -340,7 +340,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
     '일반상태 기본....20150413 여기....
-    Private Sub OnModeZeroEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeZeroEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles saveButtonPicture.MouseEnter
         ' Each hover handler leaves the image alone while its own mode is active, so the selected
         ' image stays.
         If _businessMode = 0 Then
@@ -349,7 +349,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeZeroHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeZeroHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles saveButtonPicture.MouseMove
 
         If _businessMode = 0 Then
         Else
@@ -357,7 +357,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeZeroLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeZeroLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles saveButtonPicture.MouseLeave
 
         If _businessMode = 0 Then
         Else
@@ -369,7 +369,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnModeZeroSelect(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeZeroSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles saveButtonPicture.Click
         ' Choosing the mode already in use does nothing. Each mode number matches the tab index it
         ' selects.
         If _businessMode = 0 Then
@@ -380,7 +380,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeOneSelect(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeOneSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic일반거리대기_선택.Click
         If _businessMode = 1 Then
         Else
             _businessMode = 1
@@ -390,7 +390,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnModeOneEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeOneEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic일반거리대기_선택.MouseEnter
         If _businessMode = 1 Then
         Else
             ' With n빈차 above 0 the count label is shown and a different image set is used. The
@@ -418,7 +418,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnModeOneHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnModeOneHover(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pic일반거리대기_선택.MouseMove
 
         If _businessMode = 1 Then
         Else
@@ -444,7 +444,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnModeOneLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnModeOneLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic일반거리대기_선택.MouseLeave
 
         If _businessMode = 1 Then
         Else
