@@ -95,7 +95,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnStartDateButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnStartDateButtonClick(sender As Object, e As EventArgs) Handles CodeMaskBox.Click
         Call CalendarInputHelper.ShowDatePicker(CodeMaskBox, "통계조회시작")
         통계보기1()
     End Sub
@@ -108,7 +108,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnEndDateButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnEndDateButtonClick(sender As Object, e As EventArgs) Handles DateMaskBox.Click
         Call CalendarInputHelper.ShowDatePicker(DateMaskBox, "통계조회종료")
         통계보기1()
     End Sub
@@ -310,7 +310,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전체가나다_주소즐겨찾기_읽어오기()
     End Sub
 
-    Private Sub OnSyncTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnSyncTimerTick(sender As Object, e As EventArgs) Handles ReloadTimer.Tick
         ReloadTimer.Stop()
         Application.DoEvents()
         MsgBox("새 버젼이 있습니다. 프로그램을 업데이트합니다.", MsgBoxStyle.Critical)

@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _ktLoginSaved = True
     End Sub
 
-    Private Sub OnDateFieldValidated(sender As Object, e As EventArgs)
+    Private Sub OnDateFieldValidated(sender As Object, e As EventArgs) Handles StatusLabel7.Click
         AmountTextBox.Text = StatusLabel7.Text
         CalendarInput.CalendarInputHelper.ShowDatePicker(AmountTextBox, StringTable.StringTable.GetString(371268))
         StatusLabel7.Text = AmountTextBox.Text
@@ -299,7 +299,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         제일처음_기본화면설정하기_고객전화_20150515(CustomerPhoneMode)
     End Sub
 
-    Private Sub OnOptionTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnOptionTimerTick(sender As Object, e As EventArgs) Handles AutoSaveTimer2.Tick
         ' Stopped first so the tick runs once per timer start.
         AutoSaveTimer2.Stop()
         ' Runs once per login attempt: this sets _internetPhoneEnabled at the end, and only
