@@ -216,7 +216,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub OnColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles ItemsGrid.ColumnWidthChanged
         On Error Resume Next
         ' _columnWidths3 must hold at least ColumnCount entries. A shorter array makes this
         ' assignment fail silently.

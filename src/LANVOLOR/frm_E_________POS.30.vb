@@ -84,7 +84,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 		Cursor = Cursors.Default
 	End Sub
 
-	Private Sub OnGridCellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+	Private Sub OnGridCellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles ItemGrid3.CellDoubleClick
 		' Header cells report index -1, so double-clicks on headers do nothing.
 		If e.RowIndex < 0 Or e.ColumnIndex < 0 Then Exit Sub
 
@@ -149,7 +149,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 	End Sub
 
-	Private Sub OnPhoneInputLeave(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OnPhoneInputLeave(ByVal sender As Object, ByVal e As EventArgs) Handles FaxPhoneBox.Leave
 
 		If GetFaxPhoneBox().Text.Trim = "" Then Exit Sub
 

@@ -104,7 +104,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Call 프린트설정확인()
     End Sub
 
-    Private Sub OnDeliveryExpenseButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnDeliveryExpenseButtonClick(sender As Object, e As EventArgs) Handles PrintButton8.Click
         '   //배달료 지출증빙이 되어있는지  확인후 배달종료를 해야한다.
         If SessionState.지출증빙데이타가열려있나 = 1 Then
             ' A delivery can be closed only while expense-proof data is open (flag 1). Any other

@@ -71,7 +71,7 @@ Namespace LANVOLOR
 
         End Function
 
-        Private Sub OnInternetPhoneChecked(sender As Object, e As EventArgs)
+        Private Sub OnInternetPhoneChecked(sender As Object, e As EventArgs) Handles TransferRadioButton.CheckedChanged
             If (GetTransferRadioButton().Checked) Then
                 _internetPhoneEnabled = False
                 _internetPhoneDisabled = False
@@ -102,7 +102,7 @@ Namespace LANVOLOR
             End If
         End Sub
 
-        Private Sub OnDirectPhoneChecked(sender As Object, e As EventArgs)
+        Private Sub OnDirectPhoneChecked(sender As Object, e As EventArgs) Handles CardRadioButton2.CheckedChanged
 
             If GetCardRadioButton2().Checked Then
 
@@ -210,7 +210,7 @@ Namespace LANVOLOR
             상점KT_인터넷전화_설정_저장하기(2)
         End Sub
 
-        Private Sub OnTextChangedSaveRegion(sender As Object, e As EventArgs)
+        Private Sub OnTextChangedSaveRegion(sender As Object, e As EventArgs) Handles orderTypeCombo.TextChanged
             ' "0층" is not stored, so the previous floor value is kept.
             If (GetOrderTypeCombo().Text = "0층") Then
 
