@@ -11,7 +11,7 @@ Namespace LANVOLOR
         Private _printTickCount As Integer
         Private _isChecking As Boolean
 
-        Private Sub SerialInitWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles exportWorker.DoWork
+        Private Sub SerialInitWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
             ' Timestamps are added to this log at each step; ShowLogMessage displays the whole
             ' log.
             KDN_TimeCheckInNumber += "" & Format(Now, "yy.MM.dd HH:mm:ss")
@@ -253,7 +253,7 @@ Namespace LANVOLOR
         ''' 0, re-initialises the printer and stops timer 2, then the count becomes 1 again, so a
         ''' restarted timer acts on its next tick.
         ''' </summary>
-        Private Sub OnPrintTick(sender As Object, e As EventArgs) Handles refreshTimer2.Tick
+        Private Sub OnPrintTick(sender As Object, e As EventArgs)
             If _printTickCount > 0 Then
                 _printTickCount = 0
                 본죽_프린트초기화()
@@ -262,7 +262,7 @@ Namespace LANVOLOR
             _printTickCount = _printTickCount + 1
         End Sub
 
-        Private Sub OnPrintRetryTick(sender As Object, e As EventArgs) Handles animationTimer.Tick
+        Private Sub OnPrintRetryTick(sender As Object, e As EventArgs)
             ' The animation timer is stopped during re-initialisation and started again
             ' afterwards.
             animationTimer.Stop()
