@@ -15,7 +15,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Dim glOrderCallNumber As Long
 
-    Private Sub CallListGrid_CellToolTip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub CallListGrid_CellToolTip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CallListGrid.CellMouseEnter
         ' Any failing statement, such as a missing column or a Nothing cell value, is skipped, so
         ' the cell may keep its previous tooltip instead of raising an error.
         On Error Resume Next

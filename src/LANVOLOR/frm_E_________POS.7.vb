@@ -20,7 +20,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPhoneMaskEnter(sender As Object, e As EventArgs)
+    Private Sub OnPhoneMaskEnter(sender As Object, e As EventArgs) Handles PhoneTextBox.Enter
         Call CalendarInputHelper.ShowDatePicker(PhoneTextBox, "")
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnCardMaskEnter(sender As Object, e As EventArgs)
+    Private Sub OnCardMaskEnter(sender As Object, e As EventArgs) Handles AmountTextBox2.Enter
         Call CalendarInputHelper.ShowDatePicker(AmountTextBox2, "")
     End Sub
 
@@ -132,7 +132,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Function
 
-    Private Sub OnCheckChangedRefresh(sender As Object, e As EventArgs)
+    Private Sub OnCheckChangedRefresh(sender As Object, e As EventArgs) Handles TaxCheckBox4.CheckedChanged
         ' Both branches write the settings files, so the tax option is saved as soon as the box
         ' changes.
         If TaxCheckBox4.Checked = True Then
@@ -276,7 +276,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnOrderColumnResized(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub OnOrderColumnResized(sender As Object, e As DataGridViewColumnEventArgs) Handles OrderGrid4.ColumnWidthChanged
 
         ' The width is stored under the column's index and saved at once. The array must be longer
         ' than the highest column index.
@@ -506,7 +506,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnOptionCheck3Click(sender As Object, e As MouseEventArgs)
+    Private Sub OnOptionCheck3Click(sender As Object, e As MouseEventArgs) Handles OptionCheck3.MouseClick
         ' The two options are exclusive. Checking one clears the other, while unchecking leaves
         ' the other as it is.
         If OptionCheck3.Checked = True Then
@@ -515,7 +515,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnOptionCheck2Click(sender As Object, e As MouseEventArgs)
+    Private Sub OnOptionCheck2Click(sender As Object, e As MouseEventArgs) Handles OptionCheck2.MouseClick
         If OptionCheck2.Checked = True Then
             OptionCheck3.Checked = False
         Else

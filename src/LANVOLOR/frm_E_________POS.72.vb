@@ -11,7 +11,7 @@ Namespace LANVOLOR
         Dim SelectedAmount As Long
         Dim IsProcessing As Boolean
 
-        Private Sub OnFormResize2(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnFormResize2(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
             If Me.WindowState = FormWindowState.Maximized Then
                 IsMaximized = True
             Else

@@ -248,7 +248,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetCartPanel().BringToFront()
     End Sub
 
-    Private Sub ShowSearchPanel(sender As Object, e As EventArgs)
+    Private Sub ShowSearchPanel(sender As Object, e As EventArgs) Handles ToolbarPanel.MouseEnter
         If Not _marqueeTimer Is Nothing Then
             _marqueeTimer.Stop()
         End If
@@ -259,7 +259,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetToolbarPanel().Visible = False
     End Sub
 
-    Private Sub HideSearchPanel(sender As Object, e As EventArgs)
+    Private Sub HideSearchPanel(sender As Object, e As EventArgs) Handles HoverLabel.MouseLeave
         GetToolbarPanel().Visible = True
         GetHoverLabel().Visible = False
         ' Fixed collapsed size restored after the search panel closes.
