@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnGridCellClick3(sender As Object, e As DataGridViewCellEventArgs)
     End Sub
 
-    Private Sub OnTimerTickStop(sender As Object, e As EventArgs)
+    Private Sub OnTimerTickStop(sender As Object, e As EventArgs) Handles Timer_대기중_9개국어_Enabled.Tick
         Timer_대기중_9개국어_Enabled.Stop()
         ' The entry is saved with 0 after the timer has stopped.
         DataAccess.SettingsLoader.SaveEntry(Monitoring.SessionState.Title, Monitoring.SessionState.StoreNumber, 0)

@@ -540,7 +540,7 @@ Namespace LANVOLOR
 
         End Sub
 
-        Private Sub HandleOptionCheckChanged(sender As Object, e As EventArgs)
+        Private Sub HandleOptionCheckChanged(sender As Object, e As EventArgs) Handles cashRadioButton.CheckedChanged
             ' Only the cash case acts here; the card case is handled on mouse click.
             If Me.GetCashRadioButton().Checked = True Then
                 SessionState.g_ComPort_Use = 0
@@ -551,7 +551,7 @@ Namespace LANVOLOR
             End If
         End Sub
 
-        Private Sub HandleComPortMouseClick(sender As Object, e As MouseEventArgs)
+        Private Sub HandleComPortMouseClick(sender As Object, e As MouseEventArgs) Handles cardRadioButton.MouseClick
 
             ' While _comPortBusy is True, a click does nothing.
             If _comPortBusy Then

@@ -200,7 +200,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnTimerTick(sender As Object, e As EventArgs) Handles PollTimer2.Tick
         GetPollTimer2().Stop()
 
         '지난 영업일에대한 처리를 실행한다.

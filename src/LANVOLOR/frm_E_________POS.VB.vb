@@ -404,7 +404,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Call 상세_p상세위치_버턴_모음_닫기_20171205()
     End Sub
 
-    Private Sub RefreshStatusIcon(sender As Object, e As EventArgs)
+    Private Sub RefreshStatusIcon(sender As Object, e As EventArgs) Handles LogoPicture.MouseEnter
         ' Color equality also compares named-colour state, so only a back colour built with
         ' FromArgb matches these values.
         If Me.GetItemPanel.BackColor = Color.FromArgb(166, 166, 166) Then
@@ -417,7 +417,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub RefreshStatusIconSecondary(sender As Object, e As EventArgs)
+    Private Sub RefreshStatusIconSecondary(sender As Object, e As EventArgs) Handles LogoPicture.MouseLeave
         If Me.GetItemPanel.BackColor = Color.FromArgb(166, 166, 166) Then
             Me.LogoPicture.Image = Me.GetMapPictureBox.Image
         ElseIf Me.GetItemPanel.BackColor = Color.FromArgb(252, 213, 181) Then

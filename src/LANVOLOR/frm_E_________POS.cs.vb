@@ -382,7 +382,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 #Region "고객대장"
-    Private Sub OnCustomerGridCellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnCustomerGridCellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles ItemsGrid.CellMouseDown
 
         Dim tmp_holdRowIndex As Integer = e.RowIndex
         Dim tmp_holdcolumnIndex As Integer = e.ColumnIndex

@@ -300,7 +300,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub CopyCouponNumber(sender As Object, e As EventArgs)
+    Private Sub CopyCouponNumber(sender As Object, e As EventArgs) Handles DateLabel.Click
 
         ' Clipboard.SetText throws on an empty string, so an empty label returns before the call.
         If DateLabel.Text.Trim = "" Then
@@ -318,7 +318,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End Try
     End Sub
 
-    Private Sub CopyCashNumber(sender As Object, e As EventArgs)
+    Private Sub CopyCashNumber(sender As Object, e As EventArgs) Handles SubmitLabel.Click
 
         ' Same empty check as the coupon copy, because SetText rejects an empty string.
         If GetSubmitLabel.Text.Trim = "" Then
