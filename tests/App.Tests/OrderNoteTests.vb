@@ -6,7 +6,7 @@ Imports LANVOLOR
 ''' click on a phrase adds it to the note and a second click on it takes it out again.
 ''' </summary>
 <Collection("program")>
-Public Class WiredATests
+Public Class OrderNoteTests
 
     <Fact>
     Public Sub PhraseClickedInTheListIsAddedToTheNoteAndTakenOutOnTheNextClick()

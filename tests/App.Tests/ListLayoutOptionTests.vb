@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 <Collection("program")>
-Public Class WiredDTests
+Public Class ListLayoutOptionTests
     ' A width dragged in the notice grid is written at once to the file its widths are read from.
     <Fact>
     Public Sub NoticeGridWidthIsSavedWhenItChanges()
