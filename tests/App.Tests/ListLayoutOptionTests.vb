@@ -10,8 +10,10 @@ Public Class ListLayoutOptionTests
             Dim saved = Path.Combine(OrderScreen.AppFolder, "공지화면비율.talmetra")
             Using screen As New OrderScreen()
                 File.Delete(saved)
-                screen.Form.OrderGrid4.Columns(2).Width = 77
-                Assert.Equal("77", File.ReadAllText(saved).Split({","c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)(2))
+                ' A width other than the one the screen may have read back from an earlier run's file.
+                Dim width = screen.Form.OrderGrid4.Columns(2).Width + 7
+                screen.Form.OrderGrid4.Columns(2).Width = width
+                Assert.Equal(CStr(width), File.ReadAllText(saved).Split({","c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)(2))
             End Using
         End Sub)
     End Sub
