@@ -7,14 +7,19 @@
 ''' </summary>
 Friend NotInheritable Class UiThread
     Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+    Private Shared Ended As Exception
     Private Shared ReadOnly Worker As Threading.Thread = StartWorker()
 
     Private Shared Function StartWorker() As Threading.Thread
         Dim t As New Threading.Thread(Sub()
-                                          Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-                                          For Each a In Work.GetConsumingEnumerable()
-                                              a()
-                                          Next
+                                          Try
+                                              Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                              For Each a In Work.GetConsumingEnumerable()
+                                                  a()
+                                              Next
+                                          Catch ex As Exception
+                                              Ended = ex
+                                          End Try
                                       End Sub) With {.IsBackground = True}
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
@@ -33,7 +38,10 @@ Friend NotInheritable Class UiThread
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            ' The test host lets a thread end on an exception without a word: a test then fails with it.
+            Do Until done.Wait(1000)
+                If Not Worker.IsAlive Then Throw New InvalidOperationException("The user-interface thread has ended.", Ended)
+            Loop
         End Using
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
