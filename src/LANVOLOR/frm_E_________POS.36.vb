@@ -261,7 +261,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Public Sub 배달원소속_대리점읽어오기()
     End Sub
 
-    Private Sub ChangeOrderAmountClick(sender As System.Object, e As System.EventArgs)
+    Private Sub ChangeOrderAmountClick(sender As System.Object, e As System.EventArgs) Handles printMenuItem2.Click
         ' Cleared before the modal dialog so only this dialog can set it.
         SessionState.AmountChanged = False
         _isReceiving = True

@@ -341,7 +341,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetMapBrowser().Width & StringTable.StringTable.GetString(456486) & GetMapBrowser().Height & StringTable.StringTable.GetString(456500) & MapPanel.Width & StringTable.StringTable.GetString(456524) & MapPanel.Height & StringTable.StringTable.GetString(456538) & HeaderLabel.Width
 
     End Sub
-    Private Sub OnReceiptHistoryClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnReceiptHistoryClick(sender As System.Object, e As System.EventArgs) Handles 주문정보리스트ToolStripMenuItem.Click
         전표_접수내역다시보기_20170720()
         상태창표시()
     End Sub

@@ -100,7 +100,7 @@ Namespace LANVOLOR
             Me.footerPanel2.BackgroundImage = Me.GetFooterPanel6().BackgroundImage
         End Sub
 
-        Private Sub RegisterDeliveryOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RegisterDeliveryOrder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
             ' Re-submission only runs when SecondCount is 1.
             If Initializer.SecondCount = 1 Then
 

@@ -78,7 +78,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         현재접수콜_위도경도파악_동이름검사하기()
     End Sub
 
-    Private Sub OnDeleteCallClick(sender As Object, e As EventArgs)
+    Private Sub OnDeleteCallClick(sender As Object, e As EventArgs) Handles FourthMenuItem.Click
         Dim th As Long = ReceiveOverrun.CurrentRow.Cells("").Value
         If MsgBox("선택한 주문내역을 삭제하시겠습니까?", vbYesNo) <> vbYes Then Exit Sub
 
@@ -120,7 +120,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Application.DoEvents()
     End Sub
 
-    Private Sub OnSaveVoucherClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveVoucherClick(sender As Object, e As EventArgs) Handles 대기발생ToolStripMenuItem.Click
         On Error Resume Next
         IsProcessing = False
         HasCompletedVoucher = False
@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전표_접수내역다시보기_20170720()
     End Sub
 
-    Private Sub OnCodeLeave(sender As Object, e As EventArgs)
+    Private Sub OnCodeLeave(sender As Object, e As EventArgs) Handles 주문식별코드등록ToolStripMenuItem.Click
         Dim strCode As String = SqlConnections.Database.GetOneValue("" & _recordId & "")
         Dim strSQL, strSQL2, strSQL3, strY4 As String
         If strCode = "" Then

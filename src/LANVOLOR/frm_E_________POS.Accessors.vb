@@ -912,7 +912,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetGridMenu() As System.Windows.Forms.ContextMenuStrip
-        Return GridMenu
+        Return ContextMenuStrip1
     End Function
 
     Friend Function GetGridOne() As System.Windows.Forms.DataGridView

@@ -1361,7 +1361,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Button32 = New System.Windows.Forms.Button()
         Me.Button42 = New System.Windows.Forms.Button()
         Me.Button52 = New System.Windows.Forms.Button()
-        Me.callGrid = New System.Windows.Forms.DataGridView()
         Me.CallListGrid = New System.Windows.Forms.DataGridView()
         Me.CancelButton12 = New System.Windows.Forms.Button()
         Me.CancelButton5 = New System.Windows.Forms.Button()
@@ -1574,7 +1573,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ShortcutButton52 = New System.Windows.Forms.Button()
         Me.ShowMemoCheck = New System.Windows.Forms.CheckBox()
         Me.SidePanel3 = New System.Windows.Forms.Panel()
-        Me.SlipGrid = New System.Windows.Forms.DataGridView()
+        Me.SlipGrid = Me.OrderListGrid
+        Me.callGrid = Me.OrderListGrid
         Me.StaffMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusGrid = New System.Windows.Forms.DataGridView()
         Me.StoreGrid = New System.Windows.Forms.DataGridView()
@@ -1941,7 +1941,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.FifthPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.AccountDetailGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.BundleGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.callGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CallListGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CopyDefaultImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CopyHoverImage, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -2002,7 +2001,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ReservationGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RiderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SelectedOrderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.SlipGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StoreGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.storeOrderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -4131,7 +4129,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage4.Controls.Add(Me.Panel108)
         Me.TabPage4.Controls.Add(Me.paymentGroupBox)
         Me.TabPage4.Controls.Add(Me.AmountTextBox2)
-        Me.TabPage4.Controls.Add(Me.callGrid)
         Me.TabPage4.Controls.Add(Me.CodeMaskBox)
         Me.TabPage4.Controls.Add(Me.DispatchGrid)
         Me.TabPage4.Controls.Add(Me.HeaderPanel6)
@@ -7930,7 +7927,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItemSave, Me.스피드고다운ToolStripMenuItem, Me.설정저장ToolStripMenuItem1, Me.포스직원주문작성ToolStripMenuItem, Me.fileMenuItem, Me.exitMenuItem, Me.saveMenuItem, Me.printMenuItem2, Me.가리기ToolStripMenuItem, Me.MenuItemOne, Me.주문식별코드등록ToolStripMenuItem, Me.secondMenuItem, Me.ToolStripMenuItem1, Me.변경ToolStripMenuItem, Me.대기발생ToolStripMenuItem, Me.menuItem1, Me.menuItem2, Me.ShopMenuItem, Me.printMenuItem, Me.FifthMenuItem, Me.FirstMenuItem, Me.FourthMenuItem, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.MenuItem7, Me.PrintMenuItem3, Me.StaffMenuItem, Me.ThirdMenuItem, Me.주문정보리스트ToolStripMenuItem, Me.주문정보입력ToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItemSave, Me.스피드고다운ToolStripMenuItem, Me.설정저장ToolStripMenuItem1, Me.포스직원주문작성ToolStripMenuItem, Me.fileMenuItem, Me.exitMenuItem, Me.saveMenuItem, Me.printMenuItem2, Me.가리기ToolStripMenuItem, Me.MenuItemOne, Me.주문식별코드등록ToolStripMenuItem, Me.secondMenuItem, Me.ToolStripMenuItem1, Me.변경ToolStripMenuItem, Me.대기발생ToolStripMenuItem, Me.menuItem1, Me.menuItem2, Me.ShopMenuItem, Me.printMenuItem, Me.FifthMenuItem, Me.FirstMenuItem, Me.FourthMenuItem, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.MenuItem7, Me.PrintMenuItem3, Me.StaffMenuItem, Me.ThirdMenuItem, Me.주문정보리스트ToolStripMenuItem, Me.주문정보입력ToolStripMenuItem, Me.Mnu_NoOpen, Me.Mnu_Payment5, Me.Mnu_Payment6, Me.Mnu_Payment7})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(181, 708)
         '
@@ -13149,14 +13146,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Button52.Text = "Button52"
         Me.Button52.UseVisualStyleBackColor = True
         '
-        'callGrid
-        '
-        Me.callGrid.AllowUserToAddRows = False
-        Me.callGrid.Location = New System.Drawing.Point(3, 121)
-        Me.callGrid.Name = "callGrid"
-        Me.callGrid.Size = New System.Drawing.Size(480, 160)
-        Me.callGrid.TabIndex = 9
-        '
         'CallListGrid
         '
         Me.CallListGrid.AllowUserToAddRows = False
@@ -13732,7 +13721,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'GridMenu
         '
-        Me.GridMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Mnu_NoOpen, Me.Mnu_Payment5, Me.Mnu_Payment6, Me.Mnu_Payment7})
         Me.GridMenu.Name = "GridMenu"
         Me.GridMenu.Size = New System.Drawing.Size(181, 92)
         '
@@ -13757,7 +13745,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.HeaderPanel2.Controls.Add(Me.ReceivedRadioButton)
         Me.HeaderPanel2.Controls.Add(Me.RegionInput)
         Me.HeaderPanel2.Controls.Add(Me.SearchAddressBox)
-        Me.HeaderPanel2.Controls.Add(Me.SlipGrid)
         Me.HeaderPanel2.Controls.Add(Me.tc속성로켓4_복사_복사_복사_2)
         Me.HeaderPanel2.Controls.Add(Me.전화검색_문자열_입력란)
         Me.HeaderPanel2.Location = New System.Drawing.Point(781, 696)
@@ -14275,6 +14262,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderListGrid
         '
         Me.OrderListGrid.AllowUserToAddRows = False
+        Me.OrderListGrid.ContextMenuStrip = Me.ContextMenuStrip1
         Me.OrderListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.자동접수, Me.지연, Me.시간})
         Me.OrderListGrid.Location = New System.Drawing.Point(3, 980)
@@ -15090,14 +15078,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SidePanel3.Size = New System.Drawing.Size(126, 53)
         Me.SidePanel3.TabIndex = 24
         '
-        'SlipGrid
-        '
-        Me.SlipGrid.AllowUserToAddRows = False
-        Me.SlipGrid.Location = New System.Drawing.Point(3, 75)
-        Me.SlipGrid.Name = "SlipGrid"
-        Me.SlipGrid.Size = New System.Drawing.Size(480, 160)
-        Me.SlipGrid.TabIndex = 11
-        '
         'StaffMenuItem
         '
         Me.StaffMenuItem.Name = "StaffMenuItem"
@@ -15431,7 +15411,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.storeOrderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StoreGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.SlipGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelectedOrderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RiderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ReservationGrid, System.ComponentModel.ISupportInitialize).EndInit()
@@ -15492,7 +15471,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.CopyHoverImage, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CopyDefaultImage, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CallListGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.callGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BundleGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.AccountDetailGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FifthPictureBox, System.ComponentModel.ISupportInitialize).EndInit()

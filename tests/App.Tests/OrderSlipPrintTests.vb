@@ -117,7 +117,7 @@ Public Class OrderSlipPrintTests
         Application.DoEvents()
         f.OrderGrid.CurrentCell = f.OrderGrid.Rows(0).Cells(0)
         Raise(f.OrderGrid, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        f.GridMenu.Close()
+        f.GetGridMenu().Close()
     End Sub
 
     ' P6: the call button with a prepaid amount asks the card amount; only a confirmed amount
