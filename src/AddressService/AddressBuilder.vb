@@ -8,7 +8,7 @@ Namespace AddressService
 ''' The Try... functions split an address text here: into the part a map search needs and the
 ''' detail after it, into road and lot (지번) address, or out the dong.
 ''' The functions with seven text arguments ask the address service (geocoding, address search,
-''' agency and store lookups) and give back its token text, read with
+''' agency and store lookups) and give back its token text (each value between its named tags), read with
 ''' SettingsLoader.ExtractTokenValue. The service's address is the ADDRESS_SERVICE_URL setting
 ''' (environment variable), by default this machine. When it cannot be reached the answer is
 ''' "ERROR-해당검색결과없음 " and the reason, which the callers take as no result.
@@ -276,7 +276,7 @@ Module AddressBuilder
 
     ''' <summary>
     ''' Road address, lot address and building name of the origin at the given coordinates
-    ''' (fifth and sixth values: Y and X).
+    ''' (fifth and sixth values: the longitude MapY and the latitude MapX).
     ''' </summary>
     Public Function 병합_출발지_도로명주소_지번주소_출발지_건물명(ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal p4 As String, ByVal p5 As String, ByVal p6 As String, ByVal p7 As String) As String
         Return 서비스요청("병합_출발지_도로명주소_지번주소_출발지_건물명", p1, p2, p3, p4, p5, p6, p7)

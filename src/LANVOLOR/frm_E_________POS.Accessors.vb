@@ -1264,7 +1264,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetMapAddressBox() As System.Windows.Forms.TextBox
-        Return MapAddressBox
+        Return txt_Reaserch
     End Function
 
     Friend Function GetMapBox() As System.Windows.Forms.PictureBox

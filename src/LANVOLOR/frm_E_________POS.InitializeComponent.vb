@@ -3365,7 +3365,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTab2.Controls.Add(Me.PhoneNumberBox)
         Me.MapTab2.Controls.Add(Me.SequenceFilterCombo)
         Me.MapTab2.Controls.Add(Me.tbx_요금)
-        Me.MapTab2.Controls.Add(Me.txt_Reaserch)
         Me.MapTab2.Controls.Add(Me.txt입력전화번호_등록하지않는다)
         Me.MapTab2.AutoScroll = True
         Me.MapTab2.Location = New System.Drawing.Point(4, 22)
@@ -5446,6 +5445,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.PaymentPanel2)
         Me.ThirdTabPage.Controls.Add(Me.itemPanel)
         Me.ThirdTabPage.Controls.Add(Me.PrintButton3)
+        Me.ThirdTabPage.Controls.Add(Me.txt_Reaserch)
         Me.ThirdTabPage.Controls.Add(Me.PhoneInput)
         Me.ThirdTabPage.Controls.Add(Me.HeaderPanel3)
         Me.ThirdTabPage.Controls.Add(Me.SearchBox2)
@@ -15245,7 +15245,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'txt_Reaserch
         '
-        Me.txt_Reaserch.Location = New System.Drawing.Point(126, 1701)
+        Me.txt_Reaserch.Location = New System.Drawing.Point(122, 4)
         Me.txt_Reaserch.Name = "txt_Reaserch"
         Me.txt_Reaserch.Size = New System.Drawing.Size(120, 21)
         Me.txt_Reaserch.TabIndex = 36
