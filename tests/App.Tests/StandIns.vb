@@ -4,7 +4,8 @@ Imports System.Net.Sockets
 ''' <summary>
 ''' What the program needs around it while the tests run: its install folders, the SQL Server
 ''' stand-in (stubs/SqlServer) on 127.0.0.1:1433 with a fresh database from src/Database/Schema.sql,
-''' and an MQTT broker (Debian's mosquitto) on 127.0.0.1:1883.
+''' the address search stand-in (stubs/AddressService, its addresses.tsv) on 127.0.0.1:8080, which
+''' ADDRESS_SERVICE_URL names, and an MQTT broker (Debian's mosquitto) on 127.0.0.1:1883.
 ''' </summary>
 Public Class StandIns
     Implements IDisposable
@@ -22,6 +23,8 @@ Public Class StandIns
         Process.Start("touch", """C:\DB\dummy.txt"" ""C:\DB\FALearn.exe"" ""C:\DB\fALearn.exe"" ""C:\DB\ScaleX.exe"" ""C:\Windows\syswow64\MSCOMCTL.OCX"" ""C:\Windows\system32\MSCOMCTL.OCX""").WaitForExit()
         Dim server = Metadata("SqlServerStandIn")
         Start("dotnet", """" & server & """ --port 1433 --user sa --user """" --schema """ & Path.Combine(RepoRoot, "src", "Database", "Schema.sql") & """", 1433)
+        Start("dotnet", """" & Metadata("AddressServiceStandIn") & """ --port 8080", 8080)
+        Environment.SetEnvironmentVariable("ADDRESS_SERVICE_URL", "http://127.0.0.1:8080/address")
         If Not Listening(1883) Then Start("mosquitto", "-p 1883", 1883)
         ' The user-interface thread of all tests starts before any test makes a control, with its
         ' message queue (Mono never ticks a timer started on a thread without one), and the
