@@ -350,7 +350,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Call 고객관리_해당전표_처리결과_완료표시하기()
                     ' The flag is raised only for the duration of the incoming-call lookup.
                     _isIncomingCallLookup = True
-                    Call ARS_이미_있는고객_조회후_접수준비하기()
+                    Call Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
                     _isIncomingCallLookup = False
                 End If
             End If
@@ -505,7 +505,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetPhoneInput2().Text = ""
 
         Monitoring.SessionState.PhoneNumber = s_수신_문자열
-        Call ARS_이미_있는고객_조회후_접수준비하기()
+        Call Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
 
         _isHandled = True
         SubTabs.SelectedIndex = 0

@@ -199,10 +199,10 @@ Partial Public Class frm_E상점주문지도포함_POS
             해당선택업무방식에따른버턴변경_2017(_businessMode)
             MainTabs.SelectedIndex = 0
             SubTabs.SelectedIndex = 0
-            Monitoring.SessionState.CallerPhoneNumber = _pendingPhoneNumber
+            Monitoring.SessionState.PhoneNumber = _pendingPhoneNumber
             고객관리_해당전표_처리결과_완료표시하기()
             _phoneInputMode = 3
-            ARS_이미_있는고객_조회후_접수준비하기()
+            Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
         End If
     End Sub
 
@@ -236,7 +236,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Else
                 _selectedRow = _selectedRow - 1
             End If
-            Monitoring.SessionState.CallerPhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
+            Monitoring.SessionState.PhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
             Mode = 0
             수신된_전화번호에서_선택된라인을_처리하기20151001()
         End If
@@ -267,12 +267,12 @@ Partial Public Class frm_E상점주문지도포함_POS
             _pendingPhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
             SelectedCustomerId = CLng(ItemsGrid.Rows(_selectedRow).Cells(5).Value)
             HasValidAddress = False
-            Monitoring.SessionState.CallerPhoneNumber = _pendingPhoneNumber
+            Monitoring.SessionState.PhoneNumber = _pendingPhoneNumber
             고객관리_해당전표_처리결과_완료표시하기()
             _phoneInputMode = 3
         End If
-        If Monitoring.SessionState.CallerPhoneNumber = "" Then Monitoring.SessionState.CallerPhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
-        Monitoring.SessionState.CallerPhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
+        If Monitoring.SessionState.PhoneNumber = "" Then Monitoring.SessionState.PhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
+        Monitoring.SessionState.PhoneNumber = ItemsGrid.Rows(_selectedRow).Cells(3).Value.ToString()
         receivedTime = ItemsGrid.Rows(_selectedRow).Cells(1).Value.ToString()
         ' Column 0 must hold integer text; CInt throws otherwise.
         _parsedRowNumber = CInt(ItemsGrid.Rows(_selectedRow).Cells(0).Value.ToString())
@@ -281,7 +281,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Makes 고객전화_접속_신규처리 keep this row's time instead of stamping the current time; that
         ' method clears the flag again.
         _isCallOpen = True
-        ARS_이미_있는고객_조회후_접수준비하기()
+        Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
     End Sub
 
     Public Sub 고객전화_접속_신규처리()
@@ -393,7 +393,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         DistrictSearchBox.Enabled = True
         DistrictSearchBox.Width = 187
         HasValidAddress = False
-        Monitoring.SessionState.CallerPhoneNumber = ""
+        Monitoring.SessionState.PhoneNumber = ""
         AmountLabel.Text = ""
         MapLabel.Text = ""
         화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)

@@ -198,6 +198,45 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
+    ''' <summary>
+    ''' The phone twin of ARS_이미_있는고객_조회후_접수준비하기: each caller leaves the number in
+    ''' SessionState.PhoneNumber, which is looked up among the store's saved customers (the two
+    ''' columns the customer list searches by phone), read under the column names the
+    ''' existing-customer screen takes. No row starts a new customer.
+    ''' </summary>
+    Public Sub Ars전화_고객조회하기_PUSH_전화들어온경우_0923()
+        Call 전표보기_화면_적게하기()
+        PhoneState = 1
+        Call 고객관리_변수_초기화()
+        On Error Resume Next
+        Dim 연결 As New SqlClient.SqlConnection
+        Dim 조회 As New SqlClient.SqlCommand("select CM_고객SID as 배차순번, CM_생성일 as WRITE_DATE, CM_고객SID as DEAL_SER, " &
+            "CM_MainTitle as CUST_CO, CM_차량번호 as CAR_NO, CM_지점코드 as CUST_AREA, CM_분류1 as CUST_GRP, CM_메모1 as VOC_C " &
+            "from tCustomerComm where CM_Title = @지사 and (CM_전화번호 = @전화 or CM_차량번호 = @전화) order by CM_고객SID desc", 연결)
+        조회.Parameters.AddWithValue("@지사", Monitoring.SessionState.Title)
+        조회.Parameters.AddWithValue("@전화", Monitoring.SessionState.PhoneNumber)
+        CustomerTable = New DataTable
+        If DataAccess.Connections.SqlConnections.Database.Connect(연결) = False Then
+            MessageBox.Show("등록한 고객의 자료가 저장 되어 있지않음.")
+            Exit Sub
+        End If
+        CustomerAdapter = New SqlClient.SqlDataAdapter(조회)
+        CustomerAdapter.Fill(CustomerTable)
+        DataAccess.Connections.SqlConnections.Database.Disconnect(연결)
+        GetDiscountGrid().DataSource = CustomerTable
+        DataLoaded = True
+        ButtonLayoutId = 73
+        Call 초기_모든_버턴_위치초기화_신규고객용()
+        LastPhoneNumber = ""
+        LastAddress = ""
+        If GetDiscountGrid().RowCount < 1 Then
+            CustomerStatus = 1
+            고객전화_접속_신규처리()
+        Else
+            고객전화_접속_기존고객처리()
+        End If
+    End Sub
+
     Public Sub POS_클립보드_주소_전화_가져오기_20170704_() '주소가져오기
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         DataAccess.SettingsLoader.FormatCode(전화번호_Shared)

@@ -75,7 +75,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' text clearing further down still run.
         On Error Resume Next
         ' Checking is off when the option is 0 or the override is 1, unless PrintCheckForced is 1.
-        If SessionState.PrintCheckOption = 0 Or SessionState.PrintCheckOverride = 1 Then
+        If SessionState.g_ComPort_Use = 0 Or SessionState.PrintCheckOverride = 1 Then
 
             If SessionState.PrintCheckForced = 1 Then
             Else

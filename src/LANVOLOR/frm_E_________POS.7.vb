@@ -106,12 +106,12 @@ Partial Public Class frm_E상점주문지도포함_POS
                 SessionState.StoreSetting2 = CInt(rs(""))
                 SessionState.StoreSetting3 = CInt(rs(""))
 
-                ' Only a balance of exactly 1 clears StoreFlag. Any other balance, including 0,
-                ' sets it.
+                ' Only a balance of exactly 1 clears IsVoucherEnabled. Any other balance, including
+                ' 0, sets it.
                 If i_Len = 1 Then
-                    SessionState.StoreFlag = False
+                    SessionState.IsVoucherEnabled = False
                 Else
-                    SessionState.StoreFlag = True
+                    SessionState.IsVoucherEnabled = True
                 End If
             Else
                 ' The reader is closed on every exit path: no row, exception, and success.

@@ -148,7 +148,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         End If
 
-        If SessionState.IsChatRequested = True Then
+        If SessionState.IsChatOpenRequested = True Then
             ' The chat flags are set before ShowDialog, which blocks until the form closes, so the
             ' next tick takes the chat-open branch.
             SessionState.IsChatOpen = True

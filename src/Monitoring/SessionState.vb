@@ -1216,7 +1216,6 @@ Module SessionState
     Public KtLoginPassword As String = ""
     Public KtAccountId As String = ""
     Public KtAccountKey As String = ""
-    Public CallerPhoneNumber As String = ""
     Public KtLoginResult As Integer
     Public MapDisplayMode As Integer
     Public DistrictDoubleClickPending As Boolean
@@ -1673,7 +1672,6 @@ Module SessionState
     Public PeriodCount As Integer
     Public PeriodTotal As Integer
 
-    Public PrintCheckOption As Integer
     Public PrintCheckOverride As Integer
     Public PrintCheckForced As Integer
     Public PendingPrintText As String = ""
@@ -1720,7 +1718,6 @@ Module SessionState
     Public StoreSetting1 As Integer
     Public StoreSetting2 As Integer
     Public StoreSetting3 As Integer
-    Public StoreFlag As Boolean
     Public TaxOption As Integer
     Public gdtp_date_endDay As String = ""
     Public gdtp_date_startDay As String = ""
@@ -1995,7 +1992,6 @@ Module SessionState
     Public gTALMETRA_Code As String = ""
     Public IsChatOpen As Boolean
     Public ChatPartnerName As String = ""
-    Public IsChatRequested As Boolean
     Public ChatMode As Integer
     Public LastMessageIndex As Long
     Public IsSoundMuted As Integer
