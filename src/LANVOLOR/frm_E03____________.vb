@@ -364,11 +364,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnNoticeRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnNoticeRefreshClick(sender As Object, e As EventArgs) Handles NoticeRefreshButton.Click
         Call 공지사항일괄읽기()
     End Sub
 
-    Private Sub OnNoticeRefreshTick(sender As Object, e As EventArgs)
+    Private Sub OnNoticeRefreshTick(sender As Object, e As EventArgs) Handles NoticeRefreshTimer.Tick
         Call 공지사항일괄읽기()
     End Sub
 End Class

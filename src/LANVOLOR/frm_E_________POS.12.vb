@@ -123,11 +123,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         SearchBox2.Visible = True
     End Sub
 
-    Private Sub OnChargeDetailTwoClick(sender As Object, e As EventArgs)
+    Private Sub OnChargeDetailTwoClick(sender As Object, e As EventArgs) Handles ChargeDetailTwoButton.Click
         상점충전_세부내역_보기(CStr(2))
     End Sub
 
-    Private Sub OnChargeDetailOneClick(sender As Object, e As EventArgs)
+    Private Sub OnChargeDetailOneClick(sender As Object, e As EventArgs) Handles ChargeDetailOneButton.Click
         상점충전_세부내역_보기(CStr(1))
     End Sub
 

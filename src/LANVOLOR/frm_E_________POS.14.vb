@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnSettlementViewClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSettlementViewClick(ByVal sender As Object, ByVal e As EventArgs) Handles SettlementViewButton.Click
         t일별월별_정산내역보기()
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         dbg카드결제내역size조정()
     End Sub
 
-    Private Sub OnCouponHistoryClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCouponHistoryClick(ByVal sender As Object, ByVal e As EventArgs) Handles CouponHistoryButton.Click
         쿠폰_결재내역조회하기()
     End Sub
     Sub 쿠폰_결재내역조회하기()

@@ -315,7 +315,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         DataAccess.Connections.SqlConnections.Database.CloseReader(conn, reader)
     End Sub
 
-    Private Sub OnNoticeCheckRequested(sender As Object, e As EventArgs)
+    Private Sub OnNoticeCheckRequested(sender As Object, e As EventArgs) Handles NoticeCheckButton.Click
         공지확인하기()
         공지사항일괄읽기()
     End Sub

@@ -228,7 +228,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Lets pending messages run so the cleared grids repaint right away.
         Application.DoEvents()
     End Sub
-    Private Sub OnDetailClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDetailClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailButton.Click
         상점충전_세부내역_보기(0)
     End Sub
 

@@ -510,7 +510,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnStatisticsClick(sender As Object, e As EventArgs)
+    Private Sub OnStatisticsClick(sender As Object, e As EventArgs) Handles StatisticsButton.Click
         통계보기1()
     End Sub
 End Class

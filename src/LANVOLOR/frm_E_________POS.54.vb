@@ -228,7 +228,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnDelayMenuItemClick(sender As Object, e As EventArgs)
+    Private Sub OnDelayMenuItemClick(sender As Object, e As EventArgs) Handles DelayMenuItem1.Click, DelayMenuItem2.Click, DelayMenuItem3.Click, DelayMenuItem4.Click, DelayMenuItem5.Click, DelayMenuItem6.Click, DelayMenuItem7.Click, DelayMenuItem8.Click, DelayMenuItem9.Click
 
 
         SessionState.ChangeConfirmed = False

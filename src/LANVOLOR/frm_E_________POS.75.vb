@@ -236,6 +236,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetPhoneMaskBox().Text = 텍스트확인용시간
             GetPhoneTextBox().Text = 텍스트확인용시간
             GetAmountTextBox2().Text = 텍스트확인용시간
+            IdleTimer.Start()
 
             전표_접수내역다시보기_20170720()
             전표_비교할접수내역읽어오기_20170720(0)

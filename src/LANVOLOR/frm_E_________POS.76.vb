@@ -225,7 +225,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End With
 
     End Sub
-    Private Sub OnMarqueeTick(sender As Object, e As EventArgs)
+    Private Sub OnMarqueeTick(sender As Object, e As EventArgs) Handles MarqueeTickTimer.Tick
         ' One-shot: the timer is stopped first, so the layout is restored only once per start.
         GetRefreshTimer().Stop()
         GetToolbarPanel().Visible = True

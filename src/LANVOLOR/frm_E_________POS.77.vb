@@ -24,7 +24,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private SavedXCoordinate As String
     Private SavedYCoordinate As String
 
-    Private Sub OnBannerTick(sender As Object, e As EventArgs)
+    Private Sub OnBannerTick(sender As Object, e As EventArgs) Handles BannerTimer.Tick
         배너공지_읽어오기()
     End Sub
 

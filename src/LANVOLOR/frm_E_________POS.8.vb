@@ -137,7 +137,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         공개갯수확인하기()
     End Sub
 
-    Private Sub OnNoticeTimerTick3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNoticeTimerTick3(ByVal sender As Object, ByVal e As System.EventArgs) Handles NoticeTimer3.Tick
 
         AutoSaveTimer.Stop()
         If MainTabs.SelectedIndex = 2 Then

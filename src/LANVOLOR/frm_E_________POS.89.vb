@@ -34,7 +34,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub ChargeHistoryClick(sender As Object, e As EventArgs)
+    Private Sub ChargeHistoryClick(sender As Object, e As EventArgs) Handles ChargeHistoryButton.Click
 
         Frm_상점충전내역보기_20250304.ShowDialog()
 

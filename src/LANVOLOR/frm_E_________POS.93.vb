@@ -257,7 +257,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetTitleLabel3().Text = Format(L_가상계좌_상점현재잔액, "###,###,###,###")
     End Sub
 
-    Private Sub OpenRemittanceConfirmDialog(sender As Object, e As EventArgs)
+    Private Sub OpenRemittanceConfirmDialog(sender As Object, e As EventArgs) Handles RemittanceConfirmButton.Click
         ' The dialog is modal, so this handler returns only after it closes.
         Frm_송금확인_임시_20250912.ShowDialog()
     End Sub

@@ -1869,7 +1869,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetRefreshTimer() As System.Windows.Forms.Timer
-        Return RefreshTimer
+        Return MarqueeTickTimer
     End Function
 
     Friend Function GetRefreshTimer2() As System.Windows.Forms.Timer

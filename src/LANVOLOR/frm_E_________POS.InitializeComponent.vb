@@ -205,6 +205,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetMapPictureBox = New System.Windows.Forms.PictureBox()
         Me.GetMapTab2 = New System.Windows.Forms.TabPage()
         Me.GetPrintPictureBox2 = New System.Windows.Forms.PictureBox()
+        Me.RemittanceConfirmButton = New System.Windows.Forms.Button()
+        Me.ChargeHistoryButton = New System.Windows.Forms.Button()
+        Me.DetailButton = New System.Windows.Forms.Button()
+        Me.ChargeDetailOneButton = New System.Windows.Forms.Button()
+        Me.ChargeDetailTwoButton = New System.Windows.Forms.Button()
         Me.GetStoreComboBox2 = New System.Windows.Forms.ComboBox()
         Me.GetItemsGrid4 = New System.Windows.Forms.DataGridView()
         Me.GetTotalsGrid = New System.Windows.Forms.DataGridView()
@@ -260,6 +265,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.rbtn_입고요청없음 = New System.Windows.Forms.RadioButton()
         Me.rbtn_입고요청있음 = New System.Windows.Forms.RadioButton()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
+        Me.NoticeCheckButton = New System.Windows.Forms.Button()
+        Me.NoticeRefreshButton = New System.Windows.Forms.Button()
         Me.Panel8 = New System.Windows.Forms.Panel()
         Me.CloseButton4 = New System.Windows.Forms.Button()
         Me.CategoryComboBox = New System.Windows.Forms.ComboBox()
@@ -479,12 +486,14 @@ Partial Class frm_E상점주문지도포함_POS
         Me.PrintButton8 = New System.Windows.Forms.Button()
         Me.ReportRadio = New System.Windows.Forms.RadioButton()
         Me.DetailTab2 = New System.Windows.Forms.TabPage()
+        Me.SettlementViewButton = New System.Windows.Forms.Button()
         Me.DetailPanel = New System.Windows.Forms.Panel()
         Me.SummaryPanel2 = New System.Windows.Forms.Panel()
         Me.TitleLabel5 = New System.Windows.Forms.Label()
         Me.HeaderPanel5 = New System.Windows.Forms.Panel()
         Me.FooterPanel7 = New System.Windows.Forms.Panel()
         Me.ContentPanel6 = New System.Windows.Forms.Panel()
+        Me.StatisticsButton = New System.Windows.Forms.Button()
         Me.OrderGrid5 = New System.Windows.Forms.DataGridView()
         Me.SummaryLabel = New System.Windows.Forms.Label()
         Me.TotalLabel7 = New System.Windows.Forms.Label()
@@ -553,6 +562,16 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SubmitButton = New System.Windows.Forms.Button()
         Me.RowMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.RowMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.DelayMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem8 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DelayMenuItem9 = New System.Windows.Forms.ToolStripMenuItem()
         Me.CodeColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.NameColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.QuantityColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -1061,6 +1080,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.InfoLabel12 = New System.Windows.Forms.Label()
         Me.InfoLabel13 = New System.Windows.Forms.Label()
         Me.IntegratedManagerButton = New System.Windows.Forms.Button()
+        Me.CouponHistoryButton = New System.Windows.Forms.Button()
         Me.RefreshInfoButton = New System.Windows.Forms.Button()
         Me.btn_backtop = New System.Windows.Forms.Button()
         Me.maskstockdate = New System.Windows.Forms.MaskedTextBox()
@@ -1230,6 +1250,10 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ReloadTimer = New System.Windows.Forms.Timer(Me.components)
         Me.StatusLabel8 = New System.Windows.Forms.Label()
         Me.IdleTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.BannerTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.NoticeRefreshTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.MarqueeTickTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.NoticeTimer3 = New System.Windows.Forms.Timer(Me.components)
         Me.AmountTextBox = New System.Windows.Forms.MaskedTextBox()
         Me.FooterPanel8 = New System.Windows.Forms.Panel()
         Me.TaxCheckBox4 = New System.Windows.Forms.CheckBox()
@@ -2011,6 +2035,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.최초조사, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.GetSummaryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.RowMenu.SuspendLayout()
+        Me.DelayMenu.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.GridMenu.SuspendLayout()
         Me.MainTabPage.SuspendLayout()
@@ -3778,6 +3803,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetMapTab2.Controls.Add(Me.GetStoreComboBox2)
         Me.GetMapTab2.Controls.Add(Me.GetItemsGrid4)
         Me.GetMapTab2.Controls.Add(Me.GetTotalsGrid)
+        Me.GetMapTab2.Controls.Add(Me.RemittanceConfirmButton)
+        Me.GetMapTab2.Controls.Add(Me.ChargeHistoryButton)
+        Me.GetMapTab2.Controls.Add(Me.DetailButton)
+        Me.GetMapTab2.Controls.Add(Me.ChargeDetailOneButton)
+        Me.GetMapTab2.Controls.Add(Me.ChargeDetailTwoButton)
         Me.GetMapTab2.AutoScroll = True
         Me.GetMapTab2.Location = New System.Drawing.Point(4, 22)
         Me.GetMapTab2.Name = "GetMapTab2"
@@ -3819,6 +3849,51 @@ Partial Class frm_E상점주문지도포함_POS
         Me.GetTotalsGrid.Name = "GetTotalsGrid"
         Me.GetTotalsGrid.Size = New System.Drawing.Size(480, 160)
         Me.GetTotalsGrid.TabIndex = 7
+        '
+        'RemittanceConfirmButton
+        '
+        Me.RemittanceConfirmButton.Location = New System.Drawing.Point(3, 49)
+        Me.RemittanceConfirmButton.Name = "RemittanceConfirmButton"
+        Me.RemittanceConfirmButton.Size = New System.Drawing.Size(90, 30)
+        Me.RemittanceConfirmButton.TabIndex = 8
+        Me.RemittanceConfirmButton.Text = "RemittanceConfirmButton"
+        Me.RemittanceConfirmButton.UseVisualStyleBackColor = True
+        '
+        'ChargeHistoryButton
+        '
+        Me.ChargeHistoryButton.Location = New System.Drawing.Point(96, 49)
+        Me.ChargeHistoryButton.Name = "ChargeHistoryButton"
+        Me.ChargeHistoryButton.Size = New System.Drawing.Size(90, 30)
+        Me.ChargeHistoryButton.TabIndex = 9
+        Me.ChargeHistoryButton.Text = "ChargeHistoryButton"
+        Me.ChargeHistoryButton.UseVisualStyleBackColor = True
+        '
+        'DetailButton
+        '
+        Me.DetailButton.Location = New System.Drawing.Point(189, 49)
+        Me.DetailButton.Name = "DetailButton"
+        Me.DetailButton.Size = New System.Drawing.Size(90, 30)
+        Me.DetailButton.TabIndex = 10
+        Me.DetailButton.Text = "DetailButton"
+        Me.DetailButton.UseVisualStyleBackColor = True
+        '
+        'ChargeDetailOneButton
+        '
+        Me.ChargeDetailOneButton.Location = New System.Drawing.Point(282, 49)
+        Me.ChargeDetailOneButton.Name = "ChargeDetailOneButton"
+        Me.ChargeDetailOneButton.Size = New System.Drawing.Size(90, 30)
+        Me.ChargeDetailOneButton.TabIndex = 11
+        Me.ChargeDetailOneButton.Text = "ChargeDetailOneButton"
+        Me.ChargeDetailOneButton.UseVisualStyleBackColor = True
+        '
+        'ChargeDetailTwoButton
+        '
+        Me.ChargeDetailTwoButton.Location = New System.Drawing.Point(3, 82)
+        Me.ChargeDetailTwoButton.Name = "ChargeDetailTwoButton"
+        Me.ChargeDetailTwoButton.Size = New System.Drawing.Size(90, 30)
+        Me.ChargeDetailTwoButton.TabIndex = 12
+        Me.ChargeDetailTwoButton.Text = "ChargeDetailTwoButton"
+        Me.ChargeDetailTwoButton.UseVisualStyleBackColor = True
         '
         'GetItemsTab
         '
@@ -4264,6 +4339,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage3.Controls.Add(Me.SidePanel3)
         Me.TabPage3.Controls.Add(Me.ToolButtonPicture)
         Me.TabPage3.Controls.Add(Me.최초조사)
+        Me.TabPage3.Controls.Add(Me.NoticeCheckButton)
+        Me.TabPage3.Controls.Add(Me.NoticeRefreshButton)
         Me.TabPage3.AutoScroll = True
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
@@ -6196,6 +6273,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ReportRadio
         '
+        Me.ReportRadio.ContextMenuStrip = Me.DelayMenu
         Me.ReportRadio.Location = New System.Drawing.Point(322, 20)
         Me.ReportRadio.Name = "ReportRadio"
         Me.ReportRadio.Size = New System.Drawing.Size(110, 20)
@@ -6208,6 +6286,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.DetailTab2.Controls.Add(Me.OptionsGroupBox)
         Me.DetailTab2.Controls.Add(Me.DetailPanel)
         Me.DetailTab2.Controls.Add(Me.SummaryPanel2)
+        Me.DetailTab2.Controls.Add(Me.SettlementViewButton)
         Me.DetailTab2.AutoScroll = True
         Me.DetailTab2.Location = New System.Drawing.Point(4, 22)
         Me.DetailTab2.Name = "DetailTab2"
@@ -6229,6 +6308,15 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SummaryPanel2.Name = "SummaryPanel2"
         Me.SummaryPanel2.Size = New System.Drawing.Size(103, 53)
         Me.SummaryPanel2.TabIndex = 2
+        '
+        'SettlementViewButton
+        '
+        Me.SettlementViewButton.Location = New System.Drawing.Point(653, 3)
+        Me.SettlementViewButton.Name = "SettlementViewButton"
+        Me.SettlementViewButton.Size = New System.Drawing.Size(90, 30)
+        Me.SettlementViewButton.TabIndex = 3
+        Me.SettlementViewButton.Text = "SettlementViewButton"
+        Me.SettlementViewButton.UseVisualStyleBackColor = True
         '
         'TitleLabel5
         '
@@ -6269,6 +6357,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ContentPanel6.Controls.Add(Me.CancelButton13)
         Me.ContentPanel6.Controls.Add(Me.MessageLabel)
         Me.ContentPanel6.Controls.Add(Me.SearchTextBox2)
+        Me.ContentPanel6.Controls.Add(Me.StatisticsButton)
         Me.ContentPanel6.Location = New System.Drawing.Point(218, 3)
         Me.ContentPanel6.Name = "ContentPanel6"
         Me.ContentPanel6.Size = New System.Drawing.Size(518, 255)
@@ -6407,6 +6496,15 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SearchTextBox2.Name = "SearchTextBox2"
         Me.SearchTextBox2.Size = New System.Drawing.Size(120, 21)
         Me.SearchTextBox2.TabIndex = 13
+        '
+        'StatisticsButton
+        '
+        Me.StatisticsButton.Location = New System.Drawing.Point(322, 222)
+        Me.StatisticsButton.Name = "StatisticsButton"
+        Me.StatisticsButton.Size = New System.Drawing.Size(90, 30)
+        Me.StatisticsButton.TabIndex = 14
+        Me.StatisticsButton.Text = "StatisticsButton"
+        Me.StatisticsButton.UseVisualStyleBackColor = True
         '
         'AutoSaveTimer2
         '
@@ -6807,6 +6905,66 @@ Partial Class frm_E상점주문지도포함_POS
         Me.RowMenuItem.Name = "RowMenuItem"
         Me.RowMenuItem.Size = New System.Drawing.Size(180, 22)
         Me.RowMenuItem.Text = "RowMenuItem"
+        '
+        'DelayMenu
+        '
+        Me.DelayMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DelayMenuItem1, Me.DelayMenuItem2, Me.DelayMenuItem3, Me.DelayMenuItem4, Me.DelayMenuItem5, Me.DelayMenuItem6, Me.DelayMenuItem7, Me.DelayMenuItem8, Me.DelayMenuItem9})
+        Me.DelayMenu.Name = "DelayMenu"
+        Me.DelayMenu.Size = New System.Drawing.Size(181, 202)
+        '
+        'DelayMenuItem1
+        '
+        Me.DelayMenuItem1.Name = "DelayMenuItem1"
+        Me.DelayMenuItem1.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem1.Text = "30초 알림"
+        '
+        'DelayMenuItem2
+        '
+        Me.DelayMenuItem2.Name = "DelayMenuItem2"
+        Me.DelayMenuItem2.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem2.Text = "1분 00초 알림"
+        '
+        'DelayMenuItem3
+        '
+        Me.DelayMenuItem3.Name = "DelayMenuItem3"
+        Me.DelayMenuItem3.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem3.Text = "1분 30초 알림"
+        '
+        'DelayMenuItem4
+        '
+        Me.DelayMenuItem4.Name = "DelayMenuItem4"
+        Me.DelayMenuItem4.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem4.Text = "2분 00초 알림"
+        '
+        'DelayMenuItem5
+        '
+        Me.DelayMenuItem5.Name = "DelayMenuItem5"
+        Me.DelayMenuItem5.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem5.Text = "2분 30초 알림"
+        '
+        'DelayMenuItem6
+        '
+        Me.DelayMenuItem6.Name = "DelayMenuItem6"
+        Me.DelayMenuItem6.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem6.Text = "3분 00초 알림"
+        '
+        'DelayMenuItem7
+        '
+        Me.DelayMenuItem7.Name = "DelayMenuItem7"
+        Me.DelayMenuItem7.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem7.Text = "3분 30초 알림"
+        '
+        'DelayMenuItem8
+        '
+        Me.DelayMenuItem8.Name = "DelayMenuItem8"
+        Me.DelayMenuItem8.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem8.Text = "4분 00초 알림"
+        '
+        'DelayMenuItem9
+        '
+        Me.DelayMenuItem9.Name = "DelayMenuItem9"
+        Me.DelayMenuItem9.Size = New System.Drawing.Size(180, 22)
+        Me.DelayMenuItem9.Text = "4분 30초 알림"
         '
         'CodeColumn7
         '
@@ -10756,6 +10914,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.InfoLabel12)
         Me.MapTabPage.Controls.Add(Me.InfoLabel13)
         Me.MapTabPage.Controls.Add(Me.IntegratedManagerButton)
+        Me.MapTabPage.Controls.Add(Me.CouponHistoryButton)
         Me.MapTabPage.Controls.Add(Me.RefreshInfoButton)
         Me.MapTabPage.Controls.Add(Me.TabControl_allorder)
         Me.MapTabPage.Controls.Add(Me.groupBox)
@@ -10814,6 +10973,15 @@ Partial Class frm_E상점주문지도포함_POS
         Me.IntegratedManagerButton.TabIndex = 70
         Me.IntegratedManagerButton.Text = "IntegratedManagerButton"
         Me.IntegratedManagerButton.UseVisualStyleBackColor = True
+        '
+        'CouponHistoryButton
+        '
+        Me.CouponHistoryButton.Location = New System.Drawing.Point(1016, 224)
+        Me.CouponHistoryButton.Name = "CouponHistoryButton"
+        Me.CouponHistoryButton.Size = New System.Drawing.Size(90, 30)
+        Me.CouponHistoryButton.TabIndex = 82
+        Me.CouponHistoryButton.Text = "CouponHistoryButton"
+        Me.CouponHistoryButton.UseVisualStyleBackColor = True
         '
         'RefreshInfoButton
         '
@@ -12220,7 +12388,24 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'IdleTimer
         '
-        Me.IdleTimer.Enabled = True
+        '
+        'BannerTimer
+        '
+        Me.BannerTimer.Enabled = True
+        Me.BannerTimer.Interval = 60000
+        '
+        'NoticeRefreshTimer
+        '
+        Me.NoticeRefreshTimer.Enabled = True
+        Me.NoticeRefreshTimer.Interval = 60000
+        '
+        'MarqueeTickTimer
+        '
+        '
+        'NoticeTimer3
+        '
+        Me.NoticeTimer3.Enabled = True
+        Me.NoticeTimer3.Interval = 60000
         '
         'AmountTextBox
         '
@@ -15396,6 +15581,24 @@ Partial Class frm_E상점주문지도포함_POS
         Me.최초조사.Size = New System.Drawing.Size(480, 160)
         Me.최초조사.TabIndex = 26
         '
+        'NoticeCheckButton
+        '
+        Me.NoticeCheckButton.Location = New System.Drawing.Point(3, 3)
+        Me.NoticeCheckButton.Name = "NoticeCheckButton"
+        Me.NoticeCheckButton.Size = New System.Drawing.Size(90, 30)
+        Me.NoticeCheckButton.TabIndex = 27
+        Me.NoticeCheckButton.Text = "NoticeCheckButton"
+        Me.NoticeCheckButton.UseVisualStyleBackColor = True
+        '
+        'NoticeRefreshButton
+        '
+        Me.NoticeRefreshButton.Location = New System.Drawing.Point(96, 3)
+        Me.NoticeRefreshButton.Name = "NoticeRefreshButton"
+        Me.NoticeRefreshButton.Size = New System.Drawing.Size(90, 30)
+        Me.NoticeRefreshButton.TabIndex = 28
+        Me.NoticeRefreshButton.Text = "NoticeRefreshButton"
+        Me.NoticeRefreshButton.UseVisualStyleBackColor = True
+        '
         'GetSummaryGrid
         '
         Me.GetSummaryGrid.AllowUserToAddRows = False
@@ -15820,6 +16023,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ItemsGrid2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.GetSummaryGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.RowMenu.ResumeLayout(False)
+        Me.DelayMenu.ResumeLayout(False)
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.GridMenu.ResumeLayout(False)
         Me.전화검색_패널.ResumeLayout(False)
@@ -16004,6 +16208,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents AmountTextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents AutoPrintCheck As System.Windows.Forms.CheckBox
     Friend WithEvents BackButton As System.Windows.Forms.Button
+    Friend WithEvents BannerTimer As System.Windows.Forms.Timer
     Friend WithEvents btn_F11_Black As System.Windows.Forms.Button
     Friend WithEvents btn_목적지없이이동 As System.Windows.Forms.Button
     Friend WithEvents BTN_중앙아래 As System.Windows.Forms.Button
@@ -16036,6 +16241,9 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents CashRadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents cbo검색_상태 As System.Windows.Forms.ComboBox
     Friend WithEvents ChannelRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ChargeDetailOneButton As System.Windows.Forms.Button
+    Friend WithEvents ChargeDetailTwoButton As System.Windows.Forms.Button
+    Friend WithEvents ChargeHistoryButton As System.Windows.Forms.Button
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents ChequeRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents chk_출발지전화번호검색여부 As System.Windows.Forms.CheckBox
@@ -16049,6 +16257,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents CopyDefaultImage As System.Windows.Forms.PictureBox
     Friend WithEvents CopyHoverImage As System.Windows.Forms.PictureBox
     Friend WithEvents CopyPressedImage As System.Windows.Forms.PictureBox
+    Friend WithEvents CouponHistoryButton As System.Windows.Forms.Button
     Friend WithEvents CouponMonthBox As System.Windows.Forms.TextBox
     Friend WithEvents CouponSummaryGrid As System.Windows.Forms.DataGridView
     Friend WithEvents CreditRadio As System.Windows.Forms.RadioButton
@@ -16064,9 +16273,20 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents DBG_동List As System.Windows.Forms.DataGridView
     Friend WithEvents dbg선택합계 As System.Windows.Forms.DataGridView
     Friend WithEvents DefaultAppButton As System.Windows.Forms.Button
+    Friend WithEvents DelayMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DelayMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelayMenuItem9 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DeliveryFeeBox As System.Windows.Forms.TextBox
     Friend WithEvents DeliveryGrid As System.Windows.Forms.DataGridView
     Friend WithEvents DeliveryOptionsPanel As System.Windows.Forms.Panel
+    Friend WithEvents DetailButton As System.Windows.Forms.Button
     Friend WithEvents DetailPanel2 As System.Windows.Forms.Panel
     Friend WithEvents dgrdList5 As System.Windows.Forms.DataGridView
     Friend WithEvents Dgv_S출력 As System.Windows.Forms.DataGridView
@@ -16139,6 +16359,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents MapToggleButton As System.Windows.Forms.Button
     ' Not WithEvents: the implicit _MarqueeLabel would clash with the field _marqueeLabel (frm_E_________POS.77.vb).
     Friend MarqueeLabel As System.Windows.Forms.Label
+    Friend WithEvents MarqueeTickTimer As System.Windows.Forms.Timer
     Friend WithEvents MemoTextBox As System.Windows.Forms.TextBox
     Friend WithEvents MenuItem3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem4 As System.Windows.Forms.ToolStripMenuItem
@@ -16152,6 +16373,10 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents NextButton5 As System.Windows.Forms.Button
     Friend WithEvents NinthButton2 As System.Windows.Forms.Button
     Friend WithEvents NoticeBox As System.Windows.Forms.TextBox
+    Friend WithEvents NoticeCheckButton As System.Windows.Forms.Button
+    Friend WithEvents NoticeRefreshButton As System.Windows.Forms.Button
+    Friend WithEvents NoticeRefreshTimer As System.Windows.Forms.Timer
+    Friend WithEvents NoticeTimer3 As System.Windows.Forms.Timer
     Friend WithEvents NumberInput As NumberInputControl.NumberInput
     Friend WithEvents OrderBadgeLabel As System.Windows.Forms.Label
     Friend WithEvents OrderButtonPicture As System.Windows.Forms.PictureBox
@@ -16217,6 +16442,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents RefundButton2 As System.Windows.Forms.Button
     Friend WithEvents RegionInput As TextBoxHint
     Friend WithEvents RegionInputBox As System.Windows.Forms.TextBox
+    Friend WithEvents RemittanceConfirmButton As System.Windows.Forms.Button
     Friend WithEvents ReservationGrid As System.Windows.Forms.DataGridView
     Friend WithEvents RiderGrid As System.Windows.Forms.DataGridView
     Friend WithEvents RouteButton As System.Windows.Forms.Button
@@ -16235,11 +16461,13 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents SelectedOrderGrid As System.Windows.Forms.DataGridView
     Friend WithEvents SequenceFilterCombo As System.Windows.Forms.ComboBox
     Friend WithEvents SerialStatusLabel As System.Windows.Forms.Label
+    Friend WithEvents SettlementViewButton As System.Windows.Forms.Button
     Friend WithEvents ShortcutButton52 As System.Windows.Forms.Button
     Friend WithEvents ShowMemoCheck As System.Windows.Forms.CheckBox
     Friend WithEvents SidePanel3 As System.Windows.Forms.Panel
     Friend WithEvents SlipGrid As System.Windows.Forms.DataGridView
     Friend WithEvents StaffMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatisticsButton As System.Windows.Forms.Button
     Friend WithEvents StatusGrid As System.Windows.Forms.DataGridView
     Friend WithEvents StoreGrid As System.Windows.Forms.DataGridView
     Friend WithEvents storeOrderGrid As System.Windows.Forms.DataGridView
