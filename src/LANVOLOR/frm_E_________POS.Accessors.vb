@@ -119,7 +119,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Return amountRadio
     End Function
 
-    Friend Function GetAmountTextBox2() As System.Windows.Forms.TextBox
+    Friend Function GetAmountTextBox2() As System.Windows.Forms.MaskedTextBox
         Return AmountTextBox2
     End Function
 
@@ -1535,7 +1535,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Return PhoneNumberBox
     End Function
 
-    Friend Function GetPhoneTextBox() As System.Windows.Forms.TextBox
+    Friend Function GetPhoneTextBox() As System.Windows.Forms.MaskedTextBox
         Return PhoneTextBox
     End Function
 

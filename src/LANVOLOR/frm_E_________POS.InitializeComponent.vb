@@ -1362,7 +1362,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.AddressSearchBox = New LANVOLOR.TextBoxHint()
         Me.AddressSearchPanel = New System.Windows.Forms.Panel()
         Me.AmountMaskBox = New System.Windows.Forms.MaskedTextBox()
-        Me.AmountTextBox2 = New System.Windows.Forms.TextBox()
+        Me.AmountTextBox2 = New System.Windows.Forms.MaskedTextBox()
         Me.AutoPrintCheck = New System.Windows.Forms.CheckBox()
         Me.BackButton = New System.Windows.Forms.Button()
         Me.btn_F11_Black = New System.Windows.Forms.Button()
@@ -1535,7 +1535,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.PaymentGrid2 = New System.Windows.Forms.DataGridView()
         Me.PhoneInput2 = New LANVOLOR.InputTel()
         Me.PhoneNumberBox = New System.Windows.Forms.TextBox()
-        Me.PhoneTextBox = New System.Windows.Forms.TextBox()
+        Me.PhoneTextBox = New System.Windows.Forms.MaskedTextBox()
         Me.Pic_공지사항접수배경2_최소컨트롤 = New System.Windows.Forms.PictureBox()
         Me.Pic_공지사항접수배경2_최소컨트롤_타고옴 = New System.Windows.Forms.PictureBox()
         Me.Pic_설정관리 = New System.Windows.Forms.PictureBox()
@@ -13133,6 +13133,7 @@ Partial Class frm_E상점주문지도포함_POS
         'AmountTextBox2
         '
         Me.AmountTextBox2.Location = New System.Drawing.Point(899, 59)
+        Me.AmountTextBox2.Mask = "0000-00-00"
         Me.AmountTextBox2.Name = "AmountTextBox2"
         Me.AmountTextBox2.Size = New System.Drawing.Size(120, 21)
         Me.AmountTextBox2.TabIndex = 8
@@ -14615,6 +14616,7 @@ Partial Class frm_E상점주문지도포함_POS
         'PhoneTextBox
         '
         Me.PhoneTextBox.Location = New System.Drawing.Point(3, 805)
+        Me.PhoneTextBox.Mask = "0000-00-00"
         Me.PhoneTextBox.Name = "PhoneTextBox"
         Me.PhoneTextBox.Size = New System.Drawing.Size(120, 21)
         Me.PhoneTextBox.TabIndex = 19
@@ -16205,7 +16207,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents AddressSearchBox As TextBoxHint
     Friend WithEvents AddressSearchPanel As System.Windows.Forms.Panel
     Friend WithEvents AmountMaskBox As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents AmountTextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents AmountTextBox2 As System.Windows.Forms.MaskedTextBox
     Friend WithEvents AutoPrintCheck As System.Windows.Forms.CheckBox
     Friend WithEvents BackButton As System.Windows.Forms.Button
     Friend WithEvents BannerTimer As System.Windows.Forms.Timer
@@ -16400,7 +16402,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents PaymentGrid2 As System.Windows.Forms.DataGridView
     Friend WithEvents PhoneInput2 As InputTel
     Friend WithEvents PhoneNumberBox As System.Windows.Forms.TextBox
-    Friend WithEvents PhoneTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PhoneTextBox As System.Windows.Forms.MaskedTextBox
     Friend WithEvents Pic_공지사항접수배경2_최소컨트롤 As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_공지사항접수배경2_최소컨트롤_타고옴 As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_설정관리 As System.Windows.Forms.PictureBox

@@ -1,0 +1,106 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports LANVOLOR
+Imports Monitoring
+
+''' <summary>
+''' The controls and timers of the order screen that start its money (P12), statistics (P13),
+''' notice (P14) and store-status (P9) dialogs and reads, used the way a user or the screen's
+''' start uses them.
+''' </summary>
+<Collection("program")>
+Public Class MoneyStatsNoticeControlTests
+
+    ''' <summary>
+    ''' Runs the action while a timer lists the modal windows it opens (by class) and closes each,
+    ''' after look has seen it.
+    ''' </summary>
+    Private Shared Function Opened(action As Action, Optional look As Action(Of Form) = Nothing) As List(Of String)
+        Dim names As New List(Of String)
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                        names.Add(box.GetType().Name)
+                                        If look IsNot Nothing Then look(box)
+                                        box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            action()
+        Finally
+            closer.Dispose()
+        End Try
+        Return names
+    End Function
+
+    ''' <summary>A click as the user makes it, on a button whose tab is not the one in front.</summary>
+    Private Shared Sub Click(button As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub RemittanceCheckAndChargeHistoryOpenFromTheirButtonsOnTheChargeTab()
+        UiThread.Run(Sub()
+            Dim main = LoginSteps.LogIn("5122", "e5122", "e5122pw")
+            LoginSteps.Execute("INSERT INTO LGT_IN_MONEY_0000 (sbc, sbc_Name, tr_Date, Time, Save_Money, IO_Flag) VALUES ('5122', '5122', @p0, '10:00:00', 30000, 'in')",
+                               Now.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture))
+
+            Assert.Equal({"Frm_송금확인_임시_20250912"}, Opened(Sub() Click(main.RemittanceConfirmButton)))
+
+            Dim total = ""
+            Assert.Equal({"Frm_상점충전내역보기_20250304"}, Opened(Sub() Click(main.ChargeHistoryButton),
+                                                              Sub(box) total = box.Controls.Find("lbl합계", True).Single().Text))
+            Assert.Equal("충전 1건, 합계 30,000원", total)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CouponHistoryButtonListsEveryDayOfTheChosenMonth()
+        UiThread.Run(Sub()
+            Dim main = LoginSteps.LogIn("5123", "e5123", "e5123pw")
+            main.DateTextBox.Text = "2026-11"
+            main.CouponMonthBox.Text = "2026-11-30"
+
+            LoginSteps.Answered(Sub() Click(main.CouponHistoryButton))
+
+            ' The month's total first, then its 30 days, none with a coupon use.
+            Assert.Equal(31, main.CouponSummaryGrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Assert.Equal("합계", main.CouponSummaryGrid.Rows(0).Cells(0).Value)
+            Assert.Equal(0, main.CouponSummaryGrid.Rows(0).Cells(1).Value)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TodaysNoticesAreListedOnceTheStartUpHasFilledTheNoticeDates()
+        UiThread.Run(Sub()
+            SessionState.gTALMETRA_Code = "TM"
+            SessionState.UserId = "e9001u"
+            ' From 0 to 7 o'clock the list starts at the very end of the day in the box, otherwise at its start.
+            Dim at = Now.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & If(Now.Hour <= 7, " 23:59:59.999", " 10:00:00")
+            LoginSteps.Execute("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('agency', @p0, 'TM\9001', 'open at noon', 0)", at)
+
+            Using screen As New OrderScreen()
+                OrderScreen.Pump(Function() screen.Form.OrderGrid4.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow), 5)
+
+                Assert.Equal("open at noon", CStr(screen.Form.OrderGrid4.Rows(0).Cells("u_message").Value))
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DelayMenuOfTheReservationOptionSetsTheChosenNoticeStep()
+        UiThread.Run(Sub()
+            Dim main = LoginSteps.LogIn("5124", "e5124", "e5124pw")
+            Dim field = Function(name As String) GetType(frm_E상점주문지도포함_POS).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            field("_deliveryMinutes").SetValue(main, 0)
+            main.ReportRadio.Checked = True
+
+            LoginSteps.Answered(Sub() main.ReportRadio.ContextMenuStrip.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "2분 00초 알림").PerformClick())
+
+            Assert.Equal(15, field("_delaySeconds").GetValue(main))
+            Assert.Equal(15, field("_deliveryMinutes").GetValue(main))
+            Assert.False(main.ReportRadio.Checked)
+        End Sub)
+    End Sub
+End Class
