@@ -80,11 +80,15 @@ Public Class MoneyStatsNoticeControlTests
             Dim at = Now.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & If(Now.Hour <= 7, " 23:59:59.999", " 10:00:00")
             LoginSteps.Execute("INSERT INTO notice (u_id, u_date1, u_code, u_message, b_yn) VALUES ('agency', @p0, 'TM\9001', 'open at noon', 0)", at)
 
-            Using screen As New OrderScreen()
-                OrderScreen.Pump(Function() screen.Form.OrderGrid4.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow), 5)
+            Dim main = LoginSteps.LogIn("9001", "e9001", "e9001pw")
+            ' No map to prepare, and the store's own number that the balance read waits for; Xvfb
+            ' has no window manager, so the shown screen is activated as a desktop does.
+            DeliveryConfig.ConnectionConfig.RetryCount = 0
+            SessionState.내아이디 = "1"
+            LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {EventArgs.Empty}))
+            LoginSteps.Answered(Sub() OrderScreen.Pump(Function() main.OrderGrid4.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow), 3))
 
-                Assert.Equal("open at noon", CStr(screen.Form.OrderGrid4.Rows(0).Cells("u_message").Value))
-            End Using
+            Assert.Equal("open at noon", CStr(main.OrderGrid4.Rows(0).Cells("u_message").Value))
         End Sub)
     End Sub
 
