@@ -1406,7 +1406,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.DetailPanel2 = New System.Windows.Forms.Panel()
         Me.dgrdList5 = New System.Windows.Forms.DataGridView()
         Me.Dgv_S출력 = New System.Windows.Forms.DataGridView()
-        Me.dgv_전표 = New System.Windows.Forms.DataGridView()
         Me.dgv접수내역 = New System.Windows.Forms.DataGridView()
         Me.DiscountButton2 = New System.Windows.Forms.Button()
         Me.DiscountButton3 = New System.Windows.Forms.Button()
@@ -1546,7 +1545,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ReceiptButton = New System.Windows.Forms.Button()
         Me.ReceiptGrid = New System.Windows.Forms.DataGridView()
         Me.ReceivedRadioButton = New System.Windows.Forms.RadioButton()
-        Me.ReceiveOverrun = New System.Windows.Forms.DataGridView()
+        Me.ReceiveOverrun = Me.OrderListGrid
         Me.RecentOrderGrid = New System.Windows.Forms.DataGridView()
         Me.RefreshTimer5 = New System.Windows.Forms.Timer(Me.components)
         Me.RefundButton2 = New System.Windows.Forms.Button()
@@ -1575,10 +1574,11 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SidePanel3 = New System.Windows.Forms.Panel()
         Me.SlipGrid = Me.OrderListGrid
         Me.callGrid = Me.OrderListGrid
+        Me.dgv_전표 = Me.OrderListGrid
         Me.StaffMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusGrid = New System.Windows.Forms.DataGridView()
         Me.StoreGrid = New System.Windows.Forms.DataGridView()
-        Me.storeOrderGrid = New System.Windows.Forms.DataGridView()
+        Me.storeOrderGrid = Me.OrderListGrid
         Me.SubtotalLabel3 = New System.Windows.Forms.Label()
         Me.SubtotalLabel4 = New System.Windows.Forms.Label()
         Me.SummaryPanel5 = New System.Windows.Forms.Panel()
@@ -1952,7 +1952,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.DeliveryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgrdList5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Dgv_S출력, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.dgv_전표, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgv접수내역, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DispatchGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DriverGrid, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1996,14 +1995,12 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.pic진행콜_세로바, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pic판넬_소리_다니엘_배경, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ReceiptGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ReceiveOverrun, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RecentOrderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ReservationGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RiderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SelectedOrderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StoreGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.storeOrderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ToolButtonPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.접수내역리스트_SourceDataGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.최초조사, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -2463,8 +2460,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'LotColumn
         '
-        Me.LotColumn.HeaderText = "LotColumn"
-        Me.LotColumn.Name = "LotColumn"
+        Me.LotColumn.HeaderText = "상태"
+        Me.LotColumn.Name = "상태"
         '
         'ExpiryColumn
         '
@@ -2478,18 +2475,18 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CountColumn
         '
-        Me.CountColumn.HeaderText = "CountColumn"
-        Me.CountColumn.Name = "CountColumn"
+        Me.CountColumn.HeaderText = "순서"
+        Me.CountColumn.Name = "순서"
         '
         'ReturnColumn
         '
-        Me.ReturnColumn.HeaderText = "ReturnColumn"
-        Me.ReturnColumn.Name = "ReturnColumn"
+        Me.ReturnColumn.HeaderText = "마트고객번호"
+        Me.ReturnColumn.Name = "마트고객번호"
         '
         'ActionColumn
         '
-        Me.ActionColumn.HeaderText = "ActionColumn"
-        Me.ActionColumn.Name = "ActionColumn"
+        Me.ActionColumn.HeaderText = "번호"
+        Me.ActionColumn.Name = "번호"
         '
         'itemCodeColumn
         '
@@ -3038,18 +3035,18 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'codeColumn4
         '
-        Me.codeColumn4.HeaderText = "codeColumn4"
-        Me.codeColumn4.Name = "codeColumn4"
+        Me.codeColumn4.HeaderText = "nOrder"
+        Me.codeColumn4.Name = "nOrder"
         '
         'nameColumn5
         '
-        Me.nameColumn5.HeaderText = "nameColumn5"
-        Me.nameColumn5.Name = "nameColumn5"
+        Me.nameColumn5.HeaderText = "s_AN_평생Key"
+        Me.nameColumn5.Name = "s_AN_평생Key"
         '
         'quantityColumn5
         '
-        Me.quantityColumn5.HeaderText = "quantityColumn5"
-        Me.quantityColumn5.Name = "quantityColumn5"
+        Me.quantityColumn5.HeaderText = "마트상품고객매칭번호"
+        Me.quantityColumn5.Name = "마트상품고객매칭번호"
         '
         'unitPriceColumn2
         '
@@ -5348,7 +5345,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.Button52)
         Me.SecondTabPage.Controls.Add(Me.DetailPanel2)
         Me.SecondTabPage.Controls.Add(Me.Dgv_S출력)
-        Me.SecondTabPage.Controls.Add(Me.dgv_전표)
         Me.SecondTabPage.Controls.Add(Me.grd접수목록)
         Me.SecondTabPage.Controls.Add(Me.lbl빈차갯수)
         Me.SecondTabPage.Controls.Add(Me.lbl최종접수일자)
@@ -5366,7 +5362,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.pic적립오버)
         Me.SecondTabPage.Controls.Add(Me.pic진행콜_세로바)
         Me.SecondTabPage.Controls.Add(Me.pic판넬_소리_다니엘_배경)
-        Me.SecondTabPage.Controls.Add(Me.ReceiveOverrun)
         Me.SecondTabPage.Controls.Add(Me.TabControl1)
         Me.SecondTabPage.Controls.Add(Me.전화번호)
         Me.SecondTabPage.AutoScroll = True
@@ -10762,7 +10757,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.ItemButton)
         Me.MapTabPage.Controls.Add(Me.MapAddressBox)
         Me.MapTabPage.Controls.Add(Me.MemoTextBox)
-        Me.MapTabPage.Controls.Add(Me.storeOrderGrid)
         Me.MapTabPage.AutoScroll = True
         Me.MapTabPage.Location = New System.Drawing.Point(4, 22)
         Me.MapTabPage.Name = "MapTabPage"
@@ -13522,14 +13516,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Dgv_S출력.Size = New System.Drawing.Size(480, 160)
         Me.Dgv_S출력.TabIndex = 60
         '
-        'dgv_전표
-        '
-        Me.dgv_전표.AllowUserToAddRows = False
-        Me.dgv_전표.Location = New System.Drawing.Point(3, 476)
-        Me.dgv_전표.Name = "dgv_전표"
-        Me.dgv_전표.Size = New System.Drawing.Size(480, 160)
-        Me.dgv_전표.TabIndex = 61
-        '
         'dgv접수내역
         '
         Me.dgv접수내역.Location = New System.Drawing.Point(109, 678)
@@ -14262,9 +14248,10 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderListGrid
         '
         Me.OrderListGrid.AllowUserToAddRows = False
+        Me.OrderListGrid.AllowUserToOrderColumns = True
         Me.OrderListGrid.ContextMenuStrip = Me.ContextMenuStrip1
         Me.OrderListGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.자동접수, Me.지연, Me.시간})
+        Me.OrderListGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SupplierColumn, Me.BrandColumn, Me.ColorColumn, Me.SizeColumn, Me.LotColumn, Me.ExpiryColumn, Me.CategoryColumn, Me.CountColumn, Me.ReturnColumn, Me.ActionColumn, Me.codeColumn4, Me.nameColumn5, Me.quantityColumn5, Me.unitPriceColumn2, Me.amountColumn3, Me.자동접수, Me.지연, Me.시간, Me.Column8, Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column14, Me.Column15, Me.Column16, Me.Column17, Me.Column18, Me.Column19, Me.Column20, Me.Column21, Me.Column22, Me.Column23, Me.Column24, Me.Column25, Me.cSEQ, Me.Header1, Me.Header2, Me.Column26, Me.Column27, Me.Column28, Me.Column29, Me.Column30, Me.Column31, Me.Column32, Me.Column33, Me.Column34, Me.Column35})
         Me.OrderListGrid.Location = New System.Drawing.Point(3, 980)
         Me.OrderListGrid.Name = "OrderListGrid"
         Me.OrderListGrid.Size = New System.Drawing.Size(480, 160)
@@ -14706,15 +14693,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ReceivedRadioButton.Text = "ReceivedRadioButton"
         Me.ReceivedRadioButton.UseVisualStyleBackColor = True
         '
-        'ReceiveOverrun
-        '
-        Me.ReceiveOverrun.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cSEQ, Me.Header1, Me.Header2, Me.Column8, Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column14, Me.Column15, Me.Column16, Me.Column17, Me.Column18, Me.Column19, Me.Column20, Me.Column21, Me.Column22, Me.Column23, Me.Column24, Me.Column25, Me.Column26, Me.Column27, Me.Column28, Me.Column29, Me.Column30, Me.Column31, Me.Column32, Me.Column33, Me.Column34, Me.Column35})
-        Me.ReceiveOverrun.AllowUserToAddRows = False
-        Me.ReceiveOverrun.Location = New System.Drawing.Point(3, 682)
-        Me.ReceiveOverrun.Name = "ReceiveOverrun"
-        Me.ReceiveOverrun.Size = New System.Drawing.Size(480, 160)
-        Me.ReceiveOverrun.TabIndex = 79
-        '
         'Column35
         '
         Me.Column35.HeaderText = "Column35"
@@ -15102,14 +15080,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.StoreGrid.Size = New System.Drawing.Size(480, 160)
         Me.StoreGrid.TabIndex = 1
         '
-        'storeOrderGrid
-        '
-        Me.storeOrderGrid.AllowUserToAddRows = False
-        Me.storeOrderGrid.Location = New System.Drawing.Point(697, 702)
-        Me.storeOrderGrid.Name = "storeOrderGrid"
-        Me.storeOrderGrid.Size = New System.Drawing.Size(480, 160)
-        Me.storeOrderGrid.TabIndex = 81
-        '
         'SubtotalLabel3
         '
         Me.SubtotalLabel3.Location = New System.Drawing.Point(106, 3)
@@ -15408,14 +15378,12 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.최초조사, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.접수내역리스트_SourceDataGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ToolButtonPicture, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.storeOrderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StoreGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelectedOrderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RiderGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ReservationGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RecentOrderGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ReceiveOverrun, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ReceiptGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pic판넬_소리_다니엘_배경, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pic진행콜_세로바, System.ComponentModel.ISupportInitialize).EndInit()
@@ -15459,7 +15427,6 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.DriverGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DispatchGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgv접수내역, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.dgv_전표, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Dgv_S출력, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgrdList5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DeliveryGrid, System.ComponentModel.ISupportInitialize).EndInit()

@@ -26,8 +26,28 @@ Public Class SlipMenuTests
         Application.DoEvents()
     End Sub
 
+    ' A row as the list's query gives it (its SQL is hidden): the query's columns, in the list's
+    ' order, go to the list's source grid, and the list's fill copies them, by place, to the list.
+    Private Shared Sub QueryRow(f As frm_E상점주문지도포함_POS, values As Dictionary(Of String, String))
+        Dim t As New DataTable
+        For Each c As DataGridViewColumn In f.OrderListGrid.Columns
+            t.Columns.Add(c.Name)
+        Next
+        t.Columns.Add("끝")
+        Dim r = t.NewRow()
+        For Each v In values
+            r(v.Key) = v.Value
+        Next
+        t.Rows.Add(r)
+        f.접수내역리스트_SourceDataGrid.DataSource = t
+        f.전표_주문_1_접수내역_경과시간_주문수정_배달대행접수하기_표시하기_20230629()
+        f.OrderListGrid.CurrentCell = f.OrderListGrid.Rows(0).Cells("번호")
+        Raise(f.OrderListGrid, "OnCellClick", New DataGridViewCellEventArgs(f.OrderListGrid.CurrentCell.ColumnIndex, 0))
+        Application.DoEvents()
+    End Sub
+
     ' P7: a click on a stage-3 row opens the slip menu over the list with that stage's items (the
-    ' slip click runs on the same row), and the re-submission item copies the slip as a new one.
+    ' slip click runs on the same row), and the re-submission item copies that row's slip anew.
     <Fact>
     Public Sub ClickOnAnOrderRowOpensTheSlipMenuAndItsItemRuns()
         UiThread.Run(Sub()
@@ -36,10 +56,8 @@ Public Class SlipMenuTests
                 Bootstrap.Initializer.SecondCount = 1
                 LoginSteps.Execute("insert into tbl_ABClocation (GRP_CODE, call_No) values ('g1', 8801)")
                 LoginSteps.Execute("insert into tbl_ABCjunpyo (call_No, 주문구분, 도착지) values (8801, '배달', '역삼동 1')")
-                ListRows(f, {"번호", "순서", "상태", "마트고객번호"}, New Object() {"8801", "3", "배차", "m1"})
                 f.InputTextBox.Text = "문앞"
-                f.OrderListGrid.CurrentCell = f.OrderListGrid.Rows(0).Cells("번호")
-                Raise(f.OrderListGrid, "OnCellClick", New DataGridViewCellEventArgs(f.OrderListGrid.CurrentCell.ColumnIndex, 0))
+                QueryRow(f, New Dictionary(Of String, String) From {{"cSEQ", "12345"}, {"Header1", "배달"}, {"Header2", "8801"}, {"번호", "8801"}, {"순서", "3"}, {"상태", "배차"}, {"마트고객번호", "m1"}})
 
                 Assert.True(f.ContextMenuStrip1.Visible)
                 Assert.True(f.MenuItem3.Available)
@@ -47,10 +65,6 @@ Public Class SlipMenuTests
                 Assert.False(f.printMenuItem2.Available)
                 Assert.Equal("", f.InputTextBox.Text)
 
-                ' The re-submission reads the slip from the main grid.
-                f.ReceiveOverrun.Rows.Add()
-                f.ReceiveOverrun.Rows(0).SetValues("12345", "배달", "8801")
-                f.ReceiveOverrun.CurrentCell = f.ReceiveOverrun.Rows(0).Cells(0)
                 f.MenuItem3.PerformClick()
                 f.ContextMenuStrip1.Close()
 
@@ -58,6 +72,22 @@ Public Class SlipMenuTests
                     cn.Open()
                     Assert.Equal("역삼동 1", cmd.ExecuteScalar())
                 End Using
+            End Using
+        End Sub)
+    End Sub
+
+    ' P7: the cash/card items of the slip menu change the payment of the clicked row's order.
+    <Fact>
+    Public Sub PaymentItemChangesTheClickedOrder()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                QueryRow(f, New Dictionary(Of String, String) From {{"번호", "8802"}, {"순서", "3"}, {"상태", "1"}, {"마트고객번호", "m2"}, {"nOrder", "7702"}})
+                f.Mnu_Payment6.PerformClick()
+                f.ContextMenuStrip1.Close()
+
+                Assert.StartsWith(" update 콜센터배차  set S = 6 where N = ", Monitoring.SessionState.queryText)
+                Assert.EndsWith(" where N_원번호 = 7702", Monitoring.SessionState.queryText)
             End Using
         End Sub)
     End Sub
