@@ -37,7 +37,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         고객관리_수신전화_내역읽기()
     End Sub
 
-    Private Sub OnCustomerGridCellClick2(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub OnCustomerGridCellClick2(sender As Object, e As DataGridViewCellMouseEventArgs) Handles itemGrid.CellMouseDown
         If e.RowIndex >= 0 Then
             ' Setting CurrentCell first makes CurrentRow the clicked row, since a right-click does
             ' not move the current cell by itself.

@@ -61,21 +61,21 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
 
-        GetOrderGrid.DataSource = DS_전화기록내역
+        P_DataGridView1.DataSource = DS_전화기록내역
 
-        If GetOrderGrid.RowCount > 0 Then
+        If P_DataGridView1.RowCount > 0 Then
 
             ' Both display grids are sized to the source row count so that index k is valid in all
             ' three grids in the loop below.
-            ItemGrid.RowCount = GetOrderGrid.RowCount
-            GetItemsGrid.RowCount = GetOrderGrid.RowCount
+            ItemGrid.RowCount = P_DataGridView1.RowCount
+            GetItemsGrid.RowCount = P_DataGridView1.RowCount
 
-            If GetOrderGrid.Rows(_selectedRowIndex).Cells(5).Value = 0 Then
+            If P_DataGridView1.Rows(_selectedRowIndex).Cells(5).Value = 0 Then
 
                 ' Row 0 is the newest call because the query sorts by phone_DATE in descending
                 ' order.
-                _pendingPhoneNumber = GetOrderGrid.Rows(0).Cells(1).Value.ToString
-                SelectedCustomerId = (GetOrderGrid.Rows(0).Cells(6).Value)
+                _pendingPhoneNumber = P_DataGridView1.Rows(0).Cells(1).Value.ToString
+                SelectedCustomerId = (P_DataGridView1.Rows(0).Cells(6).Value)
 
 
             End If
@@ -84,24 +84,24 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
 
-            For k = 0 To GetOrderGrid.RowCount - 1
+            For k = 0 To P_DataGridView1.RowCount - 1
 
                 ' The numbering runs in reverse. With 100 rows, the newest row shows 100 and the
                 ' oldest shows 1.
-                ItemGrid().Rows(k).Cells(0).Value = GetOrderGrid.RowCount - k
-                GetItemsGrid().Rows(k).Cells(0).Value = GetOrderGrid.RowCount - k
+                ItemGrid().Rows(k).Cells(0).Value = P_DataGridView1.RowCount - k
+                GetItemsGrid().Rows(k).Cells(0).Value = P_DataGridView1.RowCount - k
 
-                SS순번 = Format(GetOrderGrid.Rows(k).Cells(0).Value, "00")
+                SS순번 = Format(P_DataGridView1.Rows(k).Cells(0).Value, "00")
                 ItemGrid().Rows(k).Cells(1).Value = SS순번
                 GetItemsGrid().Rows(k).Cells(1).Value = SS순번
-                ItemGrid().Rows(k).Cells(3).Value = GetOrderGrid.Rows(k).Cells(1).Value.ToString
-                GetItemsGrid().Rows(k).Cells(3).Value = GetOrderGrid.Rows(k).Cells(1).Value.ToString
-                ItemGrid().Rows(k).Cells(4).Value = GetOrderGrid.Rows(k).Cells(4).Value.ToString
-                GetItemsGrid().Rows(k).Cells(4).Value = GetOrderGrid.Rows(k).Cells(4).Value.ToString
+                ItemGrid().Rows(k).Cells(3).Value = P_DataGridView1.Rows(k).Cells(1).Value.ToString
+                GetItemsGrid().Rows(k).Cells(3).Value = P_DataGridView1.Rows(k).Cells(1).Value.ToString
+                ItemGrid().Rows(k).Cells(4).Value = P_DataGridView1.Rows(k).Cells(4).Value.ToString
+                GetItemsGrid().Rows(k).Cells(4).Value = P_DataGridView1.Rows(k).Cells(4).Value.ToString
 
                 ' A value above 0 in cell 3 marks the call as "신규 주문". Any other value shows "기존
                 ' 고객" in red.
-                If GetOrderGrid.Rows(k).Cells(3).Value > 0 Then
+                If P_DataGridView1.Rows(k).Cells(3).Value > 0 Then
 
 
                     ItemGrid().Rows(k).Cells(2).Value = "신규 주문"
@@ -115,13 +115,13 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
 
-                ItemGrid().Rows(k).Cells(5).Value = GetOrderGrid.Rows(k).Cells(6).Value
-                GetItemsGrid().Rows(k).Cells(5).Value = GetOrderGrid.Rows(k).Cells(6).Value
-                ItemGrid().Rows(k).Cells(6).Value = GetOrderGrid.Rows(k).Cells(5).Value
-                GetItemsGrid().Rows(k).Cells(6).Value = GetOrderGrid.Rows(k).Cells(5).Value
+                ItemGrid().Rows(k).Cells(5).Value = P_DataGridView1.Rows(k).Cells(6).Value
+                GetItemsGrid().Rows(k).Cells(5).Value = P_DataGridView1.Rows(k).Cells(6).Value
+                ItemGrid().Rows(k).Cells(6).Value = P_DataGridView1.Rows(k).Cells(5).Value
+                GetItemsGrid().Rows(k).Cells(6).Value = P_DataGridView1.Rows(k).Cells(5).Value
                 ' Rows kept from the previous load keep their old cell styles, so white is set
                 ' explicitly for rows that should not be highlighted.
-                If GetOrderGrid.Rows(k).Cells(5).Value = 0 Then
+                If P_DataGridView1.Rows(k).Cells(5).Value = 0 Then
                     For II = 0 To 4
                         ItemGrid().Rows(k).Cells(II).Style.BackColor = Color.Yellow
                         GetItemsGrid().Rows(k).Cells(II).Style.BackColor = Color.Yellow
@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnGridColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub OnGridColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles itemGrid.ColumnWidthChanged
         On Error Resume Next
         ' When widths are set by Dbg_고객전화_수신목록_size조정, the flag is True and the width is saved on
         ' any tab. A manual resize is saved only while tab 1 is selected.

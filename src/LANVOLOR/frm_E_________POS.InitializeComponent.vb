@@ -1325,6 +1325,12 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Column34 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column35 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column36 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CallColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.nextButton = New System.Windows.Forms.Button()
         Me.previousButton = New System.Windows.Forms.Button()
         Me.customerButton = New System.Windows.Forms.Button()
@@ -3032,8 +3038,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'slipPictureBox
         '
-        Me.slipPictureBox.Location = New System.Drawing.Point(66, 20)
-        Me.slipPictureBox.Name = "slipPictureBox"
+        Me.slipPictureBox.Location = New System.Drawing.Point(129, 89)
+        Me.slipPictureBox.Name = "BTN가_중성"
         Me.slipPictureBox.Size = New System.Drawing.Size(60, 40)
         Me.slipPictureBox.TabIndex = 1
         Me.slipPictureBox.TabStop = False
@@ -3076,7 +3082,6 @@ Partial Class frm_E상점주문지도포함_POS
         'orderGroupBox
         '
         Me.orderGroupBox.Controls.Add(Me.mapPictureBox)
-        Me.orderGroupBox.Controls.Add(Me.slipPictureBox)
         Me.orderGroupBox.Controls.Add(Me.cashRadioButton)
         Me.orderGroupBox.Controls.Add(Me.cardRadioButton)
         Me.orderGroupBox.Controls.Add(Me.customerComboBox2)
@@ -4257,7 +4262,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage3.Controls.Add(Me.HoldButton2)
         Me.TabPage3.Controls.Add(Me.ImageSlot10)
         Me.TabPage3.Controls.Add(Me.LotNumberTextBox)
-        Me.TabPage3.Controls.Add(Me.MapPictureBox3)
         Me.TabPage3.Controls.Add(Me.NewOrderButton)
         Me.TabPage3.Controls.Add(Me.Picture01)
         Me.TabPage3.Controls.Add(Me.SelectedOrderGrid)
@@ -5458,6 +5462,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.LinesGrid)
         Me.ThirdTabPage.Controls.Add(Me.PhoneInput2)
         Me.ThirdTabPage.Controls.Add(Me.SearchButton3)
+        Me.ThirdTabPage.Controls.Add(Me.SubmitButton)
         Me.ThirdTabPage.AutoScroll = True
         Me.ThirdTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ThirdTabPage.Name = "ThirdTabPage"
@@ -6369,7 +6374,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.PrintButton3.Location = New System.Drawing.Point(0, 3)
         Me.PrintButton3.Name = "PrintButton3"
-        Me.PrintButton3.Size = New System.Drawing.Size(90, 30)
+        Me.PrintButton3.Size = New System.Drawing.Size(68, 23)
         Me.PrintButton3.TabIndex = 2
         Me.PrintButton3.Text = "PrintButton3"
         Me.PrintButton3.UseVisualStyleBackColor = True
@@ -6670,7 +6675,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.SearchBox2.Location = New System.Drawing.Point(70, 3)
         Me.SearchBox2.Name = "SearchBox2"
-        Me.SearchBox2.Size = New System.Drawing.Size(299, 21)
+        Me.SearchBox2.Size = New System.Drawing.Size(50, 21)
         Me.SearchBox2.TabIndex = 5
         '
         'FooterPanel4
@@ -6739,7 +6744,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ListPanel2.Controls.Add(Me.CaptionLabel)
         Me.ListPanel2.Controls.Add(Me.SubtotalLabel2)
         Me.ListPanel2.Controls.Add(Me.DetailCaption)
-        Me.ListPanel2.Controls.Add(Me.SubmitButton)
         Me.ListPanel2.Location = New System.Drawing.Point(3, 1144)
         Me.ListPanel2.Name = "ListPanel2"
         Me.ListPanel2.Size = New System.Drawing.Size(405, 53)
@@ -6789,9 +6793,9 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SubmitButton
         '
-        Me.SubmitButton.Location = New System.Drawing.Point(312, 3)
+        Me.SubmitButton.Location = New System.Drawing.Point(336, 3)
         Me.SubmitButton.Name = "SubmitButton"
-        Me.SubmitButton.Size = New System.Drawing.Size(90, 30)
+        Me.SubmitButton.Size = New System.Drawing.Size(90, 23)
         Me.SubmitButton.TabIndex = 3
         Me.SubmitButton.Text = "SubmitButton"
         Me.SubmitButton.UseVisualStyleBackColor = True
@@ -7670,6 +7674,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantChaButton)
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantQButton)
         Me.ConsonantSearchPanel.Controls.Add(Me.ConsonantAButton)
+        Me.ConsonantSearchPanel.Controls.Add(Me.slipPictureBox)
+        Me.ConsonantSearchPanel.Controls.Add(Me.MapPictureBox3)
         Me.ConsonantSearchPanel.Location = New System.Drawing.Point(1, -1)
         Me.ConsonantSearchPanel.Name = "ConsonantSearchPanel"
         Me.ConsonantSearchPanel.Size = New System.Drawing.Size(507, 132)
@@ -7678,7 +7684,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantHaButton
         '
         Me.ConsonantHaButton.Location = New System.Drawing.Point(255, 3)
-        Me.ConsonantHaButton.Name = "ConsonantHaButton"
+        Me.ConsonantHaButton.Name = "BTN하_중성"
         Me.ConsonantHaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantHaButton.TabIndex = 4
         Me.ConsonantHaButton.TabStop = False
@@ -7694,7 +7700,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantSaButton
         '
         Me.ConsonantSaButton.Location = New System.Drawing.Point(381, 3)
-        Me.ConsonantSaButton.Name = "ConsonantSaButton"
+        Me.ConsonantSaButton.Name = "BTN사_중성"
         Me.ConsonantSaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantSaButton.TabIndex = 6
         Me.ConsonantSaButton.TabStop = False
@@ -7702,7 +7708,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantKaButton
         '
         Me.ConsonantKaButton.Location = New System.Drawing.Point(444, 3)
-        Me.ConsonantKaButton.Name = "ConsonantKaButton"
+        Me.ConsonantKaButton.Name = "BTN카_중성"
         Me.ConsonantKaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantKaButton.TabIndex = 7
         Me.ConsonantKaButton.TabStop = False
@@ -7710,7 +7716,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantRaButton
         '
         Me.ConsonantRaButton.Location = New System.Drawing.Point(3, 46)
-        Me.ConsonantRaButton.Name = "ConsonantRaButton"
+        Me.ConsonantRaButton.Name = "BTN라_중성"
         Me.ConsonantRaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantRaButton.TabIndex = 8
         Me.ConsonantRaButton.TabStop = False
@@ -7718,7 +7724,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantTaButton
         '
         Me.ConsonantTaButton.Location = New System.Drawing.Point(66, 46)
-        Me.ConsonantTaButton.Name = "ConsonantTaButton"
+        Me.ConsonantTaButton.Name = "BTN타_중성"
         Me.ConsonantTaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantTaButton.TabIndex = 9
         Me.ConsonantTaButton.TabStop = False
@@ -7726,7 +7732,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantMaButton
         '
         Me.ConsonantMaButton.Location = New System.Drawing.Point(129, 46)
-        Me.ConsonantMaButton.Name = "ConsonantMaButton"
+        Me.ConsonantMaButton.Name = "BTN마_중성"
         Me.ConsonantMaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantMaButton.TabIndex = 10
         Me.ConsonantMaButton.TabStop = False
@@ -7734,7 +7740,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantJaButton
         '
         Me.ConsonantJaButton.Location = New System.Drawing.Point(192, 46)
-        Me.ConsonantJaButton.Name = "ConsonantJaButton"
+        Me.ConsonantJaButton.Name = "BTN자_중성"
         Me.ConsonantJaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantJaButton.TabIndex = 11
         Me.ConsonantJaButton.TabStop = False
@@ -7742,7 +7748,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantNaButton
         '
         Me.ConsonantNaButton.Location = New System.Drawing.Point(255, 46)
-        Me.ConsonantNaButton.Name = "ConsonantNaButton"
+        Me.ConsonantNaButton.Name = "BTN나_중성"
         Me.ConsonantNaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantNaButton.TabIndex = 12
         Me.ConsonantNaButton.TabStop = False
@@ -7750,7 +7756,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantPaButton
         '
         Me.ConsonantPaButton.Location = New System.Drawing.Point(318, 46)
-        Me.ConsonantPaButton.Name = "ConsonantPaButton"
+        Me.ConsonantPaButton.Name = "BTN파_중성"
         Me.ConsonantPaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantPaButton.TabIndex = 13
         Me.ConsonantPaButton.TabStop = False
@@ -7758,7 +7764,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantBaButton
         '
         Me.ConsonantBaButton.Location = New System.Drawing.Point(381, 46)
-        Me.ConsonantBaButton.Name = "ConsonantBaButton"
+        Me.ConsonantBaButton.Name = "BTN바_중성"
         Me.ConsonantBaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantBaButton.TabIndex = 14
         Me.ConsonantBaButton.TabStop = False
@@ -7766,7 +7772,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantChaButton
         '
         Me.ConsonantChaButton.Location = New System.Drawing.Point(444, 46)
-        Me.ConsonantChaButton.Name = "ConsonantChaButton"
+        Me.ConsonantChaButton.Name = "BTN차_중성"
         Me.ConsonantChaButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantChaButton.TabIndex = 15
         Me.ConsonantChaButton.TabStop = False
@@ -7782,7 +7788,7 @@ Partial Class frm_E상점주문지도포함_POS
         'ConsonantAButton
         '
         Me.ConsonantAButton.Location = New System.Drawing.Point(66, 89)
-        Me.ConsonantAButton.Name = "ConsonantAButton"
+        Me.ConsonantAButton.Name = "BTN아_중성"
         Me.ConsonantAButton.Size = New System.Drawing.Size(60, 40)
         Me.ConsonantAButton.TabIndex = 17
         Me.ConsonantAButton.TabStop = False
@@ -7880,12 +7886,47 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'P_DataGridView1
         '
+        Me.P_DataGridView1.AllowUserToAddRows = False
         Me.P_DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.P_DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn35})
+        Me.P_DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemColumn35, Me.CallColumn1, Me.CallColumn2, Me.CallColumn3, Me.CallColumn4, Me.CallColumn5, Me.CallColumn6})
         Me.P_DataGridView1.Location = New System.Drawing.Point(445, 166)
         Me.P_DataGridView1.Name = "P_DataGridView1"
         Me.P_DataGridView1.Size = New System.Drawing.Size(480, 160)
         Me.P_DataGridView1.TabIndex = 8
+        '
+        'CallColumn1
+        '
+        Me.CallColumn1.DataPropertyName = "전화번호"
+        Me.CallColumn1.HeaderText = "CallColumn1"
+        Me.CallColumn1.Name = "CallColumn1"
+        '
+        'CallColumn2
+        '
+        Me.CallColumn2.DataPropertyName = "고객키"
+        Me.CallColumn2.HeaderText = "CallColumn2"
+        Me.CallColumn2.Name = "CallColumn2"
+        '
+        'CallColumn3
+        '
+        Me.CallColumn3.DataPropertyName = "가상_전화번호"
+        Me.CallColumn3.HeaderText = "CallColumn3"
+        Me.CallColumn3.Name = "CallColumn3"
+        '
+        'CallColumn4
+        '
+        Me.CallColumn4.DataPropertyName = "순번"
+        Me.CallColumn4.HeaderText = "CallColumn4"
+        Me.CallColumn4.Name = "CallColumn4"
+        '
+        'CallColumn5
+        '
+        Me.CallColumn5.HeaderText = "CallColumn5"
+        Me.CallColumn5.Name = "CallColumn5"
+        '
+        'CallColumn6
+        '
+        Me.CallColumn6.HeaderText = "CallColumn6"
+        Me.CallColumn6.Name = "CallColumn6"
         '
         'Label15
         '
@@ -10221,6 +10262,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ItemColumn35
         '
+        Me.ItemColumn35.DataPropertyName = "전화시간"
         Me.ItemColumn35.HeaderText = "ItemColumn35"
         Me.ItemColumn35.Name = "ItemColumn35"
         '
@@ -14108,8 +14150,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MapPictureBox3
         '
-        Me.MapPictureBox3.Location = New System.Drawing.Point(3, 487)
-        Me.MapPictureBox3.Name = "MapPictureBox3"
+        Me.MapPictureBox3.Location = New System.Drawing.Point(192, 89)
+        Me.MapPictureBox3.Name = "BTN다_중성"
         Me.MapPictureBox3.Size = New System.Drawing.Size(60, 40)
         Me.MapPictureBox3.TabIndex = 20
         Me.MapPictureBox3.TabStop = False
@@ -16322,5 +16364,11 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents Column34 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column35 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column36 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CallColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
 End Namespace

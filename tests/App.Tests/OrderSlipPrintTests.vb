@@ -113,10 +113,10 @@ Public Class OrderSlipPrintTests
             t.Columns.Add(c)
         Next
         t.Rows.Add(slipNo, "", "", "", "", "", "", "", "", "", "", slipNo, price)
-        f.OrderGrid.DataSource = t
+        f.DataGridView2.DataSource = t
         Application.DoEvents()
-        f.OrderGrid.CurrentCell = f.OrderGrid.Rows(0).Cells(0)
-        Raise(f.OrderGrid, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        f.DataGridView2.CurrentCell = f.DataGridView2.Rows(0).Cells(0)
+        Raise(f.DataGridView2, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
         f.GridMenu.Close()
     End Sub
 
