@@ -12241,6 +12241,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.HeaderPanel4.Name = "HeaderPanel4"
         Me.HeaderPanel4.Size = New System.Drawing.Size(432, 106)
         Me.HeaderPanel4.TabIndex = 5
+        Me.HeaderPanel4.Visible = False
         '
         'NoticeTextBox
         '
