@@ -1,0 +1,109 @@
+Imports System.IO
+Imports System.Reflection
+Imports LANVOLOR
+Imports Monitoring
+
+''' <summary>
+''' The order page's amount box and order button, the call list beside the customer list, the
+''' received-call grid and the consonant keypad (P2–P4, P6), used where a user finds them on the
+''' main order screen as the login opens it.
+''' </summary>
+<Collection("program")>
+Public Class OrderPageGridsKeypadTests
+    ''' <summary>The control a user's click at the middle of the given control reaches (the topmost one shown there).</summary>
+    Private Shared Function ClickedAt(f As Form, target As Control) As Control
+        Dim screenPoint = target.PointToScreen(New Point(target.Width \ 2, target.Height \ 2))
+        Dim hit As Control = f
+        Do
+            Dim inner = hit.GetChildAtPoint(hit.PointToClient(screenPoint), GetChildAtPointSkip.Invisible)
+            If inner Is Nothing Then Return hit
+            hit = inner
+        Loop
+    End Function
+
+    <Fact>
+    Public Sub AmountTypedAndOrderButtonPressedOnTheOrderPageStartTheOrder()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                f.MainTabs.SelectedIndex = 0
+                f.SubTabs.SelectedIndex = 0
+                Application.DoEvents()
+
+                Dim amountBox = ClickedAt(f, f.GetSearchBox2())
+                Dim orderButton = ClickedAt(f, f.SubmitButton)
+                Assert.Same(f.GetSearchBox2(), amountBox)
+                Assert.Same(f.SubmitButton, orderButton)
+                amountBox.Text = "12000"
+                Dim shown = LoginSteps.Answered(Sub() CType(orderButton, Button).PerformClick())
+
+                ' The fixed-fare call takes the typed amount and asks for the card amount.
+                Assert.Equal("12000", f.txt상점주문_선결제.Text)
+                Assert.NotEmpty(shown)
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomersStayOnTheirGridBesideTheCallsAndTheOrderList()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                SessionState.사용자코드 = "I11"
+                LoginSteps.Execute("INSERT INTO tCustomerComm (CM_Title, CM_사용자코드, CM_전화번호, CM_MainTitle) VALUES (@p0, 'I11', '010-1100-0001', '고객A')", SessionState.Title)
+                LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1100-0002', '0', '0', @p1, @p2, '1')",
+                                   Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
+                Dim click = Sub(c As Control) LoginSteps.Answered(Sub() c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty}))
+
+                ' The call-list button opens the customer tab, which reads the customers and then the calls.
+                click(f.pic일반거리대기_선택)
+                ' The calls of the day picked in the date boxes (the start-up's own date text is a hidden
+                ' format), read again with the refresh button.
+                f.CardNumberBox.Text = Today.ToString("yyyy-MM-dd")
+                f.ZipCodeBox.Text = Today.ToString("yyyy-MM-dd")
+                click(f.RefreshButton)
+
+                Assert.Equal({"010-1100-0001"}, f.OrderGrid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("CM_전화번호").Value)))
+                Assert.Equal("010-1100-0002", f.ItemGrid.Rows(0).Cells(3).Value)
+                Assert.Equal("010-1100-0002", f.GetItemsGrid().Rows(0).Cells(3).Value)
+                ' A click on the customer row reads that customer (the order list's slip menu is not on this grid).
+                Dim rowClick As New DataGridViewCellMouseEventArgs(1, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                For Each onEvent In {"OnCellMouseUp", "OnCellMouseClick"}
+                    GetType(DataGridView).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.OrderGrid, {rowClick})
+                Next
+                Assert.Equal("010-1100-0001", f.TitleLabel5.Text)
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReceivedCallColumnWidthIsSavedOnTheCustomerTab()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                Dim saved = Path.Combine(OrderScreen.AppFolder, "INI_콜현황_변경폭.xnf")
+                File.Delete(saved)
+                f.MainTabs.SelectedIndex = 1
+                Dim width = f.ItemGrid.Columns(2).Width + 13
+                f.ItemGrid.Columns(2).Width = width
+
+                Assert.Equal(CStr(width), File.ReadAllText(saved).Split(","c)(2).Trim())
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConsonantKeysTypeTheirConsonants()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                f.txt_주소즐겨찾기_input1.Text = ""
+                For Each key In {f.slipPictureBox, f.ConsonantNaButton}
+                    key.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(key, {EventArgs.Empty})
+                Next
+
+                Assert.Equal("ㄱㄴ", f.txt_주소즐겨찾기_input1.Text)
+            End Using
+        End Sub)
+    End Sub
+End Class
