@@ -6,7 +6,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _markerAddress As String
     Private SplitMode As Integer
 
-    Private Sub OrderGrid_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseUp
+    Private Sub OrderGrid_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles OrderListGrid.CellMouseUp
 
         Dim S_구분값1 As String
         Dim S_구분값2 As String

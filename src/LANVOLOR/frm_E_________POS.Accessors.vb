@@ -1428,7 +1428,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetOrderGrid() As System.Windows.Forms.DataGridView
-        Return DataGridView2
+        Return OrderListGrid
     End Function
 
     Friend Function GetOrderGrid2() As System.Windows.Forms.DataGridView

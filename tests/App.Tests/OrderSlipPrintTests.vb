@@ -113,11 +113,11 @@ Public Class OrderSlipPrintTests
             t.Columns.Add(c)
         Next
         t.Rows.Add(slipNo, "", "", "", "", "", "", "", "", "", "", slipNo, price)
-        f.DataGridView2.DataSource = t
+        f.OrderListGrid.DataSource = t
         Application.DoEvents()
-        f.DataGridView2.CurrentCell = f.DataGridView2.Rows(0).Cells(0)
-        Raise(f.DataGridView2, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        f.GridMenu.Close()
+        f.OrderListGrid.CurrentCell = f.OrderListGrid.Rows(0).Cells(0)
+        Raise(f.OrderListGrid, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        f.GetGridMenu().Close()
     End Sub
 
     ' P6: the call button with a prepaid amount asks the card amount; only a confirmed amount
