@@ -53,12 +53,13 @@ Public Class clsUsbPrinterRaw
     End Sub
 
     ''' <summary>
-    ''' Sends text to the open job in the system code page (control characters pass unchanged).
+    ''' Sends text to the open job in code page 949, the Korean receipt printer's (control characters
+    ''' pass unchanged).
     ''' Nothing is sent when no job is open.
     ''' </summary>
     Public Shared Sub PrinterPrint(ByVal text As String)
         If _job Is Nothing Then Exit Sub
-        Dim bytes As Byte() = Encoding.Default.GetBytes("" & text)
+        Dim bytes As Byte() = Encoding.GetEncoding(949).GetBytes("" & text)
         _job.Write(bytes, 0, bytes.Length)
     End Sub
 

@@ -228,12 +228,11 @@ Public Class OrderSlipPrintTests
                     Raise(f.PrintButton, "OnClick", EventArgs.Empty)
                     Raise(f.CloseButton4, "OnClick", EventArgs.Empty)
                 End Using
-                ' The job is in the system code page (Encoding.Default), as the program sends it.
-                Dim job = Text.Encoding.Default.GetString(IO.File.ReadAllBytes(file))
-                Dim sent = Function(t As String) Text.Encoding.Default.GetString(Text.Encoding.Default.GetBytes(t))
+                ' The job is in code page 949, the Korean receipt printer's.
+                Dim job = Text.Encoding.GetEncoding(949).GetString(IO.File.ReadAllBytes(file))
                 Assert.StartsWith(Chr(27) & "@", job)
-                Assert.Contains(sent("USB 프린트" & vbCrLf & "영수증프린터" & vbCrLf), job)
-                Assert.Contains(sent("USB 프린트" & vbCrLf & "주방프린터" & vbCrLf), job)
+                Assert.Contains("USB 프린트" & vbCrLf & "영수증프린터" & vbCrLf, job)
+                Assert.Contains("USB 프린트" & vbCrLf & "주방프린터" & vbCrLf, job)
                 Assert.EndsWith(Chr(27) & "d" & Chr(14), job)
             Finally
                 Environment.SetEnvironmentVariable("USB_PRINTER_RAW_PATH", Nothing)
