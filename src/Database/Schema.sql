@@ -74,9 +74,14 @@ CREATE TABLE [Call_Slip] (
 )
 GO
 
+-- A chat room's number: a new room's row leaves Room_Idx out and gets the next number, a message row of a
+-- room gives its number.
+CREATE SEQUENCE [CHTR010_Room_Idx] AS INT START WITH 1 INCREMENT BY 1
+GO
+
 CREATE TABLE [CHTR010_마스터] (
     [받는사람] NVARCHAR(255) NULL,
-    [Room_Idx] INT NULL,
+    [Room_Idx] INT NULL DEFAULT (NEXT VALUE FOR [CHTR010_Room_Idx]),
     [보낸이] NVARCHAR(255) NULL,
     [읽은시간] NVARCHAR(255) NULL,
     [보낸사람] NVARCHAR(255) NULL,

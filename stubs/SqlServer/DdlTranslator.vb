@@ -1,6 +1,8 @@
 ' Stand-in for Microsoft SQL Server (not part of the program): T-SQL CREATE TABLE / CREATE INDEX / ALTER TABLE
 ' turned into SQLite. IDENTITY columns become INTEGER PRIMARY KEY AUTOINCREMENT; text columns get the TSQL
-' collation; the declared T-SQL types stay, so that result columns keep their SQL Server types.
+' collation; the declared T-SQL types stay, so that result columns keep their SQL Server types. A sequence
+' (CREATE SEQUENCE) is a row of the table __sequences; a column whose DEFAULT is NEXT VALUE FOR it gets
+' the sequence's next value from a trigger when a row leaves it out.
 
 Namespace SqlServerStandIn
 
@@ -25,16 +27,57 @@ Namespace SqlServerStandIn
                 If d.Count > 1 AndAlso Not IsConstraintStart(d(0)) AndAlso d.Any(Function(x) x.IsWord("IDENTITY")) Then identityCol = d(0).Text
             Next
             Dim outDefs As New List(Of String)
+            Dim triggers As New StringBuilder()
             For Each d In defs
                 If d.Count = 0 Then Continue For
                 If IsConstraintStart(d(0)) Then
                     Dim c = TableConstraint(d, identityCol)
                     If c IsNot Nothing Then outDefs.Add(c)
                 Else
+                    Dim seq = NextValueDefault(d)
+                    If seq IsNot Nothing Then triggers.Append(SequenceTrigger(tableName, d(0).Text, seq))
                     outDefs.Add(ColumnDef(d, d(0).Text = identityCol))
                 End If
             Next
-            Return "CREATE " & If(temp, "TEMP ", "") & "TABLE " & SqlLexer.QuoteIdent(tableName) & " (" & String.Join(", ", outDefs) & ")"
+            Return "CREATE " & If(temp, "TEMP ", "") & "TABLE " & SqlLexer.QuoteIdent(tableName) & " (" & String.Join(", ", outDefs) & ")" & triggers.ToString()
+        End Function
+
+        ''' <summary>
+        ''' Takes DEFAULT (NEXT VALUE FOR seq) out of a column definition and returns seq; Nothing when
+        ''' the column has no such default.
+        ''' </summary>
+        Private Function NextValueDefault(d As List(Of Tok)) As String
+            For i = 1 To d.Count - 2
+                If Not d(i).IsWord("DEFAULT") OrElse Not d(i + 1).IsParen Then Continue For
+                Dim x = d(i + 1).Children
+                If x.Count = 4 AndAlso x(0).IsWord("NEXT") AndAlso x(1).IsWord("VALUE") AndAlso x(2).IsWord("FOR") Then
+                    d.RemoveRange(i, 2)
+                    Return x(3).Text
+                End If
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>The trigger that numbers a row inserted without the column, as SQL Server's default does.</summary>
+        Private Function SequenceTrigger(tableName As String, column As String, seq As String) As String
+            Dim t = SqlLexer.QuoteIdent(tableName), c = SqlLexer.QuoteIdent(column), n = SqlLexer.QuoteString(seq)
+            Return "; CREATE TRIGGER " & SqlLexer.QuoteIdent(tableName & "_" & column & "_next") & " AFTER INSERT ON " & t &
+                   " WHEN NEW." & c & " IS NULL BEGIN UPDATE " & t & " SET " & c & " = (SELECT next FROM __sequences WHERE name = " & n &
+                   ") WHERE rowid = NEW.rowid; UPDATE __sequences SET next = next + step WHERE name = " & n & "; END"
+        End Function
+
+        Public Function CreateSequence(toks As List(Of Tok)) As String
+            ' CREATE SEQUENCE name [AS type] [START WITH n] [INCREMENT BY n]
+            Dim nameToks = SqlTranslator.Translate(toks.Skip(2).TakeWhile(Function(x) Not x.IsWord("AS", "START", "INCREMENT")).ToList())
+            If nameToks.Count = 0 Then Throw New TSqlException(102, "Incorrect syntax near 'SEQUENCE'.")
+            Dim number = Function(word As String) As String
+                             Dim k = toks.FindIndex(Function(x) x.IsWord(word))
+                             If k < 0 OrElse k + 2 >= toks.Count Then Return "1"
+                             Return If(toks(k + 2).IsOp("-") AndAlso k + 3 < toks.Count, "-" & toks(k + 3).Text, toks(k + 2).Text)
+                         End Function
+            Return "CREATE TABLE IF NOT EXISTS __sequences (name TEXT PRIMARY KEY COLLATE NOCASE, next INTEGER, step INTEGER); " &
+                   "INSERT OR REPLACE INTO __sequences VALUES (" & SqlLexer.QuoteString(nameToks.Last().Text) & ", " &
+                   CLng(number("START")) & ", " & CLng(number("INCREMENT")) & ")"
         End Function
 
         Private Function IsConstraintStart(t As Tok) As Boolean

@@ -1049,6 +1049,8 @@ Namespace SqlServerStandIn
                 CreateProcedure(toks)
             ElseIf verb = "CREATE" AndAlso what = "TABLE" Then
                 Exec(DdlTranslator.CreateTable(toks))
+            ElseIf verb = "CREATE" AndAlso what = "SEQUENCE" Then
+                Exec(DdlTranslator.CreateSequence(toks))
             ElseIf verb = "CREATE" AndAlso (what = "VIEW" OrElse (what = "OR" AndAlso toks.Any(Function(x) x.IsWord("VIEW")))) Then
                 Dim asAt = toks.FindIndex(Function(x) x.IsWord("AS"))
                 If asAt < 0 Then Throw New TSqlException(102, "Incorrect syntax near 'VIEW'.")

@@ -164,6 +164,30 @@ Public Class CaptureChatPrefsTests
     End Sub
 
     <Fact>
+    Public Sub ChatWithARiderWithoutARoomNumbersANewRoomAndSendsTheMessageInIt()
+        UiThread.Run(Sub()
+            Dim size2 = SessionState.Size2
+            SessionState.Size2 = 4712
+            SessionState.vTmpPhone = "010" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            SessionState.lTmpNno = "rider-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Using broker As New MqttSubscriber("CHAT/4712")
+                Dim chat = Global.My.MyProject.Forms.frm_채팅창
+                chat.채팅창_start()
+                chat.Rtxt_MSG_보낼내용.Text = "도착했나요"
+                chat.Btn_MSG_개인_전송.PerformClick()
+
+                Dim room = CInt(Scalar("select Room_Idx from CHTR010_마스터 where 보낸이 = @p0 and 받는사람 = @p1", SessionState.vTmpPhone, SessionState.lTmpNno))
+                Assert.True(room > 0)
+                Assert.Equal(room, CInt(Scalar("select Room_Idx from CHTR011_MSG_Detail where 보낸사람 = @p0 and 내용 = '도착했나요'", SessionState.vTmpPhone)))
+                Assert.Equal("PRIVATE;" & SessionState.vTmpPhone & ";" & SessionState.lTmpNno & ";", broker.NextMessage(8000))
+                Assert.DoesNotContain("MessageBoxForm", _dialogs)
+                chat.Close()
+            End Using
+            SessionState.Size2 = size2
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EmptyMemoIsRefused()
         UiThread.Run(Sub()
             Ctl(Of TextBox)("NoteTextBox").Text = "   "
