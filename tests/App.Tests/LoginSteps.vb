@@ -5,12 +5,13 @@ Imports LANVOLOR
 ''' Logs in the way a user does, so a job test can start from the main order screen as the login
 ''' creates and shows it (its default instance), with SessionState filled by the login's own code.
 '''
-'''     Dim main = LoginSteps.LogIn("C상점", "c01", "c01pw")
+'''     Dim main = LoginSteps.LogIn("300", "3001", "3001pw")
 '''
-''' inserts the rows a login needs for store "C상점" (its title, SessionState.Title after the login)
-''' with store id "c01" and password "c01pw", opens the login screen as the program's start does,
+''' inserts the rows a login needs for store "300" (its title, SessionState.Title after the login)
+''' with store id "3001" and password "3001pw", opens the login screen as the program's start does,
 ''' types the id and password, presses the confirm button and returns the main screen the login
-''' showed. Use your own store title and id so your rows stay yours. Message boxes opened on the way
+''' showed. Use your own store title and id so your rows stay yours; as in the README's store they
+''' are numbers, which the main screen's balance read compares unquoted. Message boxes opened on the way
 ''' are closed; Answered does the same around any step of yours and returns their texts. Call it in
 ''' a test of the collection "program" (the stand-ins must run), inside UiThread.Run.
 ''' </summary>
