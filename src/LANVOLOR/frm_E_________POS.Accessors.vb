@@ -1160,7 +1160,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Function
 
     Friend Function GetItemGrid() As System.Windows.Forms.DataGridView
-        Return itemGrid
+        Return bundleCallGrid
     End Function
 
     Friend Function GetItemGrid2() As System.Windows.Forms.DataGridView

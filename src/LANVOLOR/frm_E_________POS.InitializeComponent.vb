@@ -82,6 +82,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.bundleCallButton = New System.Windows.Forms.Button()
         Me.hideOverlayButton = New System.Windows.Forms.Button()
         Me.itemGrid = New System.Windows.Forms.DataGridView()
+        Me.bundleCallGrid = New System.Windows.Forms.DataGridView()
         Me.selectColumn = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.itemExtraColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SaveButton7 = New System.Windows.Forms.Button()
@@ -1651,6 +1652,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.ProductPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.BarcodePicture, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.itemGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.bundleCallGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.OrderGrid3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SummaryGrid2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MapPicture, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -2747,7 +2749,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.bottomPanel.Controls.Add(Me.bundleCallButton)
         Me.bottomPanel.Controls.Add(Me.hideOverlayButton)
-        Me.bottomPanel.Controls.Add(Me.itemGrid)
+        Me.bottomPanel.Controls.Add(Me.bundleCallGrid)
         Me.bottomPanel.Controls.Add(Me.ClearButton)
         Me.bottomPanel.Controls.Add(Me.DragPanel)
         Me.bottomPanel.Location = New System.Drawing.Point(1, 1)
@@ -2773,15 +2775,24 @@ Partial Class frm_E상점주문지도포함_POS
         Me.hideOverlayButton.Text = "hideOverlayButton"
         Me.hideOverlayButton.UseVisualStyleBackColor = True
         '
+        'bundleCallGrid
+        '
+        Me.bundleCallGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.bundleCallGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.selectColumn, Me.itemCodeColumn, Me.itemNameColumn, Me.itemQuantityColumn, Me.itemAmountColumn, Me.itemRemarkColumn, Me.itemDiscountColumn, Me.itemTotalColumn, Me.itemUnitColumn, Me.itemStockColumn, Me.itemMemoColumn, Me.itemExtraColumn, Me.itemPriceColumn, Me.itemSeqColumn})
+        Me.bundleCallGrid.Location = New System.Drawing.Point(3, 36)
+        Me.bundleCallGrid.AllowUserToAddRows = False
+        Me.bundleCallGrid.Name = "bundleCallGrid"
+        Me.bundleCallGrid.Size = New System.Drawing.Size(480, 160)
+        Me.bundleCallGrid.TabIndex = 2
+        '
         'itemGrid
         '
-        Me.itemGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.itemGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.selectColumn, Me.itemCodeColumn, Me.itemNameColumn, Me.itemQuantityColumn, Me.itemAmountColumn, Me.itemRemarkColumn, Me.itemDiscountColumn, Me.itemTotalColumn, Me.itemUnitColumn, Me.itemStockColumn, Me.itemMemoColumn, Me.itemExtraColumn, Me.itemPriceColumn, Me.itemSeqColumn})
-        Me.itemGrid.Location = New System.Drawing.Point(3, 36)
         Me.itemGrid.AllowUserToAddRows = False
+        Me.itemGrid.ColumnCount = 7
+        Me.itemGrid.Location = New System.Drawing.Point(3, 682)
         Me.itemGrid.Name = "itemGrid"
-        Me.itemGrid.Size = New System.Drawing.Size(480, 160)
-        Me.itemGrid.TabIndex = 2
+        Me.itemGrid.Size = New System.Drawing.Size(840, 100)
+        Me.itemGrid.TabIndex = 90
         '
         'selectColumn
         '
@@ -5376,6 +5387,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.PhoneMaskBox)
         Me.SecondTabPage.Controls.Add(Me.CustomerNameBox)
         Me.SecondTabPage.Controls.Add(Me.OrderGrid)
+        Me.SecondTabPage.Controls.Add(Me.itemGrid)
         Me.SecondTabPage.Controls.Add(Me.MapHostPanel)
         Me.SecondTabPage.Controls.Add(Me.StatusLabel5)
         Me.SecondTabPage.Controls.Add(Me.SearchButton)
@@ -5532,6 +5544,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.PhoneInput2)
         Me.ThirdTabPage.Controls.Add(Me.SearchButton3)
         Me.ThirdTabPage.Controls.Add(Me.SubmitButton)
+        Me.ThirdTabPage.Controls.Add(Me.txt_목적지)
+        Me.ThirdTabPage.Controls.Add(Me.txt_주소즐겨찾기_input1)
         Me.ThirdTabPage.AutoScroll = True
         Me.ThirdTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ThirdTabPage.Name = "ThirdTabPage"
@@ -9379,8 +9393,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPageOne.Controls.Add(Me.radRealOpen)
         Me.TabPageOne.Controls.Add(Me.radTogetherOpen)
         Me.TabPageOne.Controls.Add(Me.StatusGrid)
-        Me.TabPageOne.Controls.Add(Me.txt_목적지)
-        Me.TabPageOne.Controls.Add(Me.txt_주소즐겨찾기_input1)
         Me.TabPageOne.AutoScroll = True
         Me.TabPageOne.Location = New System.Drawing.Point(4, 22)
         Me.TabPageOne.Name = "TabPageOne"
@@ -15453,7 +15465,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'txt_목적지
         '
-        Me.txt_목적지.Location = New System.Drawing.Point(486, 1004)
+        Me.txt_목적지.Location = New System.Drawing.Point(428, 4)
         Me.txt_목적지.Name = "txt_목적지"
         Me.txt_목적지.Size = New System.Drawing.Size(120, 21)
         Me.txt_목적지.TabIndex = 24
@@ -15467,7 +15479,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'txt_주소즐겨찾기_input1
         '
-        Me.txt_주소즐겨찾기_input1.Location = New System.Drawing.Point(609, 1004)
+        Me.txt_주소즐겨찾기_input1.Location = New System.Drawing.Point(550, 4)
         Me.txt_주소즐겨찾기_input1.Name = "txt_주소즐겨찾기_input1"
         Me.txt_주소즐겨찾기_input1.Size = New System.Drawing.Size(120, 21)
         Me.txt_주소즐겨찾기_input1.TabIndex = 25
@@ -16007,6 +16019,7 @@ Partial Class frm_E상점주문지도포함_POS
         CType(Me.SummaryGrid2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.OrderGrid3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.itemGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.bundleCallGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BarcodePicture, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ProductPicture, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LogoPicture, System.ComponentModel.ISupportInitialize).EndInit()
@@ -16205,6 +16218,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents btt_Edit As System.Windows.Forms.Button
     Friend WithEvents BundleCallCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents BundleGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents bundleCallGrid As System.Windows.Forms.DataGridView
     Friend WithEvents Button102 As System.Windows.Forms.Button
     Friend WithEvents Button110 As System.Windows.Forms.Button
     Friend WithEvents Button111 As System.Windows.Forms.Button

@@ -83,7 +83,8 @@ Public Class OrderPageGridsKeypadTests
                 Dim f = screen.Form
                 Dim saved = Path.Combine(OrderScreen.AppFolder, "INI_콜현황_변경폭.xnf")
                 File.Delete(saved)
-                f.MainTabs.SelectedIndex = 1
+                ' The tab a user sees the grid on.
+                f.MainTabs.SelectedTab = CType(f.ItemGrid.Parent, TabPage)
                 Dim width = f.ItemGrid.Columns(2).Width + 13
                 f.ItemGrid.Columns(2).Width = width
 

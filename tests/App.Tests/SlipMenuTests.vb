@@ -110,9 +110,9 @@ Public Class SlipMenuTests
                 Catch ex As TargetInvocationException When TypeOf ex.InnerException Is NullReferenceException
                 End Try
 
-                Assert.Equal(2, f.itemGrid.RowCount)
-                Assert.Equal({"7101", "7102"}, f.itemGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("콜번호").Value)))
-                Assert.Equal("역삼동 2", f.itemGrid.Rows(1).Cells("지번주소").Value)
+                Assert.Equal(2, f.GetItemGrid().RowCount)
+                Assert.Equal({"7101", "7102"}, f.GetItemGrid().Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("콜번호").Value)))
+                Assert.Equal("역삼동 2", f.GetItemGrid().Rows(1).Cells("지번주소").Value)
             End Using
         End Sub)
     End Sub
