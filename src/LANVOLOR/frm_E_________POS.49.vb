@@ -336,14 +336,14 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         '2016.03.28 앱의 데이터를 제대로 입력
         If GetCustomerComboBox().Text = "" Then
-            SessionState.PendingMemo = ls_destination_add
+            SessionState.RequestMemo = ls_destination_add
         Else
             ' The memo has the form "<combo text>-처리요청-<destination>".
-            SessionState.PendingMemo = (GetCustomerComboBox().Text & "-처리요청-" & ls_destination_add)
+            SessionState.RequestMemo = (GetCustomerComboBox().Text & "-처리요청-" & ls_destination_add)
         End If
         ' Longer memos are cut to 290 characters; the destination is marked confirmed either way.
-        If Len(SessionState.PendingMemo) > 290 Then
-            SessionState.PendingMemo = Mid(SessionState.PendingMemo, 1, 290)
+        If Len(SessionState.RequestMemo) > 290 Then
+            SessionState.RequestMemo = Mid(SessionState.RequestMemo, 1, 290)
             MsgBox("입자요청사항 길이가 290자를 넘어가 40자 이내로 줄이십시요.", MsgBoxStyle.Critical)
 
             _destinationConfirmed = True

@@ -81,7 +81,7 @@ Namespace LANVOLOR
             ' mymemo is a working copy. The tag strings are removed only from the copy, and the
             ' memo box text is prepended to the session memo itself. A memo made up of nothing but
             ' the call-number tag therefore counts as empty at the check below.
-            mymemo = Monitoring.SessionState.Memo
+            mymemo = Monitoring.SessionState.RequestMemo
 
 
             If IsAddressEditing = True Then
@@ -89,7 +89,7 @@ Namespace LANVOLOR
                 If Monitoring.SessionState.CallNumberTag <> "" Then
                     mymemo = Replace(mymemo, StringTable.StringTable.GetString(520020), "").Trim
                     mymemo = Replace(mymemo, Monitoring.SessionState.CallNumberTag, "").Trim
-                    Monitoring.SessionState.Memo = GetMemoTextBox().Text + " # " + Monitoring.SessionState.Memo
+                    Monitoring.SessionState.RequestMemo = GetMemoTextBox().Text + " # " + Monitoring.SessionState.RequestMemo
                 End If
             End If
             ' An empty memo is accepted only when the memo box has text and CallHistoryMode is 1.
@@ -97,7 +97,7 @@ Namespace LANVOLOR
             If Trim(mymemo) = "" Then
                 If GetMemoTextBox().Text.Trim <> "" And Monitoring.SessionState.CallHistoryMode = 1 Then
                     _selectedCustomerId = 0
-                    Monitoring.SessionState.Memo = GetMemoTextBox().Text.Trim
+                    Monitoring.SessionState.RequestMemo = GetMemoTextBox().Text.Trim
                 Else
                     MsgBox("메모 확인시 문제가 있습니다. 점검바람.", vbCritical)
                     Exit Sub

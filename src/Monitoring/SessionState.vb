@@ -1505,7 +1505,6 @@ Module SessionState
     Public ArsMode As Integer
     Public DestinationDecisionRate As Integer
     Public StoreDestinationAdd As String = ""
-    Public PendingMemo As String = ""
     Public DbDateValue As Long
 
     Public SysConfig As String = ""
@@ -1805,7 +1804,6 @@ Module SessionState
 
     Public OrderSequence As Integer
     Public IsPrepaidPhone As Boolean
-    Public Memo As String = ""
     Public CallNumberTag As String = ""
     Public CallHistoryMode As Integer
     Public ExtraDeliveryMinutes As Integer
