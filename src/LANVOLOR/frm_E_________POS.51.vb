@@ -468,7 +468,7 @@ S_배달지역이름, S_CID & " " & S_배달지역이름 & S_동_양식 & s_번�
             Next
         End Sub
 
-        Private Sub OnRegisterCompleted(sender As Object, e As EventArgs)
+        Private Sub OnRegisterCompleted(sender As Object, e As EventArgs) Handles MenuItemOne.Click
             완료된전표_동일하게_재등록_20220412()
         End Sub
     End Class
