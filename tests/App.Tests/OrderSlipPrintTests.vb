@@ -121,8 +121,8 @@ Public Class OrderSlipPrintTests
     End Sub
 
     ' P6: the call button with a prepaid amount asks the card amount; only a confirmed amount
-    ' starts the slip save, which runs until the store-type check that the hidden column names
-    ' of 상점정보 stop.
+    ' starts the slip save, which takes the request memo the fare step builds and runs until the
+    ' store-type check that the hidden column names of 상점정보 stop.
     <Fact>
     Public Sub OrderButtonSavesTheSlipOnlyAfterTheCardAmountIsConfirmed()
         UiThread.Run(Sub()
@@ -130,11 +130,9 @@ Public Class OrderSlipPrintTests
                 Dim f = Screen()
                 SessionState.Title = "jobsC-지사"
                 SessionState.ContractType = "jobsC-상점"
-                SessionState.CallHistoryMode = 1
                 SessionState.IsVoucherEnabled = True
                 Bootstrap.Initializer.SecondCount = 1
                 Sql("insert into 상점정보 (지사, 상호, 결제방식_선불후불) values (@p0, @p1, '후불')", SessionState.Title, SessionState.ContractType)
-                f.GetMemoTextBox().Text = "문앞"
 
                 For Each confirmed As Boolean In {False, True}
                     d.Messages.Clear()

@@ -92,6 +92,25 @@ Public Class SlipMenuTests
         End Sub)
     End Sub
 
+    ' P7: after a right click on a row, the re-registration item re-registers that row's completed
+    ' slip; its given SELECT names one column, so the slip's read stops there and is logged.
+    <Fact>
+    Public Sub ReRegistrationItemReadsTheRightClickedRowsCompletedSlip()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                LoginSteps.Execute("insert into 주문전표2015 (주문전표번호, 주문상태) values (8803, '주문종료')")
+                ListRows(f, {"접수_주문번호", "접수_상점번호", "접수_품목", "접수_POS_마커번지수", "접수_화물관리번호", "최종상태", "reqbetaserverip"}, New Object() {"8803", "", "", "", "", "", ""})
+                f.OrderListGrid.CurrentCell = f.OrderListGrid.Rows(0).Cells(0)
+                Raise(f.OrderListGrid, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+                LoginSteps.Answered(Sub() f.MenuItemOne.PerformClick())
+                f.ContextMenuStrip1.Close()
+
+                Assert.StartsWith("전표번호=", Monitoring.SessionState.queryText)
+            End Using
+        End Sub)
+    End Sub
+
     ' P10: the bundle takes its calls from the order list: delivery calls in status 2 are copied
     ' into the bundle grid.
     <Fact>
