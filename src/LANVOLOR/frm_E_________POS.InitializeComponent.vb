@@ -5557,7 +5557,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FooterPanel.Controls.Add(Me.AmountLabel)
         Me.FooterPanel.Controls.Add(Me.InputTextBox)
         Me.FooterPanel.Controls.Add(Me.CodeLabel)
-        Me.FooterPanel.Controls.Add(Me.PrintButton)
         Me.FooterPanel.Controls.Add(Me.mapPanel3)
         Me.FooterPanel.Location = New System.Drawing.Point(2, 2)
         Me.FooterPanel.Name = "FooterPanel"
@@ -5597,7 +5596,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'PrintButton
         '
-        Me.PrintButton.Location = New System.Drawing.Point(332, 172)
+        Me.PrintButton.Location = New System.Drawing.Point(362, 23)
         Me.PrintButton.Name = "PrintButton"
         Me.PrintButton.Size = New System.Drawing.Size(90, 30)
         Me.PrintButton.TabIndex = 3
@@ -13724,6 +13723,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.DetailPanel2.Controls.Add(Me.CreditRadioButton)
         Me.DetailPanel2.Controls.Add(Me.OrderDateLabel)
         Me.DetailPanel2.Controls.Add(Me.ProductComboBox2)
+        Me.DetailPanel2.Controls.Add(Me.PrintButton)
         Me.DetailPanel2.Location = New System.Drawing.Point(96, 313)
         Me.DetailPanel2.Name = "DetailPanel2"
         Me.DetailPanel2.Size = New System.Drawing.Size(455, 53)

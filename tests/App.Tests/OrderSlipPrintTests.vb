@@ -241,6 +241,25 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
+    ' P16: turning the receipt printer slot on shows that slot's boxes with their test-print button.
+    <Fact>
+    Public Sub ReceiptPrinterSlotShowsItsTestPrintButton()
+        UiThread.Run(Sub()
+            Using d As New Dialogs
+                Dim f = Screen()
+                Dim page As Control = f.GetDetailPanel2()
+                Do Until TypeOf page Is TabPage
+                    page = page.Parent
+                Loop
+                CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+                f.GetChequeRadioButton().Checked = True
+                f.GetCreditRadioButton().Checked = True
+                Application.DoEvents()
+                Assert.True(f.PrintButton.Visible)
+            End Using
+        End Sub)
+    End Sub
+
     ' P16: a serial test print on a port the system does not have says so and sends nothing.
     <Fact>
     Public Sub SerialTestPrintOnAMissingPortSaysSo()
