@@ -5436,6 +5436,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.Button110)
         Me.SecondTabPage.Controls.Add(Me.Button42)
         Me.SecondTabPage.Controls.Add(Me.Button52)
+        Me.SecondTabPage.Controls.Add(Me.ChequeRadioButton)
+        Me.SecondTabPage.Controls.Add(Me.CreditRadioButton)
         Me.SecondTabPage.Controls.Add(Me.DetailPanel2)
         Me.SecondTabPage.Controls.Add(Me.Dgv_S출력)
         Me.SecondTabPage.Controls.Add(Me.grd접수목록)
@@ -13487,7 +13489,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ChequeRadioButton
         '
-        Me.ChequeRadioButton.Location = New System.Drawing.Point(3, 3)
+        Me.ChequeRadioButton.Location = New System.Drawing.Point(3, 497)
         Me.ChequeRadioButton.Name = "ChequeRadioButton"
         Me.ChequeRadioButton.Size = New System.Drawing.Size(110, 20)
         Me.ChequeRadioButton.TabIndex = 0
@@ -13609,7 +13611,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CreditRadioButton
         '
-        Me.CreditRadioButton.Location = New System.Drawing.Point(116, 3)
+        Me.CreditRadioButton.Location = New System.Drawing.Point(116, 497)
         Me.CreditRadioButton.Name = "CreditRadioButton"
         Me.CreditRadioButton.Size = New System.Drawing.Size(110, 20)
         Me.CreditRadioButton.TabIndex = 1
@@ -13731,12 +13733,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DetailPanel2
         '
-        Me.DetailPanel2.Controls.Add(Me.ChequeRadioButton)
-        Me.DetailPanel2.Controls.Add(Me.CreditRadioButton)
         Me.DetailPanel2.Controls.Add(Me.OrderDateLabel)
         Me.DetailPanel2.Controls.Add(Me.ProductComboBox2)
         Me.DetailPanel2.Controls.Add(Me.PrintButton)
-        Me.DetailPanel2.Location = New System.Drawing.Point(96, 313)
+        Me.DetailPanel2.Location = New System.Drawing.Point(3, 520)
         Me.DetailPanel2.Name = "DetailPanel2"
         Me.DetailPanel2.Size = New System.Drawing.Size(455, 53)
         Me.DetailPanel2.TabIndex = 59

@@ -250,7 +250,11 @@ Public Class OrderSlipPrintTests
                     page = page.Parent
                 Loop
                 CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
-                f.GetChequeRadioButton().Checked = True
+                ' Saved as off, the start-up hides the slot's panel; its switch stays in reach.
+                Monitoring.SessionState.i_기존저장된_고객콜번호 = 0
+                f.나머지_세팅_자료읽어오기()
+                Application.DoEvents()
+                Assert.True(f.GetCreditRadioButton().Visible)
                 f.GetCreditRadioButton().Checked = True
                 Application.DoEvents()
                 Assert.True(f.PrintButton.Visible)
