@@ -8018,7 +8018,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage1.Controls.Add(Me.MaskedTextBox_TEMP)
         Me.TabPage1.Controls.Add(Me.MaskedTextBox1)
         Me.TabPage1.Controls.Add(Me.Button14)
-        Me.TabPage1.Controls.Add(Me.P_DataGridView1)
         Me.TabPage1.Controls.Add(Me.Label15)
         Me.TabPage1.Controls.Add(Me.Label159)
         Me.TabPage1.Controls.Add(Me.TaxLabel)
@@ -8232,6 +8231,7 @@ Partial Class frm_E상점주문지도포함_POS
         'TabPage2
         '
         Me.TabPage2.Controls.Add(Me.DataGridView1)
+        Me.TabPage2.Controls.Add(Me.P_DataGridView1)
         Me.TabPage2.Controls.Add(Me.SummaryGrid)
         Me.TabPage2.Controls.Add(Me.GetSummaryGrid)
         Me.TabPage2.Controls.Add(Me.DataGridView3)

@@ -94,6 +94,21 @@ Public Class OrderPageGridsKeypadTests
     End Sub
 
     <Fact>
+    Public Sub ReceivedCallShowsAfterTheLogin()
+        UiThread.Run(Sub()
+            ' The login takes its hidden TabPage1 off the screen; the call list's source grid must stay.
+            Dim f = LoginSteps.LogIn("1102", "11021", "11021pw")
+            LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1100-0003', '0', '0', @p1, @p2, '1')",
+                               Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
+            f.CardNumberBox.Text = Today.ToString("yyyy-MM-dd")
+            f.ZipCodeBox.Text = Today.ToString("yyyy-MM-dd")
+            LoginSteps.Answered(Sub() f.RefreshButton.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.RefreshButton, {EventArgs.Empty}))
+
+            Assert.Equal("010-1100-0003", f.ItemGrid.Rows(0).Cells(3).Value)
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConsonantKeysTypeTheirConsonants()
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
