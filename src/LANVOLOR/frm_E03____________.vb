@@ -293,7 +293,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
         RefreshTimer3.Stop()
         상점내용읽기()

@@ -3135,7 +3135,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.orderTabControl.Controls.Add(Me.SecondTab2)
         Me.orderTabControl.Controls.Add(Me.ReportTab)
         Me.orderTabControl.Controls.Add(Me.detailTab)
-        Me.orderTabControl.Location = New System.Drawing.Point(3, 540)
+        Me.orderTabControl.Location = New System.Drawing.Point(3, 896)
         Me.orderTabControl.Name = "orderTabControl"
         Me.orderTabControl.SelectedIndex = 0
         Me.orderTabControl.Size = New System.Drawing.Size(1234, 300)
@@ -8104,6 +8104,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Timer1
         '
+        Me.Timer1.Enabled = True
+        Me.Timer1.Interval = 1000
         '
         'lb_MainMsg
         '
@@ -10892,7 +10894,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MapTabPage
         '
-        Me.MapTabPage.Controls.Add(Me.orderTabControl)
         Me.MapTabPage.Controls.Add(Me.orderGroupBox)
         Me.MapTabPage.Controls.Add(Me.Button01)
         Me.MapTabPage.Controls.Add(Me.Button02)
@@ -10948,7 +10949,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.InfoLabel12)
         Me.MapTabPage.Controls.Add(Me.InfoLabel13)
         Me.MapTabPage.Controls.Add(Me.IntegratedManagerButton)
-        Me.MapTabPage.Controls.Add(Me.CouponHistoryButton)
         Me.MapTabPage.Controls.Add(Me.RefreshInfoButton)
         Me.MapTabPage.Controls.Add(Me.TabControl_allorder)
         Me.MapTabPage.Controls.Add(Me.groupBox)
@@ -12722,6 +12722,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ExtraTabPage.Controls.Add(Me.OrderStatusLabel)
         Me.ExtraTabPage.Controls.Add(Me.SearchPanel)
         Me.ExtraTabPage.Controls.Add(Me.SummaryPanel5)
+        Me.ExtraTabPage.Controls.Add(Me.orderTabControl)
+        Me.ExtraTabPage.Controls.Add(Me.CouponHistoryButton)
         Me.ExtraTabPage.AutoScroll = True
         Me.ExtraTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ExtraTabPage.Name = "ExtraTabPage"
