@@ -5056,7 +5056,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FilterGroup.Controls.Add(Me.QuantityInput2)
         Me.FilterGroup.Controls.Add(Me.TotalLabel10)
         Me.FilterGroup.Controls.Add(Me.ItemsGrid6)
-        Me.FilterGroup.Controls.Add(Me.HoverLabel)
         Me.FilterGroup.Location = New System.Drawing.Point(3, 3)
         Me.FilterGroup.Name = "FilterGroup"
         Me.FilterGroup.Size = New System.Drawing.Size(486, 230)
@@ -5093,7 +5092,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HoverLabel
         '
-        Me.HoverLabel.Location = New System.Drawing.Point(3, 207)
+        Me.HoverLabel.Location = New System.Drawing.Point(1, 1)
         Me.HoverLabel.Name = "HoverLabel"
         Me.HoverLabel.Size = New System.Drawing.Size(100, 20)
         Me.HoverLabel.TabIndex = 3
@@ -5116,7 +5115,6 @@ Partial Class frm_E상점주문지도포함_POS
         'ReportTab
         '
         Me.ReportTab.Controls.Add(Me.ProductGrid)
-        Me.ReportTab.Controls.Add(Me.ToolbarPanel)
         Me.ReportTab.Controls.Add(Me.PaymentPanel)
         Me.ReportTab.Controls.Add(Me.DiscountPanel)
         Me.ReportTab.Controls.Add(Me.TotalsGroup)
@@ -15330,6 +15328,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SummaryPanel5
         '
+        Me.SummaryPanel5.Controls.Add(Me.ToolbarPanel)
+        Me.SummaryPanel5.Controls.Add(Me.HoverLabel)
         Me.SummaryPanel5.Location = New System.Drawing.Point(3, 857)
         Me.SummaryPanel5.Name = "SummaryPanel5"
         Me.SummaryPanel5.Size = New System.Drawing.Size(118, 36)
