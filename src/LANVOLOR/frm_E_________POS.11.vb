@@ -188,7 +188,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Grid카드결제내역size저장하기()
     End Sub
 
-    Private Sub OnRefreshTimerTick4(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshTimer4.Tick
+    Private Sub OnRefreshTimerTick4(ByVal sender As Object, ByVal e As EventArgs)
         ' Refreshes are skipped while loading is in progress.
         If _isLoading = True Then Exit Sub
         결제내역_카드_한달_통계내역보기_()

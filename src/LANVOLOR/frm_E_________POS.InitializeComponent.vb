@@ -8103,7 +8103,7 @@ Partial Class frm_E상점주문지도포함_POS
         'Timer1
         '
         Me.Timer1.Enabled = True
-        Me.Timer1.Interval = 1000
+        Me.Timer1.Interval = 60000
         '
         'lb_MainMsg
         '
