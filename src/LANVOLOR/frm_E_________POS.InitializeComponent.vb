@@ -3146,7 +3146,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.orderTabControl.Controls.Add(Me.SecondTab2)
         Me.orderTabControl.Controls.Add(Me.ReportTab)
         Me.orderTabControl.Controls.Add(Me.detailTab)
-        Me.orderTabControl.Location = New System.Drawing.Point(3, 540)
+        Me.orderTabControl.Location = New System.Drawing.Point(3, 896)
         Me.orderTabControl.Name = "orderTabControl"
         Me.orderTabControl.SelectedIndex = 0
         Me.orderTabControl.Size = New System.Drawing.Size(1234, 300)
@@ -5067,7 +5067,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FilterGroup.Controls.Add(Me.QuantityInput2)
         Me.FilterGroup.Controls.Add(Me.TotalLabel10)
         Me.FilterGroup.Controls.Add(Me.ItemsGrid6)
-        Me.FilterGroup.Controls.Add(Me.HoverLabel)
         Me.FilterGroup.Location = New System.Drawing.Point(3, 3)
         Me.FilterGroup.Name = "FilterGroup"
         Me.FilterGroup.Size = New System.Drawing.Size(486, 230)
@@ -5104,7 +5103,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HoverLabel
         '
-        Me.HoverLabel.Location = New System.Drawing.Point(3, 207)
+        Me.HoverLabel.Location = New System.Drawing.Point(1, 1)
         Me.HoverLabel.Name = "HoverLabel"
         Me.HoverLabel.Size = New System.Drawing.Size(100, 20)
         Me.HoverLabel.TabIndex = 3
@@ -5127,7 +5126,6 @@ Partial Class frm_E상점주문지도포함_POS
         'ReportTab
         '
         Me.ReportTab.Controls.Add(Me.ProductGrid)
-        Me.ReportTab.Controls.Add(Me.ToolbarPanel)
         Me.ReportTab.Controls.Add(Me.PaymentPanel)
         Me.ReportTab.Controls.Add(Me.DiscountPanel)
         Me.ReportTab.Controls.Add(Me.TotalsGroup)
@@ -8118,6 +8116,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Timer1
         '
+        Me.Timer1.Enabled = True
+        Me.Timer1.Interval = 60000
         '
         'lb_MainMsg
         '
@@ -10905,7 +10905,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'MapTabPage
         '
-        Me.MapTabPage.Controls.Add(Me.orderTabControl)
         Me.MapTabPage.Controls.Add(Me.orderGroupBox)
         Me.MapTabPage.Controls.Add(Me.Button01)
         Me.MapTabPage.Controls.Add(Me.Button02)
@@ -10961,7 +10960,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.InfoLabel12)
         Me.MapTabPage.Controls.Add(Me.InfoLabel13)
         Me.MapTabPage.Controls.Add(Me.IntegratedManagerButton)
-        Me.MapTabPage.Controls.Add(Me.CouponHistoryButton)
         Me.MapTabPage.Controls.Add(Me.RefreshInfoButton)
         Me.MapTabPage.Controls.Add(Me.TabControl_allorder)
         Me.MapTabPage.Controls.Add(Me.groupBox)
@@ -12735,6 +12733,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ExtraTabPage.Controls.Add(Me.OrderStatusLabel)
         Me.ExtraTabPage.Controls.Add(Me.SearchPanel)
         Me.ExtraTabPage.Controls.Add(Me.SummaryPanel5)
+        Me.ExtraTabPage.Controls.Add(Me.orderTabControl)
+        Me.ExtraTabPage.Controls.Add(Me.CouponHistoryButton)
         Me.ExtraTabPage.AutoScroll = True
         Me.ExtraTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ExtraTabPage.Name = "ExtraTabPage"
@@ -15340,6 +15340,8 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SummaryPanel5
         '
+        Me.SummaryPanel5.Controls.Add(Me.ToolbarPanel)
+        Me.SummaryPanel5.Controls.Add(Me.HoverLabel)
         Me.SummaryPanel5.Location = New System.Drawing.Point(3, 857)
         Me.SummaryPanel5.Name = "SummaryPanel5"
         Me.SummaryPanel5.Size = New System.Drawing.Size(118, 36)
