@@ -11,4 +11,30 @@ Namespace My
             e.ExitApplication = False
         End Sub
     End Class
+
+    ''' <summary>
+    ''' A Windows Forms timer whose failing tick stops the timer and nothing else. Mono raises Tick
+    ''' from inside whatever message loop is running, with no guard, and stops a timer whose tick
+    ''' throws. The exception then unwinds through that loop: a message box open at the time is left
+    ''' half closed, the forms it had disabled stay disabled (Close does nothing on them), and closing
+    ''' the last window no longer ends the program. Here the exception goes to
+    ''' Application.OnThreadException (so to UnhandledException above), and the box and the code that
+    ''' opened it go on.
+    ''' </summary>
+    Friend Class GuardedTimer
+        Inherits System.Windows.Forms.Timer
+
+        Public Sub New(container As System.ComponentModel.IContainer)
+            MyBase.New(container)
+        End Sub
+
+        Protected Overrides Sub OnTick(e As EventArgs)
+            Try
+                MyBase.OnTick(e)
+            Catch ex As Exception
+                Me.Stop()
+                System.Windows.Forms.Application.OnThreadException(ex)
+            End Try
+        End Sub
+    End Class
 End Namespace

@@ -105,6 +105,40 @@ Public Class LoginTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub GoodLoginClosesTheLoginEvenWhenAMainScreenTimerFailsBehindItsMessageBox()
+        UiThread.Run(Sub()
+            LoginSteps.InsertStore("400", "4001", "4001pw")
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            Dim login = LoginSteps.OpenLogin()
+            ' The main screen's next tick refreshes the call counts, which fails here (their SQL is
+            ' hidden); the login's first message box stays open 1.5 s, so that tick comes behind it.
+            Dim main = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+            main.GetType().GetField("_refreshTickCounter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(main, 20)
+            Dim first As Form = Nothing, shownAt As Date
+            Dim closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                            If first Is Nothing Then first = box : shownAt = Now
+                                            If box IsNot first OrElse Now - shownAt > TimeSpan.FromSeconds(1.5) Then box.Close()
+                                        Next
+                                    End Sub
+            Dim failed As Threading.ThreadExceptionEventHandler = Sub(s, e)
+                                                                  End Sub
+            AddHandler Application.ThreadException, failed
+            closer.Start()
+            Try
+                LoginSteps.Confirm(login, "4001", "4001pw")
+            Finally
+                closer.Dispose()
+                RemoveHandler Application.ThreadException, failed
+            End Try
+
+            Assert.True(login.IsDisposed)
+            Assert.True(main.Visible)
+        End Sub)
+    End Sub
+
     ''' <summary>Shows the MDI menu as the login does, and disposes it afterwards.</summary>
     Private Shared Sub InMenu(action As Action(Of MDIMenu))
         Dim menu = Global.My.MyProject.Forms.MDIMenu
