@@ -13,13 +13,14 @@ Namespace My
     End Class
 
     ''' <summary>
-    ''' A Windows Forms timer whose failing tick stops the timer and nothing else. Mono raises Tick
-    ''' from inside whatever message loop is running, with no guard, and stops a timer whose tick
-    ''' throws. The exception then unwinds through that loop: a message box open at the time is left
-    ''' half closed, the forms it had disabled stay disabled (Close does nothing on them), and closing
-    ''' the last window no longer ends the program. Here the exception goes to
-    ''' Application.OnThreadException (so to UnhandledException above), and the box and the code that
-    ''' opened it go on.
+    ''' A Windows Forms timer whose failing tick ends in the timer alone. Mono raises Tick from
+    ''' inside whatever message loop is running, with no guard: a timer whose tick has thrown never
+    ''' ticks again (its busy mark stays set, also after Start), and the exception unwinds through
+    ''' that loop, so a message box open at the time is left half closed, the forms it had disabled
+    ''' stay disabled (Close does nothing on them), and closing the last window no longer ends the
+    ''' program. This timer keeps the first and not the second: the exception goes to
+    ''' Application.OnThreadException (so to UnhandledException above), and the box and the code
+    ''' that opened it go on.
     ''' </summary>
     Friend Class GuardedTimer
         Inherits System.Windows.Forms.Timer
@@ -28,11 +29,14 @@ Namespace My
             MyBase.New(container)
         End Sub
 
+        Private _failed As Boolean
+
         Protected Overrides Sub OnTick(e As EventArgs)
+            If _failed Then Return
             Try
                 MyBase.OnTick(e)
             Catch ex As Exception
-                Me.Stop()
+                _failed = True
                 System.Windows.Forms.Application.OnThreadException(ex)
             End Try
         End Sub
