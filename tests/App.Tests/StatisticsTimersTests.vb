@@ -32,9 +32,9 @@ Public Class StatisticsTimersTests
         UiThread.Run(Sub()
             Dim main = LoginSteps.LogIn("5132", "e5132", "e5132pw")
             ' The first tick finds the store changed and rereads the list, which stops at a date
-            ' built of hidden strings; the program goes on, as on Windows.
+            ' built of hidden strings (called straight here: a timer whose tick failed ticks no more).
             Try
-                Raise(main.Timer1, "OnTick")
+                main.GetType().GetMethod("Timer1_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main.Timer1, EventArgs.Empty})
             Catch ex As TargetInvocationException
             End Try
 
