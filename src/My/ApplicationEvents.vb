@@ -11,4 +11,34 @@ Namespace My
             e.ExitApplication = False
         End Sub
     End Class
+
+    ''' <summary>
+    ''' A Windows Forms timer whose failing tick ends in the timer alone. Mono raises Tick from
+    ''' inside whatever message loop is running, with no guard: a timer whose tick has thrown never
+    ''' ticks again (its busy mark stays set, also after Start), and the exception unwinds through
+    ''' that loop, so a message box open at the time is left half closed, the forms it had disabled
+    ''' stay disabled (Close does nothing on them), and closing the last window no longer ends the
+    ''' program. This timer keeps the first and not the second: the exception goes to
+    ''' Application.OnThreadException (so to UnhandledException above), and the box and the code
+    ''' that opened it go on.
+    ''' </summary>
+    Friend Class GuardedTimer
+        Inherits System.Windows.Forms.Timer
+
+        Public Sub New(container As System.ComponentModel.IContainer)
+            MyBase.New(container)
+        End Sub
+
+        Private _failed As Boolean
+
+        Protected Overrides Sub OnTick(e As EventArgs)
+            If _failed Then Return
+            Try
+                MyBase.OnTick(e)
+            Catch ex As Exception
+                _failed = True
+                System.Windows.Forms.Application.OnThreadException(ex)
+            End Try
+        End Sub
+    End Class
 End Namespace
