@@ -48,8 +48,9 @@ Namespace SqlServerStandIn
             Text.Encoding.RegisterProvider(Text.CodePagesEncodingProvider.Instance)
             SQLitePCL.Batteries_V2.Init()
             Dim keepAlive As SqliteConnection = Nothing
+            ' no pooling: a session's SQLite connection, with its TEMP (#) tables, ends with the session
             If String.IsNullOrEmpty(dbFile) Then
-                SqlEngine.ConnectionString = "Data Source=sqlserver-standin;Mode=Memory;Cache=Shared"
+                SqlEngine.ConnectionString = "Data Source=sqlserver-standin;Mode=Memory;Cache=Shared;Pooling=False"
                 keepAlive = New SqliteConnection(SqlEngine.ConnectionString)
                 keepAlive.Open()
             Else

@@ -119,6 +119,19 @@ Namespace SqlServerStandIn
                 _inTransaction = False
             End If
             Database = initialDb
+            ' the connection's #temporary tables go with a reset, as with its close
+            Dim temps As New List(Of String)
+            Using c = Db.CreateCommand()
+                c.CommandText = "SELECT name FROM sqlite_temp_master WHERE type = 'table'"
+                Using r = c.ExecuteReader()
+                    While r.Read()
+                        temps.Add(r.GetString(0))
+                    End While
+                End Using
+            End Using
+            For Each name In temps
+                Exec("DROP TABLE temp." & SqlLexer.QuoteIdent(name))
+            Next
         End Sub
 
         ' ------------------------------------------------------------------ entry points

@@ -141,13 +141,15 @@ Namespace SqlServerStandIn
                     i += 1
                     Continue While
                 End If
-                ' a leading dot (".dbo.t" after an empty database name) or a dotted chain
-                If IsNameTok(t) OrElse (t.IsOp(".") AndAlso (outp.Count = 0 OrElse Not IsNameTok(outp(outp.Count - 1)))) Then
+                ' #name, a temporary table, is a SQLite name only in quotes
+                If t.Kind = TokKind.Word AndAlso t.Text.StartsWith("#") Then t = New Tok(TokKind.Quoted, t.Text)
+                ' a leading dot (".dbo.t", "..t": an empty database name, after a keyword such as FROM) or a dotted chain
+                Dim afterName = outp.Count > 0 AndAlso IsNameTok(outp(outp.Count - 1)) AndAlso Not IsKeyword(outp(outp.Count - 1))
+                If (IsNameTok(t) AndAlso Not IsKeyword(t)) OrElse (t.IsOp(".") AndAlso Not afterName) Then
                     Dim parts As New List(Of Tok)
                     Dim j = i
                     If t.IsOp(".") Then
                         parts.Add(Nothing)
-                        j += 1
                     Else
                         parts.Add(t)
                         j += 1
@@ -189,6 +191,10 @@ Namespace SqlServerStandIn
                 i += 1
             End While
             Return outp
+        End Function
+
+        Private Function IsKeyword(t As Tok) As Boolean
+            Return t.Kind = TokKind.Word AndAlso NonOperandWords.Contains(t.Text)
         End Function
 
         Private Function IsHintList(children As List(Of Tok)) As Boolean
