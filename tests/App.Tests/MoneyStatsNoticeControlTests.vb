@@ -56,18 +56,21 @@ Public Class MoneyStatsNoticeControlTests
     End Sub
 
     <Fact>
-    Public Sub CouponHistoryButtonListsEveryDayOfTheChosenMonth()
+    Public Sub CouponMonthTotalsAddUpEachDayOfTheOrderAndHistoryTables()
         UiThread.Run(Sub()
             Dim main = LoginSteps.LogIn("5123", "e5123", "e5123pw")
+            Dim insert = "INSERT INTO {0} (접수일자, 매장코드, 가맹번호, 전체금액, 신용카드금액, 현금영수증금액, 쿠폰금액) VALUES (@p0, '5123', '5123', @p1, @p2, @p3, @p4)"
+            LoginSteps.Execute(String.Format(insert, "POS주문내역"), "2026-11-05", 12000, 9000, 3000, 1000)
+            LoginSteps.Execute(String.Format(insert, "POS주문내역"), "2026-11-12", 20000, 15000, 5000, 2000)
+            LoginSteps.Execute(String.Format(insert, "POS주문내역_이력"), "2026-11-05", 7000, 4000, 3000, 500)
             main.DateTextBox.Text = "2026-11"
-            main.CouponMonthBox.Text = "2026-11-30"
 
-            LoginSteps.Answered(Sub() Click(main.CouponHistoryButton))
+            ' The coupon button's first step; its second reads the grid by hidden column names.
+            LoginSteps.Answered(Sub() main.결제내역_쿠폰_한달_통계내역보기())
 
-            ' The month's total first, then its 30 days, none with a coupon use.
-            Assert.Equal(31, main.CouponSummaryGrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
-            Assert.Equal("합계", main.CouponSummaryGrid.Rows(0).Cells(0).Value)
-            Assert.Equal(0, main.CouponSummaryGrid.Rows(0).Cells(1).Value)
+            ' Day, total, card, cash and coupon amounts, the larger total first.
+            Assert.Equal({"12 20,000 15,000 5,000 2000", "5 19,000 13,000 6,000 1500"},
+                         main.ShippingGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", Enumerable.Range(1, 5).Select(Function(c) r.Cells(c).Value))).ToArray())
         End Sub)
     End Sub
 
