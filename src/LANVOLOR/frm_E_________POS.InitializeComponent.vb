@@ -4349,6 +4349,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.TabPage3.Controls.Add(Me.최초조사)
         Me.TabPage3.Controls.Add(Me.NoticeCheckButton)
         Me.TabPage3.Controls.Add(Me.NoticeRefreshButton)
+        Me.TabPage3.Controls.Add(Me.OrderGrid4)
         Me.TabPage3.AutoScroll = True
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
@@ -5343,7 +5344,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.FirstTabPage.Controls.Add(Me.ItemGrid2)
         Me.FirstTabPage.Controls.Add(Me.DetailGrid)
         Me.FirstTabPage.Controls.Add(Me.TitleLabel3)
-        Me.FirstTabPage.Controls.Add(Me.OrderGrid4)
         Me.FirstTabPage.Controls.Add(Me.SubTabs)
         Me.FirstTabPage.Controls.Add(Me.ProductPanel)
         Me.FirstTabPage.Controls.Add(Me.BorderPanel)
@@ -5370,7 +5370,7 @@ Partial Class frm_E상점주문지도포함_POS
         'OrderGrid4
         '
         Me.OrderGrid4.AllowUserToAddRows = False
-        Me.OrderGrid4.Location = New System.Drawing.Point(589, 838)
+        Me.OrderGrid4.Location = New System.Drawing.Point(3, 36)
         Me.OrderGrid4.Name = "OrderGrid4"
         Me.OrderGrid4.Size = New System.Drawing.Size(480, 160)
         Me.OrderGrid4.TabIndex = 12
@@ -10959,7 +10959,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MapTabPage.Controls.Add(Me.InfoLabel11)
         Me.MapTabPage.Controls.Add(Me.InfoLabel12)
         Me.MapTabPage.Controls.Add(Me.InfoLabel13)
-        Me.MapTabPage.Controls.Add(Me.IntegratedManagerButton)
         Me.MapTabPage.Controls.Add(Me.RefreshInfoButton)
         Me.MapTabPage.Controls.Add(Me.TabControl_allorder)
         Me.MapTabPage.Controls.Add(Me.groupBox)
@@ -12735,6 +12734,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ExtraTabPage.Controls.Add(Me.SummaryPanel5)
         Me.ExtraTabPage.Controls.Add(Me.orderTabControl)
         Me.ExtraTabPage.Controls.Add(Me.CouponHistoryButton)
+        Me.ExtraTabPage.Controls.Add(Me.IntegratedManagerButton)
         Me.ExtraTabPage.AutoScroll = True
         Me.ExtraTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ExtraTabPage.Name = "ExtraTabPage"
