@@ -136,7 +136,7 @@ Public Class MoneyStatsNoticeTests
     ' ---- P14 notices ----
 
     <Fact>
-    Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirst()
+    Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirstAndAClickMarksOneRead()
         UiThread.Run(Sub()
             SessionState.gTALMETRA_Code = "TM"
             SessionState.UserId = "e5120u"
@@ -155,6 +155,14 @@ Public Class MoneyStatsNoticeTests
             Assert.Equal({"new one", "read one"}, listed)
             Assert.Equal(Color.FromArgb(192, 255, 192), _main.OrderGrid4.Rows(0).Cells(0).Style.BackColor)
             Assert.Equal(Color.White, _main.OrderGrid4.Rows(1).Cells(0).Style.BackColor)
+
+            ' The list sits on the notice tab, and a click on an unread notice marks it read.
+            Assert.Same(_main.MainTabs.TabPages(2), _main.OrderGrid4.Parent)
+            Dim marks = CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title))
+            _main.OrderGrid4.CurrentCell = _main.OrderGrid4.Rows(0).Cells(0)
+            Dialogs(Sub() Raise(_main.OrderGrid4, "OnClick"))
+            Assert.Equal(marks + 1, CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title)))
+            Assert.Equal(Color.White, _main.OrderGrid4.Rows(0).Cells(0).Style.BackColor)
         End Sub)
     End Sub
 
