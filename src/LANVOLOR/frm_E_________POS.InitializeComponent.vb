@@ -5394,6 +5394,9 @@ Partial Class frm_E상점주문지도포함_POS
         Me.SecondTabPage.Controls.Add(Me.ProductComboBox)
         Me.SecondTabPage.Controls.Add(Me.ImagePanel)
         Me.SecondTabPage.Controls.Add(Me.actionButton17)
+        Me.SecondTabPage.Controls.Add(Me.ContactPhoneBox)
+        Me.SecondTabPage.Controls.Add(Me.CustomerPhoneBox)
+        Me.SecondTabPage.Controls.Add(Me.TitleLabel5)
         Me.SecondTabPage.Controls.Add(Me.actionButton22)
         Me.SecondTabPage.Controls.Add(Me.actionButton32)
         Me.SecondTabPage.Controls.Add(Me.actionButton7)
@@ -6330,7 +6333,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'TitleLabel5
         '
-        Me.TitleLabel5.Location = New System.Drawing.Point(3, 3)
+        Me.TitleLabel5.Location = New System.Drawing.Point(1028, 93)
         Me.TitleLabel5.Name = "TitleLabel5"
         Me.TitleLabel5.Size = New System.Drawing.Size(100, 20)
         Me.TitleLabel5.TabIndex = 0
@@ -6338,7 +6341,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HeaderPanel5
         '
-        Me.HeaderPanel5.Controls.Add(Me.TitleLabel5)
         Me.HeaderPanel5.Location = New System.Drawing.Point(3, 3)
         Me.HeaderPanel5.Name = "HeaderPanel5"
         Me.HeaderPanel5.Size = New System.Drawing.Size(106, 53)
@@ -6560,8 +6562,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SummaryPanel3
         '
-        Me.SummaryPanel3.Controls.Add(Me.CustomerPhoneBox)
-        Me.SummaryPanel3.Controls.Add(Me.ContactPhoneBox)
         Me.SummaryPanel3.Controls.Add(Me.FaxPhoneBox)
         Me.SummaryPanel3.Location = New System.Drawing.Point(3, 261)
         Me.SummaryPanel3.Name = "SummaryPanel3"
@@ -6570,14 +6570,14 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerPhoneBox
         '
-        Me.CustomerPhoneBox.Location = New System.Drawing.Point(3, 3)
+        Me.CustomerPhoneBox.Location = New System.Drawing.Point(1151, 69)
         Me.CustomerPhoneBox.Name = "CustomerPhoneBox"
         Me.CustomerPhoneBox.Size = New System.Drawing.Size(120, 21)
         Me.CustomerPhoneBox.TabIndex = 0
         '
         'ContactPhoneBox
         '
-        Me.ContactPhoneBox.Location = New System.Drawing.Point(126, 3)
+        Me.ContactPhoneBox.Location = New System.Drawing.Point(1028, 69)
         Me.ContactPhoneBox.Name = "ContactPhoneBox"
         Me.ContactPhoneBox.Size = New System.Drawing.Size(120, 21)
         Me.ContactPhoneBox.TabIndex = 1
@@ -9798,7 +9798,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton22
         '
-        Me.actionButton22.Location = New System.Drawing.Point(3, 181)
+        Me.actionButton22.Location = New System.Drawing.Point(1121, 3)
         Me.actionButton22.Name = "actionButton22"
         Me.actionButton22.Size = New System.Drawing.Size(90, 30)
         Me.actionButton22.TabIndex = 8
@@ -9807,7 +9807,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton32
         '
-        Me.actionButton32.Location = New System.Drawing.Point(96, 181)
+        Me.actionButton32.Location = New System.Drawing.Point(1028, 36)
         Me.actionButton32.Name = "actionButton32"
         Me.actionButton32.Size = New System.Drawing.Size(90, 30)
         Me.actionButton32.TabIndex = 9
@@ -9924,7 +9924,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'actionButton162
         '
-        Me.actionButton162.Location = New System.Drawing.Point(96, 214)
+        Me.actionButton162.Location = New System.Drawing.Point(561, 181)
         Me.actionButton162.Name = "actionButton162"
         Me.actionButton162.Size = New System.Drawing.Size(90, 30)
         Me.actionButton162.TabIndex = 22
@@ -13375,7 +13375,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Button52
         '
-        Me.Button52.Location = New System.Drawing.Point(3, 313)
+        Me.Button52.Location = New System.Drawing.Point(1147, 290)
         Me.Button52.Name = "Button52"
         Me.Button52.Size = New System.Drawing.Size(90, 30)
         Me.Button52.TabIndex = 58
