@@ -6335,7 +6335,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.TitleLabel5.Location = New System.Drawing.Point(1028, 93)
         Me.TitleLabel5.Name = "TitleLabel5"
-        Me.TitleLabel5.Size = New System.Drawing.Size(100, 20)
+        Me.TitleLabel5.Size = New System.Drawing.Size(243, 20)
         Me.TitleLabel5.TabIndex = 0
         Me.TitleLabel5.Text = "TitleLabel5"
         '

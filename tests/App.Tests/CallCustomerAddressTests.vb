@@ -50,6 +50,19 @@ Public Class CallCustomerAddressTests
     End Sub
 
     <Fact>
+    Public Sub CustomerTabButtonsAndSavedFieldsAreWhereAUserReachesThem()
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            f.MainTabs.SelectedIndex = 1
+            ' The save reads these fields and entering another tab and back empties them, so they sit on the
+            ' customer tab; the delete, import and map search buttons and Button52 are not under its list.
+            For Each c As Control In {f.ContactPhoneBox, f.CustomerPhoneBox, f.TitleLabel5, f.actionButton22, f.actionButton32, f.actionButton162, f.Button52}
+                Assert.Same(c, f.SecondTabPage.GetChildAtPoint(New Point(c.Left + c.Width \ 2, c.Top + c.Height \ 2), GetChildAtPointSkip.Invisible))
+            Next
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PhoneTypedOnTheOrderTabStartsTheCallerLookup()
         UiThread.Run(Sub()
             Dim f = Screen()
