@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Public Sub 고객관리_지도검색창_열기()
-        SessionState.g_인터넷지도보기_출발도착_구분 = 1
+        SessionState.AddressSearchMode = 1
         MapHostPanel.Visible = True
         MapHostPanel.BringToFront()
 

@@ -1460,7 +1460,6 @@ Module SessionState
     Public FixValue As String = ""
     Public soOn휴일 As String = ""
 
-    Public g_인터넷지도보기_출발도착_구분 As Integer
     Public bFMS_ClearDone As Boolean
 
     Public RD_AREA_POSDB As String = ""
