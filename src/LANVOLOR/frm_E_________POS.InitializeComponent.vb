@@ -5539,7 +5539,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.contentPanel)
         Me.ThirdTabPage.Controls.Add(Me.totalLabel3)
         Me.ThirdTabPage.Controls.Add(Me.SummaryPanel6)
-        Me.ThirdTabPage.Controls.Add(Me.CustomerComboBox)
         Me.ThirdTabPage.Controls.Add(Me.LinesGrid)
         Me.ThirdTabPage.Controls.Add(Me.PhoneInput2)
         Me.ThirdTabPage.Controls.Add(Me.SearchButton3)
@@ -13620,7 +13619,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerComboBox
         '
-        Me.CustomerComboBox.Location = New System.Drawing.Point(0, 3)
+        Me.CustomerComboBox.Location = New System.Drawing.Point(8, 97)
         Me.CustomerComboBox.Name = "CustomerComboBox"
         Me.CustomerComboBox.Size = New System.Drawing.Size(120, 21)
         Me.CustomerComboBox.TabIndex = 11
@@ -15622,6 +15621,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.ClientSize = New System.Drawing.Size(1314, 871)
+        Me.Controls.Add(Me.CustomerComboBox)
         Me.Controls.Add(Me.summaryPanel4)
         Me.Controls.Add(Me.CartPanel)
         Me.Controls.Add(Me.canvasPanel)
