@@ -5530,8 +5530,8 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.PaymentPanel2)
         Me.ThirdTabPage.Controls.Add(Me.itemPanel)
         Me.ThirdTabPage.Controls.Add(Me.PrintButton3)
-        Me.ThirdTabPage.Controls.Add(Me.txt_Reaserch)
         Me.ThirdTabPage.Controls.Add(Me.PhoneInput)
+        Me.ThirdTabPage.Controls.Add(Me.txt_Reaserch)
         Me.ThirdTabPage.Controls.Add(Me.HeaderPanel3)
         Me.ThirdTabPage.Controls.Add(Me.SearchBox2)
         Me.ThirdTabPage.Controls.Add(Me.ItemGrid3)
@@ -6754,6 +6754,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.PhoneInput.Name = "PhoneInput"
         Me.PhoneInput.Size = New System.Drawing.Size(120, 21)
         Me.PhoneInput.TabIndex = 3
+        Me.PhoneInput.Visible = False
         '
         'Browser
         '
