@@ -13624,6 +13624,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.CustomerComboBox.Name = "CustomerComboBox"
         Me.CustomerComboBox.Size = New System.Drawing.Size(120, 21)
         Me.CustomerComboBox.TabIndex = 11
+        Me.CustomerComboBox.Visible = False
         '
         'CustomerComboBox4
         '
