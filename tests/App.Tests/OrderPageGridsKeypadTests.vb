@@ -45,6 +45,25 @@ Public Class OrderPageGridsKeypadTests
     End Sub
 
     <Fact>
+    Public Sub UnknownPhoneTypedAfterADistrictChoiceStartsANewCustomer()
+        UiThread.Run(Sub()
+            ' A store whose title is a number takes the district view after the login.
+            Dim f = LoginSteps.LogIn("1103", "11031", "11031pw")
+            ' Activated runs the screen's start, as a desktop raises it.
+            LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+            Assert.Same(f.CustomerComboBox, ClickedAt(f, f.CustomerComboBox))
+            f.CustomerComboBox.Items.Add("라온동")
+            LoginSteps.Answered(Sub() f.CustomerComboBox.SelectedItem = "라온동")
+
+            Assert.Same(f.PhoneInput, ClickedAt(f, f.PhoneInput))
+            f.PhoneInput.Text = "010-9999-0000"
+            LoginSteps.Answered(Sub() f.PhoneInput.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PhoneInput, {New KeyPressEventArgs(ChrW(13))}))
+            ' The new-customer screen's colour (the saved customer's is grey).
+            Assert.Equal(Color.FromArgb(252, 213, 181), f.BorderPanel.BackColor)
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CustomersStayOnTheirGridBesideTheCallsAndTheOrderList()
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
