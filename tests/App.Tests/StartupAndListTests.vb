@@ -122,19 +122,22 @@ End Class
 <Collection("program")>
 Public Class OrderListTests
     ' P8: a search check box saves the five search conditions to their file and reloads the list
-    ' with the condition it stands for.
+    ' with the condition it stands for: the list is rebuilt from the order query, which its hidden
+    ' WHERE keeps from answering, so rows shown before are gone.
     <Fact>
     Public Sub SearchCheckBoxIsSavedAndNarrowsTheOrderSearch()
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
                 Dim box = screen.Form.Main_CheckBox01
                 box.Checked = False
+                screen.Form.OrderListGrid.RowCount = 2
                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
                 Assert.True(box.Checked)
                 Dim saved = File.ReadAllText(Path.Combine(OrderScreen.AppFolder, "311_E_SearchCONDIISON"))
                 Assert.StartsWith("#TRUE#,#FALSE#", saved)
                 Assert.Contains("V.c_regi2016", screen.Field(Of String)("_searchConditions"))
                 Assert.Equal(1, screen.Field(Of Integer)("_orderMode"))
+                Assert.Equal(0, screen.Form.OrderListGrid.RowCount)
 
                 box.Checked = False
                 screen.Form.전표_검색조건_변경_불러오기_170905()
