@@ -4363,7 +4363,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.Panel8.Controls.Add(Me.CloseButton4)
         Me.Panel8.Controls.Add(Me.CategoryComboBox)
         Me.Panel8.Controls.Add(Me.RegionComboBox)
-        Me.Panel8.Location = New System.Drawing.Point(882, 3)
+        Me.Panel8.Location = New System.Drawing.Point(882, 795)
         Me.Panel8.Name = "Panel8"
         Me.Panel8.Size = New System.Drawing.Size(342, 53)
         Me.Panel8.TabIndex = 1
@@ -5372,7 +5372,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.OrderGrid4.AllowUserToAddRows = False
         Me.OrderGrid4.Location = New System.Drawing.Point(3, 36)
         Me.OrderGrid4.Name = "OrderGrid4"
-        Me.OrderGrid4.Size = New System.Drawing.Size(480, 160)
+        Me.OrderGrid4.Size = New System.Drawing.Size(1283, 756)
         Me.OrderGrid4.TabIndex = 12
         '
         'SecondTabPage
@@ -7254,6 +7254,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.sidePanel.Name = "sidePanel"
         Me.sidePanel.Size = New System.Drawing.Size(103, 53)
         Me.sidePanel.TabIndex = 4
+        Me.sidePanel.Visible = False
         '
         'contentPanel2
         '
@@ -9969,7 +9970,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'SixthButton2
         '
-        Me.SixthButton2.Location = New System.Drawing.Point(375, 268)
+        Me.SixthButton2.Location = New System.Drawing.Point(375, 1060)
         Me.SixthButton2.Name = "SixthButton2"
         Me.SixthButton2.Size = New System.Drawing.Size(90, 30)
         Me.SixthButton2.TabIndex = 6
@@ -10014,7 +10015,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'StatusLabel7
         '
-        Me.StatusLabel7.Location = New System.Drawing.Point(840, 268)
+        Me.StatusLabel7.Location = New System.Drawing.Point(840, 1060)
         Me.StatusLabel7.Name = "StatusLabel7"
         Me.StatusLabel7.Size = New System.Drawing.Size(100, 20)
         Me.StatusLabel7.TabIndex = 11
@@ -12461,7 +12462,7 @@ Partial Class frm_E상점주문지도포함_POS
         'FooterPanel8
         '
         Me.FooterPanel8.Controls.Add(Me.TaxCheckBox4)
-        Me.FooterPanel8.Location = New System.Drawing.Point(943, 268)
+        Me.FooterPanel8.Location = New System.Drawing.Point(943, 1060)
         Me.FooterPanel8.Name = "FooterPanel8"
         Me.FooterPanel8.Size = New System.Drawing.Size(116, 53)
         Me.FooterPanel8.TabIndex = 12
@@ -13635,7 +13636,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'CustomerPanel
         '
-        Me.CustomerPanel.Location = New System.Drawing.Point(1062, 268)
+        Me.CustomerPanel.Location = New System.Drawing.Point(1062, 1060)
         Me.CustomerPanel.Name = "CustomerPanel"
         Me.CustomerPanel.Size = New System.Drawing.Size(116, 53)
         Me.CustomerPanel.TabIndex = 13
@@ -13767,7 +13768,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'DiscountButton2
         '
-        Me.DiscountButton2.Location = New System.Drawing.Point(1181, 268)
+        Me.DiscountButton2.Location = New System.Drawing.Point(1181, 1060)
         Me.DiscountButton2.Name = "DiscountButton2"
         Me.DiscountButton2.Size = New System.Drawing.Size(90, 30)
         Me.DiscountButton2.TabIndex = 14
@@ -13816,7 +13817,7 @@ Partial Class frm_E상점주문지도포함_POS
         'DriverPanel
         '
         Me.DriverPanel.Controls.Add(Me.PlaceNameBox)
-        Me.DriverPanel.Location = New System.Drawing.Point(3, 324)
+        Me.DriverPanel.Location = New System.Drawing.Point(3, 1116)
         Me.DriverPanel.Name = "DriverPanel"
         Me.DriverPanel.Size = New System.Drawing.Size(465, 53)
         Me.DriverPanel.TabIndex = 15
@@ -13955,7 +13956,7 @@ Partial Class frm_E상점주문지도포함_POS
         'GridView1
         '
         Me.GridView1.AllowUserToAddRows = False
-        Me.GridView1.Location = New System.Drawing.Point(471, 324)
+        Me.GridView1.Location = New System.Drawing.Point(471, 1116)
         Me.GridView1.Name = "GridView1"
         Me.GridView1.Size = New System.Drawing.Size(480, 160)
         Me.GridView1.TabIndex = 16
@@ -14034,7 +14035,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HoldButton2
         '
-        Me.HoldButton2.Location = New System.Drawing.Point(954, 324)
+        Me.HoldButton2.Location = New System.Drawing.Point(954, 1116)
         Me.HoldButton2.Name = "HoldButton2"
         Me.HoldButton2.Size = New System.Drawing.Size(90, 30)
         Me.HoldButton2.TabIndex = 17
@@ -14043,7 +14044,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ImageSlot10
         '
-        Me.ImageSlot10.Location = New System.Drawing.Point(1047, 324)
+        Me.ImageSlot10.Location = New System.Drawing.Point(1047, 1116)
         Me.ImageSlot10.Name = "ImageSlot10"
         Me.ImageSlot10.Size = New System.Drawing.Size(60, 40)
         Me.ImageSlot10.TabIndex = 18
@@ -14237,7 +14238,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'LotNumberTextBox
         '
-        Me.LotNumberTextBox.Location = New System.Drawing.Point(1110, 324)
+        Me.LotNumberTextBox.Location = New System.Drawing.Point(1110, 1116)
         Me.LotNumberTextBox.Name = "LotNumberTextBox"
         Me.LotNumberTextBox.Size = New System.Drawing.Size(120, 21)
         Me.LotNumberTextBox.TabIndex = 19
@@ -14407,7 +14408,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'NewOrderButton
         '
-        Me.NewOrderButton.Location = New System.Drawing.Point(66, 487)
+        Me.NewOrderButton.Location = New System.Drawing.Point(66, 1279)
         Me.NewOrderButton.Name = "NewOrderButton"
         Me.NewOrderButton.Size = New System.Drawing.Size(90, 30)
         Me.NewOrderButton.TabIndex = 21
@@ -14702,7 +14703,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'Picture01
         '
-        Me.Picture01.Location = New System.Drawing.Point(159, 487)
+        Me.Picture01.Location = New System.Drawing.Point(159, 1279)
         Me.Picture01.Name = "Picture01"
         Me.Picture01.Size = New System.Drawing.Size(60, 40)
         Me.Picture01.TabIndex = 22
@@ -15253,7 +15254,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SelectedOrderGrid
         '
         Me.SelectedOrderGrid.AllowUserToAddRows = False
-        Me.SelectedOrderGrid.Location = New System.Drawing.Point(222, 487)
+        Me.SelectedOrderGrid.Location = New System.Drawing.Point(222, 1279)
         Me.SelectedOrderGrid.Name = "SelectedOrderGrid"
         Me.SelectedOrderGrid.Size = New System.Drawing.Size(480, 160)
         Me.SelectedOrderGrid.TabIndex = 23
@@ -15294,7 +15295,7 @@ Partial Class frm_E상점주문지도포함_POS
         'SidePanel3
         '
         Me.SidePanel3.Controls.Add(Me.AmountMaskBox)
-        Me.SidePanel3.Location = New System.Drawing.Point(705, 487)
+        Me.SidePanel3.Location = New System.Drawing.Point(705, 1279)
         Me.SidePanel3.Name = "SidePanel3"
         Me.SidePanel3.Size = New System.Drawing.Size(126, 53)
         Me.SidePanel3.TabIndex = 24
@@ -15408,7 +15409,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'ToolButtonPicture
         '
-        Me.ToolButtonPicture.Location = New System.Drawing.Point(834, 487)
+        Me.ToolButtonPicture.Location = New System.Drawing.Point(834, 1279)
         Me.ToolButtonPicture.Name = "ToolButtonPicture"
         Me.ToolButtonPicture.Size = New System.Drawing.Size(60, 40)
         Me.ToolButtonPicture.TabIndex = 25
@@ -15586,7 +15587,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         '최초조사
         '
-        Me.최초조사.Location = New System.Drawing.Point(3, 650)
+        Me.최초조사.Location = New System.Drawing.Point(3, 1442)
         Me.최초조사.Name = "최초조사"
         Me.최초조사.Size = New System.Drawing.Size(480, 160)
         Me.최초조사.TabIndex = 26
