@@ -92,6 +92,10 @@ Public Class MoneyStatsNoticeControlTests
             LoginSteps.Answered(Sub() OrderScreen.Pump(Function() main.OrderGrid4.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow), 3))
 
             Assert.Equal("open at noon", CStr(main.OrderGrid4.Rows(0).Cells("u_message").Value))
+            ' No empty panel lies over the lists, and the message cell is within the grid's shown part.
+            Assert.False(main.sidePanel.Visible)
+            Dim cell = main.OrderGrid4.GetCellDisplayRectangle(main.OrderGrid4.Columns("u_message").Index, 0, False)
+            Assert.True(cell.Width > 0 AndAlso cell.Right <= main.OrderGrid4.ClientSize.Width, cell.ToString())
         End Sub)
     End Sub
 
