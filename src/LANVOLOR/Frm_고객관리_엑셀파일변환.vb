@@ -6,8 +6,10 @@ Namespace LANVOLOR
 ''' <summary>
 ''' Imports a customer list into customer management (tCustomerComm). Excel cannot be driven
 ''' here, so the list is read from the sheet saved as CSV (or tab-separated text): phone number,
-''' address and an optional memo per line. 동이름받기 passes in the store's district names; each
-''' address is given the first district name it contains.
+''' address and an optional memo per line, in code page 949 as Excel saves it on a Korean machine
+''' (a file with a byte-order mark is read in its own encoding). Each field goes to the column the
+''' customer form saves it in. 동이름받기 passes in the store's district names; each address is
+''' given the first district name it contains.
 ''' </summary>
 Public Class Frm_고객관리_엑셀파일변환
 
@@ -46,7 +48,7 @@ Public Class Frm_고객관리_엑셀파일변환
         dgv미리보기.Rows.Clear()
         Dim lines() As String
         Try
-            lines = IO.File.ReadAllLines(s파일, System.Text.Encoding.Default)
+            lines = IO.File.ReadAllLines(s파일, System.Text.Encoding.GetEncoding(949))
         Catch ex As Exception
             MsgBox("파일을 읽을 수 없습니다." & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Exit Sub
@@ -56,6 +58,7 @@ Public Class Frm_고객관리_엑셀파일변환
             If line.Trim = "" Then Continue For
             Dim cols() As String = line.Split(If(line.IndexOf(vbTab) >= 0, CChar(vbTab), ","c))
             Dim s전화 As String = cols(0).Replace("""", "").Trim()
+            DataAccess.SettingsLoader.FormatCode(s전화)
             ' A line whose first field holds no digit (a header row) is not a customer.
             If Not s전화.Any(Function(c) Char.IsDigit(c)) Then Continue For
             Dim s주소 As String = If(cols.Length > 1, cols(1).Replace("""", "").Trim(), "")
@@ -88,8 +91,8 @@ Public Class Frm_고객관리_엑셀파일변환
         Dim n저장 As Integer = 0
         Try
             For Each row As DataGridViewRow In dgv미리보기.Rows
-                Using cmd As New SqlCommand("insert into tCustomerComm (CM_사용자코드, CM_Title, CM_주문유형, CM_전화번호, CM_메모1, CM_메모3, CM_분류1, CM_소비일시) " &
-                                            "values (@사용자코드, @Title, 1, @전화번호, @주소, @메모, @동이름, @일자)", conn)
+                Using cmd As New SqlCommand("insert into tCustomerComm (CM_사용자코드, CM_Title, CM_주문유형, CM_MainTitle, CM_차량번호, CM_전화번호, CM_메모1, CM_분류1, CM_생성일) " &
+                                            "values (@사용자코드, @Title, 1, @전화번호, @전화번호, @주소, @메모, @동이름, @일자)", conn)
                     cmd.Parameters.AddWithValue("@사용자코드", SessionState.사용자코드)
                     cmd.Parameters.AddWithValue("@Title", SessionState.Title)
                     cmd.Parameters.AddWithValue("@전화번호", "" & row.Cells("전화번호").Value)
