@@ -1243,7 +1243,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Return listPanel
     End Function
 
-    Friend Function GetListTabPage() As System.Windows.Forms.TabPage
+    Friend Function GetListTabPage() As System.Windows.Forms.Panel
         Return ListTabPage
     End Function
 

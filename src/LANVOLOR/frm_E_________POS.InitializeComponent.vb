@@ -1489,7 +1489,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.lbl빈차갯수 = New System.Windows.Forms.Label()
         Me.lbl최종접수일자 = New System.Windows.Forms.Label()
         Me.LinesGrid = New System.Windows.Forms.DataGridView()
-        Me.ListTabPage = New System.Windows.Forms.TabPage()
+        Me.ListTabPage = New System.Windows.Forms.Panel()
         Me.LotNumberTextBox = New System.Windows.Forms.TextBox()
         Me.Ls_fare_ARS = New System.Windows.Forms.Label()
         Me.Main_CheckBox01 = New System.Windows.Forms.CheckBox()
@@ -5521,7 +5521,6 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.SubTabs.Controls.Add(Me.ThirdTabPage)
         Me.SubTabs.Controls.Add(Me.FourthTabPage)
-        Me.SubTabs.Controls.Add(Me.ListTabPage)
         Me.SubTabs.Location = New System.Drawing.Point(0, 0)
         Me.SubTabs.Name = "SubTabs"
         Me.SubTabs.SelectedIndex = 0
@@ -5548,6 +5547,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ThirdTabPage.Controls.Add(Me.SubmitButton)
         Me.ThirdTabPage.Controls.Add(Me.txt_목적지)
         Me.ThirdTabPage.Controls.Add(Me.txt_주소즐겨찾기_input1)
+        Me.ThirdTabPage.Controls.Add(Me.ListTabPage)
         Me.ThirdTabPage.AutoScroll = True
         Me.ThirdTabPage.Location = New System.Drawing.Point(4, 22)
         Me.ThirdTabPage.Name = "ThirdTabPage"
@@ -14228,12 +14228,12 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ListTabPage.Controls.Add(Me.전화검색_패널)
         Me.ListTabPage.Controls.Add(Me.주문접수_지역선택버턴)
         Me.ListTabPage.AutoScroll = True
-        Me.ListTabPage.Location = New System.Drawing.Point(4, 22)
+        Me.ListTabPage.Location = New System.Drawing.Point(532, 34)
         Me.ListTabPage.Name = "ListTabPage"
-        Me.ListTabPage.Size = New System.Drawing.Size(852, 646)
+        Me.ListTabPage.Size = New System.Drawing.Size(320, 566)
         Me.ListTabPage.TabIndex = 2
         Me.ListTabPage.Text = "ListTabPage"
-        Me.ListTabPage.UseVisualStyleBackColor = True
+        Me.ListTabPage.Visible = False
         '
         'LotNumberTextBox
         '
@@ -16351,7 +16351,7 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents lbl빈차갯수 As System.Windows.Forms.Label
     Friend WithEvents lbl최종접수일자 As System.Windows.Forms.Label
     Friend WithEvents LinesGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents ListTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents ListTabPage As System.Windows.Forms.Panel
     Friend WithEvents LotNumberTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Ls_fare_ARS As System.Windows.Forms.Label
     Friend WithEvents Main_CheckBox01 As System.Windows.Forms.CheckBox

@@ -96,6 +96,23 @@ Public Class OrderPageGridsKeypadTests
     End Sub
 
     <Fact>
+    Public Sub ListShownOnTheOrderPageLeavesTheCallListTheSecondPage()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                Dim f = screen.Form
+                f.MainTabs.SelectedIndex = 0
+                f.SubTabs.SelectedIndex = 0
+                ' The district view's first screen shows the list and brings it to the front.
+                LoginSteps.Answered(Sub() f.구역지정우선_거리요금제_읽은_가나다지역_있을경우_첫화면표시())
+
+                Assert.Same(f.GetItemsGrid().Parent, f.SubTabs.TabPages(1))
+                Dim hit = ClickedAt(f, f.ListTabPage)
+                Assert.True(hit Is f.ListTabPage OrElse f.ListTabPage.Contains(hit))
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReceivedCallColumnWidthIsSavedOnTheCustomerTab()
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
