@@ -14230,7 +14230,7 @@ Partial Class frm_E상점주문지도포함_POS
         Me.ListTabPage.AutoScroll = True
         Me.ListTabPage.Location = New System.Drawing.Point(532, 34)
         Me.ListTabPage.Name = "ListTabPage"
-        Me.ListTabPage.Size = New System.Drawing.Size(320, 566)
+        Me.ListTabPage.Size = New System.Drawing.Size(300, 566)
         Me.ListTabPage.TabIndex = 2
         Me.ListTabPage.Text = "ListTabPage"
         Me.ListTabPage.Visible = False
