@@ -63,8 +63,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 				GetListPanel().Visible = False
 
 				GetDateBox().Text = Format(Now, "yyyy-MM-dd")
-				' The "tt" specifier puts the AM/PM designator before the time, e.g. "PM 3:05:09".
-				ZipCodeBox.Text = Format(Now, "tt h:mm:ss")
+				' Today's date: the call list read takes the day after it as its upper bound.
+				ZipCodeBox.Text = Format(Now, "yyyy-MM-dd")
 
 				고객관리_수신전화_내역읽기()
 				GetPhoneInput().Focus()

@@ -5267,9 +5267,9 @@ Partial Class frm_E상점주문지도포함_POS
         '
         'HeaderLabel
         '
-        Me.HeaderLabel.Location = New System.Drawing.Point(342, 675)
+        Me.HeaderLabel.Location = New System.Drawing.Point(0, 0)
         Me.HeaderLabel.Name = "HeaderLabel"
-        Me.HeaderLabel.Size = New System.Drawing.Size(100, 20)
+        Me.HeaderLabel.Size = New System.Drawing.Size(860, 21)
         Me.HeaderLabel.TabIndex = 6
         Me.HeaderLabel.Text = "HeaderLabel"
         '
@@ -5521,10 +5521,10 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.SubTabs.Controls.Add(Me.ThirdTabPage)
         Me.SubTabs.Controls.Add(Me.FourthTabPage)
-        Me.SubTabs.Location = New System.Drawing.Point(0, 0)
+        Me.SubTabs.Location = New System.Drawing.Point(0, 21)
         Me.SubTabs.Name = "SubTabs"
         Me.SubTabs.SelectedIndex = 0
-        Me.SubTabs.Size = New System.Drawing.Size(860, 672)
+        Me.SubTabs.Size = New System.Drawing.Size(860, 651)
         Me.SubTabs.TabIndex = 13
         '
         'ThirdTabPage

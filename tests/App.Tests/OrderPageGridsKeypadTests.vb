@@ -12,7 +12,10 @@ Imports Monitoring
 Public Class OrderPageGridsKeypadTests
     ''' <summary>The control a user's click at the middle of the given control reaches (the topmost one shown there).</summary>
     Private Shared Function ClickedAt(f As Form, target As Control) As Control
-        Dim screenPoint = target.PointToScreen(New Point(target.Width \ 2, target.Height \ 2))
+        Return ClickedAt(f, target.PointToScreen(New Point(target.Width \ 2, target.Height \ 2)))
+    End Function
+
+    Private Shared Function ClickedAt(f As Form, screenPoint As Point) As Control
         Dim hit As Control = f
         Do
             Dim inner = hit.GetChildAtPoint(hit.PointToClient(screenPoint), GetChildAtPointSkip.Invisible)
@@ -51,6 +54,8 @@ Public Class OrderPageGridsKeypadTests
             Dim f = LoginSteps.LogIn("1103", "11031", "11031pw")
             ' Activated runs the screen's start, as a desktop raises it.
             LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+            LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1103-0001', '0', '0', @p1, @p2, '1')",
+                               Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
             Assert.Same(f.CustomerComboBox, ClickedAt(f, f.CustomerComboBox))
             f.CustomerComboBox.Items.Add("라온동")
             LoginSteps.Answered(Sub() f.CustomerComboBox.SelectedItem = "라온동")
@@ -60,6 +65,16 @@ Public Class OrderPageGridsKeypadTests
             LoginSteps.Answered(Sub() f.PhoneInput.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PhoneInput, {New KeyPressEventArgs(ChrW(13))}))
             ' The new-customer screen's colour (the saved customer's is grey).
             Assert.Equal(Color.FromArgb(252, 213, 181), f.BorderPanel.BackColor)
+
+            ' The first header stays clickable. The lookup's flag swallows one page change; each
+            ' visit of the second page after it lists today's calls.
+            Dim header = f.SubTabs.GetTabRect(0)
+            Assert.Same(f.SubTabs, ClickedAt(f, f.SubTabs.PointToScreen(New Point(header.X + header.Width \ 2, header.Y + header.Height \ 2))))
+            For Each visit In {1, 2, 3}
+                LoginSteps.Answered(Sub() f.SubTabs.SelectedIndex = 1)
+                If visit > 1 Then Assert.Contains("010-1103-0001", f.GetItemsGrid().Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)))
+                LoginSteps.Answered(Sub() f.SubTabs.SelectedIndex = 0)
+            Next
         End Sub)
     End Sub
 
