@@ -643,8 +643,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Return DataGridView3
     End Function
 
-    Friend Function GetDateBox() As System.Windows.Forms.TextBox
-        Return DateBox
+    Friend Function GetDateBox() As System.Windows.Forms.MaskedTextBox
+        Return CardNumberBox
     End Function
 
     Friend Function GetDateComboBox() As System.Windows.Forms.ComboBox

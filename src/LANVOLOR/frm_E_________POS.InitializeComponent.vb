@@ -1423,7 +1423,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.CustomerComboBox = New System.Windows.Forms.ComboBox()
         Me.CustomerComboBox4 = New System.Windows.Forms.ComboBox()
         Me.CustomerPanel = New System.Windows.Forms.Panel()
-        Me.DateBox = New System.Windows.Forms.TextBox()
         Me.DateComboBox = New System.Windows.Forms.ComboBox()
         Me.DateMaskBox = New System.Windows.Forms.MaskedTextBox()
         Me.DateTextBox = New System.Windows.Forms.TextBox()
@@ -2270,7 +2269,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.MainTabPage.Controls.Add(Me.chk_출발지전화번호검색여부)
         Me.MainTabPage.Controls.Add(Me.chk수동출력사용여부)
         Me.MainTabPage.Controls.Add(Me.CreditRadio)
-        Me.MainTabPage.Controls.Add(Me.DateBox)
         Me.MainTabPage.Controls.Add(Me.FeeListGrid)
         Me.MainTabPage.Controls.Add(Me.KeypadTextBox)
         Me.MainTabPage.Controls.Add(Me.NumberInput)
@@ -13641,13 +13639,6 @@ Partial Class frm_E상점주문지도포함_POS
         Me.CustomerPanel.Size = New System.Drawing.Size(116, 53)
         Me.CustomerPanel.TabIndex = 13
         '
-        'DateBox
-        '
-        Me.DateBox.Location = New System.Drawing.Point(342, 817)
-        Me.DateBox.Name = "DateBox"
-        Me.DateBox.Size = New System.Drawing.Size(120, 21)
-        Me.DateBox.TabIndex = 47
-        '
         'DateComboBox
         '
         Me.DateComboBox.Location = New System.Drawing.Point(1077, 500)
@@ -16274,7 +16265,6 @@ Partial Class frm_E상점주문지도포함_POS
     Friend WithEvents CustomerComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents CustomerComboBox4 As System.Windows.Forms.ComboBox
     Friend WithEvents CustomerPanel As System.Windows.Forms.Panel
-    Friend WithEvents DateBox As System.Windows.Forms.TextBox
     Friend WithEvents DateComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents DateMaskBox As System.Windows.Forms.MaskedTextBox
     Friend WithEvents DateTextBox As System.Windows.Forms.TextBox

@@ -56,6 +56,9 @@ Public Class OrderPageGridsKeypadTests
             LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
             LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1103-0001', '0', '0', @p1, @p2, '1')",
                                Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
+            ' The customer tab's start fills the call list's date boxes; the user comes back to the orders.
+            LoginSteps.Answered(Sub() f.MainTabs.SelectedIndex = 1)
+            LoginSteps.Answered(Sub() f.MainTabs.SelectedIndex = 0)
             Assert.Same(f.CustomerComboBox, ClickedAt(f, f.CustomerComboBox))
             f.CustomerComboBox.Items.Add("라온동")
             LoginSteps.Answered(Sub() f.CustomerComboBox.SelectedItem = "라온동")
