@@ -5267,7 +5267,7 @@ Partial Class frm_E상점주문지도포함_POS
         '
         Me.HeaderLabel.Location = New System.Drawing.Point(0, 0)
         Me.HeaderLabel.Name = "HeaderLabel"
-        Me.HeaderLabel.Size = New System.Drawing.Size(860, 21)
+        Me.HeaderLabel.Size = New System.Drawing.Size(229, 21)
         Me.HeaderLabel.TabIndex = 6
         Me.HeaderLabel.Text = "HeaderLabel"
         '
