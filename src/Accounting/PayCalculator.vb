@@ -178,7 +178,7 @@ Module PayCalculator
             ' Example with start "22:00" and end "06:00": "23:15" is after the start and "05:00"
             ' is before the end, so both fall inside.
             If NightEnd < NightStart Then
-                If timeOfDay > NightStart Or timeOfDay < NightEnd Then
+                If timeOfDay >= NightStart Or timeOfDay < NightEnd Then
                     RateState = 1
                     SurchargeActive = 1 * factor
                     SurchargeAmount = NightAmount
@@ -187,6 +187,7 @@ Module PayCalculator
                     RateState = 1
                     SurchargeActive = 1 * factor
                     SurchargeAmount = 0
+                    FixedRateApplied = 0
                 End If
             Else
                 If timeOfDay >= NightStart And timeOfDay < NightEnd Then
@@ -419,11 +420,11 @@ Module PayCalculator
             AppliedBasePercent = 0
         End If
         If SurchargesEnabled > 0 Then
-            ' A percent of 0 skips the window and leaves its Applied value as it was. Any non-zero
+            ' A percent of 0 skips the window and clears its Applied value. Any non-zero
             ' percent, including a negative one, counts.
             If Surcharge1Percent <> 0 Then
                 If Surcharge1End < Surcharge1Start Then
-                    If currentTime > Surcharge1Start Or currentTime < Surcharge1End Then
+                    If currentTime >= Surcharge1Start Or currentTime < Surcharge1End Then
                         totalPercent += Surcharge1Percent
                         timeCode = 10
                         description &= StringTable.StringTable.GetString(771402)
@@ -441,10 +442,12 @@ Module PayCalculator
                         AppliedSurcharge1 = 0
                     End If
                 End If
+            Else
+                AppliedSurcharge1 = 0
             End If
             If Surcharge2Percent <> 0 Then
                 If Surcharge2End < Surcharge2Start Then
-                    If currentTime > Surcharge2Start Or currentTime < Surcharge2End Then
+                    If currentTime >= Surcharge2Start Or currentTime < Surcharge2End Then
                         totalPercent += Surcharge2Percent
                         timeCode = 10
                         description &= StringTable.StringTable.GetString(771426)
@@ -462,10 +465,12 @@ Module PayCalculator
                         AppliedSurcharge2 = 0
                     End If
                 End If
+            Else
+                AppliedSurcharge2 = 0
             End If
             If Surcharge3Percent <> 0 Then
                 If Surcharge3End < Surcharge3Start Then
-                    If currentTime > Surcharge3Start Or currentTime < Surcharge3End Then
+                    If currentTime >= Surcharge3Start Or currentTime < Surcharge3End Then
                         totalPercent += Surcharge3Percent
                         timeCode = 10
                         description &= StringTable.StringTable.GetString(771450)
@@ -483,6 +488,8 @@ Module PayCalculator
                         AppliedSurcharge3 = 0
                     End If
                 End If
+            Else
+                AppliedSurcharge3 = 0
             End If
         Else
             AppliedSurcharge1 = 0
@@ -526,14 +533,12 @@ Module PayCalculator
                 dayStart = SaturdayStart
                 dayEnd = SaturdayEnd
         End Select
-        ' Only this test uses >= on the start in the wrapping case. The time windows above use >.
+        ' This test, like the time windows above, uses >= on the start in the wrapping case.
         If dayPercent <> 0 Then
             If dayEnd < dayStart Then
                 If currentTime >= dayStart Or currentTime < dayEnd Then
                     totalPercent += dayPercent
-                    ' This branch and the stored-pair branch below set timeCode to 100, which
-                    ' replaces a 10 from the windows. Only the in-range branch sets dayCode.
-                    timeCode = 100
+                    dayCode = 100
                     description &= StringTable.StringTable.GetString(771474)
                     AppliedDayPercent = dayPercent
                 Else
@@ -547,13 +552,15 @@ Module PayCalculator
                     AppliedDayPercent = dayPercent
                 ElseIf dayStart = StringTable.StringTable.GetString(771498) And dayEnd = StringTable.StringTable.GetString(771510) Then
                     totalPercent += dayPercent
-                    timeCode = 100
+                    dayCode = 100
                     description &= StringTable.StringTable.GetString(771522)
                     AppliedDayPercent = dayPercent
                 Else
                     AppliedDayPercent = 0
                 End If
             End If
+        Else
+            AppliedDayPercent = 0
         End If
         ' Example: base + window + in-range weekday = 1 + 10 + 100 = 111.
         If baseCode + timeCode + dayCode > 0 Then
