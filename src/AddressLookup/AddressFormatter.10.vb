@@ -222,13 +222,13 @@ Partial Module AddressFormatter
 
             cityFound = False
             If _cityName.Trim <> "" Then
-                If DetailText.IndexOf(_cityName) > 0 Then
+                If DetailText.IndexOf(_cityName) >= 0 Then
                     cityFound = True
                 End If
-                If LastSearch.IndexOf(_cityName) > 0 Then
+                If LastSearch.IndexOf(_cityName) >= 0 Then
                     cityFound = True
                 End If
-                If FormattedAddress.IndexOf(_cityName) > 0 Then
+                If FormattedAddress.IndexOf(_cityName) >= 0 Then
                     cityFound = True
                 End If
                 If Not cityFound Then
