@@ -285,7 +285,12 @@ Partial Module AddressFormatter
 				
 				' An empty prefix must not reach Replace, which rejects an empty search string.
 				If tdj_old <> "" Then
-					DetailText = Monitoring.SessionState.PrimaryAddress.Replace(tdj_old, "")
+					Select Case BestMatch
+						Case "송림", "고색", "태흥", "우음1리", "오잠", "북성동", "덕산", "청주지사", "분당지사"
+							DetailText = DetailText.Replace(tdj_old, "")
+						Case Else
+							DetailText = Monitoring.SessionState.PrimaryAddress.Replace(tdj_old, "")
+					End Select
 					LastSearch = Monitoring.SessionState.SecondaryAddress.Replace(tdj_old, "")
 				End If
 				
