@@ -218,7 +218,7 @@ Namespace AddressLookup
                         Exit For
                     End If
                 Next
-                txt.Replace(HvPHXslaSw0(709990), HvPHXslaSw0(709998))
+                txt = txt.Replace(HvPHXslaSw0(709990), HvPHXslaSw0(709998))
                 ' A txt equal to this table value alone counts as no number.
                 If txt.Trim = HvPHXslaSw0(710004) Then
                     bNum = False
