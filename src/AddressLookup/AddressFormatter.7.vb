@@ -131,7 +131,7 @@ Partial Module AddressFormatter
             ' rows whose name equals their code are skipped and the scan goes on.
             For k = 0 To My.Forms.frm_E상점주문지도포함_POS.StoreGrid.RowCount - 1
                 n = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710214)).Value.ToString.Trim
-                If e.IndexOf(n) >= 0 Then
+                If n <> "" AndAlso e.IndexOf(n) >= 0 Then
                     j = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(k).Cells(StringTable.StringTable.GetString(710224)).Value.ToString.Trim
                     If n.Trim = j.Trim Then
 
@@ -224,7 +224,7 @@ Partial Module AddressFormatter
 
             Else
 
-                SessionState.ChargeAmount = SessionState.ChargeAmount + extra + nResultCode
+                SessionState.ChargeAmount = SessionState.BaseCharge + m + extra + nResultCode
 
             End If
         End If
