@@ -204,7 +204,7 @@ Namespace AddressLookup
                     loc = enable
                     If loc.IndexOf("BTWN") >= 0 Then
                         loc = loc.Replace("BTWN", "BETWEEN")
-                    ElseIf loc.IndexOf("BET") >= 0 Then
+                    ElseIf loc.IndexOf("BET") >= 0 And loc.IndexOf("BETWEEN") < 0 Then
                         loc = loc.Replace("BET", "BETWEEN")
                     ElseIf loc.IndexOf("BYD") >= 0 Then
                         loc = loc.Replace("BYD", "BEYOND")
@@ -326,7 +326,7 @@ Namespace AddressLookup
                         sDirSuff = DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, StringTable.StringTable.GetString(711644), "")
                         sDirExtra = DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, StringTable.StringTable.GetString(711656), "")
                         If sDirSuff = StringTable.StringTable.GetString(711668) Then
-                            DetailText = ""
+                            sDirSuff = ""
                         End If
                         If sDirExtra = StringTable.StringTable.GetString(711674) Then
                             sDirExtra = ""
