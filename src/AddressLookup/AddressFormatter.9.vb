@@ -26,7 +26,7 @@ Partial Module AddressFormatter
                     If previously_dispatched_hp.Trim() = sangjum_senddate.Trim() Then
                     Else
                         If previously_dispatched_hp.Trim() <> "" Then
-                            If currHP.IndexOf(sangjum_senddate) >= 0 Then
+                            If sangjum_senddate <> "" AndAlso currHP.IndexOf(sangjum_senddate) >= 0 Then
                                 ' Removing the date first stops it appearing twice when currHP
                                 ' already holds it.
                                 currHP = currHP.Replace(sangjum_senddate, "")
@@ -38,9 +38,9 @@ Partial Module AddressFormatter
                             currHP = currHP.Replace("/ /", "/")
 
                             flag_주의요함 = True
+                            ' Stops at the first such match, so later rows are never checked.
+                            Exit Sub
                         End If
-                        ' Stops at the first such match, so later rows are never checked.
-                        Exit Sub
                     End If
 
                 End If
