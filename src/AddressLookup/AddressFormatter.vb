@@ -58,7 +58,7 @@ Partial Module AddressFormatter
 
     Public Sub RunSqlStatement(ByVal value As String)
         Dim sql As String = ""
-        sql = StringTable.StringTable.GetText(703450) & Monitoring.SessionState.StoreCode & StringTable.StringTable.GetText(703706) & Monitoring.SessionState.Title & StringTable.StringTable.GetText(703718) & value & StringTable.StringTable.GetText(703732)
+        sql = StringTable.StringTable.GetText(703450) & Monitoring.SessionState.StoreCode & StringTable.StringTable.GetText(703706) & Monitoring.SessionState.Title.Replace("'", "''") & StringTable.StringTable.GetText(703718) & value.Replace("'", "''") & StringTable.StringTable.GetText(703732)
         If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(sql) = -1 Then
             Return
         End If
@@ -171,8 +171,8 @@ Partial Module AddressFormatter
                 roadPos = Monitoring.SessionState.RoadAddress.IndexOf(BestMatch)
                 If Not (roadPos < 0) Then
                     common = Mid(Monitoring.SessionState.RoadAddress, 1, roadPos).Trim()
-                    road = Monitoring.SessionState.RoadAddress.Replace(common, "").Trim()
-                    lot = Monitoring.SessionState.LotAddress.Replace(common, "").Trim()
+                    road = If(common = "", Monitoring.SessionState.RoadAddress, Monitoring.SessionState.RoadAddress.Replace(common, "")).Trim()
+                    lot = If(common = "", Monitoring.SessionState.LotAddress, Monitoring.SessionState.LotAddress.Replace(common, "")).Trim()
                     DetailText = road & StringTable.StringTable.GetText(704240) & Monitoring.SessionState.AddressDetail
                     LastSearch = lot & StringTable.StringTable.GetText(704246) & Monitoring.SessionState.AddressDetail
                     inputPos = InputText.IndexOf(BestMatch)
@@ -285,9 +285,10 @@ Partial Module AddressFormatter
                         DefaultAddress = address
                     End If
                     state = 0
+                    SecondaryAddress = ""
                     CheckNumberSuffix(address, key, state)
                     If state <> 0 Then
-                        SecondaryAddress = Mid(address, key.Length, address.Length - (key.Length - 1))
+                        SecondaryAddress = Mid(address, key.Length + 1, address.Length - key.Length)
                     End If
                     DefaultAddress = BestMatch & StringTable.StringTable.GetText(704460) & SecondaryAddress
                     CurrentAddress = SecondaryAddress
