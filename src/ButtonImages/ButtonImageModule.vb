@@ -1015,14 +1015,14 @@ Module ButtonImageModule
         Dim requestTime As String = SqlConnections.DbConnection1.GetSqlDateTime2() : Dim rowCount As Int32 = 0
 
         SessionState.queryText = ""
-        Dim query As String = "UPDATE tb_command_list"
+        Dim query As String = "UPDATE `tb_command_list" & SessionState.Size2 & "`"
         ' DoseLevel goes in unquoted as a number. CycleValue is quoted and escaped.
         query = query & " set val2 = " & SessionState.DoseLevel
         query = query & ",val1 = '" & EscapeSql(SessionState.CycleValue) & "'"
         query = query & ",req_date_time = '" & requestTime & "'"
-        ' Only rows with MappingKey 1100 whose val3 equals Size2 are changed. If none match, the
-        ' UPDATE changes no rows.
-        SessionState.queryText = query & " Where MappingKey = '1100' And val3 = '" & SessionState.Size2 & "'"
+        ' Only rows with MappingKey 1100 in the table named by Size2 are changed. If none match,
+        ' the UPDATE changes no rows.
+        SessionState.queryText = query & " Where MappingKey = '1100'"
 
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("DB Error", MsgBoxStyle.Critical)
 
@@ -1045,8 +1045,6 @@ Module ButtonImageModule
         Dim query As String = "insert into `tb_command_list" & SessionState.Size2 & "` "
         query += " (MappingKey,Val2,val1,req_date_time) "
         query += " values "
-        query = query & datePart
-        query = query & datePart
         ' The key '1100' is written as quoted text, while DoseLevel is written as a bare number.
         query = query & " ( '1100'," & SessionState.DoseLevel & ", "
         query = query & "'" & EscapeSql(SessionState.CycleValue) & "','"
