@@ -37,11 +37,11 @@ Namespace DataAccess
                 If rd.Read Then
                     IsEnabled = True
                     ErrorText = rd.Item("Cum")
-                    NombreArtículo = ErrorText
+                    CUM = ErrorText
                     SecondaryKey = rd.Item("NombreArtículo")
-                    Precio = SecondaryKey
+                    NombreArtículo = SecondaryKey
                     ClientName = rd.Item("Precio")
-                    CUM = ClientName
+                    Precio = ClientName
                     ClientEmail = rd.Item("IVA")
                     CustomerCode = rd.Item("CUP3047")
                     ' Prefixing "" turns a DBNull into an empty string, so Val returns 0. The
@@ -218,8 +218,8 @@ Namespace DataAccess
             If Opcion = 1 Then
             Else
 
-                ' The update runs only when ErrorText is blank.
-                If ErrorText.Trim <> "" Then Exit Sub
+                ' The update runs only when ErrorText holds a code.
+                If ErrorText.Trim = "" Then Exit Sub
 
                 IsEnabled = BanderaTemp
                 BatchName = TempBatchName
