@@ -143,7 +143,7 @@ Partial Module SettingsLoader
     Public Sub LoadReadingRecord(ByRef record As Accounting.PayCalculator.PayRecord, ByRef found As Boolean, ByVal firstKey As String, ByVal secondKey As String)
         Dim reader As SqlDataReader = Nothing
         Dim connection As New SqlConnection
-        On Error Resume Next
+        On Error GoTo ReadFailed
         Dim sql As String = ""
         sql = StringTable.StringTable.GetString(745134)
         sql = sql & StringTable.StringTable.GetString(745240)
@@ -173,6 +173,7 @@ Partial Module SettingsLoader
             Accounting.PayCalculator.StateValue2 = 0
             Monitoring.SessionState.ActiveCode = 0
             found = False
+            DataAccess.Connections.SqlConnections.Database.CloseReader(connection, reader)
             Exit Sub
         End If
         Dim startHour As Int32 = 0
@@ -195,9 +196,8 @@ Partial Module SettingsLoader
         record.Value3 = reader.Item(StringTable.StringTable.GetString(746480))
         record.Code = reader.Item(StringTable.StringTable.GetString(746496))
         DataAccess.Connections.SqlConnections.Database.CloseReader(connection, reader)
-        ' ActiveCode and found are set only after every column has been read. Under On Error
-        ' Resume Next, a column that fails to convert leaves that field unchanged and still
-        ' reaches here.
+        ' ActiveCode and found are set only after every column has been read. A column that
+        ' fails to convert goes to ReadFailed instead, where found is set False.
         Monitoring.SessionState.ActiveCode = record.Code
         found = True
         ' This is the same two-digit form with no separator. For example, 7:05 becomes "0705".
@@ -209,6 +209,10 @@ Partial Module SettingsLoader
         Accounting.PayCalculator.CurrentValue3 = record.Value3
         Accounting.PayCalculator.CurrentRecordId = record.RecordId
         Accounting.PayCalculator.CurrentGroupId = record.GroupId
+        Exit Sub
+ReadFailed:
+        DataAccess.Connections.SqlConnections.Database.CloseReader(connection, reader)
+        found = False
     End Sub
 End Module
 End Namespace
