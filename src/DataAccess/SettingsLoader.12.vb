@@ -46,7 +46,7 @@ Namespace DataAccess
             ' value.
             If TrnRs.Read = False Then
                 analysisavailable = False
-
+                SqlConnections.Database.CloseReader(MyConn, TrnRs)
                 Exit Sub
             End If
 
