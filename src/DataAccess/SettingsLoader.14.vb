@@ -22,12 +22,12 @@ SessionState.queryText = JazzyASP("WRITELOG")
 
 
 
-SessionState.queryText = SessionState.queryText & JazzyASP("NAME") & userName & JazzyASP("VALUES")
+SessionState.queryText = SessionState.queryText & JazzyASP("NAME") & Replace(userName, "'", "''") & JazzyASP("VALUES")
 SessionState.queryText = SessionState.queryText & JazzyASP("START") & sSQL & JazzyASP("FINISH")
-SessionState.queryText = SessionState.queryText & JazzyASP("NOTE") & note & JazzyASP("CLOSENOTE")
-SessionState.queryText = SessionState.queryText & JazzyASP("CASE") & caseText & JazzyASP("CLOSECASE")
-SessionState.queryText = SessionState.queryText & JazzyASP("FORMNO") & formNo & JazzyASP("CLOSEFORMNO")
-SessionState.queryText = SessionState.queryText & JazzyASP("MASTERNO") & masterNo & JazzyASP("CLOSEMASTERNO")
+SessionState.queryText = SessionState.queryText & JazzyASP("NOTE") & Replace(note, "'", "''") & JazzyASP("CLOSENOTE")
+SessionState.queryText = SessionState.queryText & JazzyASP("CASE") & Replace(caseText, "'", "''") & JazzyASP("CLOSECASE")
+SessionState.queryText = SessionState.queryText & JazzyASP("FORMNO") & Replace(formNo, "'", "''") & JazzyASP("CLOSEFORMNO")
+SessionState.queryText = SessionState.queryText & JazzyASP("MASTERNO") & Replace(masterNo, "'", "''") & JazzyASP("CLOSEMASTERNO")
 
 SessionState.queryText = SessionState.queryText & JazzyASP("SYSTEMNO") & SessionState.systemNumber & JazzyASP("CLOSESYSTEMNO")
 SessionState.queryText = SessionState.queryText & JazzyASP("PKNO") & CStr(pkNo) & JazzyASP("CLOSEPKNO")
@@ -53,13 +53,13 @@ SessionState.queryText = ""
 SessionState.queryText = JazzyASP("INSERTLINKPARAMETERS")
 
 
-SessionState.queryText = SessionState.queryText & JazzyASP("NAME") & userName & JazzyASP("COMMA")
+SessionState.queryText = SessionState.queryText & JazzyASP("NAME") & Replace(userName, "'", "''") & JazzyASP("COMMA")
 SessionState.queryText = SessionState.queryText & JazzyASP("TIMESTAMP") & sSQL & JazzyASP("COMMA")
 
-SessionState.queryText = SessionState.queryText & JazzyASP("NOTES") & note & JazzyASP("COMMA")
-SessionState.queryText = SessionState.queryText & JazzyASP("CASES") & caseText & JazzyASP("COMMA")
-SessionState.queryText = SessionState.queryText & JazzyASP("FORMNOS") & formNo & JazzyASP("COMMA")
-SessionState.queryText = SessionState.queryText & JazzyASP("MASTERNOS") & masterNo & JazzyASP("COMMA")
+SessionState.queryText = SessionState.queryText & JazzyASP("NOTES") & Replace(note, "'", "''") & JazzyASP("COMMA")
+SessionState.queryText = SessionState.queryText & JazzyASP("CASES") & Replace(caseText, "'", "''") & JazzyASP("COMMA")
+SessionState.queryText = SessionState.queryText & JazzyASP("FORMNOS") & Replace(formNo, "'", "''") & JazzyASP("COMMA")
+SessionState.queryText = SessionState.queryText & JazzyASP("MASTERNOS") & Replace(masterNo, "'", "''") & JazzyASP("COMMA")
 SessionState.queryText = SessionState.queryText & JazzyASP("SYSTEMNOS") & SessionState.systemNumber & JazzyASP("COMMA")
 SessionState.queryText = SessionState.queryText & JazzyASP("VALUES") & valueText & JazzyASP("COMMA")
 SessionState.queryText = SessionState.queryText & JazzyASP("PKNOS") & CStr(pkNo) & JazzyASP("ENDCOMMA")
