@@ -59,6 +59,7 @@ Namespace DataAccess
             Sql1 = Sql1 & " WHERE HDR_PUAL.NUMID ='" & Replace(oTrgSup, "'", "''") & "' AND HDR_PUAL.LINEA='" & Replace(oTrgVar, "'", "''") & "'"
 
             DataAccess.Connections.SqlConnections.Database.GetReader(Cnn, Sql1, rd)
+            On Error GoTo CerrarLector
 
             ' Only the first matching row is used; further rows are ignored.
             If rd.Read Then
@@ -290,6 +291,7 @@ Namespace DataAccess
 
             End If
 
+            On Error GoTo 0
             ' The reader is closed whether or not a row was found, because the event lookup below
             ' reuses Cnn and rd.
             DataAccess.Connections.SqlConnections.Database.CloseReader(Cnn, rd)
@@ -307,11 +309,11 @@ Namespace DataAccess
                 ' ConaferMode 2 reads the event from POS_GRAC_E with Tabla66; any other mode reads
                 ' it from NC_DETAIL with Tabla67.
                 If Monitoring.SessionState.ConaferMode = 2 Then
-                    Sql1 = "SELECT TOP 1 *, Tabla66.Descripcion as Cual FROM POS_GRAC_E INNER JOIN Tabla66 on POS_GRAC_E.VarID=Tabla66.Tabla66 WHERE EVENTID > '0' AND DESDE< "
+                    Sql1 = "SELECT TOP 1 *, Tabla66.Descripcion as Cual FROM POS_GRAC_E INNER JOIN Tabla66 on POS_GRAC_E.VarID=Tabla66.Tabla66 WHERE EVENTID > '0' AND DESDE<'"
                 Else
-                    Sql1 = "SELECT TOP 1 *, Tabla67.Descripcion as Cual FROM NC_DETAIL INNER JOIN Tabla67 on NC_DETAIL.VarID=Tabla67.Tabla67 WHERE EVENTID > '0' AND H_I<' "
+                    Sql1 = "SELECT TOP 1 *, Tabla67.Descripcion as Cual FROM NC_DETAIL INNER JOIN Tabla67 on NC_DETAIL.VarID=Tabla67.Tabla67 WHERE EVENTID > '0' AND H_I<'"
                 End If
-                Sql1 = Sql1 & "' and HASTA>='" & CStr(Monitoring.SessionState.ResultId) & "'"
+                Sql1 = Sql1 & CStr(Monitoring.SessionState.ResultId) & "' and HASTA>='" & CStr(Monitoring.SessionState.ResultId) & "'"
                 DataAccess.Connections.SqlConnections.Database.GetReader(Cnn, Sql1, rd)
                 ' With no matching event, the reader is closed and the method returns with the
                 ' event fields blank.
@@ -327,6 +329,12 @@ Namespace DataAccess
                 DataAccess.Connections.SqlConnections.Database.CloseReader(Cnn, rd)
 
             End If
+            Exit Sub
+
+CerrarLector:
+            Dim errorLector As Exception = Err.GetException()
+            DataAccess.Connections.SqlConnections.Database.CloseReader(Cnn, rd)
+            Throw errorLector
 
         End Sub
 
