@@ -20,7 +20,7 @@ Partial Module SettingsLoader
         sql = sql & StringTable.StringTable.GetString(760638)
 
         Try
-            Connections.SqlConnections.Database.GetReader(connection, sql & StringTable.StringTable.GetString(760674) & Monitoring.SessionState.Title & StringTable.StringTable.GetString(760706) & Monitoring.SessionState.StationName & StringTable.StringTable.GetString(760736) & StringTable.StringTable.GetString(760746), reader)
+            Connections.SqlConnections.Database.GetReader(connection, sql & StringTable.StringTable.GetString(760674) & Replace(Monitoring.SessionState.Title, "'", "''") & StringTable.StringTable.GetString(760706) & Replace(Monitoring.SessionState.StationName, "'", "''") & StringTable.StringTable.GetString(760736) & StringTable.StringTable.GetString(760746), reader)
             If reader.Read Then
                 Bootstrap.Initializer.SixthCount = Val(StringTable.StringTable.GetString(760812) & reader(StringTable.StringTable.GetString(760818)))
                 Bootstrap.Initializer.ThirteenthText = reader(StringTable.StringTable.GetString(760830))
