@@ -231,7 +231,7 @@ Partial Module SettingsLoader
         str = str & GetString(722712) & Replace(SessionState.Title, "'", "''") & GetString(722748) & Replace(stayid, "'", "''") & GetString(722774)
 
         Database.GetReader(cn, str, m)
-        If m.Read Then
+        If m IsNot Nothing AndAlso m.Read Then
             SessionState.Description = "" & m(GetString(722782))
             Dim ialuu As String = "" & m(GetString(722792))
             Dim sumDay As Integer = m(GetString(722804))
