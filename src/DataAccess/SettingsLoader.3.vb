@@ -36,7 +36,7 @@ Partial Module SettingsLoader
 
         SqlConnections.Database.GetReader(sqlCon, sSql, pDataReader)
 
-        If pDataReader.Read Then
+        If pDataReader IsNot Nothing AndAlso pDataReader.Read Then
 
             iHostNumber = pDataReader(StringTable.StringTable.GetString(725416))
             SessionState.UserPath = "" & pDataReader(StringTable.StringTable.GetString(725426))
@@ -118,7 +118,7 @@ Partial Module SettingsLoader
 
         SqlConnections.Database.GetReader(sqlCon, sSql, pDataReader)
 
-        If pDataReader.Read Then
+        If pDataReader IsNot Nothing AndAlso pDataReader.Read Then
 
             SessionState.ErrorCode = 0
 
