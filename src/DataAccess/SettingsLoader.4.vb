@@ -21,8 +21,8 @@ Partial Module SettingsLoader
         SessionState.queryText = SessionState.queryText + "ID_Menu = " & CStr(ID) & " "
         ' An existing row is updated only when its menu differs from ID; when no row exists, a row
         ' is inserted only if RichiestaRitorno is not empty.
-        SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Ref = '" & RichiestaRitorno & "' ELSE IF '" & RichiestaRitorno & "' <> '' INSERT INTO CMENU_R_UT (ID_Ut,ID_Ref,Name_UT) "
-        SessionState.queryText = SessionState.queryText + "VALUES ( "
+        SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Ref = '" & RichiestaRitorno & "' ELSE IF '" & RichiestaRitorno & "' <> '' INSERT INTO CMENU_R_UT (ID_Menu,ID_Ut,ID_Ref,Name_UT) "
+        SessionState.queryText = SessionState.queryText + "VALUES ( " & CStr(ID) & ", "
         SessionState.queryText = SessionState.queryText + "'" & CStr(ID_Ut) & "',"
         SessionState.queryText = SessionState.queryText + "'" & RichiestaRitorno & "',"
         SessionState.queryText = SessionState.queryText + "'" & NomeUt & "')"
@@ -50,10 +50,10 @@ Partial Module SettingsLoader
         If RichiestaRitorno = "CENTRI_OPERATIVI" Then
             ' The update matches on ID_Dip alone; the insert happens only when ID_Dip is not
             ' empty.
-            SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Dip = '" & ID_Dip & "' ELSE IF '" & ID_Dip & "' <> '' INSERT INTO CMENU_R_UT (Nome_MenuTable,Name_UT,ID_Ut,ID_Dip,ID_Pda) VALUES ('cop_call', "
+            SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Dip = '" & ID_Dip & "' ELSE IF '" & ID_Dip & "' <> '' INSERT INTO CMENU_R_UT (ID_Menu,ID_Ref,Nome_MenuTable,Name_UT,ID_Ut,ID_Dip,ID_Pda) VALUES (" & CStr(ID) & ", '" & RichiestaRitorno & "', 'cop_call', "
             SessionState.queryText = SessionState.queryText + "'" & NomeUt & "', "
         Else
-            SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Dip = '" & ID_Dip & "' ELSE IF '" & ID_Dip & "' <> '' INSERT INTO CMENU_R_UT (Nome_MenuTable,Name_UT,ID_Ut,ID_Dip,ID_Pda) VALUES ('menu_call', "
+            SessionState.queryText = SessionState.queryText & "WHERE ID_Menu <> " & CStr(ID) & " AND ID_Dip = '" & ID_Dip & "' ELSE IF '" & ID_Dip & "' <> '' INSERT INTO CMENU_R_UT (ID_Menu,ID_Ref,Nome_MenuTable,Name_UT,ID_Ut,ID_Dip,ID_Pda) VALUES (" & CStr(ID) & ", '" & RichiestaRitorno & "', 'menu_call', "
             SessionState.queryText = SessionState.queryText + "'" & NomeUt & "', "
         End If
         SessionState.queryText = SessionState.queryText + "'" & CStr(ID_Ut) & "', "
