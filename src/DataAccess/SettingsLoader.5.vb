@@ -34,11 +34,12 @@ Partial Module SettingsLoader
         s2 = s2 & StringTable.StringTable.GetString(729844)
         s2 = s2 & StringTable.StringTable.GetString(729920)
         s2 = s2 & StringTable.StringTable.GetString(729940)
-        s2 = s2 & StringTable.StringTable.GetString(729978) & sampno & StringTable.StringTable.GetString(730014) & irdno & StringTable.StringTable.GetString(730040)
+        s2 = s2 & StringTable.StringTable.GetString(729978) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(730014) & Replace(irdno, "'", "''") & StringTable.StringTable.GetString(730040)
 
         DataAccess.Connections.SqlConnections.Database.GetReader(db, s2, dr)
 
-        If dr.Read Then
+        test = dr.Read
+        If test Then
 
             Monitoring.SessionState.LastMessage = StringTable.StringTable.GetString(730046)
             Monitoring.SessionState.Description = dr(StringTable.StringTable.GetString(730054))
@@ -87,11 +88,11 @@ Partial Module SettingsLoader
 
         Monitoring.SessionState.queryText = StringTable.StringTable.GetString(730306)
         Dim s As String
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(730356) & irdno & StringTable.StringTable.GetString(730390) & sampno & StringTable.StringTable.GetString(730420)
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(730356) & Replace(irdno, "'", "''") & StringTable.StringTable.GetString(730390) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(730420)
 
         DataAccess.Connections.SqlConnections.Database.GetReader(db, Monitoring.SessionState.queryText, dr)
 
-        If dr.Read Then
+        If dr IsNot Nothing AndAlso dr.Read Then
 
             s = Trim(Str("" & dr(StringTable.StringTable.GetString(730428))))
             Monitoring.SessionState.ReleaseNo = Val(s)
@@ -123,7 +124,7 @@ Partial Module SettingsLoader
         sql = StringTable.StringTable.GetString(730438)
         sql = sql & StringTable.StringTable.GetString(730554)
         sql = sql & StringTable.StringTable.GetString(730748)
-        sql = sql & StringTable.StringTable.GetString(730884) & irdno & StringTable.StringTable.GetString(730914) & sampno & StringTable.StringTable.GetString(730950)
+        sql = sql & StringTable.StringTable.GetString(730884) & Replace(irdno, "'", "''") & StringTable.StringTable.GetString(730914) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(730950)
         sql = sql & StringTable.StringTable.GetString(730958)
 
         coltime = 0
@@ -161,6 +162,7 @@ Partial Module SettingsLoader
     End Sub
     Public Sub UpdateRecord(ByVal releaseno As Long, ByVal irdno As String, ByVal serialNo As Long, ByVal sampno As String, ByVal morp As String, ByVal itemCode As String)
 
+        irdno = Replace(irdno, "'", "''")
         Monitoring.SessionState.queryText = ""
         Monitoring.SessionState.queryText = StringTable.StringTable.GetString(731134)
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(731186)
@@ -178,10 +180,10 @@ Partial Module SettingsLoader
             Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(731734) & releaseno & StringTable.StringTable.GetString(731808) & irdno & StringTable.StringTable.GetString(731890) & irdno & StringTable.StringTable.GetString(731990)
         End If
 
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732064) & itemCode & StringTable.StringTable.GetString(732070)
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732064) & Replace(itemCode, "'", "''") & StringTable.StringTable.GetString(732070)
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732080) & serialNo & StringTable.StringTable.GetString(732086)
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732094) & irdno & StringTable.StringTable.GetString(732100)
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732108) & sampno & StringTable.StringTable.GetString(732114)
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(732108) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(732114)
 
         If DataAccess.Connections.SqlConnections.Database.ExecuteSQL(Monitoring.SessionState.queryText) <> -1 Then
         Else
@@ -200,7 +202,7 @@ Partial Module SettingsLoader
 
         Dim stringTN As String = ""
         stringTN = StringTable.StringTable.GetString(732172)
-        stringTN = stringTN & StringTable.StringTable.GetString(732278) & Monitoring.SessionState.Title & StringTable.StringTable.GetString(732312) & benno & StringTable.StringTable.GetString(732340) & b12sampno & StringTable.StringTable.GetString(732372)
+        stringTN = stringTN & StringTable.StringTable.GetString(732278) & Monitoring.SessionState.Title & StringTable.StringTable.GetString(732312) & Replace(benno, "'", "''") & StringTable.StringTable.GetString(732340) & Replace(b12sampno, "'", "''") & StringTable.StringTable.GetString(732372)
 
         trackno = Long.Parse(StringTable.StringTable.GetString(732380) & DataAccess.Connections.SqlConnections.Database.GetOneValue(stringTN))
         If trackno <> 0 Then Monitoring.SessionState.LastTrackNo = trackno
