@@ -47,7 +47,7 @@ Partial Module SettingsLoader
         UserQuery = UserQuery & StringTable.StringTable.GetString(733550) & Replace(PcGuid, "'", "''") & StringTable.StringTable.GetString(733580) & Replace(PcName, "'", "''") & StringTable.StringTable.GetString(733606)
         On Error Resume Next
         SqlConnections.Database.GetReader(MySqlClient, UserQuery, MyReader)
-        If MyReader.Read = True Then
+        If MyReader IsNot Nothing AndAlso MyReader.Read = True Then
             SessionState.ErrorCode = 0
             SessionState.RetryCount = 0
             SessionState.RecordFound = 1
