@@ -51,7 +51,7 @@ Partial Module SettingsLoader
         ' the row still loads.
         On Error Resume Next
         SqlConnections.Database.GetReader(cn, strSQL, dataReader)
-        If dataReader.Read Then
+        If dataReader IsNot Nothing AndAlso dataReader.Read Then
             SessionState.ErrorCode = 0
             SessionState.RetryCount = 0
             SessionState.RecordFound = 1
@@ -187,7 +187,7 @@ Partial Module SettingsLoader
     ''' Fills the detail fields of SessionState from the first matching row. With no match, only
     ''' ErrorCode and LastMessage are reset, and the other fields keep their earlier values.
     ''' </summary>
-    Public Sub LoadDetailRecord(ByVal pCustomerID As String, ByVal pResult As String)
+    Public Sub LoadDetailRecord(ByVal pCustomerID As String, ByRef pResult As String)
         '--------------------------------------------------------------------------------------------------
         Dim cn As SqlConnection
         Dim dataReader As SqlDataReader = Nothing
@@ -208,7 +208,7 @@ Partial Module SettingsLoader
 
         On Error Resume Next
         SqlConnections.Database.GetReader(cn, wstr, dataReader)
-        If dataReader.Read Then
+        If dataReader IsNot Nothing AndAlso dataReader.Read Then
             SessionState.Title = CStr(dataReader(StringTable.StringTable.GetString(736324)))
             SessionState.Author = CStr(dataReader(StringTable.StringTable.GetString(736336)))
             SessionState.Category = CStr(dataReader(StringTable.StringTable.GetString(736350)))
@@ -249,7 +249,7 @@ Partial Module SettingsLoader
         ' Only a return of -1 counts as failure here. Any other value, including 0 rows affected,
         ' shows no message.
         If SqlConnections.Database.ExecuteSQL(SessionState.queryText) = -1 Then
-            MsgBox(StringTable.StringTable.GetString(736750) & SqlConnections.Database.GetLastErrorString() & StringTable.StringTable.GetString(736822) & 16)
+            MsgBox(StringTable.StringTable.GetString(736750) & SqlConnections.Database.GetLastErrorString() & StringTable.StringTable.GetString(736822), MsgBoxStyle.Critical)
         End If
 
     End Sub
