@@ -15,13 +15,13 @@ Partial Module SettingsLoader
         queryBuilder.Append(StringTable.StringTable.GetString(736880))
         queryBuilder.Append(StringTable.StringTable.GetString(736960))
         queryBuilder.Append(StringTable.StringTable.GetString(736986))
-        queryBuilder.Append(StringTable.StringTable.GetString(737018) + recordKey + StringTable.StringTable.GetString(737024))
-        queryBuilder.Append(StringTable.StringTable.GetString(737032) + recordKey + StringTable.StringTable.GetString(737038))
-        queryBuilder.Append(StringTable.StringTable.GetString(737046) + recordName + StringTable.StringTable.GetString(737052))
+        queryBuilder.Append(StringTable.StringTable.GetString(737018) + Replace(recordKey, "'", "''") + StringTable.StringTable.GetString(737024))
+        queryBuilder.Append(StringTable.StringTable.GetString(737032) + Replace(recordKey, "'", "''") + StringTable.StringTable.GetString(737038))
+        queryBuilder.Append(StringTable.StringTable.GetString(737046) + Replace(recordName, "'", "''") + StringTable.StringTable.GetString(737052))
         queryBuilder.Append(StringTable.StringTable.GetString(737060))
         queryBuilder.Append(StringTable.StringTable.GetString(737072))
         queryBuilder.Append(StringTable.StringTable.GetString(737088))
-        queryBuilder.Append(StringTable.StringTable.GetString(737100) + recordValue + StringTable.StringTable.GetString(737106))
+        queryBuilder.Append(StringTable.StringTable.GetString(737100) + Replace(recordValue, "'", "''") + StringTable.StringTable.GetString(737106))
         queryBuilder.Append(StringTable.StringTable.GetString(737112))
         Dim query As String = queryBuilder.ToString()
         If DataAccess.Connections.SqlConnections.Database.ExecuteSQL(query) = -1 Then Exit Sub
@@ -56,7 +56,7 @@ Partial Module SettingsLoader
         query = query & StringTable.StringTable.GetString(737674)
         query = query & StringTable.StringTable.GetString(737708)
 
-        Dim filter As String = Monitoring.SessionState.Title + StringTable.StringTable.GetString(737754) + accountKey + StringTable.StringTable.GetString(737790) + areaKey + StringTable.StringTable.GetString(737818)
+        Dim filter As String = Monitoring.SessionState.Title + StringTable.StringTable.GetString(737754) + Replace(accountKey, "'", "''") + StringTable.StringTable.GetString(737790) + Replace(areaKey, "'", "''") + StringTable.StringTable.GetString(737818)
         query = query + filter
 
         DataAccess.Connections.SqlConnections.Database.GetReader(connection, query, reader)
@@ -144,6 +144,7 @@ Partial Module SettingsLoader
 
                 Dim parts() As String
                 parts = Split(entries(entryIndex - 1), StringTable.StringTable.GetString(738144), -1, CompareMethod.Binary)
+                If parts.Length < 3 Then Continue For
 
                 Dim firstPart As String = ""
                 Dim secondPart As String = ""
