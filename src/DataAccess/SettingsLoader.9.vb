@@ -27,13 +27,16 @@ Partial Module SettingsLoader
         ' Values are read by position and must follow the order they were written in. File number
         ' 1 must not already be open.
         FileOpen(1, My.Application.Info.DirectoryPath + StringTable.StringTable.GetString(738950), OpenMode.Input)
-        Input(1, SessionState.PortName)
-        Input(1, SessionState.ConnectionMode)
-        Input(1, SessionState.BaudRate)
-        Input(1, SessionState.PortName2)
-        Input(1, SessionState.ConnectionMode2)
-        Input(1, SessionState.BaudRate2)
-        FileClose(1)
+        Try
+            Input(1, SessionState.PortName)
+            Input(1, SessionState.ConnectionMode)
+            Input(1, SessionState.BaudRate)
+            Input(1, SessionState.PortName2)
+            Input(1, SessionState.ConnectionMode2)
+            Input(1, SessionState.BaudRate2)
+        Finally
+            FileClose(1)
+        End Try
 
 
         ' In this mode the baud checks are skipped. Otherwise a rate below 4800, including
