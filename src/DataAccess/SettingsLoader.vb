@@ -30,12 +30,12 @@ Partial Module SettingsLoader
         ' DateNow matches StartDate only when the caller passes the date in this same MM/dd/yyyy
         ' form.
         Dim DateNow As String = Format(Now, "MM/dd/yyyy")
-        ' Shifts start at 06:00, so hours 0 through 6 (up to 06:59) belong to the previous day's
+        ' Shifts start at 06:00, so hours 0 through 5 (up to 05:59) belong to the previous day's
         ' shift. Hour never returns below 0, so only the upper bound limits this branch.
-        If Hour(Now) >= 0 And Hour(Now) <= 6 Then
+        If Hour(Now) >= 0 And Hour(Now) <= 5 Then
             If StartDate = EndDate Then
                 If DateNow = StartDate Then
-                    ' For a single day equal to today before 07:00, the range is the shift that is
+                    ' For a single day equal to today before 06:00, the range is the shift that is
                     ' still running. At 03:00 on 05/10 with 05/10 as both dates, it runs from
                     ' 05/09 06:00 to 05/10 06:00.
                     funcResults = CStr(DateAdd("d", -1, StartDate)) + " 06:00:00.000"
@@ -174,7 +174,7 @@ Partial Module SettingsLoader
         Dim rs As SqlDataReader = Nothing
         Dim csql As String = ""
 
-        csql = "Select SteptText from tblEBRTemplateStep"
+        csql = "Select Steptext from tblEBRTemplateStep"
         csql = csql & " where RecipeNumber ='" & Replace(recipeNumber, "'", "''") & "'"
         ' From here on, errors are passed over without a log entry, so a failed query leaves
         ' SessionState.Link unchanged.
@@ -207,7 +207,7 @@ Partial Module SettingsLoader
         On Error Resume Next
         SqlConnections.DbConnection1.GetReader(cn, csql, rs)
 
-        If rs.Read Then
+        If rs IsNot Nothing AndAlso rs.Read Then
             SessionState.ErrorCode = 0
             SessionState.RetryCount = 0
             ' This is the only place RecordFound becomes 1. It stays 0 when there is no row or the
