@@ -493,7 +493,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         DataAccess.SettingsLoader.FormatCode(s_수신_문자열)
         GetPhoneInput().Text = s_수신_문자열
         If SearchByPhoneRequested = True Then
-            s_수신_문자열 = GetPhoneInput2().Text
+            s_수신_문자열 = GetPhoneInput().Text
         Else
             s_수신_문자열 = GetPhoneInput().Text
         End If
