@@ -40,7 +40,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Else
 
                 I_카드번호 = GetCardIdPart1().Text.Trim & GetPointInputBox().Text.Trim & GetChargeAmountBox().Text.Trim & GetPasswordBox().Text.Trim
-                If I_카드번호.Length < 15 Then
+                If I_카드번호.Length < 16 Then
                     I_충전기록 += "카드번호_15자리"
                 Else
                     I_충전기록 += "카드번호_16자리"
@@ -59,7 +59,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
                 Else
 
                     I_카드번호 = GetCardIdPart1().Text.Trim & GetPointInputBox().Text.Trim & GetChargeAmountBox().Text.Trim & GetPasswordBox().Text.Trim
-                    If I_카드번호.Length < 15 Then
+                    If I_카드번호.Length < 16 Then
                         I_충전기록 += "카드번호_15자리"
                     Else
                         I_충전기록 += "카드번호_16자리"
