@@ -268,13 +268,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                     아파트여부 = 0
                     목적지에_번지가아닌_아파트동이름이포함되어있는가예1아니요0(S_비교문자, 동명, 아파트여부)
                     If 아파트여부 = 0 Then
+                        ApartmentName = ""
                     Else
                         ' This starts at the last character of the dong name. With a name length
                         ' of 3 and text length of 10, it takes characters 3 to 10.
                         ApartmentName = Mid(S_비교문자, 동명.Length, S_비교문자.Length - (동명.Length - 1))
                     End If
-                    ' ApartmentName is not cleared when no apartment is found, so an earlier value
-                    ' is reused here.
+                    ' ApartmentName is cleared above when no apartment is found, so it is empty
+                    ' here in that case.
                     ExtraNote = DongName & StringTable.StringTable.GetString(402428) & ApartmentName
                     RemainderAddress = ApartmentName
                     DestinationAddress = ExtraNote
