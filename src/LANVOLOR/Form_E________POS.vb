@@ -123,16 +123,16 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim S_기존할증문자 As String = ""
         Dim I_보정값 As Integer
 
-        InputTextBox.Text.Replace("할증4&0000", "할증 4000")
+        InputTextBox.Text = InputTextBox.Text.Replace("할증4&0000", "할증 4000")
 
         ' A surcharge already in the note is parsed only when both the marker and "0000" appear.
         ' Val turns an unreadable amount into 0.
         If (InputTextBox.Text.IndexOf("할증") >= 0 Or InputTextBox.Text.IndexOf("-할증") >= 0) And InputTextBox.Text.IndexOf("0000") >= 0 Then
             Dim I_할증위치 As Integer = InputTextBox.Text.IndexOf("할증")
             Dim I_금액위치 As Integer = InputTextBox.Text.IndexOf("0000")
-            Dim S_금액문자 As String = Mid(InputTextBox.Text, I_할증위치 + 5, I_금액위치 - I_할증위치 - 3).Trim.Replace("&", "")
+            Dim S_금액문자 As String = Mid(InputTextBox.Text, I_할증위치 + 3, I_금액위치 - I_할증위치 + 2).Trim.Replace("&", "")
             I_할증금액 = CInt(Val(S_금액문자))
-            S_기존할증문자 = Mid(InputTextBox.Text, I_할증위치, I_금액위치 + 3).Trim
+            S_기존할증문자 = Mid(InputTextBox.Text, I_할증위치 + 1, I_금액위치 - I_할증위치 + 4).Trim
         End If
         I_보정값 = 0
         Select Case S_문자값
@@ -145,11 +145,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         '=========================================================================================================
         I_할증금액 = I_할증금액 + I_보정값
         ' The sign decides the form. Zero gives no text, so only a trailing space is added. A
-        ' positive total is plain digits, so 500 + 500 gives "1000". A negative total keeps the
+        ' positive total keeps the marker with plain digits, so 500 + 500 gives "할증1000". A negative total keeps the
         ' marker, so 0 - 500 gives "할증-500".
         Select Case I_할증금액
             Case 0 : S_할증문자 = ""
-            Case Is > 0 : S_할증문자 = Format(I_할증금액, "0")
+            Case Is > 0 : S_할증문자 = "할증" & Format(I_할증금액, "0")
             Case Is < 0 : S_할증문자 = "할증" & Format(I_할증금액, "#,##0")
         End Select
 
@@ -169,6 +169,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Sub 추가입력_내용_저장하기()
 
 
+        Try
         If GetOrderGrid5().RowCount > 0 = True Then
             FileOpen(1, My.Application.Info.DirectoryPath & StringTable.StringTable.GetString(401870), OpenMode.Output)
             Dim S_저장값 As String = ""
@@ -188,7 +189,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         End If
 
+        Catch ex As Exception
         MsgBox(" 파일생성 에러 발생 관리자에게 문의바람", MsgBoxStyle.Critical) : Exit Sub
+        End Try
 
 
     End Sub
