@@ -30,7 +30,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' Only rows whose 사용여부 cell equals the chosen day are copied. With no match the grid
             ' stays at zero rows.
-            If (Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_사용여부).Value = I_선택일자) Then
+            Dim isDayMatch As Boolean = False
+            isDayMatch = (Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_사용여부).Value = I_선택일자)
+            If (isDayMatch) Then
                 ' The grid grows one row per match so that Rows(ii4) exists before its cells are
                 ' written. ii4 ends as the number of matching rows.
                 Me.InvoiceGrid.RowCount = ii4 + 1
