@@ -64,7 +64,7 @@ Public Class Frm_0_암호입력_상점
         objShell = CreateObject("WScript.Shell")
         UpdPath = objShell.SpecialFolders("Programs")
 
-        strShortCut = System.IO.Path.Combine(UpdPath, "LANVOLOR_POS프로그램")
+        strShortCut = System.IO.Path.Combine(UpdPath, "LANVOLOR_POS프로그램.lnk")
 
         ' An existing file at that path is never overwritten.
         If System.IO.File.Exists(strShortCut) = True Then Exit Sub '있으면 아무것도 하지 않는다.
@@ -280,11 +280,14 @@ Public Class Frm_0_암호입력_상점
         IO.Directory.CreateDirectory("c:\SPS_Server_Temp\")
 
         Try
-            ' File.Move throws when the target name exists. The Catch then leaves the rest of that
-            ' folder unmoved.
+            ' File.Move throws when the target name exists. That file is skipped and the rest of
+            ' the folder is still moved.
             Dim files2 As String() = IO.Directory.GetFiles("c:\SPS_Server_Temp\", "*.*")
             For Each file As String In files2
-                IO.File.Move(file, "c:\SPS_Server\" & IO.Path.GetFileName(file))
+                Try
+                    IO.File.Move(file, "c:\SPS_Server\" & IO.Path.GetFileName(file))
+                Catch ex As Exception
+                End Try
             Next
         Catch ex As Exception
         End Try
@@ -298,7 +301,7 @@ Public Class Frm_0_암호입력_상점
         Try
             Dim files2 As String() = IO.Directory.GetFiles("c:\SPS_Server_TEMP\", "*.*")
             For Each file As String In files2
-                IO.File.Move(file, "c:\POS_DB\" & IO.Path.GetFileName(file))
+                IO.File.Move(file, "c:\SPS_Server\" & IO.Path.GetFileName(file))
             Next
         Catch ex As Exception
         End Try
