@@ -219,7 +219,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         s_용법 = s_용법 & "'" & SqlText(s상점ID) & "',"
         s_용법 = s_용법 & "'" & s_KEY & "',"
         s_용법 = s_용법 & "'','','','','','','','','','','',"
-        s_용법 = s_용법 & "'END')"
+        s_용법 = s_용법 & "'END','" & s_URL & "')"
 
         n_Result = DataAccess.Connections.SqlConnections.Database.ExecuteSQL(s_용법)
 
