@@ -82,7 +82,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
             SQL = SQL + " where idx= '" & ReVal & "'"
             S상태 = SqlConnections.DbConnection1.GetOneValue(SQL)
             If S상태.Equals("0") Then         '//승인 대기체크
-                SQL = SQL + " where idx='" & ReVal & "'"
+                SQL = " select 가맹점상태 From PayRing가맹점관리 where idx='" & ReVal & "'"
                 S상태 = SqlConnections.DbConnection1.GetOneValue(SQL)
                 Return S상태
             End If
@@ -90,7 +90,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
 
             ' Any status other than "0" or "1", including the initial 'N', keeps polling.
             If S상태.Equals("1") Then    '//반려 대기체크
-                SQL = " select 가맹점상태,가맹점상태팩스 from PayRing가맹점관리"
+                SQL = " select 가맹점상태팩스 from PayRing가맹점관리"
                 SQL = SQL + " where idx='" & ReVal & "'"
                 S상태 = SqlConnections.DbConnection1.GetOneValue(SQL)
                 G가맹점번호 = CStr(ApplicationExit.ValueConverter.ExtractTag(S상태, "[2]"))
@@ -248,7 +248,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
             rt_paylring가맹점 = PayRing상점등록(SessionState.PayRingMerchantId, StoreName, BusinessNumber, OwnerName, BusinessType, BusinessItem, Phone, MobilePhone, Email, "", Address1, "", ResidentNumber)
             ' Same rule for the store path, but matched on different reply text.
             If rt_paylring가맹점.IndexOf("상점DID 중복") >= 0 Then rt_paylring가맹점 = ""
-            If rt_paylring가맹점 = "" Then
+            If rt_paylring가맹점 = "" Or rt_paylring가맹점 = "0" Then
                 카드충전_상점자료_기록하기()
             Else
                 MsgBox(rt_paylring가맹점, MsgBoxStyle.Critical) : Return
