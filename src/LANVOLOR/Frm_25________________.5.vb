@@ -23,7 +23,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(sSql) = 1 Then
             'Nothing
         Else
-            'Nothing
+            MsgBox("삭제오류", vbCritical)
         End If
         '----------------------------------------------------------------------
         Call 카드충전_상점자료_읽어오기()
