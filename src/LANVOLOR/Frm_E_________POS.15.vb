@@ -85,10 +85,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Try
             DataAccess.Connections.SqlConnections.Database.GetReader(cn, str_SQL, dr)
-            ' The count ends as the 번호 of the last row read, not as the number of rows. With no
-            ' rows it keeps its previous value.
+            ' The count ends as the number of rows read. With no rows it is zero.
+            _noticeCount = 0
             Do Until dr.Read = False
-                _noticeCount = Val(dr("번호"))
+                _noticeCount = _noticeCount + 1
             Loop
             DataAccess.Connections.SqlConnections.Database.CloseReader(cn, dr)
             현재공지갯수표시하기_2017()
@@ -366,6 +366,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 I_0고정_1할증요금방식 = 0
 
                 초기화면버턴누른효과(0, 1)
+                L_돌려줄_계산금액 = L_지도영역요금제셋팅금액
                 Exit Sub
             End If
 
