@@ -579,6 +579,7 @@ Namespace LANVOLOR
 
                         Me.GetCashRadioButton().Checked = True
                         Me.GetCardRadioButton().Checked = False
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
 
