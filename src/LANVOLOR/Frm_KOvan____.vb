@@ -37,14 +37,14 @@ Public Class Frm_KOvan통합관리
         Dim v_오늘일자 As String = ""
 
         ' Yesterday's date, the latest end date any quarter may reach.
-        v_오늘일자 = DateAdd("D", -1, Format(Now, "yyyy년MM월dd일"))
+        v_오늘일자 = Format(DateAdd("D", -1, Now), "yyyy년MM월dd일")
         v_오늘일자 = Replace(v_오늘일자, "일자", "")
 
         ' Each checked quarter adds one row, always in the order 1 to 4. The end date is capped at
         ' yesterday, and a quarter that starts after that cap gets no row.
         If Quarter1Check.Checked = True Then
-            v_시작일자 = YearComboBox.Text & "01월01일"
-            v_종료일자 = YearComboBox.Text & "03월31일"
+            v_시작일자 = YearComboBox.Text & "년01월01일"
+            v_종료일자 = YearComboBox.Text & "년03월31일"
             If v_종료일자 > v_오늘일자 Then
                 v_종료일자 = v_오늘일자
             End If
@@ -78,8 +78,8 @@ Public Class Frm_KOvan통합관리
         End If
 
         If Quarter2Check.Checked = True Then
-            v_시작일자 = YearComboBox.Text & "04월01일"
-            v_종료일자 = YearComboBox.Text & "06월30일"
+            v_시작일자 = YearComboBox.Text & "년04월01일"
+            v_종료일자 = YearComboBox.Text & "년06월30일"
             If v_종료일자 > v_오늘일자 Then
                 v_종료일자 = v_오늘일자
             End If
@@ -106,8 +106,8 @@ Public Class Frm_KOvan통합관리
         End If
 
         If Quarter3Check.Checked = True Then
-            v_시작일자 = YearComboBox.Text & "07월01일"
-            v_종료일자 = YearComboBox.Text & "09월30일"
+            v_시작일자 = YearComboBox.Text & "년07월01일"
+            v_종료일자 = YearComboBox.Text & "년09월30일"
             If v_종료일자 > v_오늘일자 Then
                 v_종료일자 = v_오늘일자
             End If
@@ -134,8 +134,8 @@ Public Class Frm_KOvan통합관리
         End If
 
         If Quarter4Check.Checked = True Then
-            v_시작일자 = YearComboBox.Text & "10월01일"
-            v_종료일자 = YearComboBox.Text & "12월31일"
+            v_시작일자 = YearComboBox.Text & "년10월01일"
+            v_종료일자 = YearComboBox.Text & "년12월31일"
             If v_종료일자 > v_오늘일자 Then
                 v_종료일자 = v_오늘일자
             End If
@@ -246,7 +246,7 @@ Public Class Frm_KOvan통합관리
         v_카드건수 = 0
 
         sDate = S_시작일자
-        S_종료일자 = Format(DateAdd("D", 3, sDate), "yyyy년MM월dd일")
+        S_종료일자 = Format(DateAdd("D", 1, S_종료일자), "yyyy년MM월dd일")
 
         eDate = Format(DateAdd("D", -1, S_종료일자), "yyyy년MM월dd일")
 
