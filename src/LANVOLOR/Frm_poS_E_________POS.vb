@@ -389,10 +389,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                     '=========== 점포명 찾는   루틴 끝 ==========
                 Else
                     ' Second test runs the other way: the comparison name, with spaces removed,
-                    ' must occur inside the space-stripped input. An empty comparison name matches
-                    ' any input, since IndexOf of an empty string returns 0.
+                    ' must occur inside the space-stripped input. An empty comparison name is
+                    ' skipped, since IndexOf of an empty string returns 0.
                     i_포함주소_점포명 = GetDataGridView1().Rows(k7).Cells(상점정보_점포명_비교).Value.ToString.Trim.Replace(" ", "")   ''' 비정상적인 점포명
-                    If i_2주소2.IndexOf(i_포함주소_점포명) >= 0 Then  '=========== 비정상적인 점포명 찾는  루틴 시작 ==========
+                    If i_포함주소_점포명 <> "" AndAlso i_2주소2.IndexOf(i_포함주소_점포명) >= 0 Then  '=========== 비정상적인 점포명 찾는  루틴 시작 ==========
                         Dim i_검색 As Integer
                         i_검색 = 0
                         ' This searches the input with its spaces kept, but the name has none. If
@@ -400,11 +400,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                         ' input is kept as RemainderAddress.
                         i_검색 = _inputAddress.IndexOf(i_포함주소_점포명)
                         i_2_비교주소_단어 = GetDataGridView1().Rows(k7).Cells(상점정보_POS_마커번지수).Value.ToString.Trim
-                        ' IndexOf is zero-based and Mid is one-based, so the slice starts one
-                        ' character before the name. Example: "AB 상점X 2" (8 chars), name at 3,
-                        ' gives Mid(…, 3, 7) = " 상점X 2 " and trims to "상점X 2".
-                        If i_검색 > 1 Then
-                            RemainderAddress = Mid(_inputAddress & " ", i_검색, _inputAddress.Length - i_검색 + 2).Trim
+                        ' IndexOf is zero-based and Mid is one-based, so one is added to start the
+                        ' slice at the name. Example: "AB 상점X 2" (8 chars), name at 3,
+                        ' gives Mid(…, 4, 6) = "상점X 2 " and trims to "상점X 2".
+                        If i_검색 > 0 Then
+                            RemainderAddress = Mid(_inputAddress & " ", i_검색 + 1, _inputAddress.Length - i_검색 + 1).Trim
                         Else
                             RemainderAddress = Mid(_inputAddress & " ", 1, _inputAddress.Length + 2).Trim
                         End If
