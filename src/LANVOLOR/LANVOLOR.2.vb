@@ -286,7 +286,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     If lngSuv > 0 Then
                         strUpdateSql = ""
                         strUpdateSql = "Update bams_appall_flag"
-                        strUpdateSql = strUpdateSql & " SET accept_time = (SELECT Convert(datetime, convert(char(19), callreg_time)) FROM kt_call" & strDdd.Replace("'", "''") & ") "
+                        strUpdateSql = strUpdateSql & " SET accept_time = (SELECT Convert(datetime, convert(char(19), callreg_time)) FROM kt_call WHERE suv = " & CStr(lngSuv) & ") "
                         strUpdateSql = strUpdateSql & " WHERE suv = " & CStr(lngSuv)
                         If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(strUpdateSql) = -1 Then
                         Else
@@ -307,7 +307,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         If lngSuv > 0 Then
                             strUpdateSql = ""
                             strUpdateSql = "Update bams_appall_flag"
-                            strUpdateSql = strUpdateSql & " SET accept_time = (SELECT Convert(datetime, convert(char(19), callreg_time)) FROM kt_call" & strDdd.Replace("'", "''") & ") "
+                            strUpdateSql = strUpdateSql & " SET accept_time = (SELECT Convert(datetime, convert(char(19), callreg_time)) FROM kt_call WHERE suv = " & CStr(lngSuv) & ") "
                             strUpdateSql = strUpdateSql & " WHERE suv = " & CStr(lngSuv)
                             If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(strUpdateSql) = -1 Then
                             Else
