@@ -284,8 +284,8 @@ Namespace LANVOLOR
                     ' ContactPhone.
                     GetFaxPhoneBox().Text = ContactPhone
 
-                    ' The marker is removed from DetailAddress3 only. InputTextBox was filled
-                    ' before this and keeps the unstripped text.
+                    ' The marker is removed from DetailAddress3, and InputTextBox is filled
+                    ' again afterwards with the stripped text.
                     If OptionOneFlag = 1 Then
                         OptionCheck3.Checked = True
                         DetailAddress3 = Replace(DetailAddress3, StringTable.GetString(475314), "")
@@ -295,6 +295,8 @@ Namespace LANVOLOR
                         OptionCheck2.Checked = True
                         DetailAddress3 = Replace(DetailAddress3, StringTable.GetString(475328), "")
                     End If
+
+                    InputTextBox.Text = DetailAddress3
 
                 Else
 
