@@ -113,8 +113,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetHeaderLabel().Text = "가맹접수 ON "
                 GetFooterLabel().Text = "일반접수 OFF"
             End If
-            ' "hh" is 12-hour, so 14:05 shows as 02:05 here.
-            InfoLabel4.Text = Format(현재시각, "yy년MM월dd hh:mm:ss")
+            InfoLabel4.Text = Format(현재시각, "yy년MM월dd HH:mm:ss")
 
         End If
 
@@ -220,7 +219,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The check runs before the counter is reset, so the link recheck runs every 61 ticks.
         If _refreshTickCount > 60 Then
             _refreshTickCount = 0
-            If SessionState.UseFlagRC = 1 And GetLabel7().Text = "브랜드 콜연동" Then
+            If SessionState.UseFlagRC = 1 And GetLabel7().Text.Trim() = "브랜드 콜연동" Then
                 If SerialMonitorSupport.BaeMinCheckConnected() Then
                     GetLabel7().BackColor = Color.FromArgb(192, 255, 192)
                     GetLabel7().Text = "브랜드 콜연동   "
