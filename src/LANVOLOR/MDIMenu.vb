@@ -88,8 +88,11 @@ Public Class MDIMenu
     Private Sub MDIMenu_KeyPress_1(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Chr(1) is the character a Ctrl+A key press produces, so Ctrl+A is sent on again as a key
         ' combination.
-        If e.KeyChar = Chr(1) Then
-            SendKeys.Send("^a")
+        Static sendingCtrlA As Boolean
+        If e.KeyChar = Chr(1) AndAlso Not sendingCtrlA Then
+            sendingCtrlA = True
+            SendKeys.SendWait("^a")
+            sendingCtrlA = False
         End If
     End Sub
 
