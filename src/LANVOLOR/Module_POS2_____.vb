@@ -122,7 +122,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
 
             Dim 동주소선택_화면구역  As String = ""
-            If Len(Landmark.Trim) > 0 Then
+            If Len(Landmark.Trim) > 0 AndAlso Len(Address2) > 0 Then
                 동주소선택_화면구역 = Address2.Substring(0, 1)
             Else
                 동주소선택_화면구역 = ""
@@ -399,10 +399,12 @@ Partial Public Class frm_E상점주문지도포함_POS
             포스화면에서_전화전표_입력시_DB_저장함 = 포스화면에서_전화전표_입력시_DB_저장함 + StringTable.GetString(379760)
             포스화면에서_전화전표_입력시_DB_저장함 = 포스화면에서_전화전표_입력시_DB_저장함 + StringTable.GetString(379776)
             ' ExecuteSQL returning -1 is the only failure signal checked. On failure a message is
-            ' shown, but the method still goes on to look up the job number and queue the slip.
+            ' shown, the order grid selection is cleared and the method returns without queuing a slip.
             If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(포스화면에서_전화전표_입력시_DB_저장함) <> -1 Then
             Else
                 MsgBox(StringTable.GetString(379782), MsgBoxStyle.Critical)
+                Me.GetOrderGrid2().ClearSelection()
+                Exit Sub
             End If
 
             Dim 포스_리더 As System.Data.SqlClient.SqlDataReader = Nothing
