@@ -71,7 +71,8 @@ Public Class frmPOS연동저장
 
             End If
 
-            sTmpRes = sPosData.Substring(iStartPosition + sClassName.Length + 2, iEndPosition - (iStartPosition + sClassName.Length + 2))
+            Dim iValueStart As Integer = iStartPosition + (System.Convert.ToString("<String ID='ItemNames' Content='") + sClassName + "'>").Length
+            sTmpRes = sPosData.Substring(iValueStart, iEndPosition - iValueStart)
             sTmpRes = sTmpRes.Replace("</String>", "").Replace("<String ID='ItemNames'", "")
 
             Return sTmpRes
@@ -147,6 +148,7 @@ Public Class frmPOS연동저장
         grdItems.Columns(2).Name = "Classname"
         grdItems.Rows(0).Cells("PosNickName").Value = "POS 설정 항목 로딩 중..."
         Application.DoEvents()
+        grdItems.Rows.Clear()
 
         SearchPosRawData()
 
@@ -503,7 +505,7 @@ Public Class frmPOS연동저장
 
             End If
 
-            res += " | " + sTmp
+            res += If(res.Equals(""), "", " | ") + sTmp
             res = res.Trim()
 
         Next
@@ -633,7 +635,7 @@ Public Class frmPOS연동저장
         Dim CurrentRawData As String
         Dim sPosXML As String
 
-        Dim lNowTick As Long = Date.Now.Ticks
+        Dim lNowTick As Long = Date.Now.Ticks \ TimeSpan.TicksPerMillisecond
         If lNowTick - lLastTick < 100 Then
             Return sSelectedPosItemXML
 
