@@ -194,8 +194,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                     End If
                     If Not (nJibunPos < 0) Then
                         sPrefix = Mid(Monitoring.SessionState.JibunAddress, 1, nJibunPos).Trim()
-                        sJibun = Monitoring.SessionState.JibunAddress.Replace(sPrefix, "").Trim()
-                        sRoad = Monitoring.SessionState.RoadNameAddress.Replace(sPrefix, "").Trim()
+                        sJibun = Monitoring.SessionState.JibunAddress.Trim()
+                        sRoad = Monitoring.SessionState.RoadNameAddress.Trim()
+                        If sPrefix <> "" Then sJibun = Monitoring.SessionState.JibunAddress.Replace(sPrefix, "").Trim()
+                        If sPrefix <> "" Then sRoad = Monitoring.SessionState.RoadNameAddress.Replace(sPrefix, "").Trim()
                         BuildingAddress = sJibun
                         RoadAddress = sRoad
                         ' In mode 2, when the road address is not found in the raw address but the
@@ -242,7 +244,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                                 PosAddress = Mid(PosAddress, nDongPos + 1).Trim()
                                 PosAddress = PosAddress.Replace(DongName, "").Trim()
                                 PosAddress = PosAddress.Replace(StringTable.StringTable.GetString(422062), "").Trim()
-                                If Mid(PosAddress, 1, 1) = StringTable.StringTable.GetString(422070) And Mid(PosAddress, 2, 1) > StringTable.StringTable.GetString(422076) And Mid(PosAddress, 1, 1) < StringTable.StringTable.GetString(422082) Then
+                                If Mid(PosAddress, 1, 1) = StringTable.StringTable.GetString(422070) And Mid(PosAddress, 2, 1) > StringTable.StringTable.GetString(422076) And Mid(PosAddress, 2, 1) < StringTable.StringTable.GetString(422082) Then
                                     PosAddress = Mid(PosAddress, 2).Trim()
                                 End If
                                 ExtraNote = PosAddress
