@@ -22,6 +22,7 @@ Public Class SerialMonitorSupport
     Private msLastBaemInComeReportFileName As String = ""
     Private mbWatcherLastFileChanged As Boolean = False
     Private mbWatherCheckingLock As Boolean = False
+    Private mbWatcherReadFailed As Boolean = False
 
 
     Public Function SetDataWmcopydata(ByVal sWmcopydata As String) As Boolean
@@ -164,6 +165,11 @@ Public Class SerialMonitorSupport
             stream.Close()
             fileStream.Close()
         Catch
+            Try
+                If fileStream Is Nothing = False Then fileStream.Close()
+                If stream Is Nothing = False Then stream.Close()
+            Catch
+            End Try
 
             Return (DownloadImage(sUrl, sDest))
         End Try
@@ -205,7 +211,7 @@ Public Class SerialMonitorSupport
 
         For i As Integer = 1 To nFromToken
             n = sTemp1.IndexOf(sToken)
-            If n >= 1 Then
+            If n >= 0 Then
                 sResult = sTemp1.Substring(0, n).Trim()
                 sTemp2 = sTemp1.Substring(n + 1).Trim()
                 sTemp1 = sTemp2
@@ -354,7 +360,12 @@ Public Class SerialMonitorSupport
             Exit Sub
         End If
 
-        sContents = System.IO.File.ReadAllText(msBaeMinIncomeReportPath + "\" + sFileName, Encoding.UTF8)
+        Try
+            sContents = System.IO.File.ReadAllText(msBaeMinIncomeReportPath + "\" + sFileName, Encoding.UTF8)
+        Catch ex As Exception
+            mbWatcherReadFailed = True
+            Exit Sub
+        End Try
         If sContents.Length < 10 Then
             Exit Sub
         End If
@@ -413,6 +424,7 @@ Public Class SerialMonitorSupport
 
             msLastBaemInComeReportFileName = sFileName
         Catch ex As Exception
+            mbWatcherReadFailed = True
         End Try
 
 
@@ -432,9 +444,14 @@ Public Class SerialMonitorSupport
 
         System.Threading.Thread.Sleep(250)
 
+        mbWatcherReadFailed = False
         di = New IO.DirectoryInfo(msBaeMinIncomeReportPath)
-        For Each fi In di.GetFiles("Sales*.csv")
+        ' In name order, as each report is compared with the last one read (Mono lists a folder unsorted).
+        Dim files() As IO.FileInfo = di.GetFiles("Sales*.csv")
+        Array.Sort(files, Function(x As IO.FileInfo, y As IO.FileInfo) x.Name.CompareTo(y.Name))
+        For Each fi In files
             FileWatchReportFileReade(fi.Name)
+            If mbWatcherReadFailed = True Then Exit For
         Next
 
         mbWatherCheckingLock = False
