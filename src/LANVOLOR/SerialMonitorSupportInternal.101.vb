@@ -359,7 +359,7 @@ Partial Public Class SerialMonitorSupportInternal
                                 ' than parsed, so only fields that are already clean are summed.
                                 If Not ABCn2.Equals(ABCLine) Then PosI = 0 Else PosI = ParseIntegerOrZero(StringTable.StringTable.GetString(233214) + ABCLine)
                             ElseIf DataStr.IndexOf(StringTable.StringTable.GetString(233220)) >= 0 Then
-                                If B1 > 1 Then
+                                If DataStr.IndexOf(StringTable.StringTable.GetString(233220)) > 1 Then
                                     ABCLine = SanitizeResponse(ABCn1).Replace(StringTable.StringTable.GetString(233236), "").Trim
                                     ABCLine = ABCLine.Replace(StringTable.StringTable.GetString(233242), "").Trim
                                     ABCn2 = TrimUnwantedEdges(ABCLine)
