@@ -13,7 +13,7 @@ Partial Public Class SerialMonitorSupportInternal
     Private Function DuplicateDataCheck(ByVal sDataUnique As String, ByVal nTimeMaxSec As Integer) As Boolean
         Dim CurrentTime As Long
         CurrentTime = Now.Ticks
-        Dim sStringCurData = "@" & CurrentTime & "@"
+        Dim sStringCurData = "#" & CurrentTime & "#"
         ' There are 10,000,000 ticks per second, so 5 seconds gives a cutoff 50,000,000 ticks
         ' before now.
         Dim TimeMax As Long = CurrentTime - (10000000L * nTimeMaxSec)
@@ -84,7 +84,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim sDayOfWeek As String
 
         Dim sPrintData As String = DecodeBase64(sPrintDataOrg)
-        sPrintData = sPrintData.Replace("^FD<-쓰기 변수0", sStoreName & "^FD")
+        sPrintData = sPrintData.Replace("^FD<-쓰기 변수0", "^FD" & sStoreName)
         sPrintData = sPrintData.Replace("<-쓰기 변수3", sAddressJibun)
         sPrintData = sPrintData.Replace("<-쓰기 변수4", sAddressRoad)
         sPrintData = sPrintData.Replace("<-쓰기 변수2", sTel)
