@@ -193,7 +193,7 @@ Partial Public Class SerialMonitorSupportInternal
         lastname = CollapseRepeats(lastname)
 
         If lastname.Equals("") Then
-            TryExtractBetween(body, "Last Name:", Chr(13), lastname)
+            TryExtractBetween(body, "Last Name", Chr(13), lastname)
             lastname = SanitizeResponse(lastname)
             lastname = CollapseRepeats(lastname)
         End If
