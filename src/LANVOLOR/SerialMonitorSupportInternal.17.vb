@@ -36,7 +36,7 @@ Partial Public Class SerialMonitorSupportInternal
         ResultPCI = SanitizeResponse(ResultPCI)
         ResultPCI = CollapseRepeats(ResultPCI)
         Call TryExtractBetween(response, "Priority=", ",", ResultPriority)
-        ResultPriority = ResultPriority.Replace("-", "").Replace("dBm", "").Trim
+        ResultPriority = ResultPriority.Replace("dBm", "").Trim
         ResultPriority = SanitizeResponse(ResultPriority)
         ResultPriority = CollapseRepeats(ResultPriority)
         position = ResultPriority.IndexOf(".")
@@ -125,7 +125,7 @@ Partial Public Class SerialMonitorSupportInternal
         ResultTac = SanitizeResponse(ResultTac)
         ResultTac = CollapseRepeats(ResultTac)
 
-        If response.IndexOf("Match") >= 0 Then
+        If response.IndexOf("No Match") >= 0 Then
             ResultMatch = "No Match"
 
         Else
