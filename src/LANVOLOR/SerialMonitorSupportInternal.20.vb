@@ -30,7 +30,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         If tc.IndexOf("IP=") >= 0 Or tc.IndexOf("中心端地址") >= 0 Then strIP = ExtractSegment(tc, "IP=")
 
-        If strIP.Equals("") And tc.IndexOf("%GPRS_Settings") >= 0 Or tc.IndexOf("服务器IP地址") >= 0 Then strIP = ExtractSegment(tc, "%serverIPAdd:")
+        If strIP.Equals("") And (tc.IndexOf("%GPRS_Settings") >= 0 Or tc.IndexOf("服务器IP地址") >= 0) Then strIP = ExtractSegment(tc, "%serverIPAdd:")
 
 
 
