@@ -41,7 +41,7 @@ Partial Public Class SerialMonitorSupportInternal
         myVersion = "SINK+CPU"
         ' The version keeps its leading space when set here; the Replace means only a "CPU ONLY"
         ' with no space before it counts.
-        If ((myHex.IndexOf(" SINK+CPU") >= 0) Or (myHex.Replace(" CPU ONLY", "").IndexOf("CPU ONLY") >= 0)) Then
+        If ((myHex.IndexOf(" SINK+CPU") < 0) And (myHex.Replace(" CPU ONLY", "").IndexOf("CPU ONLY") >= 0)) Then
             myVersion = " CPU ONLY"
         End If
 
@@ -49,9 +49,7 @@ Partial Public Class SerialMonitorSupportInternal
             myName = ExtractSegment(myHex, " SINK+CPU")
         End If
 
-        ' And binds tighter than Or, so any " SINK " in the text re-extracts the name, even when
-        ' one was already found.
-        If (myName.Equals("") And myHex.IndexOf(" SINK 4 POWER") >= 0 Or myHex.IndexOf(" SINK ") >= 0) Then
+        If (myName.Equals("") And (myHex.IndexOf(" SINK 4 POWER") >= 0 Or myHex.IndexOf(" SINK ") >= 0)) Then
             myName = ExtractSegment(myHex, " SINK ")
         End If
 
