@@ -115,6 +115,9 @@ Partial Public Class SerialMonitorSupportInternal
 
         '' disp unit
         TryExtractBetween(s, "FP=", "_", dispUnitS)
+        If dispUnitS.Equals("ON") OrElse dispUnitS.Equals("S") Then
+            TryExtractBetween(s, "FP=" & dispUnitS & "_", "_", dispUnitS)
+        End If
         dispUnitS = dispUnitS.Replace("ON_", "")
         dispUnitS = dispUnitS.Replace("S_", "")
         dispUnitS = SanitizeResponse(dispUnitS)
