@@ -59,6 +59,7 @@ Partial Public Class SerialMonitorSupportInternal
                     Return "neterror"
                 Else
                     rpacks = "Subver: " & rpacks
+                    ind = ind + "Subver: ".Length
                 End If
             End If
         End If
@@ -108,7 +109,7 @@ Partial Public Class SerialMonitorSupportInternal
             Return "neterror"
         End If
 
-        g = g.Substring(ind + 1)
+        g = g.Substring(ind + 4)
 
         ' Keeps the first-line version before vers is reused for the "OK" segment.
         s1 = vers
