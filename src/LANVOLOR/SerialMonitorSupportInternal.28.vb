@@ -316,7 +316,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         sSyrType = SanitizeResponse(sSyrType)
         sSyrType = TrimUnwantedEdges(sSyrType)
-        sSyrType = sSyrType.Replace("PLC", "").Replace("05.22.2013", "").Trim()
+        sSyrType = sSyrType.Replace("PLC", "").Trim()
         sSyrType = CollapseRepeats(sSyrType).Trim()
 
         If sSyrType.Equals("05.22.2013") Then
