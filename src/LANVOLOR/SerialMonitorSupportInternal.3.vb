@@ -246,10 +246,10 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         'TRY TO GET RECENT FAULTS TOO
-        RecData1 = RecData1.Substring(i)
+        RecData1 = RecData1.Substring(0, i + "END_FAULT_DATA".Length)
 
-        ' The reply was cut at END_FAULT_DATA, so every search from here on looks only after that
-        ' marker.
+        ' The reply was cut just after END_FAULT_DATA, so every search from here on looks only up
+        ' to that marker.
         TryExtractBetween(RecData1, "+FAULT_STATUS=", ";", StatusStr)
         StatusStr = SanitizeResponse(StatusStr)
         StatusStr = TrimUnwantedEdges(StatusStr)
