@@ -73,6 +73,11 @@ Partial Public Class SerialMonitorSupportInternal
             End If
         End If
 
+        pos = stmpum.IndexOf("Cam=")
+        If (pos >= 0) Then stmpum = stmpum.Substring(0, pos)
+        pos = stmpum.IndexOf("Pat=")
+        If (pos >= 0) Then stmpum = stmpum.Substring(0, pos)
+
         stmpum = stmpum.Replace("DatRil", "").Replace(";", "").Replace("=", "")
         stmpum = stmpum.Replace("Zona", "").Replace("Pat", "")
         stmpum = SanitizeResponse(stmpum)
