@@ -209,12 +209,14 @@ Partial Public Class SerialMonitorSupportInternal
         statusText = Me.SanitizeResponse(statusText)
         statusText = statusText.Replace(StringTable.GetString(73804), "").Replace(StringTable.GetString(73810), "").Trim()
         statusText = Me.CollapseRepeats(statusText).Trim()
-        ' These markers override the status-based value. If both are present, the second check
-        ' wins.
-        If statusText.Equals(StringTable.GetString(73816)) Then
-            SensorDop = StringTable.GetString(73822)
-        Else
-            SensorDop = StringTable.GetString(73828)
+        ' A REGIST state set above stays. These markers override the status-based value. If
+        ' both are present, the second check wins.
+        If Not SensorDop.Equals("REGIST") Then
+            If statusText.Equals(StringTable.GetString(73816)) Then
+                SensorDop = StringTable.GetString(73822)
+            Else
+                SensorDop = StringTable.GetString(73828)
+            End If
         End If
         tagsSSIDmamIP = infoSSID.IndexOf(StringTable.GetString(73834))
         If tagsSSIDmamIP >= 0 Then SensorDop = StringTable.GetString(73844)
