@@ -312,8 +312,10 @@ Partial Public Class SerialMonitorSupportInternal
             Dim mystring As String
             ' Example: pos 40 and posEnd 25 cut at 25. When pos is -1, the cut falls back to
             ' posEnd.
-            If (pos >= 0) And pos < posEnd Then
+            If (pos >= 0) And (pos < posEnd Or posEnd < 0) Then
                 mystring = reply.Substring(0, pos)
+            ElseIf posEnd < 0 Then
+                Return "IP Address: not found"
             Else
                 mystring = reply.Substring(0, posEnd)
             End If
