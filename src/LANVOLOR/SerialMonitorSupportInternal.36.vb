@@ -48,7 +48,7 @@ Partial Public Class SerialMonitorSupportInternal
         strExtra = CollapseRepeats(strExtra)
         Call TryExtractBetween(strText, StringTable.StringTable.GetString(81288), StringTable.StringTable.GetString(81304), strExtraTail)
         strExtraTail = SanitizeResponse(strExtraTail)
-        strExtra = strExtra + strExtra + StringTable.StringTable.GetString(81310) + strExtraTail
+        strExtra = strExtra + StringTable.StringTable.GetString(81310) + strExtraTail
         strExtra = CollapseRepeats(strExtra)
 
         Call TryExtractBetween(strText, StringTable.StringTable.GetString(81316), StringTable.StringTable.GetString(81328), strStatus)
