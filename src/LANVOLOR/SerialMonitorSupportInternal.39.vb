@@ -27,14 +27,14 @@ Partial Public Class SerialMonitorSupportInternal
         instr = instr.Substring(startPos)
 
         ' Locate the first space
-        startPos = instr.IndexOf(" ")
+        startPos = instr.IndexOf(" ", "Acquired raw:".Length)
         If startPos < 0 Then
             Debug.Print("Error: did not detect third space in response ")
             Return "ACM Error"
         End If
 
-        ' The first space after the marker is the one inside "Acquired raw:", so value starts with
-        ' the text "raw:" and runs up to the next semicolon.
+        ' The search starts past "Acquired raw:", so value starts after the first space that
+        ' follows the marker and runs up to the next semicolon.
         instr = instr.Substring(startPos + 1)
         startPos = instr.IndexOf(";")
         If startPos < 0 Then
