@@ -135,8 +135,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         If sResp.IndexOf(StringTable.StringTable.GetString(93110)) >= 0 Then
             sClass1 = StringTable.StringTable.GetString(93124)
-        End If
-        If sResp.IndexOf(StringTable.StringTable.GetString(93130)) >= 0 Then
+        ElseIf sResp.IndexOf(StringTable.StringTable.GetString(93130)) >= 0 Then
             sClass1 = StringTable.StringTable.GetString(93142)
         Else
             sClass1 = StringTable.StringTable.GetString(93148)
