@@ -154,9 +154,9 @@ Partial Public Class SerialMonitorSupportInternal
         If detailValue.Equals("") Then
             TryExtractBetween(inputText, StringTable.StringTable.GetString(95008), StringTable.StringTable.GetString(95020), detailValue)
         End If
-        position = mainValue.IndexOf(StringTable.StringTable.GetString(95032))
+        position = detailValue.IndexOf(StringTable.StringTable.GetString(95032))
         If position >= 0 Then
-            mainValue = mainValue.Substring(0, position)
+            detailValue = detailValue.Substring(0, position)
         End If
         detailValue = detailValue.Replace(StringTable.StringTable.GetString(95042), "").Replace(StringTable.StringTable.GetString(95048), StringTable.StringTable.GetString(95054)).Trim()
         detailValue = SanitizeResponse(detailValue)
