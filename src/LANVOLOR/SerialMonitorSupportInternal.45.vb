@@ -49,9 +49,9 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         If _SerialBuffer.IndexOf("Start TX Scan") >= 0 Then
-            Input_Voltage_at_Band_Edge = "RxOnly"
-        Else
             Input_Voltage_at_Band_Edge = "HasTx"
+        Else
+            Input_Voltage_at_Band_Edge = "RxOnly"
         End If
 
         TryExtractBetween(_SerialBuffer, "Start TX", "CHIP", f)
