@@ -246,8 +246,9 @@ Partial Public Class SerialMonitorSupportInternal
         If (nr < 0) Then
             Return ("SERV1")
         End If
-        ' From here on, every extraction sees only the text from J006 onward. F2=, S2= or J00
-        ' fields placed before it are not found.
+        ' From here on, every extraction except the J00 mask sees only the text from J006 onward.
+        ' F2= or S2= fields placed before it are not found.
+        Dim fldatAll As String = fldatV0
         fldatV0 = fldatV0.Substring(nr)
 
         Joy = ""
@@ -287,7 +288,7 @@ Partial Public Class SerialMonitorSupportInternal
         JoyMk2 = JoyMk2.Replace(vbCrLf, "")
         JoyMk2 = SanitizeResponse(JoyMk2)
 
-        TryExtractBetween(fldatV0, "J00", "W", MSKvalu)
+        TryExtractBetween(fldatAll, "J00", "W", MSKvalu)
         MSKvalu = SanitizeResponse(MSKvalu)
         MSKvalu = CollapseRepeats(MSKvalu)
         MSKvalu = TrimUnwantedEdges(MSKvalu)
