@@ -133,11 +133,11 @@ Partial Public Class SerialMonitorSupportInternal
         strBalancingRes = CollapseRepeats(strBalancingRes).Trim()
 
         ' Trailing segments that value and the tail share are removed from both and added back
-        ' once, in strDuplicate. Replace removes every occurrence, not only the trailing one.
+        ' once, in strDuplicate. Only the trailing occurrence is removed.
         strDuplicate = pGetTrailDuplicatePart(value, strBalancingRes).Trim()
         If Not strDuplicate.Equals("") Then
-            value = value.Replace(strDuplicate, "").Trim()
-            strBalancingRes = strBalancingRes.Replace(strDuplicate, "").Trim()
+            value = pRemoveTrailPart(value, strDuplicate)
+            strBalancingRes = pRemoveTrailPart(strBalancingRes, strDuplicate)
         End If
 
         strRes1 = MergeUniqueLines(value, strBalancingRes)
@@ -245,6 +245,17 @@ Partial Public Class SerialMonitorSupportInternal
             result = result & StringTable.StringTable.GetString(123578) & colDuplicate(i)
         Next
         Return result
+    End Function
+
+    Private Function pRemoveTrailPart(strText As String, strPart As String) As String
+        Dim strSep As String = StringTable.StringTable.GetString(123578).TrimStart()
+        If strText.EndsWith(strPart, StringComparison.Ordinal) Then
+            Return strText.Substring(0, strText.Length - strPart.Length).Trim()
+        End If
+        If strPart.StartsWith(strSep, StringComparison.Ordinal) AndAlso strText.Trim() = strPart.Substring(strSep.Length).Trim() Then
+            Return ""
+        End If
+        Return strText.Trim()
     End Function
 
 End Class
