@@ -90,9 +90,9 @@ Namespace LANVOLOR
             'само в БД текст:
             Dim mol As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ",'" & p1.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p2.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p3.Replace("'", "''") & "', " & node & " "
+            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p1.Replace("'", "''") & "',"
+            mol = mol & " '" & p2.Replace("'", "''") & "',"
+            mol = mol & " '" & p3.Replace("'", "''") & "' "
             mol = mol & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
@@ -193,9 +193,9 @@ Namespace LANVOLOR
             'само в БД текст:
             Dim mol As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ",'" & p_ver.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p_d.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p_s.Replace("'", "''") & "', " & node & " "
+            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
+            mol = mol & " '" & p_d.Replace("'", "''") & "',"
+            mol = mol & " '" & p_s.Replace("'", "''") & "' "
             mol = mol & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
@@ -254,9 +254,9 @@ Namespace LANVOLOR
             'само в БД текст:
             Dim mol As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ",'" & p_ver.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p_d.Replace("'", "''") & "', " & node & ","
-            mol = mol & " " & node & ",'" & p_s.Replace("'", "''") & "', " & node & " "
+            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
+            mol = mol & " '" & p_d.Replace("'", "''") & "',"
+            mol = mol & " '" & p_s.Replace("'", "''") & "' "
             mol = mol & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
