@@ -23,7 +23,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' This runs after ClassifyMessage, so a time marker in the raw text replaces whatever
         ' marker the classification chose.
         If dispText.IndexOf(HEX_TIME) >= 0 Then
-            hextextAst = HEX_BOLD
+            hextextAst = HEX_TIME
         End If
         Call TryExtractBetween(dispText, HTM_ASC0, HTM_ASC1, hextextTmp)
         If hextextTmp.Equals("") Then
