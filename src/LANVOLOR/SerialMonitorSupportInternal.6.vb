@@ -203,7 +203,7 @@ Partial Public Class SerialMonitorSupportInternal
             If position < 0 Then
                 Return StringTable.StringTable.GetString(22530)
             End If
-            serialValues = response.Substring(position + 3, endPosition - position)
+            serialValues = response.Substring(position + 3, endPosition - position - 3)
         End If
 
         serialValues = serialValues.Replace(StringTable.StringTable.GetString(22574), "").Replace(StringTable.StringTable.GetString(22580), StringTable.StringTable.GetString(22586)).Trim()
