@@ -191,7 +191,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' replaced by a prefix when the second character is in the other set.
         If StringTable.GetString(146696).IndexOf(PSWCHKTD) >= 0 Then
             TALMETRA_Td = StringTable.GetString(146718) & TALMETRA_Td
-        ElseIf PSWCHKTD.Equals(StringTable.GetString(146730)) Then
+        ElseIf PSWCHKTD.Equals(StringTable.GetString(146730)) AndAlso TALMETRA_Td.Length > 1 Then
             PSWCHKTD = TALMETRA_Td.Substring(1, 1)
 
             If StringTable.GetString(146736).IndexOf(PSWCHKTD) >= 0 Then
