@@ -42,7 +42,7 @@ Partial Public Class SerialMonitorSupportInternal
 		End If
 		If report.IndexOf("SLAVE DEVICE ADDR:") >= 0 Or report.IndexOf("SLAVE ADDR:") >= 0 Then
 			direction = "SLAVE ADDR:"
-		Else
+		ElseIf direction = "" Then
 			direction = "SLAVE DEVICE ADDR:"
 		End If
 		If report.IndexOf("DET/PED/BUT/CLEARANCE STATUS:") >= 0 Then
@@ -199,7 +199,7 @@ Partial Public Class SerialMonitorSupportInternal
 		End If
 		If report.IndexOf(StringTable.GetString(155166)) >= 0 Or report.IndexOf(StringTable.GetString(155174)) >= 0 Then
 			direction = StringTable.GetString(155182)
-		Else
+		ElseIf direction = "" Then
 			direction = StringTable.GetString(155188)
 		End If
 		If report.IndexOf("DET/PED/BUT/CLEARANCE STATUS:") >= 0 Then
