@@ -132,7 +132,7 @@ Partial Public Class SerialMonitorSupportInternal
         TryExtractBetween(g, " ID=", " Desc", lEventDscrptName3)
         TryExtractBetween(g, " ID=", " Cancel", lEventDscrptName)
         lCHI = lEventDscrptName.IndexOf("Desc")
-        If lCHI >= 0 Then lEventDscrptName = lEventDscrptName.Substring(lCHI + 1)
+        If lCHI >= 0 Then lEventDscrptName = lEventDscrptName.Substring(lCHI)
         lEventDscrptName = SanitizeResponse(lEventDscrptName)
         lEventDscrptName = TrimUnwantedEdges(lEventDscrptName).Replace("Desc=", "")
         lEventDscrptName = CollapseRepeats(lEventDscrptName).Trim()
@@ -389,7 +389,7 @@ Partial Public Class SerialMonitorSupportInternal
         lOSPPhaseLongDesc = CollapseRepeats(lOSPPhaseLongDesc)
 
         ' Make sure we have a valid description
-        If lOSPPhaseLongDesc.Replace("", "").Trim.Equals("") Then
+        If lOSPPhaseLongDesc.Replace(" ", "").Trim.Equals("") Then
             lOSPPhaseLongDesc = ""
 
         End If
