@@ -38,10 +38,10 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The later marker checks override rck, so the last matching marker wins. Keep that order
         ' when adding markers.
-        If g.IndexOf("CELAN_K") >= 0 Then
-            rck = "5"
-        ElseIf g.IndexOf("AUTO_CELAN_K") >= 0 Then
+        If g.IndexOf("AUTO_CELAN_K") >= 0 Then
             rck = "21"
+        ElseIf g.IndexOf("CELAN_K") >= 0 Then
+            rck = "5"
         Else
             rck = "1"
         End If
@@ -187,10 +187,10 @@ Partial Public Class SerialMonitorSupportInternal
 
         rx = 0
 
-        If g.IndexOf("CELAN_K") >= 0 Then
-            rck = "5"
-        ElseIf g.IndexOf("AUTO_CELAN_K") >= 0 Then
+        If g.IndexOf("AUTO_CELAN_K") >= 0 Then
             rck = "21"
+        ElseIf g.IndexOf("CELAN_K") >= 0 Then
+            rck = "5"
         Else
             rck = "1"
         End If
