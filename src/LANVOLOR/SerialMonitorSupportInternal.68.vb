@@ -41,9 +41,9 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         If (data.IndexOf("MODEL NUM") >= 0) Then SN1 = "STATION_TYPE=RTU"
         If (data.IndexOf("16 ANALOG") >= 0) Then SN1 = "STATION_TYPE=LORD CHAIN"
-        If (data.IndexOf("8 or 16") >= 0) Then Mode = "STATION_TYPE=LORD CHAIN"
-        If (data.IndexOf("fault sum") >= 0) Then Mode = "STATION_TYPE=RTU"
-        If (data.IndexOf("MATERIAL HAZARD") >= 0) Then Mode = "STATION_TYPE=RTU"
+        If (data.IndexOf("8 or 16") >= 0) Then SN1 = "STATION_TYPE=LORD CHAIN"
+        If (data.IndexOf("fault sum") >= 0) Then SN1 = "STATION_TYPE=RTU"
+        If (data.IndexOf("MATERIAL HAZARD") >= 0) Then SN1 = "STATION_TYPE=RTU"
         If (data.IndexOf(Global.StringTable.StringTable.HvPHXslaSw0(160806)) >= 0) Then Mode = Global.StringTable.StringTable.HvPHXslaSw0(160818)
         ' The IP line is read from the whole text before it is cut down. "Sending of the IP" is
         ' used only when "Others, IP" yields nothing.
