@@ -42,8 +42,7 @@ Partial Public Class SerialMonitorSupportInternal
         If response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165138)) >= 0 Then
             'FFT_max
             fftMax = StringTable.StringTable.HvPHXslaSw0(165146)
-        End If
-        If (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165152)) >= 0) Or (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165160)) >= 0) Then
+        ElseIf (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165152)) >= 0) Or (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165160)) >= 0) Then
             'FFT7
             fftMax = StringTable.StringTable.HvPHXslaSw0(165168)
         Else
@@ -150,8 +149,7 @@ Partial Public Class SerialMonitorSupportInternal
         If response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165816)) >= 0 Then
             'FFT_max
             fftMax = StringTable.StringTable.HvPHXslaSw0(165824)
-        End If
-        If (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165830)) >= 0) Or (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165838)) >= 0) Then
+        ElseIf (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165830)) >= 0) Or (response.IndexOf(StringTable.StringTable.HvPHXslaSw0(165838)) >= 0) Then
             'FFT6
             fftMax = StringTable.StringTable.HvPHXslaSw0(165846)
         Else
