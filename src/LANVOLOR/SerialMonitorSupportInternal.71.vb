@@ -274,10 +274,10 @@ Namespace LANVOLOR
                                     tmpstr2 = inputStr.Substring(0, index)
                                     tmpstr2 = SanitizeResponse(tmpstr2)
 
-                                    ' If MCUstr is empty here, String.Replace throws
-                                    ' ArgumentException. Otherwise this drops any copy of the
-                                    ' first section from the second.
-                                    tmpstr2 = tmpstr2.Replace(MCUstr, "")
+                                    ' String.Replace throws ArgumentException for an empty search
+                                    ' string, so this is skipped when MCUstr is empty. Otherwise
+                                    ' this drops any copy of the first section from the second.
+                                    If MCUstr <> "" Then tmpstr2 = tmpstr2.Replace(MCUstr, "")
 
                                     MCUstr = MCUstr & vbCrLf & tmpstr2
 
