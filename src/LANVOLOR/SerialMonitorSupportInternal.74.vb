@@ -35,7 +35,7 @@ Partial Public Class SerialMonitorSupportInternal
             TryExtractBetween(source, "TF_nImpedanceVacuumTolerance", vbCrLf, eX5)
         End If
         TryExtractBetween(source, "TF_nMaxVacuumTolerance", vbCrLf, eX7)
-        If (eX5.Equals("")) Then
+        If (eX7.Equals("")) Then
             TryExtractBetween(source, "", "", eX7)
         End If
         ' Tolerance is written as "max - min", e.g. max "5" and min "3" give "5 - 3".
