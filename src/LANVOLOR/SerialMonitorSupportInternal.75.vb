@@ -43,7 +43,7 @@ Partial Public Class SerialMonitorSupportInternal
             Return "AREA号码提取异常，APK01-1 -No. 155 FLAT:,G/F ,QiPan Street, RongGui Road, ShanCheng Area, Dalian,Liaoning."
         End If
 
-        data = data.Substring(pos + 1)
+        data = data.Substring(pos)
         Call TryExtractBetween(data, "AREA:", vbCrLf, areaText)
         If areaText.Equals("") Then
             Call TryExtractBetween(data, "AREA:", Chr(10), areaText)
