@@ -133,10 +133,12 @@ Partial Public Class SerialMonitorSupportInternal
                 position = report.IndexOf("Test Time: ")
 
                 If (position < 0) Then Exit For
-                segment = report.Substring(0, position) ' deel af dat niet meer nodig is
                 ' The + 1 moves past the marker just found, so the next search reaches the
                 ' following entry.
                 report = report.Substring(position + 1)
+                position = report.IndexOf("Test Time: ")
+                If (position < 0) Then position = report.Length
+                segment = report.Substring(0, position) ' deel af dat niet meer nodig is
 
                 segment = CollapseRepeats(segment)
 
@@ -218,7 +220,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         unit = "MOhm"
         If report.IndexOf("<<< Fault" & ChrW(201) & "d'isolation") >= 0 Then unit = "Ohm"
-        If (report.IndexOf("Essai de continuit" & ChrW(224) & " de terre") >= 0) Then unit = "Ohm"
+        If (report.IndexOf("Essai de continuit" & ChrW(233) & " de terre") >= 0) Then unit = "Ohm"
 
         verdict = "pass"
         If report.IndexOf("<<< Fault" & ChrW(201) & "d'isolation") >= 0 Then verdict = "fail"
@@ -226,10 +228,10 @@ Partial Public Class SerialMonitorSupportInternal
         ' Er waren faalrapporten voor Earth Resistance, Earth Continuity en Earth resistance, voor de paniekknop test
         ClassifyMessage(report, verdict, unit)
         ' These checks run after ClassifyMessage, so insulation and "Essai 100%" reports always
-        ' end as MOhm and pass.
+        ' end as MOhm; an insulation report is fail when it holds the fault marker, else pass.
         If (report.IndexOf("Essais d'isolement") >= 0) Then
             unit = "MOhm"
-            verdict = "pass"
+            If report.IndexOf("<<< Fault" & ChrW(201) & "d'isolation") >= 0 Then verdict = "fail" Else verdict = "pass"
         End If
 
         If (report.IndexOf("Essai 100%") >= 0) Then
