@@ -41,7 +41,7 @@ Partial Public Class SerialMonitorSupportInternal
             sorg = ""
             data = ""
             TryExtractBetween(tmsg, "SER CH", " ", sorg)
-            TryExtractBetween(tmsg, " ", " ", data)
+            TryExtractBetween(tmsg, "SER CH" & sorg & " ", " ", data)
             sorg = sorg.Replace("/C", "")
             data = data.Replace("/C", "")
             ' Field order is swapped when sorg holds ES or MF and data holds MA. For example, sorg
@@ -153,6 +153,7 @@ Partial Public Class SerialMonitorSupportInternal
             If p < 0 Then Return "Not Found Model"
 
             tmsg = tmsg.Substring(p)
+            Dim sez As String = tmsg
 
             p = tmsg.IndexOf("SER ")
             If p < 0 Then Return "Not Found Model"
@@ -161,7 +162,7 @@ Partial Public Class SerialMonitorSupportInternal
             If p < 0 Then Return "Not Found Model"
 
             sorg = tmsg.Substring(0, p)
-            If sorg.IndexOf("SER ") >= 0 Then
+            If sorg.Equals("ER") Then
                 p = tmsg.IndexOf(" ")
                 If p < 0 Then Return "Not Found Model"
                 tmsg = tmsg.Substring(p + 1)
@@ -203,7 +204,7 @@ Partial Public Class SerialMonitorSupportInternal
 
             ' A program part is appended only when no "SER " is left in data.
             If data.IndexOf("SER ") < 0 Then
-                TryExtractBetween(tmsg, "SEZ         TITANIA", "11C", prg)
+                TryExtractBetween(sez, "SEZ         TITANIA", "11C", prg)
                 prg = SanitizeResponse(prg)
                 prg = CollapseRepeats(prg)
                 If Not prg.Equals("") Then
