@@ -32,18 +32,17 @@ Partial Public Class SerialMonitorSupportInternal
         If pos < 0 Then
             Return "" 'not found table caption start
         End If
-        ' Caption is the text between the end of the opening table tag and "<caption>", not the
-        ' content of the caption element.
-        caption = html.Substring(0, pos)
+        ' Caption is the content of the caption element.
+        TryExtractBetween(html, "<caption>", "</caption>", caption)
         caption = SanitizeResponse(caption)
         caption = TrimUnwantedEdges(caption)
         pos = html.IndexOf("</caption>")
         If pos < 0 Then
             Return "" 'not found table caption end
         End If
-        ' Substring(pos + 1) drops only the "<" of "</caption>", so the remaining text starts with
-        ' "/caption>"; "<root>" is then put in front before the searches below.
-        html = html.Substring(pos + 1)
+        ' The remaining text starts with "</caption>"; "<root>" is then put in front before the
+        ' searches below.
+        html = html.Substring(pos)
         html = "<root>" & html
         TryExtractBetween(html, "<span class=""important2"">", "</span>", title)
         ' If the quoted class form yields nothing, the unquoted form is tried.
