@@ -73,7 +73,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         retStr = retStr & "GGPS:RAW:5:11:2:" & dataFldsStartCtr & ":" & strTemp2 & ":" & dataFldsStartCtr & ":"
 
-        retStr = retStr + "GGPS:FND:5:18:1:"
+        retStr = retStr + "GGPS:FND:5:11:1:"
 
 
         ' The match marker is set only after every not-found check has passed, so a failed parse
