@@ -127,7 +127,7 @@ Partial Public Class SerialMonitorSupportInternal
         g = g.Substring(pointer)
         pointer = g.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer)
+        g = g.Substring(pointer + 1)
         pointer = g.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
         g = g.Substring(pointer + 1)
