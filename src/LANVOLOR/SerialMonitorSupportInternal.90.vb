@@ -125,7 +125,7 @@ Partial Public Class SerialMonitorSupportInternal
         uniqueid = TrimUnwantedEdges(uniqueid)
         uniqueid = CollapseRepeats(uniqueid).Trim
 
-        If ldatetime.StartsWith(uniqueid) Then
+        If uniqueid <> "" AndAlso ldatetime.StartsWith(uniqueid) Then
             ' Replace removes every occurrence of the id, not only the leading one.
             ldatetime = ldatetime.Replace(uniqueid, "").Trim
         End If
