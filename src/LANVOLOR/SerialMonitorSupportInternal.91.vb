@@ -128,7 +128,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         If (DVDID.IndexOf("SE9CE2365A8D-E (1).0") >= 0) Then
 
-            ptr = DVDID.IndexOf("\(1\)")
+            ptr = DVDID.IndexOf("(1)")
 
             If (ptr >= 0) Then
                 tmpStr = DVDID.Substring(0, ptr)
