@@ -20,6 +20,7 @@ Partial Public Class SerialMonitorSupportInternal
         status = ""
         extraText = ""
         scratch = ""
+        secondPart = ""
         tailText = ""
         gradeNote = ""
         pos = 0
@@ -363,7 +364,7 @@ Partial Public Class SerialMonitorSupportInternal
                     pos = reply.IndexOf("Graphic Slope" & rightQuote)
                     If pos >= 0 And description.Equals("") Then
                         scratch = reply.Substring(pos)
-                        TryExtractBetween(reply, "<", Chr(34), description)
+                        TryExtractBetween(scratch, "<", Chr(34), description)
                     End If
 
                 End If
@@ -419,6 +420,9 @@ Partial Public Class SerialMonitorSupportInternal
         ' without a colon rejects the reply.
         If description.IndexOf("Slope") >= 0 Then
             pos = description.IndexOf("<")
+            If pos < 0 Then
+                Return "No <SLOPE M.M%>, clone"
+            End If
             description = description.Substring(pos)
             pos = description.IndexOf(":")
             If pos < 0 Then
