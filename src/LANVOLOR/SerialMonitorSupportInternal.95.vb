@@ -70,7 +70,7 @@ Partial Public Class SerialMonitorSupportInternal
             ' When "[Nett" is missing or comes before "[Lordo", the slice runs to the end of the
             ' discount text.
             If pos >= endPos Then endPos = description.Length
-            If pos >= endPos Then
+            If pos < 0 Or pos >= endPos Then
             Else
                 temp = description.Substring(pos, endPos - pos)
                 temp = SanitizeResponse(temp)
