@@ -176,6 +176,9 @@ Partial Public Class SerialMonitorSupportInternal
         Dim part1 As String = ""
         Dim part2 As String = ""
         TryExtractBetween(input, "Procedure" & vbTab, vbCrLf, desc)
+        If desc.Equals("") Then
+            desc = input
+        End If
         desc = desc.Trim
         If desc.IndexOf("ESU") >= 0 Or desc.IndexOf("TOCS") >= 0 Or desc.EndsWith("SBN") Then
             Dim f As Integer = input.IndexOf(vbTab)
