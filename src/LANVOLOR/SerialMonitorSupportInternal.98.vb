@@ -64,7 +64,7 @@ Partial Public Class SerialMonitorSupportInternal
         Else
             If sData.IndexOf("SOF NOT FOUND") >= 0 Then Return "QQQ"
             ' "NO GAT-PI" without "PLATE ACQ-DIR NUM" gives "QQQ"; with it, parsing continues.
-            If sData.IndexOf("NO GAT-PI") > 0 Then
+            If sData.IndexOf("NO GAT-PI") >= 0 Then
                 If sData.IndexOf("PLATE ACQ-DIR NUM") >= 0 Then
 
                 Else
