@@ -38,17 +38,19 @@ Partial Public Class SerialMonitorSupportInternal
             If Not _hasDevices Then
 
                 Using ProcSub5 As System.Diagnostics.Process = Process.Start(StringTable.StringTable.GetString(10770), StringTable.StringTable.GetString(10788))
+                    If ProcSub5 IsNot Nothing Then ProcSub5.WaitForExit(120000)
                 End Using
 
                 Using ProcSub5 As System.Diagnostics.Process = Process.Start(StringTable.StringTable.GetString(10908), StringTable.StringTable.GetString(10926))
-
+                    If ProcSub5 IsNot Nothing Then ProcSub5.WaitForExit(120000)
                 End Using
 
                 Using ProcSub10 As System.Diagnostics.Process = Process.Start(StringTable.StringTable.GetString(11014), StringTable.StringTable.GetString(11032))
+                    If ProcSub10 IsNot Nothing Then ProcSub10.WaitForExit(120000)
                 End Using
 
-                ' Using only releases each helper's process handle and never waits for it, so this
-                ' second load can run before the helpers have finished.
+                ' Each helper is waited for (at most 120 seconds) before its process handle is
+                ' released, so this second load runs after the helpers have finished.
                 _hasDevices = LoadDevices()
 
                 If _hasDevices Then
@@ -64,13 +66,12 @@ Partial Public Class SerialMonitorSupportInternal
                 NonTrustworthyOrigin = False
 
                 Try
-                    Dim Reg As Microsoft.Win32.RegistryKey
-
-                    Reg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StringTable.StringTable.GetString(11148), True)
+                    Using Reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StringTable.StringTable.GetString(11148), True)
 
                     regValue = Reg.GetValue(StringTable.StringTable.GetString(11234)).ToString
 
                     regValuesNotGuilty = Reg.GetValue(StringTable.StringTable.GetString(11256)).ToString
+                    End Using
 
                 Catch ex As Exception
                     regValue = ""
