@@ -206,10 +206,8 @@ Namespace LANVOLOR
                 End If
             End If
 
-            ' This is updated on every call, including those from CheckDataCount and
-            ' GetListOfBytesBufAndClear. The quiet gap therefore counts from the latest call, not
-            ' only from the latest write.
-            m_lLastTicks = nowtick
+            ' The last-write time is updated in OnWrite only, so the quiet gap counts from the
+            ' latest write, not from calls by CheckDataCount or GetListOfBytesBufAndClear.
         End Sub
 
         Private Sub AxSerialPortMonitorAx1_OnWrite(ByVal sender As Object, ByVal e As AxspsnifferLib._ISerialPortMonitorAxEvents_OnWriteEvent) Handles AxSerialPortMonitorAx1.OnWrite
@@ -217,6 +215,7 @@ Namespace LANVOLOR
             Dim bs() As Byte = CType(e.data, Byte())
             ' This flushes before appending, so bytes that follow a pause start a new chunk.
             Call FlushBuffer()
+            m_lLastTicks = Now.Ticks
             For n As Integer = 0 To bs.Length - 1
                 ' 1024 + 1024 * 9 = 10240. On reaching it, the pending chunk and both counters are
                 ' reset and the rest of this write is discarded.
@@ -288,8 +287,8 @@ Namespace LANVOLOR
                 ' The file contents preload the pending chunk. Any read or copy failure is
                 ' ignored, and Init still returns True.
                 Dim _inbs() As Byte = System.IO.File.ReadAllBytes("C:\tmp\srdata.txt")
+                Array.Copy(_inbs, m_RecvBuffer, _inbs.Length)
                 m_iBufferLength = _inbs.Length
-                Array.Copy(_inbs, m_RecvBuffer, m_iBufferLength)
 
             Catch ex As Exception
 
