@@ -65,7 +65,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Str_SQL = Str_SQL & StringTable.StringTable.GetString(455174)
         Str_SQL = Str_SQL & StringTable.StringTable.GetString(455246)
         Str_SQL = Str_SQL & StringTable.StringTable.GetString(455314)
-        Str_SQL = Str_SQL & StringTable.StringTable.GetString(455376) & SessionState.OriginAddress & StringTable.StringTable.GetString(455408) & SessionState.Title & StringTable.StringTable.GetString(455444)
+        Str_SQL = Str_SQL & StringTable.StringTable.GetString(455376) & EscapeSqlText(SessionState.OriginAddress) & StringTable.StringTable.GetString(455408) & EscapeSqlText(SessionState.Title) & StringTable.StringTable.GetString(455444)
         Str_SQL = Str_SQL & StringTable.StringTable.GetString(455460) & OrderId
 
         Call DataAccess.Connections.SqlConnections.Database.GetReader(DCon1, Str_SQL, DR)
@@ -170,7 +170,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         If Str_비교주소.IndexOf(Str_동1) >= 0 Then
                             주소일치 = True
                         Else
-                            If Str_비교주소.IndexOf(Str_동2) >= 0 Then
+                            If Str_동2.Trim <> "" AndAlso Str_비교주소.IndexOf(Str_동2) >= 0 Then
                                 주소일치 = True
                             End If
                         End If
@@ -292,6 +292,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
         End If
+
+        DR.Close()
+        DCon1.Close()
 
         _pendingAmount = 0
 
