@@ -93,7 +93,9 @@ Public Class frm_환경설정
             SessionState.queryText = SessionState.queryText & " 계좌사용='" & SessionState.Count2
             SessionState.queryText = SessionState.queryText & "', DBversion='" & SessionState.Level
             SessionState.queryText = SessionState.queryText & "', 업체명='" & Replace(SessionState.Title, "'", "''") & "' "
+            SessionState.queryText = SessionState.queryText & " where HHAN2='" & Replace(SessionState.Title, "'", "''") & "'"
             If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then
+                MsgBox("Ri글", MsgBoxStyle.Critical)
             End If
         End If
 
@@ -112,7 +114,7 @@ Public Class frm_환경설정
     End Sub
 
     ''' <summary>
-    ''' Both branches end in 배달운영시간신규입력. The Else branch only normalises Km1 to 0.
+    ''' Both branches end in 배달운영시간변경하기 when a row is loaded, else in 배달운영시간신규입력. The Else branch only normalises Km1 to 0.
     ''' </summary>
     Public Sub 배달운영시간설정하기()
         On Error Resume Next
@@ -121,10 +123,10 @@ Public Class frm_환경설정
         SessionState.queryText = asdf & "' where HHAN2='" & Replace(SessionState.Title, "'", "''") & "'"
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("Ri글", MsgBoxStyle.Critical)
         If Km1 = 1 Then  '배달시간 체크 = 사용
-            배달운영시간신규입력()
+            If Km_AN2 <> 0 Then 배달운영시간변경하기() Else 배달운영시간신규입력()
         Else                      ' 배달시간 체크 = 미사용
             Km1 = 0
-            배달운영시간신규입력()
+            If Km_AN2 <> 0 Then 배달운영시간변경하기() Else 배달운영시간신규입력()
         End If
     End Sub
 
@@ -145,6 +147,7 @@ Public Class frm_환경설정
         SessionState.queryText = SessionState.queryText & ",Km_TO_HH='" & Km_TO_HH & "'"
         SessionState.queryText = SessionState.queryText & ",Km_To_WW='" & Km_To_WW & "'"
         SessionState.queryText = SessionState.queryText & ",Km_AN2=" & Km_AN2
+        SessionState.queryText = SessionState.queryText & " where Km_AN2=" & Km_AN2
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("Ri글", MsgBoxStyle.Critical)
     End Sub
 
@@ -161,13 +164,14 @@ Public Class frm_환경설정
         Dim DBtime As String = SqlConnections.DbConnection1.GetSqlDateTime
         SessionState.queryText = ""
         Dim Dbname = "Insert Into O2O_Mobil_Call_Config (Km1, KmHH, KmWW, Km_TO_HH, Km_To_WW, "
-        Dbname = Dbname & "업체명)"
+        Dbname = Dbname & "업체명, HHAN2)"
 
         Dim asdf As String = " values ('" & Km1 & "',"
         asdf = asdf & "'" & KmHH & "',"
         asdf = asdf & "'" & KmWW & "',"
         asdf = asdf & "'" & Km_TO_HH & "',"
         asdf = asdf & "'" & Km_To_WW & "',"
+        asdf = asdf & "'" & Replace(SessionState.Title, "'", "''") & "',"
         asdf = asdf & "'" & Replace(SessionState.Title, "'", "''") & "')"
 
         SessionState.queryText = Dbname & asdf
