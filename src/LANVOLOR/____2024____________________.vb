@@ -194,7 +194,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private Sub OnKeyboardButtonClick(sender As Object, e As EventArgs) Handles slipPictureBox.Click, ConsonantNaButton.Click, MapPictureBox3.Click, ConsonantRaButton.Click, ConsonantMaButton.Click, ConsonantBaButton.Click, ConsonantSaButton.Click, ConsonantAButton.Click, ConsonantJaButton.Click, ConsonantChaButton.Click, ConsonantKaButton.Click, ConsonantTaButton.Click, ConsonantPaButton.Click, ConsonantHaButton.Click, ConsonantBButton.Click, ConsonantQButton.Click
 
-        ' Mid is 1-based. Character 4 of the button name picks the key and characters 6–7 pick the
+        ' Mid is 1-based. Character 4 of the button name picks the key (the word starting there for
+        ' hanja, delete and clear) and characters 6–7 pick the
         ' mode. Only the mode "중성" appends to the input; any other mode clears it and loads
         ' favourites by the key's code.
         Dim S_입력 As String = Mid(sender.Name, 4, 1)
@@ -204,6 +205,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim S_결과물 As String = ""
         Dim I_가나다 As Integer = 0
         가나다_기본버턴_으로설정_20170801(S_입력)
+        For Each s_키 As String In New String() {"한자", "삭제", "지우기"}
+            If Mid(sender.Name, 4, s_키.Length) = s_키 Then S_입력 = s_키
+        Next
 
         ' Consonant keys map to codes 1–14 in keypad order. Delete is 15 and hanja is 16.
         Select Case S_입력
