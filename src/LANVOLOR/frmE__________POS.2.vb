@@ -257,9 +257,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 ' Serviceability is tried in a fixed order: the dong, then the sub-area, then dong
                 ' plus separator plus sub-area. Each fallback moves the previous CurrentArea into
-                ' Category. If the dong alone passes, _deliveryArea is left as it was.
+                ' Category. If the dong alone passes, _deliveryArea becomes the dong.
                 If vSubArea <> "" Then
                     cmb배달가능지역_지정요금제_동확인하기(DongName, flag_delivery)
+                    If flag_delivery Then
+                        _deliveryArea = DongName
+                    End If
                     If Not flag_delivery Then
                         _deliveryArea = vSubArea
                         Category = CurrentArea
@@ -273,12 +276,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                         End If
                     End If
                 Else
-                    ' Without a sub-area, _deliveryArea is set only when the dong passes, and
-                    ' otherwise keeps its earlier value.
+                    ' Without a sub-area, _deliveryArea is the dong whether or not it passes.
                     cmb배달가능지역_지정요금제_동확인하기(DongName, flag_delivery)
-                    If flag_delivery Then
-                        _deliveryArea = DongName
-                    End If
+                    _deliveryArea = DongName
                 End If
 
                 ' This changes the input for the next loop pass. Both the grid lookup and the
