@@ -19,6 +19,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If S_검색단어_괄호제외.Length > 3 Then
             '(주)식당-제외 로직
             Dim V_괄호안 As String = ""
+            Dim V_괄호밖 As String = ""
             Dim V_시작가능 As Boolean = False
             ' Mid is 1-based, so the loop runs from 1 to Length inclusive.
             For v_loop As Integer = 1 To S_검색단어_괄호제외.Length
@@ -29,6 +30,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' ")" is collected because the flag is cleared after it.
                 If V_시작가능 = True Then
                     V_괄호안 = V_괄호안 & Mid(S_검색단어_괄호제외, v_loop, 1)
+                Else
+                    V_괄호밖 = V_괄호밖 & Mid(S_검색단어_괄호제외, v_loop, 1)
                 End If
                 If Mid(S_검색단어_괄호제외, v_loop, 1) = ")" Then
                     V_시작가능 = False
@@ -37,9 +40,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' An unclosed "(" collects to the end of the string, so removing it and appending it
             ' gives back the same text, only trimmed.
             If V_괄호안 <> "" Then
-                ' Replace removes every occurrence of the collected text. Trim drops the space
+                ' The text outside the brackets is kept in order. Trim drops the space
                 ' left in front once a leading bracket part is gone.
-                S_검색단어_괄호제외 = (S_검색단어_괄호제외.Replace(V_괄호안, "") & "" & V_괄호안).Trim
+                S_검색단어_괄호제외 = (V_괄호밖 & "" & V_괄호안).Trim
             End If
 
         End If
@@ -144,7 +147,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Else
 
                 GetButton6().Image = GetButton182().Image
-                CType(QuantityInput, TextBox).Text = "￦ 0"
+                CType(QuantityInput, TextBox).Text = "￦0"
 
             End If
         Else
