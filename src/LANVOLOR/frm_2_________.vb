@@ -69,7 +69,7 @@ Public Class frm_2_동순서_변경하기
             ' The "F" prefix plus Mid(Length-5, 6) keeps the last six characters: "1234567" gives
             ' "234567", "123456" stays "123456", "12345" gives "F12345".
             Uquery = "F" & DBG_동순서변.Rows(ii).Cells(1).Value.ToString.Trim()
-            DBG_동순서변.Rows(ii).Cells(1).Value = Mid(Uquery, Uquery.Length - 5, 6)
+            DBG_동순서변.Rows(ii).Cells(1).Value = Mid(Uquery, Math.Max(1, Uquery.Length - 5), 6)
         Next ii
         DBG_동순서변.Sort(Me.DBG_동순서변.Columns(1), System.ComponentModel.ListSortDirection.Ascending)
     End Sub
@@ -93,8 +93,8 @@ Public Class frm_2_동순서_변경하기
         Dim uQuery As String
 
         uQuery = "F" & Me.DBG_동순서변.Rows(I_row).Cells(1).Value.ToString.Trim()
-        uQuery = Mid(uQuery, uQuery.Length - 5, 6)
-        Me.DBG_동순서변.Rows(I_row).Cells(1).Value = Mid(uQuery, uQuery.Length - 5, 6)
+        uQuery = Mid(uQuery, Math.Max(1, uQuery.Length - 5), 6)
+        Me.DBG_동순서변.Rows(I_row).Cells(1).Value = Mid(uQuery, Math.Max(1, uQuery.Length - 5), 6)
 
         Me.DBG_동순서변.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         Application.DoEvents()
