@@ -70,7 +70,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             SQL = SQL & "WHERE (출발지역코드='" & SessionState.G쇼핑몰코드 & "' OR 출발지역='" & SessionState.Title & "') "
         End If
 
-        SQL = SQL & "AND 수거시간>='" & s시작일자 & " 23:59:59' AND 수거시간<='" & s종료일자 & " 23:59:59' "
+        SQL = SQL & "AND 수거시간>='" & s시작일자 & "' AND 수거시간<='" & s종료일자 & " 23:59:59' "
         SQL = SQL & s추가WHERE
         SQL = SQL & "GROUP BY 출발지역코드 "
 
@@ -214,6 +214,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         sSQL = sSQL & "    AND 화물정보.결제방법='POS' and (화물정보.입금방법='CARD' or 화물정보.입금방법='CARD1') and 처리.상황='완료' "
         sSQL = sSQL & ") aa "
 
+        On Error GoTo 카드합계오류
+
         Dim nn1 As Long = 0
 
         SqlConnections.DbConnection1.GetReader(Conn, sSQL, Reader)
@@ -239,6 +241,13 @@ Partial Public Class frm_E상점주문지도포함_POS
         SqlConnections.DbConnection1.CloseReader(Conn, Reader)
 
         InfoLabel12.Text = Format(nn1 + nn2 - nn3, "#,##")
+        Exit Sub
+
+카드합계오류:
+        InfoLabel12.Text = ""
+        If Reader IsNot Nothing Then
+            SqlConnections.DbConnection1.CloseReader(Conn, Reader)
+        End If
 
     End Sub
 
