@@ -28,6 +28,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 dropWidth = newWidth
             End If
         Next
+        g.Dispose()
         combo.DropDownWidth = dropWidth
 
     End Sub
@@ -62,7 +63,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Call_qDateStart = ""
 
-        On Error Resume Next
+        On Error GoTo 오류처리
 
         ' The business day runs from 06:00 to 07:00 the next day. Before 08:00 the window starts
         ' on the day before the start date. With both dates on day D, before 08:00 it is D-1 06:00
@@ -82,7 +83,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
 
-        SqlText = "SELECT  count(*) AS maxCount,SUM(batB4) AS batB4,SUM(CASE WHEN batB4=500 THEN 1 ELSE 0 END)AS CS,SUM(CASE WHEN batB4=520 THEN 1 ELSE 0 END) AS SM"
+        SqlText = "SELECT  count(*) AS maxCount,COUNT(batB4) AS batB4,SUM(CASE WHEN batB4=500 THEN 1 ELSE 0 END)AS CS,SUM(CASE WHEN batB4=520 THEN 1 ELSE 0 END) AS SM"
         SqlText = SqlText & ",SUM(CASE WHEN batB4=510 THEN 1 ELSE 0 END)AS TK,SUM(CASE WHEN batB4=530 THEN 1 ELSE 0 END)AS KKC"
 
 
@@ -173,6 +174,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         SessionState.DirectCallCount = SessionState.HeadOfficeCallCount
 
         Exit Sub
+
+오류처리:
+        SqlConnections.Database.CloseReader(conn, SQLdr)
     End Sub
 
     Private Sub OnGridCellSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
