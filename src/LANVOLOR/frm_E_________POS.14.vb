@@ -63,6 +63,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         SessionState.별표추가할증여부 = True
                         SettingsLoader.LoadNumericSetting(DONG_검색어, SessionState.동이름)
                         DONG_WORD_LEN = DONG_WORD_LEN - 1
+                        DONG_검색어 = Mid(DONG_검색어, 1, DONG_WORD_LEN)
                     End If
                 End If
                 Select Case Mid(DONG_검색어, DONG_WORD_LEN, 1)
@@ -217,7 +218,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 TaxGrid().Rows(g).Cells(8).Value = OrdersGrid().Rows(i).Cells(23).Value
                 '실제결제금액
                 TaxGrid().Rows(g).Cells(9).Value = OrdersGrid().Rows(i).Cells(32).Value
-                If Val(OrdersGrid().Rows(i).Cells(29).Value.ToString) = 3 Or Val(OrdersGrid().Rows(i).Cells(29).Value.ToString) = 4 Then
+                If Val(Convert.ToString(OrdersGrid().Rows(i).Cells(29).Value)) = 3 Or Val(Convert.ToString(OrdersGrid().Rows(i).Cells(29).Value)) = 4 Then
                     TaxGrid().Rows(g).Cells(10).Value = "카드 승인 취소"
                     TaxGrid().Rows(g).Cells(0).Style.BackColor = Color.Yellow
                 Else
@@ -277,7 +278,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         ADD_LEFT = Me.Width - 414 - 10 + 75 - 30 - FieldCount - 10 - FieldCount - 40 - 10 - 4
         ADD_TOP = Me.Height - 85
         Dim I_글자크기 As Single = 14.0
-        GetOrderStatusLabel().Font = New Font(GetOrderStatusLabel().Font.Name, I_글자크기, GetOrderStatusLabel().Font.Style)
+        If GetOrderStatusLabel().Font.Size <> I_글자크기 Then
+            GetOrderStatusLabel().Font = New Font(GetOrderStatusLabel().Font.Name, I_글자크기, GetOrderStatusLabel().Font.Style)
+        End If
         GetOrderStatusLabel().Width = 600
         GetOrderStatusLabel().Left = (ADD_LEFT - 140)
         GetOrderStatusLabel().Height = 45
