@@ -100,7 +100,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
 
-                Me.GetOrderGrid2().Rows(i).Cells("전화기명").Value = Me.GetItemGrid2().Rows(i).Cells("JSG_PNAME").Value & "(" & S1
+                Me.GetOrderGrid2().Rows(i).Cells("전화기명").Value = Me.GetItemGrid2().Rows(i).Cells("JSG_PNAME").Value & "(" & S1 & ")"
                 Me.GetOrderGrid2().Rows(i).Cells("응답직원ID").Value = Me.GetItemGrid2().Rows(i).Cells("JSG_LOGIN_FR_ID").Value
                 Me.GetOrderGrid2().Rows(i).Cells("응답직원명").Value = Me.GetItemGrid2().Rows(i).Cells("JSG_LOGIN_FR_NAME").Value
                 Me.GetOrderGrid2().Rows(i).Cells("응답전화명").Value = Me.GetItemGrid2().Rows(i).Cells("JSG_LOGIN_FR_PNAME").Value
