@@ -138,7 +138,7 @@ Namespace LANVOLOR
             SqlConnection1 = New SqlConnection
 
 
-            S_SQL = "SELECT IDX,A_번호,A_성명,A_동로명,A_지번,A_건물,A_건물명,A_위도X,A_경도y, "
+            S_SQL = "SELECT IDX,A_번호,A_전화,A_지역명,A_건물번호,A_건물정보,A_건물정보명,A_성명,A_동로명,A_지번,A_건물,A_건물명,A_위도X,A_경도y, "
             S_SQL = S_SQL & " (SELECT  FULLADDRESS FROM TB_CENTER WHERE A_번호='" & Replace(Monitoring.SessionState.AgentId, "'", "''") & "') AS Center_명칭,  (SELECT 센타코드 FROM TB_CENTER WHERE A_번호='" & Replace(Monitoring.SessionState.Title, "'", "''") & "') AS Center_코드 "
             ' The stored phone must have at least five more characters after the entered digits,
             ' and the stored area must start with the given area and a space. For example, "0212"
@@ -209,8 +209,9 @@ Namespace LANVOLOR
                 If IsAddressEditing = True Then Exit Sub
 
             Catch ex As Exception
+                IsAddressEditing = False
                 Call DataAccess.Connections.SqlConnections.DbConnection1.CloseReader(SqlConnection1, SqlDataReader1)
-                Call DataAccess.SettingsLoader.WriteErrorLog("CallCenter", "폴더에_내려받기_20150917_오류", Monitoring.SessionState.Title, Monitoring.SessionState.AgentId, 0, "SQL문장 : ")
+                Call DataAccess.SettingsLoader.WriteErrorLog("CallCenter", "POS_전화_고객조회하기_PUSH_전화들어온경우_170612_오류", Monitoring.SessionState.Title, Monitoring.SessionState.AgentId, 0, "SQL문장 : " & S_SQL & " " & ex.Message)
             End Try
 
         End Sub
@@ -438,7 +439,11 @@ Namespace LANVOLOR
 
             Call DataAccess.SettingsLoader.FormatCode(S_전화번호)
 
-            GetPhoneInput().Text = S_전화번호
+            If SearchByPhoneRequested Then
+                GetPhoneInput2().Text = S_전화번호
+            Else
+                GetPhoneInput().Text = S_전화번호
+            End If
 
             If SearchByPhoneRequested Then
                 S_전화번호 = GetPhoneInput2().Text
