@@ -70,8 +70,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Adds the minutes to the old value. For example, 30 plus 15 gives 45.
             new_pen = SessionState.g_old_penalty + SessionState.g_add_ddate
 
-            ' Received at 13:10 plus 45 minutes gives "01:55", because "hh" is the 12-hour clock.
-            new_pen_str = Format(DateAdd(DateInterval.Minute, new_pen, SessionState.g_ddate), "hh:mm")
+            ' Received at 13:10 plus 45 minutes gives "13:55", because "HH" is the 24-hour clock.
+            new_pen_str = Format(DateAdd(DateInterval.Minute, new_pen, SessionState.g_ddate), "HH:mm")
 
             ' The marker ends with a space, so an old value of 3 does not match "도착시간:30 ".
             ' Without a match, the marker is appended.
@@ -98,7 +98,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             SessionState.queryText = "insert into t_history_table (기존상태, 추가내용, 전화번호, 추가날짜, 추가내용_2, 관리번호) values ('수정전상태 시간: " & row_loc & "', '" & Replace(new_msg, "'", "''") & "'"
             SessionState.queryText &= ", '시간변경'"
             SessionState.queryText &= ", getdate(), ''"
-            SessionState.queryText = SessionState.queryText & ", " & _recordId
+            SessionState.queryText = SessionState.queryText & ", " & _recordId & ")"
 
             ' The timestamp is taken once, so the push, both message rows and the final log share
             ' the same time.
@@ -235,7 +235,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
             Else
 
-                SessionState.queryText = SessionState.queryText & "선불권환불 " & L_해당금액 & "발생"
+                SessionState.queryText = SessionState.queryText & "선불권환불 " & (L_해당금액 + L_부가세차감액) & "발생"
                 ' With a zero balance, the amount plus the VAT deduction is traced.
                 Call DatabaseLogger.TraceDebugPrimary(L_해당금액 + L_부가세차감액, strbuff, rowid_1, msg1, SessionState.g_sangho1, SessionState.Title, "POS전화수신2016")
 
