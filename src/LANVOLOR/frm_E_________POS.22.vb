@@ -215,8 +215,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim int_Select_Y_ As Integer
         Dim Str선택된_일자 As String
 
-        ' Header clicks report RowIndex -1, and indexing Rows(-1) would throw, so they stop here.
-        If e.RowIndex < 0 Then Return
+        ' Header clicks report RowIndex or ColumnIndex -1, and indexing -1 would throw, so they stop here.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
 
 
         int_Select_X_ = e.ColumnIndex
@@ -242,8 +242,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim Str선택된_일자 As String = ""
         Dim Int일 As Integer
 
-        ' Same header-row guard as the summary grid.
-        If e.RowIndex < 0 Then Return
+        ' Same header guard as the summary grid.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
 
         int_Select_X_ = e.ColumnIndex
         int_Select_Y_ = e.RowIndex
@@ -270,8 +270,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim Str선택된_일자 As String = ""
         Dim Int일 As Integer
 
-        ' Same header-row guard as the summary grid.
-        If e.RowIndex < 0 Then Return
+        ' Same header guard as the summary grid.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
 
         int_Select_X_ = e.ColumnIndex
         int_Select_Y_ = e.RowIndex
