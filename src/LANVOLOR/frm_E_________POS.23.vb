@@ -106,6 +106,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     ItemGrid().Rows(k).Cells(2).Value = "신규 주문"
                     GetItemsGrid().Rows(k).Cells(2).Value = "신규 주문"
+                    ItemGrid().Rows(k).Cells(2).Style.ForeColor = Color.Empty
+                    GetItemsGrid().Rows(k).Cells(2).Style.ForeColor = Color.Empty
                 Else
 
                     ItemGrid().Rows(k).Cells(2).Value = "기존 고객"
