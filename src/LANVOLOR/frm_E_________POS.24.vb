@@ -66,7 +66,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         STR_진단 = SessionState.ConnectionManager.CheckStatus()
 
-        If STR_진단.IndexOf("Success") < 0 Then
+        If STR_진단.IndexOf("Success") >= 0 Then
         Else
             MsgBox("POS 프린터 상태가 정상이 아닙니다" & vbNewLine & "확인후 다시 실행해 주십시요" & vbNewLine & "이창을 닫으시고 다시 포지션(검색)을 하십시요", MsgBoxStyle.Critical)
 
