@@ -174,7 +174,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     MatchStatus = 1
                     If DongName <> "" Then
                         dongPos = _fullAddress.IndexOf(DongName)
-                        If dongPos > 1 Then
+                        If dongPos >= 0 Then
                             _fullAddress = Mid(_fullAddress, dongPos + DongName.Length + 1).Trim()
                             ExtraNote = _fullAddress
                         End If
@@ -284,12 +284,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         sql += StringTable.StringTable.GetString(389584)
         sql = sql & StringTable.StringTable.GetString(389644) & Monitoring.SessionState.BranchCode & StringTable.StringTable.GetString(389678) & Monitoring.SessionState.Title & StringTable.StringTable.GetString(389718) & Monitoring.SessionState.Title & StringTable.StringTable.GetString(389752)
         sql = sql & StringTable.StringTable.GetString(389782) & monthStart & StringTable.StringTable.GetString(389814)
-        DataAccess.Connections.SqlConnections.Database.GetReader(conn, sql, reader)
-        While reader.Read()
-            _completedCallCount = CInt(Val(StringTable.StringTable.GetString(389862) & reader(StringTable.StringTable.GetString(389868))))
-            Exit While
-        End While
-        DataAccess.Connections.SqlConnections.Database.CloseReader(conn, reader)
+        Try
+            DataAccess.Connections.SqlConnections.Database.GetReader(conn, sql, reader)
+            While reader.Read()
+                _completedCallCount = CInt(Val(StringTable.StringTable.GetString(389862) & reader(StringTable.StringTable.GetString(389868))))
+                Exit While
+            End While
+        Finally
+            DataAccess.Connections.SqlConnections.Database.CloseReader(conn, reader)
+        End Try
     End Sub
 
     Public Sub 당일_콜수_검사하기()
@@ -307,12 +310,15 @@ Partial Public Class frm_E상점주문지도포함_POS
             sql = sql & StringTable.StringTable.GetString(390242) & dayStart & StringTable.StringTable.GetString(390274)
         End If
         sql += StringTable.StringTable.GetString(390300)
-        DataAccess.Connections.SqlConnections.Database.GetReader(conn, sql, reader)
-        While reader.Read()
-            _dailyCallCount = CInt(Val(StringTable.StringTable.GetString(390334) & reader(StringTable.StringTable.GetString(390340))))
-            Exit While
-        End While
-        DataAccess.Connections.SqlConnections.Database.CloseReader(conn, reader)
+        Try
+            DataAccess.Connections.SqlConnections.Database.GetReader(conn, sql, reader)
+            While reader.Read()
+                _dailyCallCount = CInt(Val(StringTable.StringTable.GetString(390334) & reader(StringTable.StringTable.GetString(390340))))
+                Exit While
+            End While
+        Finally
+            DataAccess.Connections.SqlConnections.Database.CloseReader(conn, reader)
+        End Try
     End Sub
 
     Private Sub OnNoticeCheckRequested(sender As Object, e As EventArgs) Handles NoticeCheckButton.Click
