@@ -8,8 +8,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     ''' <summary>
     ''' Lists every summary row whose keyword cell contains the search word, with its fee. Because
-    ''' of On Error Resume Next, a failing step in a row is skipped silently and the next statement
-    ''' still runs.
+    ''' of On Error Resume Next, a failing step does not stop the search; a row whose cells cannot
+    ''' be read is not listed.
     ''' </summary>
     Sub 단어검색_가나다에서검색표시하기(ByVal S_검색단어 As String)
         ''이 단어가 포함된 데이타를 찾아서 표시한다.
@@ -81,6 +81,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Scans summary rows 0 to _searchMode - 1. If _searchMode is 0 or less, no rows are
         ' listed.
         For i = i_검색시작 To _searchMode - 1
+            Err.Clear()
             l_거리계산시간 = 0
             If MatchHelpers.KeywordMatcher.ContainsKeyword(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392228)).Value.ToString(), S_검색단어, l_거리계산시간) = True Then
                 S_지번주소 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392236)).Value.ToString()
@@ -91,6 +92,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.FeeMode, l_주소번호, l_대표주소번호)
                 S_법정동명 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392260)).Value.ToString.Trim
                 S_업소좌표X값 = GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392280)).Value.ToString.Trim
+                If Err.Number <> 0 Then
+                    Err.Clear()
+                    Continue For
+                End If
 
 
                 ' i_시작 counts only the rows added, so grid rows stay contiguous while i skips rows
