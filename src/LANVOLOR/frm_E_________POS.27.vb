@@ -39,7 +39,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim Ls_체크문자 As Boolean
 
-        Ls_체크문자 = (Mid(S_검색동명, Ls_주소변환, 1) = Chr(34)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(10)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(13)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(9)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(39)) _
+        If Ls_주소변환 > 0 Then Ls_체크문자 = (Mid(S_검색동명, Ls_주소변환, 1) = Chr(34)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(10)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(13)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(9)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(39)) _
                  Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(92)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(42)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(44)) Or (Mid(S_검색동명, Ls_주소변환, 1) = Chr(124)) 'chr(34)=큰따옴표 chr(9)=tab chr(39)=따옴표
         ' When that character is one of the listed ones, the name is cut to everything before it.
         If Ls_체크문자 Then Ls_누적 = Ls_주소변환 - 1
