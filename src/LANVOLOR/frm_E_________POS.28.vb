@@ -13,8 +13,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim regionCount As Integer
         Dim detailText As String, regionPrefix As String
         Dim searchAddress As String = ""
-        ' A failing statement is skipped and the next one runs, so later steps use whatever the
-        ' fields last held.
+        ' A failing statement is skipped and the next one runs, except that a failed coordinate
+        ' conversion ends the search.
         On Error Resume Next
         regionPrefix = ""
         detailText = ""
@@ -66,6 +66,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' them empty, and the check below treats the address as not found.
             DataAccess.SettingsLoader.ParseLookupResult(coordX, coordY, searchAddress, 0)
             If Not (coordX = "") And Not (coordY = "") Then
+                Err.Clear()
                 MapX = CStr(MAPCoordinate520(coordX))
                 MapY = CStr(MAPCoordinate520(coordY))
                 ' The lookup pair is put in order here. If MapX does not start with the
@@ -75,6 +76,12 @@ Partial Public Class frm_E상점주문지도포함_POS
                     swapTemp = MapY
                     MapY = MapX
                     MapX = swapTemp
+                End If
+                If Err.Number <> 0 Then
+                    MessageBox.Show(StringTable.StringTable.GetString(396850))
+                    AddressParsed = False
+                    GetAddressTextBox().Text = ""
+                    Exit Sub
                 End If
                 ' Distance and fee are zeroed first so a failed calculation does not carry the
                 ' previous order's values. Val reads leading digits, so "1520m" gives 1520 and
@@ -137,8 +144,17 @@ Partial Public Class frm_E상점주문지도포함_POS
                 coordY = ""
                 DataAccess.SettingsLoader.ParseLookupResult(coordX, coordY, searchAddress, 0)
                 If Not (coordX = "") And Not (coordY = "") Then
+                    Err.Clear()
                     MapX = CStr(MAPCoordinate520(coordX))
                     MapY = CStr(MAPCoordinate520(coordY))
+                    If Err.Number <> 0 Then
+                        MessageBox.Show(StringTable.StringTable.GetString(397058))
+                        AddressParsed = False
+                        GetAddressTextBox().Text = ""
+                        InfoLabel5.Text = ""
+                        GetAddressTextBox().Enabled = True
+                        Exit Sub
+                    End If
                     AddressParsed = False
                     Monitoring.SessionState.DistanceMeters = 0
                     Monitoring.SessionState.DeliveryFee = 0
