@@ -186,15 +186,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         If Monitoring.SessionState.배차화면요금계산을_로드밸런스서버_사용 = 1 Or Monitoring.SessionState.경로거리계산_사용여부 = 1 Then
 
 
-            ' A cached distance for this coordinate set wins. It returns before the 거리_배율 scaling
-            ' below, so cached values are used unscaled.
+            ' A cached distance for this coordinate set wins. It skips the calculation below but
+            ' still goes through the 거리_배율 scaling.
             DataAccess.SettingsLoader.GetValueIfExists(CustomerToken, _storeCode, MapX, MapY, DistanceText)
 
             If Val(DistanceText) = 0 Then
                 isNewOrder = False
             Else
                 isNewOrder = True
-                Exit Sub
+                GoTo ApplyDistanceScale
             End If
 
             ' Fix truncates toward zero, so 1234.9 m becomes "1234".
@@ -217,6 +217,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             DistanceText = "" & Fix(MapGetDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY))))
         End If
 
+ApplyDistanceScale:
         If Val(DistanceText) = 0 Then
             isNewOrder = False
         Else
