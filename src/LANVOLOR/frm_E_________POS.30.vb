@@ -157,7 +157,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 			_invalidPhoneAttempts += 1
 
 			' The first invalid leave pulls focus back; the second in a row lets focus go and
-			' resets the counter. The panel step below still runs after the focus call.
+			' resets the counter. In both cases the panel step below is skipped.
 			If _invalidPhoneAttempts > 1 Then
 				_invalidPhoneAttempts = 0
 				Exit Sub
@@ -165,6 +165,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
 			GetFaxPhoneBox().Focus()
+			Exit Sub
 		End If
 
 		If IsDefaultScreen Then
@@ -420,9 +421,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 					Dim 자르고남은도로명 As String
 					Dim 동명 = Mid(BuildingAddress, 1, dongLoc).Trim
-					자르고남은도로명 = BuildingAddress.Replace(동명, "").Trim
+					자르고남은도로명 = If(동명 = "", BuildingAddress.Trim, BuildingAddress.Replace(동명, "").Trim)
 
-					Dim 도로명주소추가명 = RoadAddress.Replace(동명, "").Trim
+					Dim 도로명주소추가명 = If(동명 = "", RoadAddress.Trim, RoadAddress.Replace(동명, "").Trim)
 
 					BuildingAddress = 자르고남은도로명 & "," & Monitoring.SessionState.BuildingDetail
 					RoadAddress = 도로명주소추가명 & "," & Monitoring.SessionState.BuildingDetail
