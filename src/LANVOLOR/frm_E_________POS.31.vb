@@ -138,7 +138,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         str_msg = "Update Table_Juwonjanggui_sub set "
         str_msg = str_msg & "main_key = 'deleted'  "
-        str_msg = str_msg & ", strWorkJeonpyo_num = '" & DeletedSlipId
+        str_msg = str_msg & " where strWorkJeonpyo_num = '" & DeletedSlipId & "'"
 
         If SqlConnections.DbConnection1.ExecuteSQL(str_msg) <> -1 Then
 
