@@ -160,6 +160,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Exit Sub
         End If
 
+        maxNo = _resultTable2.Rows.Count
         If maxNo < 1 Then
             Exit Sub
         End If
