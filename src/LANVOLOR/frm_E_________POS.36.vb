@@ -23,9 +23,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' switch is written: 1 picks card, any other value cash. This path returns before the
         ' status check and the log.
         If _cellClickBusy = True Then
+            _recordId = 0
+            OrderId = 0
             _recordId = CLng(Val(storeOrderGrid.CurrentRow.Cells("nOrder").Value.ToString()))
             OrderId = CLng(storeOrderGrid.CurrentRow.Cells("s_AN_평생Key").Value)
-            If _recordId = OrderId Then
+            If _recordId <> 0 And _recordId = OrderId Then
                 SessionState.queryText = ""
                 SessionState.queryText = StringTable.StringTable.GetString(406372)
                 If I_현금으로0_카드로1 = 1 Then
@@ -58,6 +60,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Exit Sub
         End If
 
+        _recordId = 0
         _recordId = CLng(Val(storeOrderGrid.CurrentRow.Cells("nOrder").Value.ToString()))
         ' Val gives 0 for a blank or non-numeric cell, so this also stops those rows.
         If _recordId = 0 Then
