@@ -231,7 +231,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                       Monitoring.SessionState.AccountKey & StringTable.StringTable.GetString(413940) &
                       Monitoring.SessionState.Title & StringTable.StringTable.GetString(413974)
                 S = S & StringTable.StringTable.GetString(414070) &
-                      _orderSlipNo.Replace(StringTable.StringTable.GetString(414196), "") &
+                      _orderSlipNo.Replace(StringTable.StringTable.GetString(414196), "").Replace("'", "''") &
                       StringTable.StringTable.GetString(414202)
 
                 Dim SSS As String = ""
