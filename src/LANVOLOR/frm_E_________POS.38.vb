@@ -147,9 +147,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         SQL = SQL & vbCrLf : SQL = SQL & " WHERE [주문전표번호]=" & DataAccess.SettingsLoader.ElapsedTicks
 
 
-        ' This runs in the same batch, after the UPDATE, on every row with this cart number.
+        ' This runs in the same batch, after the UPDATE, on every other row with this cart number.
         SQL = SQL & vbCrLf : SQL = SQL & " DELETE    XXX_한방간편_주문전표_상점 "  '카트 중복 전표
-        SQL = SQL & vbCrLf : SQL = SQL & " WHERE  [카트번호]='" & Replace(_lastInput, "'", "''") & "' "
+        SQL = SQL & vbCrLf : SQL = SQL & " WHERE  [카트번호]='" & Replace(_lastInput, "'", "''") & "' AND [주문전표번호]<>" & DataAccess.SettingsLoader.ElapsedTicks & " "
         SQL = SQL & vbCrLf : SQL = SQL & " "
 
 
@@ -230,9 +230,6 @@ Partial Public Class frm_E상점주문지도포함_POS
             SQL = SQL & vbCrLf : SQL = SQL & "  ,[자동출력]='" & Replace(_autoPrintFlags(0), "'", "''") & aqrMemo1 & "'"
             SQL = SQL & vbCrLf : SQL = SQL & "  ,[호출처리]=1"
             If _isRecalculated Then SQL = SQL & vbCrLf & "  ,[재계산]=1"
-            ' Both are reset before the SQL runs, so a failed execute still clears them.
-            _pendingAmount = 0
-            _isRecalculated = False
             If DeliveryTypes(0) = 1 Then
                 SQL = SQL & vbCrLf & "  ,[일반배송]=1"
             Else
@@ -240,6 +237,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
             Monitoring.SessionState.queryText &= " 주문전표 호출처리"
             SQL = SQL & vbCrLf : SQL = SQL & "  ,[POSORDERNOCODE]='" & _amounts(0) & "'"
+            SQL = SQL & vbCrLf : SQL = SQL & " WHERE [주문전표번호]=" & DataAccess.SettingsLoader.ElapsedTicks
 
         End If
 
@@ -247,6 +245,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             MsgBox("E상점주문지도포함_POS_라인_55", vbCritical)
 
+        ElseIf _amounts(0) > 0 Then
+            ' Both are reset only after the SQL has run successfully.
+            _pendingAmount = 0
+            _isRecalculated = False
         End If
     End Sub
 
