@@ -59,7 +59,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 strdong = strdong.Replace("시장", "")
                 strdong = strdong.Replace(":", "")
 
-                strdong = Address.Trim
+                strdong = strdong.Trim
                 strdong = strdong.Replace("-", "")
 
                 strdong = strdong.Replace("HM", "")
