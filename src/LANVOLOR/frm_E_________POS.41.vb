@@ -139,7 +139,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             If Initializer.SecondCount = 1 Then
                 For idx_row = 0 To idx - 1
 
-                    If GetHistoryGrid().Rows(idx_row).Cells(3).Value = 0 Then
+                    If Convert.ToString(GetHistoryGrid().Rows(idx_row).Cells(3).Value).Trim() = "0" Then
                         For idx_col = 0 To GetHistoryGrid().ColumnCount - 1
 
                             GetHistoryGrid().Rows(idx_row).Cells(idx_col).Style.BackColor = Color.Yellow
