@@ -38,11 +38,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             S_특수처리된주소제거후 = Replace(S_특수처리된주소제거후, "▶ ", "").Trim
         End If
         '▶지번
-        If Mid(S_특수처리된주소제거후, 1, 2) = "▶지번" Then
+        If Mid(S_특수처리된주소제거후, 1, 3) = "▶지번" Then
             S_특수처리된주소제거후 = Replace(S_특수처리된주소제거후, "▶지번", "").Trim
         End If
         '?
-        If Mid(S_특수처리된주소제거후, 1, 2) = "?" Then
+        If Mid(S_특수처리된주소제거후, 1, 1) = "?" Then
             S_특수처리된주소제거후 = Replace(S_특수처리된주소제거후, "?", "").Trim
         End If
         'a)
@@ -114,7 +114,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Dim S_한글자3개 As String = Mid(S_특수처리된주소제거후 & "    ", i_도로명추출, 3).Trim
                 Dim S_한글자2개 As String = Mid(S_특수처리된주소제거후 & "    ", i_도로명추출, 2).Trim
                 Dim S_한글자3개2 As String = Mid(S_특수처리된주소제거후 & "    ", i_도로명추출, 3).Trim
-                If S_한글자2개 = "읍 " Or S_한글자2개 = "면 " Or S_한글자2개 = "리 " Or S_한글자2개 = "명 " Or S_한글자2개 = "동 " Or S_한글자2개 = "로 " Or S_한글자2개 = "가 " Or S_한글자2개 = "길 " Or S_한글자2개 = "갈 " Then
+                Dim S_한글자2개원본 As String = Mid(S_특수처리된주소제거후 & "    ", i_도로명추출, 2)
+                Dim S_다음3개 As String = Mid(S_특수처리된주소제거후 & "    ", i_도로명추출 + 1, 3)
+                If S_한글자2개원본 = "읍 " Or S_한글자2개원본 = "면 " Or S_한글자2개원본 = "리 " Or S_한글자2개원본 = "명 " Or S_한글자2개원본 = "동 " Or S_한글자2개원본 = "로 " Or S_한글자2개원본 = "가 " Or S_한글자2개원본 = "길 " Or S_한글자2개원본 = "갈 " Then
                     B_구번지 = False
                     Exit For
                 ElseIf S_한글자2개 = "읍," Or S_한글자2개 = "면," Or S_한글자2개 = "리," Or S_한글자2개 = "명," Or S_한글자2개 = "동," Or S_한글자2개 = "로," Or S_한글자2개 = "가," Or S_한글자2개 = "길," Or S_한글자2개 = "갈," Then
@@ -135,7 +137,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If (S_한글자 >= "0" And S_한글자 <= "9") Or S_한글자 = "(" Then
                     RemainderAddress = RemainderAddress & S_한글자
                     B_구번지 = True
-                    If S_한글자2개 = " 1가" Or S_한글자2개 = " 2가" Or S_한글자2개 = " 3가" Or S_한글자2개 = " 4가" Or S_한글자2개 = " 5가" Or S_한글자2개 = " 6가" Or S_한글자2개 = " 7가" Or S_한글자2개 = " 8가" Or S_한글자2개 = " 9가" Then
+                    If S_다음3개 = " 1가" Or S_다음3개 = " 2가" Or S_다음3개 = " 3가" Or S_다음3개 = " 4가" Or S_다음3개 = " 5가" Or S_다음3개 = " 6가" Or S_다음3개 = " 7가" Or S_다음3개 = " 8가" Or S_다음3개 = " 9가" Then
                         B_구번지 = False
                         MatchStatus = 2
                         Exit For
@@ -157,7 +159,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Exit For
                 End If
             Next
-            RemainderAddress.Replace("(", "")
+            RemainderAddress = RemainderAddress.Replace("(", "")
             If RemainderAddress.Trim = "[" Then
                 B_구번지 = False
                 RemainderAddress = ""
