@@ -142,7 +142,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         ShippingGrid.Columns(6).Visible = False
 
         If ShippingGrid.SelectedCells.Count > 0 Then ShippingGrid.ClearSelection()
-        ShippingGrid.Sort(ShippingGrid.Columns(2), System.ComponentModel.ListSortDirection.Descending)
+        ' The totals are text such as "12,000", so they are sorted by their number, largest first.
+        ShippingGrid.Sort(Comparer(Of DataGridViewRow).Create(Function(a, b) Val(Replace(b.Cells(2).Value, ",", "")).CompareTo(Val(Replace(a.Cells(2).Value, ",", "")))))
         Application.DoEvents()
 
         If ShippingGrid.RowCount > 0 Then
