@@ -118,6 +118,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         TotalText = TotalText + Msg(440284)
 
         If SqlConnections.Database.GetDatatable(TotalText, _dataAdapter6, _resultTable) = False Then
+            Me.OrdersGrid.RowCount = 0
+            Me.InfoLabel11.Text = Format(0, Msg(440656))
+            Exit Sub
         Else
             Me.StockGrid.DataSource = _resultTable
         End If
