@@ -187,6 +187,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         DataAccess.Connections.SqlConnections.Database.GetReader(sql_con, SQL, rs)
 
+        Try
         If rs.Read = True Then
 
 
@@ -326,6 +327,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
         End If
+
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            sql_con.Close()
+        End Try
 
         ' The total is zeroed first, so the box shows 0 if ParseItemList leaves it unchanged.
         Me._pendingAmount = 0
