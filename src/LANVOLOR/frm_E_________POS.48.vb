@@ -79,7 +79,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Monitoring.SessionState.TOD_Pickup += 1
                     tmp_Sum = tmp_Sum + Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.수수료).Value + Me.ExtraFee
 
-                    If Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.정보).Value.ToString().IndexOf("CallReject") >= 0 Or
+                    If (Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.정보).Value.ToString().IndexOf("CallReject") >= 0 AndAlso
+                        Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.정보).Value.ToString() <> "CallReject_Call" AndAlso
+                        Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.정보).Value.ToString() <> "CallReject_Cancel") Or
                        Me.GetDeliveryGrid().Rows(i2).Cells(eOrderDataGridView_20170610_Enum.배달완료시간).Value.ToString() = "ㅇ" Then
                         Monitoring.SessionState.TOD_CancelCount += 1
                         ' Commas are stripped before Val, so "12,500" becomes 12500. Val stops at
