@@ -202,7 +202,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' digit strings of the same width. Start bounds are inclusive and end bounds exclusive.
         If PayCalculator.내대리점체크시작시각 = 2 Then
             If PayCalculator.내대리점시작시간 < PayCalculator.내대리점체크끝시각 Then
-                If (임시시간 < PayCalculator.내대리점체크끝시각) Or (임시시간 >= PayCalculator.내대리점시작시간) Then
+                If (임시시간 < PayCalculator.내대리점체크끝시각) And (임시시간 >= PayCalculator.내대리점시작시간) Then
                     대리점상태읽기_2021()
                 Else
 
@@ -211,7 +211,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Else
 
 
-                If 임시시간 >= PayCalculator.내대리점시작시간 Then
+                If (임시시간 >= PayCalculator.내대리점시작시간) Or (임시시간 < PayCalculator.내대리점체크끝시각) Then
                     대리점상태읽기_2021()
                 Else
 
@@ -406,7 +406,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Database.GetReader(연결, sql, rs)
 
-        If rs.Read Then
+        Dim 행읽음 As Boolean = False
+        행읽음 = rs.Read
+        If 행읽음 Then
 
 
             임시대리점상태 = Val("" & rs.Item("P_State"))
