@@ -223,8 +223,8 @@ Namespace LANVOLOR
             ' Encodes the choice as a single number that CID_설정확인 reads back. For example, store
             ' index 1 and surcharge index 5 are saved as 205.
             _baseFee = GetStoreComboBox().SelectedIndex * 100 + 100
-            ' The index is read before the forced text below is applied, so the saved code uses
-            ' the surcharge index selected when the event fired.
+            ' The index is read again after the forced text below is applied, so the saved code
+            ' uses the surcharge option shown.
             _surchargeIndex = GetCustomerComboBox4().SelectedIndex
 
             _dongChanged = False
@@ -234,6 +234,7 @@ Namespace LANVOLOR
             ' unlocks it again.
             If GetStoreComboBox().Text = ("힘찬방범") Then
                 GetCustomerComboBox4().Text = ("일반아줌마")
+                _surchargeIndex = GetCustomerComboBox4().SelectedIndex
                 GetCustomerComboBox4().Enabled = False
             Else
                 GetCustomerComboBox4().Enabled = True
@@ -264,7 +265,7 @@ Namespace LANVOLOR
 
             ' The placeholder is moved to the end only when it is not already the first item.
             If (GetCustomerComboBox().Items(0) = "★☞선택지번도로명") = False Then
-                GetCustomerComboBox().Items.Remove("선택지번도로명")
+                GetCustomerComboBox().Items.Remove("★☞선택지번도로명")
                 GetCustomerComboBox().Items.Add("★☞선택지번도로명")
             End If
 
