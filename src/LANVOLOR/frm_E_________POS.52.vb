@@ -263,9 +263,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             CType(GetFaxPhoneBox(), TextBox).Text = Monitoring.SessionState.PhoneNumber
         End If
 
-        ' A customer id above 50000 always takes the not-found branch below, even after a
-        ' coordinate match and a drawn map: the message shows and the lot box is cleared.
-        If _selectedCustomerId > 50000 Then
+        ' A customer id above 50000 takes the not-found branch below only when no coordinates
+        ' were found: the message shows and the lot box is cleared.
+        If _selectedCustomerId > 50000 And (sGPSx = "" Or sGPSy = "") Then
             b주소찾기 = False
         End If
 
