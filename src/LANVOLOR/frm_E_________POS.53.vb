@@ -396,9 +396,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         S_상호_검색2 = Replace(S_상호_검색2, StringTable.StringTable.GetString(456594), StringTable.StringTable.GetString(456602))
         S_상호_검색2 = Replace(S_상호_검색2, StringTable.StringTable.GetString(456608), StringTable.StringTable.GetString(456616))
         S_상호_검색2 = Replace(S_상호_검색2, StringTable.StringTable.GetString(456622), StringTable.StringTable.GetString(456630))
+        S_상호_검색2 = (S_상호_검색2 & StringTable.StringTable.GetString(456642)).Trim
         For I_번호_검사2 = 0 To GetCustomerComboBox().Items.Count - 1
             S_상호_검색1 = Replace(GetCustomerComboBox().Items(I_번호_검사2), StringTable.StringTable.GetString(456636), "")
-            S_상호_검색2 = (S_상호_검색2 & StringTable.StringTable.GetString(456642)).Trim
             If Len(S_상호_검색1) > 0 Then
                 ' The shorter of the two strings sets the prefix length, so either one may be the
                 ' prefix of the other.
