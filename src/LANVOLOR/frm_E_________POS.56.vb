@@ -259,6 +259,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Else
             MsgBox("A1_Request insert 실패", MsgBoxStyle.Critical)
+            Exit Sub
         End If
 
         DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL("update A1_Request Set Status = 0 where OrderID = '' ")
