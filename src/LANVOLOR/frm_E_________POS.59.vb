@@ -48,6 +48,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         SessionState.queryText = SessionState.queryText & " S_FC_DISPATCH_USED_YN = '" & SessionState.Title & "' WHERE AUTO = '" & SessionState.StoreCode & "' "
 
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then
+            Exit Sub
         Else
         End If
 
@@ -130,11 +131,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         MyConn = New System.Data.SqlClient.SqlConnection
 
 
-        On Error Resume Next
+        On Error GoTo 전표Push_오류
         If s현재시간 = _lastPushTime Then
             Exit Sub
         End If
-        s현재시간 = Format(Now, "    hh:mm")
+        s현재시간 = Format(Now, "    HH:mm")
         _lastPushTime = s현재시간
         Dim s공급내역 As String = ""
         Dim s거래처명 As String = ""
@@ -212,6 +213,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             MqttSessionManager.PublishMessage(scdgb, sQuery)
         End If
         SessionState.IsPushBusy = False
+        Exit Sub
+전표Push_오류:
+        Exit Sub
 
 
     End Sub
