@@ -60,9 +60,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                                                                                                  "주문지 : " & strAAA & Chr(13) & Chr(10) & _
                                                                                                  "주문지번호 : " & strBBB & strtitle
                     Else
-                        CallListGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = "주문콜수 : " & Format(dbl실배차콜수, "0") & Chr(13) & Chr(10) & _
-                                                                                       "배차콜수 : " & Format(dbl주문콜수, "0") & Chr(13) & Chr(10) & _
-                                                                                       "미배차 : " & Format(dbl실배차콜수 - dbl주문콜수, "0") & Chr(13) & Chr(10) & _
+                        CallListGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = "주문콜수 : " & Format(dbl주문콜수, "0") & Chr(13) & Chr(10) & _
+                                                                                       "배차콜수 : " & Format(dbl실배차콜수, "0") & Chr(13) & Chr(10) & _
+                                                                                       "미배차 : " & Format(dbl주문콜수 - dbl실배차콜수, "0") & Chr(13) & Chr(10) & _
                                                                                        "주문지 : " & strAAA & Chr(13) & Chr(10) & _
                                                                                        "주문지번호 : " & strBBB & strtitle
                     End If
@@ -281,7 +281,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If Val(GetQuantityInput().TextNoComma) > 100 Then CType(GetQuantityInput(), TextBox).Text = ""
 
-        GetScrollBar().Value = CInt(GetQuantityInput().TextNoComma)
+        GetScrollBar().Value = CInt(Val(GetQuantityInput().TextNoComma))
         _volumeLevel = GetScrollBar().Value
 
         SelectedValueStore.SetValue(GetScrollBar().Value)
