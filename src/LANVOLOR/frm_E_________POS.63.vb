@@ -250,6 +250,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) <> -1 Then
             Else
+                Exit Sub
             End If
 
             긴급메시지 = StringTable.StringTable.GetString(479756) & CStr(SessionState.Size2)
