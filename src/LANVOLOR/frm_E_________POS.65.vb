@@ -42,7 +42,7 @@ Namespace LANVOLOR
 
             GetItemGrid3().SuspendLayout()
             For i = 0 To _rowCount - 1
-                Asd = UCase(SummaryGrid.Rows(i).Cells("도로명").Value.ToString).Replace(도로명_제외문자, "")
+                Asd = UCase(Convert.ToString(SummaryGrid.Rows(i).Cells("도로명").Value)).Replace(도로명_제외문자, "")
                 intState = 0
 
                 ' 문자열 포함 유무를 리턴
