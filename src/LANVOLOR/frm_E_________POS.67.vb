@@ -225,7 +225,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                                 ' skipped and realriderno keeps its default of 0. The database
                                 ' update below is then skipped, but the grids still receive
                                 ' ridertel.
-                                Dim realriderno As Long = 접수내역리스트_SourceDataGrid().Rows(ROWCNT).Cells(StringTable.StringTable.GetString(483840)).Value
+                                Dim realriderno As Long = 0
+                                realriderno = 접수내역리스트_SourceDataGrid().Rows(ROWCNT).Cells(StringTable.StringTable.GetString(483840)).Value
                                 Dim ridertel As String = 접수내역리스트_SourceDataGrid().Rows(ROWCNT).Cells(StringTable.StringTable.GetString(483852)).Value.ToString.Replace(StringTable.StringTable.GetString(483870), StringTable.StringTable.GetString(483878))
 
                                 Dim strSQL3 As String = ""
@@ -592,12 +593,12 @@ Partial Public Class frm_E상점주문지도포함_POS
                         If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485636)).Value.ToString.Length > 10 Then
 
                             Dim mystate3 As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Replace("-", "").Trim
-                            Dim myresult3 As String = ""
+                            Dim myresult3 As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Trim
 
                             ' After the hyphens are removed: 9 digits give 2-3-4 ("123456789"
                             ' becomes "12-345-6789"). 10 digits are rejoined without hyphens. 11
                             ' digits give 3-4-4 ("12345678901" becomes "123-4567-8901"). 12 digits
-                            ' give 4-4-4. Any other length, 14 included, gives an empty string.
+                            ' give 4-4-4. Any other length, 14 included, keeps the original text.
                             Select Case mystate3.Length
 
                                 Case 9
