@@ -35,7 +35,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         cmp01_uid = Monitoring.SessionState.StoreId
         ' The row is read by fixed cell positions 84 to 90, so any change to the grid's column set
-        ' must keep these indexes. CurrentRow must not be Nothing.
+        ' must keep these indexes. Nothing is done when there is no CurrentRow.
+        If Me.callGrid.CurrentRow Is Nothing Then Exit Sub
         sql_gogaekcode = Me.callGrid.CurrentRow.Cells(84).Value.ToString  '콜번호
         drv01_No = Me.callGrid.CurrentRow.Cells(85).Value.ToString  '기사번호
         svr01_No = Me.callGrid.CurrentRow.Cells(86).Value.ToString  '서버번호
@@ -236,14 +237,14 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub 전표기본_설정_FORMAT()
         _formatApplied = True
-        callGrid.Columns(11).DefaultCellStyle.Format = "dd=hh:nn"
+        callGrid.Columns(11).DefaultCellStyle.Format = "dd=HH:mm"
         callGrid.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         callGrid.Columns(13).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         callGrid.Columns(14).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         callGrid.Columns(15).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         callGrid.Columns(16).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         If Monitoring.SessionState.ColorMode = 1 Then
-            callGrid.Columns(21).DefaultCellStyle.Format = "dd-hh:nn"
+            callGrid.Columns(21).DefaultCellStyle.Format = "dd-HH:mm"
             callGrid.Columns(17).Visible = True
         Else
             callGrid.Columns(17).Visible = False
@@ -292,8 +293,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
         callGrid.Columns(21).DisplayIndex = 5
         If Monitoring.SessionState.ColorMode = 1 Then
-            callGrid.Columns(22).DefaultCellStyle.Format = "dd-hh:nn"
-            callGrid.Columns(21).DefaultCellStyle.Format = "dd-hh:nn"
+            callGrid.Columns(22).DefaultCellStyle.Format = "dd-HH:mm"
+            callGrid.Columns(21).DefaultCellStyle.Format = "dd-HH:mm"
             callGrid.Columns(17).Visible = True
 
         End If
