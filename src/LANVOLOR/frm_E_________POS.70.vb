@@ -71,8 +71,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value Is Nothing Then dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = ""
-        If Not (dgv_전표.Rows(I_전표LINE).Cells(LL_메뉴모음4).Value.ToString.Trim = "") Then
-            배달순번 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번3).Value.ToString
+        If Not (dgv_전표.Rows(I_전표LINE).Cells(LL_메뉴모음4).Value.ToString.Trim = "") AndAlso DateTime.TryParse(dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번3).Value.ToString, 배달순번) Then
             ' The 9999-12-31 test is on 기준시간, but the minutes are measured from 배달순번 to receipt. A
             ' 9999-12-31 기준시간 therefore yields a count of 1.
             If 기준시간 = "9999-12-31" Then
@@ -184,7 +183,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End Select
 
         Dim R0_값변환 As Integer = 0
-        If IsDBNull(dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value) Then
+        If IsDBNull(dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value) OrElse Not IsNumeric(dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value) Then
             R0_값변환 = 0
         Else
             R0_값변환 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value
@@ -609,6 +608,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 색상값_짝수 = Color.FromArgb(210, 210, 210)
             End If
         End If
+        Dim 순서5색상 As Color = dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor
         dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor = 색상값_짝수
 
         ' 배달대행비3 takes the row colour unless the 순서5 text contains "배차" or "배,". In that case it
@@ -640,6 +640,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor = 색상값_짝수
         dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor = 색상값_짝수
         dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor = 색상값_짝수
+        If Not (I_값 = 4) Then dgv_전표.Rows(I_전표LINE).Cells(LL_순서5).Style.BackColor = 순서5색상
 
         If I_값 < 4 Then
             ' Elapsed time here is whole hours. States 0 and 1 add 1, so they show "기록없음" once at
