@@ -204,7 +204,7 @@ Partial Class frm_E상점주문지도포함_POS
                 Dim 로그인시간1 As String
                 로그인시간1 = ""
                 If i >= 0 Then
-                    로그인시간1 = dgrdList5.Rows(k).Cells(11).Value.ToString.Trim.Substring(i + 3)
+                    로그인시간1 = dgrdList5.Rows(k).Cells(11).Value.ToString.Trim.Substring(i + 4)
 
                     Try
                         로그인시간1 = 로그인시간1.Substring(0, 19)
@@ -271,7 +271,7 @@ Partial Class frm_E상점주문지도포함_POS
 
                         ' Rows cooking for more than 5 hours, or in state 6, are left with their
                         ' current colour and text.
-                        If Temp조리중시간 > 5 * 60 Or 상태 = 6 Then
+                        If Temp조리중시간 > 5 Or 상태 = 6 Then
 
                         Else
                             ' With a positive DelayThreshold, more than 15 minutes since the save
