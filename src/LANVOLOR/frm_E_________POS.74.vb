@@ -27,7 +27,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             이전마지막문자 = ""
             길이2 = 0
 
-            길이 = Len(Trim(Temp))
+            Temp = Trim(Temp)
+            길이 = Len(Temp)
             If 길이 > 0 Then
                 If Mid(Temp, 길이, 1) = " " Then
                     길이 = 길이 - 1
