@@ -212,7 +212,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' In LIKE, '_' matches exactly one character, so '3동' is sorted into the first group and
         ' '10동' into the second.
         strSql = strSql & " order by " & " (CASE WHEN oo like '_동' Then '0' else '1' end)   asc  " & vbCrLf
-        strSql = strSql & " ,rtrim(ltrim( replace(replace(oo, ' 동', ''), '동', '')))*1  asc  " & vbCrLf &
+        strSql = strSql & " ,(CASE WHEN rtrim(ltrim( replace(replace(oo, ' 동', ''), '동', ''))) NOT LIKE '%[^0-9]%' THEN rtrim(ltrim( replace(replace(oo, ' 동', ''), '동', '')))*1 END)  asc  " & vbCrLf &
             " ,oo asc  " & vbCrLf
 
 
@@ -266,6 +266,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' A blocked district is checked before the modified flag, so its message takes priority
         ' over the not-modified message.
         If IsDeliveryBlocked = True Then
+            IsReservationInProgress = False
             MsgBox("MESSAGE_A", MsgBoxStyle.Critical)
         ElseIf IsModified = False Then
             IsReservationInProgress = False
