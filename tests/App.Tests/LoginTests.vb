@@ -19,6 +19,22 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub TheSettingsWriteErrorBoxAtTheLoginShowsTheServerErrorWithoutAStrayNumber()
+        UiThread.Run(Sub()
+            LoginSteps.InsertStore("520", "5201", "5201pw")
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            Dim login = LoginSteps.OpenLogin()
+            Dim shown = LoginSteps.Answered(Sub() LoginSteps.Confirm(login, "5201", "5201pw"))
+
+            ' The settings write (SettingsLoader.SaveEntry) fails on the stand-in and shows the
+            ' server's error; its box style (16, critical) is no part of the text.
+            Dim saveError = shown.Where(Function(t) t.Contains("'520'")).ToList()
+            Assert.NotEmpty(saveError)
+            Assert.All(saveError, Sub(t) Assert.False(t.EndsWith("16"), t))
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordsGiveTheFailureMessageTheFourthAWarningAndTheNextTryStillLogsIn()
         UiThread.Run(Sub()
             LoginSteps.InsertStore("W상점", "W01", "")
