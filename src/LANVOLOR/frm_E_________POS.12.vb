@@ -38,7 +38,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnCustomerGridCellClick2(sender As Object, e As DataGridViewCellMouseEventArgs) Handles itemGrid.CellMouseDown
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             ' Setting CurrentCell first makes CurrentRow the clicked row, since a right-click does
             ' not move the current cell by itself.
             ItemGrid.CurrentCell = ItemGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
@@ -181,7 +181,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnOrderGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles itemGrid.CellMouseClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             ItemGrid.CurrentCell = ItemGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
             Dim selectedId As Long = CLng(ItemGrid.CurrentRow.Cells(5).Value)
             _pendingPhoneNumber = ItemGrid.CurrentRow.Cells(3).Value.ToString()
@@ -246,7 +246,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim selectedId As Long
         ' The handler does nothing only when RetryCount is 0 and Index is not 1.
         If Not (DeliveryConfig.ConnectionConfig.RetryCount = 0 And Monitoring.SessionState.Index <> 1) Then
-            If e.RowIndex < 0 Then
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
                 Return
             End If
             _isDirectPhoneSearch = True
@@ -365,7 +365,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnGridCellSelected(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemGrid3.CellMouseClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             ' The flag suppresses exactly one click's cell change, then resets.
             If _itemSelected Then
                 _itemSelected = False
