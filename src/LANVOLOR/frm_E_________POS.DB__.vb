@@ -345,7 +345,7 @@ Namespace LANVOLOR
         Private Sub OnChargeGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GetItemsGrid4.CellMouseClick
 
             ' A header click gives RowIndex -1, and there is no row to read.
-            If e.RowIndex < 0 Then
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
                 Exit Sub
             Else
 
@@ -373,7 +373,7 @@ Namespace LANVOLOR
 
         Private Sub OnDeductGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GetOrderGrid4.CellMouseClick
 
-            If e.RowIndex < 0 Then
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
                 Exit Sub
             Else
 
@@ -394,7 +394,7 @@ Namespace LANVOLOR
 
         Private Sub OnSummaryGridCellClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ItemsGrid2.CellMouseClick
 
-            If e.RowIndex < 0 Then
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
                 Exit Sub
             Else
 
