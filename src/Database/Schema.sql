@@ -1200,7 +1200,10 @@ CREATE TABLE [TB_고객DATA] (
     [A_위도X] NVARCHAR(255) NULL,
     [A_경도y] NVARCHAR(255) NULL,
     [A_전화] NVARCHAR(255) NULL,
-    [A_지역명] NVARCHAR(255) NULL
+    [A_지역명] NVARCHAR(255) NULL,
+    [A_건물번호] NVARCHAR(255) NULL,
+    [A_건물정보] NVARCHAR(255) NULL,
+    [A_건물정보명] NVARCHAR(255) NULL
 )
 GO
 
