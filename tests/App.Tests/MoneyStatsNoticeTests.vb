@@ -172,7 +172,7 @@ Public Class MoneyStatsNoticeTests
             SessionState.GBN_WebSmsSend = "G5120"
             LoginSteps.Execute("INSERT INTO tblSangpumConnectInfo (GUBUN, readgubun, senddate, memo) VALUES ('G5120', @p0, @p1, 'closing early today')", Title, Today() & " 09:00:00")
             LoginSteps.Execute("INSERT INTO OD_전화주문서 (처리상태명령) VALUES ('e5120')")
-            Dim lastNumber = CStr(Scalar("SELECT MAX(번호) FROM OD_전화주문서"))
+            Dim noticeRows = CStr(Scalar("SELECT COUNT(*) FROM OD_전화주문서"))
             Dim marks = CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title))
             _main.CodeMaskBox.Text = Today()
             ' No notice counted yet, so the badge reads the notice here instead of switching to the notice tab.
@@ -182,8 +182,8 @@ Public Class MoneyStatsNoticeTests
 
             Assert.Equal("closing early today", _main.NoticeTextBox.Text)
             Assert.Equal(marks + 1, CInt(Scalar("SELECT COUNT(*) FROM T_상점 WHERE 상점코드 = @p0 AND 이름 = '공지확인'", Title)))
-            ' The count shown is the number of the last notice row read.
-            Assert.Equal(lastNumber, _main.lbl_공지사항온갯수.Text)
+            ' The count shown is the number of notice rows read.
+            Assert.Equal(noticeRows, _main.lbl_공지사항온갯수.Text)
         End Sub)
     End Sub
 
