@@ -375,8 +375,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         GetOrderListGrid().ResumeLayout()
 
-        ' "hh" is a 12-hour hour, so 14:05 shows as 02:05.
-        GetOrderListGrid().Columns("시간").DefaultCellStyle.Format = "dd일 hh:mm"
+        GetOrderListGrid().Columns("시간").DefaultCellStyle.Format = "dd일 HH:mm"
 
         ' Both flags are reset, so the next pass starts clean.
         _autoSelectPending = False
