@@ -147,7 +147,7 @@ Partial Module AddressFormatter
             If districtAmount > 0 Then
                 SessionState.ChargeAmount = districtAmount + extra + nResultCode
             Else
-                SessionState.ChargeAmount = SessionState.ChargeAmount + extra + nResultCode
+                SessionState.ChargeAmount = SessionState.BaseCharge + m + extra + nResultCode
             End If
         End If
     End Sub
