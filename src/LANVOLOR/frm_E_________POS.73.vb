@@ -97,8 +97,8 @@ NEXT_STEP:
         Else
             GridRowHeight = 27 '상점에서 배차된 콜을 그리드에 보여주기..
         End If
-        For hg = 0 To _searchMode - 1 '전체자료 불러오기.
-            Mok_NAME = (GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509354)).Value.ToString()) '00시-00분
+        For hg = 0 To Math.Min(_searchMode, GetSummaryGrid().RowCount) - 1 '전체자료 불러오기.
+            Mok_NAME = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509354)).Value) '00시-00분
             TEMP_SRARI = CLng(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509362)).Value) '콜금액
             If Accounting.PayCalculator.PriceMode = 2 Then
                 ' In price mode 2 the adjustment is a percentage of a second column. For example,
@@ -113,8 +113,8 @@ NEXT_STEP:
 
             ADD_PRICE = GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509394)).Value
             Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.PriceMode, TEMP_IPRICE, ADD_PRICE)
-            TEMP_ADD = (GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509402)).Value.ToString().Trim()) '캄보디아대학교 302(getOLDpointID(getTelnumber)+첨가지명)
-            지점코드 = (GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509422)).Value.ToString().Trim()) '지점코드(1)+절취전화번호
+            TEMP_ADD = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509402)).Value).Trim() '캄보디아대학교 302(getOLDpointID(getTelnumber)+첨가지명)
+            지점코드 = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509422)).Value).Trim() '지점코드(1)+절취전화번호
 
             If 변환코드 = 16 Then
                 ' Group 16 is the catch-all: it keeps names whose first character falls outside
