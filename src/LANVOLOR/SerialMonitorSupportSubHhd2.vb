@@ -78,6 +78,7 @@ Namespace LANVOLOR
         Private Sub AddBytes(ByVal buf As Byte(), ByVal n As Integer)
             SyncLock _lock
                 FlushPending()
+                _lastTicks = Now.Ticks
                 For i As Integer = 0 To n - 1
                     ' At the cap the pending chunk and the rest of this read are dropped.
                     If _pendingLength >= MaxPendingLength Then
@@ -91,7 +92,7 @@ Namespace LANVOLOR
         End Sub
 
         ''' <summary>
-        ''' Closes the pending bytes into a chunk when the quiet gap since the last call has
+        ''' Closes the pending bytes into a chunk when the quiet gap since the last read has
         ''' passed. Called under _lock.
         ''' </summary>
         Private Sub FlushPending()
@@ -111,8 +112,6 @@ Namespace LANVOLOR
                     _chunks.Add(chunk)
                 End If
             End If
-
-            _lastTicks = nowTicks
         End Sub
 
         Public Function GetListOfBytesBufAndClear() As List(Of Byte())
