@@ -102,6 +102,22 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub APollBetweenTwoReceiptsLeavesThemApart()
+        OnCaptureThread(Sub()
+            Start()
+            ' The main screen's poll comes 0.5 s after the first receipt; the second follows 1 s
+            ' after the first, a quiet gap of more than 0.7 s since its last byte.
+            Print(Receipt(New String("A"c, 120)), 500)
+            Capture.CheckDataCount()
+            Pump(500)
+            Print(Receipt(New String("B"c, 120)))
+            Assert.Equal(2, Capture.CheckDataCount())
+            Assert.Equal("<DATA1><TEL></TEL><TEXT>" & New String("A"c, 120) & "</TEXT></DATA1>", Capture.GetDataXml())
+            Assert.Equal("<DATA1><TEL></TEL><TEXT>" & New String("B"c, 120) & "</TEXT></DATA1>", Capture.GetDataXml())
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ChunksUnder105BytesOrOverTheCapAreDropped()
         OnCaptureThread(Sub()
             Start()
