@@ -89,6 +89,28 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub BaeminReportStillOpenWhenSeenIsAddedWithTheNextReport()
+        OnCaptureThread(Sub()
+            Start()
+            Dim report = "000-CED-1298,1,2015-03-17 13:29,2015-03-17,13:29,OWNER_WRITE,짜장면[1],그룹[1],채널[1],7000,1"
+            Using writer As New FileStream(Path.Combine(Folder, "baemin", "Sales" & Now.Ticks & ".csv"), FileMode.Create, FileAccess.Write, FileShare.None)
+                Dim bytes = Encoding.UTF8.GetBytes(report)
+                writer.Write(bytes, 0, bytes.Length)
+                writer.Flush()
+                Pump(1500)
+            End Using
+            File.WriteAllText(Path.Combine(Folder, "baemin", "Sales" & Now.Ticks & ".csv"), report.Replace("짜장면", "탕수육"), Encoding.UTF8)
+            Dim deadline = Now.AddSeconds(10)
+            While Capture.CheckDataCount() < 2 AndAlso Now < deadline
+                Pump(100)
+            End While
+            Dim calls = Capture.GetDataXml() & Capture.GetDataXml()
+            Assert.Contains("[성명:짜장면[1]]", calls)
+            Assert.Contains("[성명:탕수육[1]]", calls)
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AQuietGapOf07SecondsClosesAChunk()
         OnCaptureThread(Sub()
             Start()
