@@ -133,6 +133,34 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub KovanQuarterSearchOfLastYearListsEveryTickedQuarterAndTheTotal()
+        UiThread.Run(Sub()
+            Dim year = CStr(Now.Year - 1)
+            Dim listed As New List(Of String)
+            Dialogs(Sub() Raise(_main.IntegratedManagerButton, "OnClick"),
+                    Function(box)
+                        Dim kovan = TryCast(box, Frm_KOvan통합관리)
+                        If kovan Is Nothing Then Return False
+                        kovan.YearComboBox.Text = year
+                        For Each quarter In {kovan.Quarter1Check, kovan.Quarter2Check, kovan.Quarter3Check, kovan.Quarter4Check}
+                            quarter.Checked = True
+                        Next
+                        kovan.WarningCheck.Checked = True
+                        Try
+                            kovan.QueryButton.PerformClick()
+                        Catch ex As Exception
+                            listed.Add("exception: " & ex.Message)
+                        End Try
+                        listed.AddRange(kovan.StatementGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                        Return False
+                    End Function)
+
+            ' Every quarter of last year has ended, so each gets its row before the total.
+            Assert.Equal({year & "년 1분기", year & "년 2분기", year & "년 3분기", year & "년 4분기", "총합계액"}, listed)
+        End Sub)
+    End Sub
+
     ' ---- P14 notices ----
 
     <Fact>
