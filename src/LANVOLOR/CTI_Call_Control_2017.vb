@@ -381,8 +381,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private Sub OnOrderGridCellClick2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LinesGrid.CellMouseClick
 
-        ' A RowIndex below 0 is the header row.
-        If e.RowIndex < 0 Then
+        ' A RowIndex or ColumnIndex below 0 is a header.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
             Exit Sub
         End If
 

@@ -314,11 +314,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     ''' <summary>
     ''' Clicking a phrase toggles it. If it is already in the note, every occurrence is removed.
-    ''' Otherwise it is appended with no separator. Header clicks (row -1) are ignored.
+    ''' Otherwise it is appended with no separator. Header clicks (row or column -1) are ignored.
     ''' </summary>
     Private Sub HandleGridCellMouseToggle(sender As Object, e As DataGridViewCellMouseEventArgs) Handles OrderGrid5.CellMouseClick
         Dim S_선택값 As String
-        If e.RowIndex < 0 Then
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
         Else
             GetOrderGrid5().CurrentCell = GetOrderGrid5().Rows(e.RowIndex).Cells(e.ColumnIndex)
             Try
