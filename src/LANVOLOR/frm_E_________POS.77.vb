@@ -170,11 +170,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim g As Graphics = Graphics.FromImage(bmp)
         Try
             g.Clear(_marqueeLabel.BackColor)
-            g.DrawString(_marqueeSourceText, _marqueeLabel.Font, New SolidBrush(_marqueeLabel.ForeColor), _marqueeOffset, 0)
+            Using brush As New SolidBrush(_marqueeLabel.ForeColor)
+                g.DrawString(_marqueeSourceText, _marqueeLabel.Font, brush, _marqueeOffset, 0)
+            End Using
         Finally
             If Not g Is Nothing Then g.Dispose()
         End Try
+        Dim oldImage As Image = _marqueeLabel.Image
         _marqueeLabel.Image = bmp
+        If Not oldImage Is Nothing Then oldImage.Dispose()
         _marqueeOffset = _marqueeOffset - 1
         If _marqueeOffset < -_marqueeTextWidth Then
             _marqueeOffset = _marqueeLabel.Width
@@ -221,11 +225,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim g As Graphics = Graphics.FromImage(bmp)
         Try
             g.Clear(_marqueeLabel2.BackColor)
-            g.DrawString(_marqueeSourceText2, _marqueeLabel2.Font, New SolidBrush(_marqueeLabel2.ForeColor), _marqueeOffset2, 0)
+            Using brush As New SolidBrush(_marqueeLabel2.ForeColor)
+                g.DrawString(_marqueeSourceText2, _marqueeLabel2.Font, brush, _marqueeOffset2, 0)
+            End Using
         Finally
             If Not g Is Nothing Then g.Dispose()
         End Try
+        Dim oldImage As Image = _marqueeLabel2.Image
         _marqueeLabel2.Image = bmp
+        If Not oldImage Is Nothing Then oldImage.Dispose()
         _marqueeOffset2 = _marqueeOffset2 - 1
         If _marqueeOffset2 < -_marqueeTextWidth2 Then
             _marqueeOffset2 = _marqueeLabel2.Width
