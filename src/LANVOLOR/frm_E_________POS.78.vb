@@ -32,8 +32,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             _lastIndex = _firstIndex + 23
         Else
             If _firstIndex > iDong번호_20241021 Then Exit Sub
+            If _firstIndex + 3 + 3 > iDong번호_20241021 Then Exit Sub
             _firstIndex = _firstIndex + 3
-            If _firstIndex + 3 > iDong번호_20241021 Then Exit Sub
             _lastIndex = _firstIndex + 23
         End If
 
@@ -152,7 +152,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             If ValueOneBoxing - 20 > 0 Then
                 _firstIndex = ValueOneBoxing - 20
             Else
-                _firstIndex = ValueOneBoxing
+                _firstIndex = 0
             End If
 
             _lastIndex = _firstIndex + 23
