@@ -12,6 +12,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _monthlyReceiptCount As Long
     Dim _exceptionZoneTable As DataTable
     Dim _exceptionZoneAdapter As SqlClient.SqlDataAdapter
+    Dim _noticeAckSent As Boolean
 
     Public Sub 당월접수건수파악하기()
         Dim Dr As SqlClient.SqlDataReader = Nothing
@@ -29,16 +30,16 @@ Partial Public Class frm_E상점주문지도포함_POS
         S_RidingDay = Format(Now, "yyyy-MM-dd")
         i_New_hour = SessionState.C_newday
 
-        Today_Day = Format(Now(), "yyyy-MM-dd") & Format(i_New_hour, "00")
+        Today_Day = Format(Now(), "yyyy-MM-dd") & " " & Format(i_New_hour, "00") & ":00"
         If 정상적인날짜인지검사(Today_Day) = False Then
             i_New_hour = i_New_hour - 1
-            Today_Day = Format(Now(), "yyyy-MM-dd") & Format(i_New_hour, "00")
+            Today_Day = Format(Now(), "yyyy-MM-dd") & " " & Format(i_New_hour, "00") & ":00"
             If 정상적인날짜인지검사(Today_Day) = False Then
                 i_New_hour = i_New_hour - 1
-                Today_Day = Format(Now(), "yyyy-MM-dd") & Format(i_New_hour, "00")
+                Today_Day = Format(Now(), "yyyy-MM-dd") & " " & Format(i_New_hour, "00") & ":00"
                 If 정상적인날짜인지검사(Today_Day) = False Then
                     i_New_hour = i_New_hour - 1
-                    Today_Day = Format(Now(), "yyyy-MM-dd") & Format(i_New_hour, "00")
+                    Today_Day = Format(Now(), "yyyy-MM-dd") & " " & Format(i_New_hour, "00") & ":00"
                     If 정상적인날짜인지검사(Today_Day) = False Then
                         MsgBox("시작일이 존재 하지 않습니다", vbCritical)
                     End If
@@ -46,8 +47,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
         End If
 
-        s_살리는날 = DateAdd("h", 1, Today_Day & ":00:00")
-        If s_살리는날 > CDate(S_RidingDay) Then
+        s_살리는날 = DateAdd("h", 1, Today_Day & ":00")
+        If s_살리는날 > Now Then
             First_day = Format(DateAdd("d", -1, s_살리는날), "yyyy-MM-dd")
 
         Else
@@ -55,11 +56,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         Sql = ""
-        Sql = Sql & vbCrLf & " SELECT * FROM T_접수_File  "
+        Sql = Sql & vbCrLf & " SELECT COUNT(*) AS 건수 FROM T_접수_File  "
         Sql = Sql & vbCrLf & " WHERE 공사코드 = '" & SessionState.CompanyCode & "' "
         Sql = Sql & vbCrLf & "   AND 상점코드 ='" & SessionState.Title & "'"
         Sql = Sql & vbCrLf & "   AND 배달전화 <> '' "
-        Sql = Sql & vbCrLf & "   AND 접수일 BETWEEN '" & First_day & " 00:00:00.000' AND '" & First_day & " 23:59:29.000' "
+        Sql = Sql & vbCrLf & "   AND 접수일 BETWEEN '" & First_day & " 00:00:00.000' AND '" & First_day & " 23:59:59.000' "
 
         _monthlyReceiptCount = 0
         SqlConnections.DbConnection1.GetReader(cn, Sql, Dr)
@@ -101,8 +102,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         Sql = Sql & vbCrLf & " VALUES "
         Sql = Sql & vbCrLf & " (" & L_공지번호 & ",'" & 날짜 & "','" & SessionState.CompanyCode & "','" & SessionState.Title & "','업소','공지확인','" & L_공지번호 & "') "
 
+        _noticeAckSent = False
         If SqlConnections.DbConnection1.ExecuteSQL(Sql) = -1 Then
+            MsgBox("전송오류", vbCritical)
         Else
+            _noticeAckSent = True
             Exit Sub
         End If
     End Sub
@@ -129,6 +133,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         L_공지No = OrderGrid4.CurrentRow.Cells(18).Value
         '공지 확인했다는 것 전달 하기 위해 
         해당공지확인하기(L_공지No)
+        If Not _noticeAckSent Then Exit Sub
         OrderGrid4.CurrentRow.Cells(16).Value = 1
         OrderGrid4.CurrentRow.Cells(17).Value = "Yes"
         For i As Integer = 0 To 5
