@@ -545,6 +545,7 @@ Namespace LANVOLOR
             Monitoring.SessionState.OrderSequence = 0
             _pendingCharge = 0
             _isRecalculated = False
+            Dim isBundleCallOrder As Boolean = Monitoring.SessionState.IsBundleCall
             Monitoring.SessionState.IsBundleCall = False
             IsExtraProductEnabled = False
             IsManualProductEnabled = False
@@ -556,7 +557,7 @@ Namespace LANVOLOR
                 End If
             End If
 
-            If Monitoring.SessionState.IsBundleCall Then
+            If isBundleCallOrder Then
             Else
                 If UsesTotalAmount Then
                     상점접수금액출금하기(_selectedCustomerId, _deductedAmount, DiscountAmount)
