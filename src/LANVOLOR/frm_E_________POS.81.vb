@@ -102,7 +102,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                     SQL = StringTable.StringTable.GetString(524008)
                                     SQL &= StringTable.StringTable.GetString(524064)
-                                    SQL = SQL & StringTable.StringTable.GetString(524098) & sITEM & StringTable.StringTable.GetString(524156)
+                                    SQL = SQL & StringTable.StringTable.GetString(524098) & sITEM.Replace("'", "''") & StringTable.StringTable.GetString(524156)
 
 
                                     sGRideSN = StringTable.StringTable.GetString(524168) & SqlConnections.DbConnection1.GetOneValue(SQL)
@@ -126,7 +126,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                             SQL = StringTable.StringTable.GetString(524182)
                             SQL &= StringTable.StringTable.GetString(524238)
-                            SQL = SQL & StringTable.StringTable.GetString(524272) & sITEM & StringTable.StringTable.GetString(524330)
+                            SQL = SQL & StringTable.StringTable.GetString(524272) & sITEM.Replace("'", "''") & StringTable.StringTable.GetString(524330)
                             sGRideSN = StringTable.StringTable.GetString(524342) & SqlConnections.DbConnection1.GetOneValue(SQL)
                             If Val(sGRideSN) > 0 Then
                                 _isRecalculated = False
