@@ -121,7 +121,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                                             GoTo LABEL_PASS_NEXT
                                         End If
 
-                                        If ItemGrid2.Rows(i).Cells(StringTable.StringTable.GetString(526834)).Value.ToString() = StringTable.StringTable.GetString(526846) Then
+                                        If Convert.ToString(ItemGrid2.Rows(i).Cells(StringTable.StringTable.GetString(526834)).Value) = StringTable.StringTable.GetString(526846) Then
                                             Media.MciPlayer.PlayIfNotBlocked(StringTable.StringTable.GetString(526860), StringTable.StringTable.GetString(526968))
                                         Else
                                             Media.MciPlayer.PlayIfNotBlocked(StringTable.StringTable.GetString(526990), StringTable.StringTable.GetString(527116))
@@ -134,7 +134,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                     If SessionState.AlertOnAssign = 1 Then
 
-                                        If GetDispatchGrid().Rows(ii).Cells(StringTable.StringTable.GetString(527166)).Value.ToString().Trim() = StringTable.StringTable.GetString(527184) Then
+                                        If Convert.ToString(GetDispatchGrid().Rows(ii).Cells(StringTable.StringTable.GetString(527166)).Value).Trim() = StringTable.StringTable.GetString(527184) Then
 
                                             Media.MciPlayer.PlayIfNotBlocked(StringTable.StringTable.GetString(527198), StringTable.StringTable.GetString(527324))
                                         Else
@@ -147,7 +147,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                     If SessionState.AlertOnPickup = 1 Then
 
-                                        If GetDispatchGrid().Rows(ii).Cells(StringTable.StringTable.GetString(527492)).Value.ToString() = StringTable.StringTable.GetString(527510) Then
+                                        If Convert.ToString(GetDispatchGrid().Rows(ii).Cells(StringTable.StringTable.GetString(527492)).Value) = StringTable.StringTable.GetString(527510) Then
 
                                             If SessionState.AlertDetail = 1 Then
 
@@ -327,7 +327,7 @@ LABEL_PASS_NEXT:
 
         ' When the shop has no row, nothing is changed and no call count is sent.
         If Not dbReader.Read() Then
-
+            Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
         Else
 
             iCenter_Jijum = Val(StringTable.StringTable.GetString(529002) & dbReader(StringTable.StringTable.GetString(529008)))
@@ -366,6 +366,7 @@ LABEL_PASS_NEXT:
 
                     If Not dbReader.Read() Then
                         ' Leaves BranchCode as it was and skips sending the call count.
+                        Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
                         Exit Sub
 
                     End If
@@ -373,6 +374,7 @@ LABEL_PASS_NEXT:
 
                     SessionState.BranchCode = dbReader(StringTable.StringTable.GetString(529434))
                     _dailyCallCount2 = Val(StringTable.StringTable.GetString(529446) & dbReader(StringTable.StringTable.GetString(529452)))
+                    Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
 
                 End If
 
@@ -395,12 +397,14 @@ LABEL_PASS_NEXT:
                         Call DataAccess.Connections.SqlConnections.Database.GetReader(dbConnection, sTmp_Sql, dbReader)
 
                         If Not dbReader.Read() Then
+                            Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
                             Exit Sub
 
                         End If
 
                         SessionState.BranchCode = dbReader(StringTable.StringTable.GetString(529754))
                         _dailyCallCount2 = Val(StringTable.StringTable.GetString(529766) & dbReader(StringTable.StringTable.GetString(529772)))
+                        Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
 
                     End If
 
