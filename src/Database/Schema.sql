@@ -720,7 +720,8 @@ CREATE TABLE [RecevieBackup] (
     [eHeight] INT NULL,
     [sWeight] NVARCHAR(255) NULL,
     [DispatchTime] NVARCHAR(255) NULL,
-    [status] NVARCHAR(255) NULL
+    [status] NVARCHAR(255) NULL,
+    [ProcDate] DATETIME NULL
 )
 GO
 

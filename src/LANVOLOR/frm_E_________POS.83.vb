@@ -79,6 +79,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnDeleteCallClick(sender As Object, e As EventArgs) Handles FourthMenuItem.Click
+        If ReceiveOverrun.CurrentRow Is Nothing Then Exit Sub
         Dim th As Long = ReceiveOverrun.CurrentRow.Cells("").Value
         If MsgBox("선택한 주문내역을 삭제하시겠습니까?", vbYesNo) <> vbYes Then Exit Sub
 
@@ -97,13 +98,13 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim strSQL2 As String
 
         strSQL2 = ""
-        strSQL2 = strSQL2 & "update ReceiveBackup set   "
+        strSQL2 = strSQL2 & "update RecevieBackup set   "
         strSQL2 = strSQL2 & "     Status = '실패',"
         strSQL2 = strSQL2 & "     ProcDate = getdate()"
         strSQL2 = strSQL2 & "  where recseq = " & th
 
         If SqlConnections.Database.ExecuteSQL(strSQL2) = 1 Then
-            SqlConnections.Database.ExecuteSQL("update RecevieTel set status = '실패' where idx < 100000000 and  recseq = ")
+            SqlConnections.Database.ExecuteSQL("update RecevieTel set status = '실패' where idx < 100000000 and  recseq = " & th)
         Else
 
         End If
@@ -153,7 +154,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         strSQL = strSQL & "        eHeight = 0  , "
         strSQL = strSQL & "        sWeight = '-1'  , "
         strSQL = strSQL & "        DispatchTime = '0'  , "
-        strSQL = strSQL & "        status = '" & "미신청" & "'  , "
+        strSQL = strSQL & "        status = '" & "미신청" & "'   "
         strSQL = strSQL & " where recseq = " & _storeCode & ""
         If SqlConnections.Database.ExecuteSQL(strSQL) = 1 Then
         Else
