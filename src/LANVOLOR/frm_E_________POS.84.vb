@@ -143,7 +143,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535632), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535640), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535648), "")
-                If Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535654) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535660) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535666) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535672) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535678) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535684) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535690) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535696) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535702) Then
+                If n_문자열길이 > 0 AndAlso (Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535654) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535660) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535666) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535672) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535678) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535684) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535690) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535696) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535702)) Then
                     ' Example: a length of 5 with a matching 5th character keeps characters 1 to
                     ' 4, and n_기호위치 becomes 4.
                     n_기호위치 = n_문자열길이 - 1
@@ -314,7 +314,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             If n_동갯수For3 - 20.0# > 0 Then
                 _firstIndex = CInt(n_동갯수For3 - 20.0#)
             Else
-                _firstIndex = CInt(n_동갯수For3)
+                _firstIndex = 0
 
             End If
         End If
@@ -360,7 +360,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Exit Sub
             End If
 
-            If _firstIndex - 12 < 0 Then
+            If _firstIndex - 24 < 0 Then
                 _firstIndex = 0
                 _lastIndex = 23
             Else
@@ -451,7 +451,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If Accounting.PayCalculator.로그인시고급기능적용 = 1 And Accounting.PayCalculator.고급기능할증시간세부설정_활성화_창열기 > 0 Then
             ' The announcement and text update run only when the panel is hidden or the text
             ' changed, so the voice does not repeat on every tick.
-            If GetLeftPanel().Visible = False Or str_작업상태 <> GetLabel8().Text.Trim Then
+            If GetLeftPanel().Visible = False Or If(str_작업상태 = "", "할증해제", str_작업상태) <> GetLabel8().Text.Trim Then
                 If str_작업상태 = "" Then
                     str_작업상태 = "할증해제"
                 End If
