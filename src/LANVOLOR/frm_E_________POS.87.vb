@@ -82,7 +82,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' Scrolling moves by three items at a time, and the forward window shows 24 items.
                 _firstIndex += 3
 
-                If _firstIndex + 3 > m Then Exit Sub
+                If _firstIndex + 3 > m Then
+                    _firstIndex -= 3
+                    Exit Sub
+                End If
 
                 _lastIndex = _firstIndex + 23
 
@@ -265,7 +268,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetProductGrid().Rows(n).Cells(1).Value = S_TEMP.Trim.Length
 
             Dim C_데이타 As String = Replace(S_TEMP, "아파트", "")
-            C_데이타 = Replace(C_데이타, "(지정", "")
+            C_데이타 = Replace(C_데이타, "(지정)", "")
             Dim D_비교 As Integer = 0
             Dim C_동이름 As String = ""
             Dim C_JJJ As Integer = 0
@@ -461,7 +464,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     CoInternetSetFeatureEnabled(DelayLevel21, 2, True)
                     MapBrowser().ObjectForScripting = New ScriptInterface
                     ' The map is sized 10 px narrower and 15 px shorter than the browser.
-                    MapBrowser().Navigate("javascript: INITMAP_R2(" & MAPNormalizeCoordinates(CustomerToken) & "," & MAPNormalizeCoordinates(_storeCode) & "," & (MapBrowser().Width - 10) & "," & (MapBrowser().Height - 15))
+                    MapBrowser().Navigate("javascript: INITMAP_R2(" & MAPNormalizeCoordinates(CustomerToken) & "," & MAPNormalizeCoordinates(_storeCode) & "," & (MapBrowser().Width - 10) & "," & (MapBrowser().Height - 15) & ")")
                 End If
 
                 묶음콜_지도그리기()
