@@ -87,7 +87,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         일 = S_선택일자
         월 = S_선택일자
 
-        Call P시작종료일자계산하기(일, 월, 일자1, 일자2)
+        Call P시작종료일자계산하기(Format(일, "yyyy-MM"), Format(월, "yyyy-MM"), 일자1, 일자2)
 
         sMsg = "SELECT distinct OLD_상점코드, OLD_상점명, X_상점타입코드Org, X_상점타입코드 "
         msgB = ", DV_개별상점만, DV_기본weight as 기본weight FROM VI_010_센터기준상점리스트 " & vbCrLf
@@ -98,7 +98,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             " (totalQty - isnull(ShipQty,0)) as 건수차이, " &
             " CASE WHEN fn_IsNumeric(totalQty) = 1 AND fn_IsNumeric(ShipQty) = 1 AND 1 * totalQty > 0 " &
             " THEN FORMAT1(ABS(100.0 * 1 * (1 * ShipQty - 1 * totalQty )/( 1 *  totalQty )) , '0.##') + '%' " &
-            " ELSE '0.00%' END AS 증가율% "
+            " ELSE '0.00%' END AS [증가율%] "
         S시점 += " FROM T_일별통계내역 A, VI_010_센터기준상점리스트 B "
         S시점 += ""
         S시점 += ""
@@ -168,9 +168,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' A 총건수차이 of 0 yields 0 instead of dividing. For example, 지구churn차이 30000 over 10 calls
         ' gives '3,000'.
         S시점 = "SELECT fn_IntDateValue(운행일자) as 운행일자, 건수 as 운행건수, 배달량, churn, 평균단가, totalQty - isnull(ShipQty,0) as 배달량차이, " &
-            "CASE 총건수차이 WHEN 0 THEN 0 " &
+            "CASE 총건수차이 WHEN 0 THEN '0' " &
             "ELSE format1(1 * (지구churn차이)/(1 * 총건수차이),'#,##0') END as 지구churn1콜단가차이," &
-            "CASE 총건수차이 WHEN 0 THEN 0 " &
+            "CASE 총건수차이 WHEN 0 THEN '0' " &
             "ELSE format1(1 * (배달량차이)/(1 * 총건수차이),'#,##0') END as 배달량1콜단가차이," &
             "지구churn차이,총건수차이,초과건수1, 초과건수2, 초과건수3, 초과건수4, 초과콜내역 "
         S시점 += " FROM T_일별매출실적 "
