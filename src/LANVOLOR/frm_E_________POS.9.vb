@@ -141,6 +141,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         조건문자열1 = ""
 
         _alertShown = False
+        _lastRowIndex = -1
 
         고객관리_항목초기화하기()
 
@@ -152,7 +153,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         sqlcon1 = New SqlConnection()
 
         Query = ""
-        Query = " select MAX(CM_고객SID) "
+        Query = " select COUNT(*) "
         Query = Query + " from tCustomerComm "
         Query = Query + " where 1 = 1 AND CM_Title = '" + SessionState.Title + "' "
         Query = Query + " AND CM_사용자코드 = '" + SessionState.사용자코드 + "' "
@@ -184,7 +185,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If OrderGrid.RowCount > 0 Then
             For i = 0 To OrderGrid.RowCount - 1
-                OrderGrid.Rows(i).Cells(0).Value = 전체개수 - i
+                OrderGrid.Rows(i).HeaderCell.Value = CStr(전체개수 - i)
             Next
         Else
             Exit Sub
