@@ -12,7 +12,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _managerId As String
 
     Private Sub OnConfirmClick(sender As Object, e As EventArgs)
-        On Error Resume Next
+        On Error GoTo ErrHandler
 
         Dim connection As SqlConnection
         Dim callCount As Integer
@@ -70,9 +70,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         sSQL1 = sdate & "," & _managerId & GridView1.CurrentRow.Cells("전표번호99").Value.ToString.Trim
 
         '일단 출고자료내역을 만든다.
-        countSql = "select Count(*) from tbl_출고내역_2017_20171228완료취소 "
+        countSql = "select Count(*) from tbl_출고내역_2017_20171228완료취소 where 전표번호 = " & _recordId
 
         existCount = CLng(SqlConnections.DbConnection1.GetOneValue(countSql))
+        On Error Resume Next
         If existCount > 0 Then
 
             A_통합_가상계좌일괄_입출하기_20181221_20220101_20250324완료취소("입금", "완료")
@@ -84,7 +85,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             If i_사무실콜 = 2 And GridView1.CurrentRow.Cells("의뢰구분").Value.ToString.Trim = "탁송완료" Then
 
-                SessionState.queryText = SessionState.queryText & "( 처리_날짜, 사무실_번호, 지점명, 처리자_번호,  전표번호,  처리건수, 처리금액, 사번, 처리지점명, tbl_Key, 의뢰구분, 처리건수 , 처리금액 )"
+                SessionState.queryText = SessionState.queryText & "( 처리_날짜, 사무실_번호, 지점명, 처리자_번호,  전표번호,  처리건수, 처리금액, 사번, 처리지점명, tbl_Key, 의뢰구분 )"
 
                 SessionState.queryText = SessionState.queryText & "    values " & sSQL1 & ""
 
@@ -174,6 +175,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.EmployeeNo, CustomerToken, _storeCode, ReceiptStartIndex, EndPage)
         상점잔액보기(_shopNumber, _shopNumber)
 
+        Exit Sub
+ErrHandler:
+        MsgBox(Err.Description, vbCritical)
     End Sub
     Public Sub A_통합_가상계좌일괄_입출하기_20181221_20220101_20250324완료취소(S_입출 As String, s_입출사유 As String)
 
