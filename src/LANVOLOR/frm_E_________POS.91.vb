@@ -95,8 +95,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         End If
 
-        ' While this flag is True, further order-button clicks do nothing. Only the edit-mode
-        ' cancel branches below set it back to False.
+        ' While this flag is True, further order-button clicks do nothing. The edit-mode cancel
+        ' branches below and a declined prompt set it back to False.
         If (Me._isButtonBusy) Then
         Else
 
@@ -124,6 +124,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "red"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         ElseIf (OptionTwoFlag = 1) Then
@@ -132,6 +133,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                             If bProceed Then
                                 _pendingCode2 = "green"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         End If
@@ -150,6 +152,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "gold"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
 
@@ -161,6 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "gold"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
 
@@ -181,6 +185,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "blue"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         ElseIf (OptionTwoFlag = 1) Then
@@ -190,6 +195,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "blue"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         End If
@@ -210,6 +216,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "black"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         ElseIf (OptionTwoFlag = 1) Then
@@ -219,6 +226,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "black"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         End If
@@ -237,6 +245,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "purple"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         ElseIf (OptionOneFlag = 1) Then
@@ -246,6 +255,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 _pendingCode2 = "purple"
                             Else
+                                Me._isButtonBusy = False
                                 Exit Sub
                             End If
                         End If
@@ -382,8 +392,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             s동문자열 = s동문자열 & ",동리스트 = '" & Replace(s동Array(0), "'", "''") & "'"
             s동문자열 = s동문자열 & ",정렬순서 = charindex('" & Replace(s동Array(0), "'", "''") & "',동리스트)"
             For x = 1 To i동갯수 - 1
-                s동문자열 = s동문자열 & ",동리스트 = '" & Replace(s동Array(x), "'", "''") & "'"
-                s동문자열 = s동문자열 & ",정렬순서 = charindex('" & Replace(s동Array(x), "'", "''") & "',동리스트)"
+                s동문자열 = s동문자열 & ",동리스트" & x & " = '" & Replace(s동Array(x), "'", "''") & "'"
+                s동문자열 = s동문자열 & ",정렬순서" & x & " = charindex('" & Replace(s동Array(x), "'", "''") & "',동리스트)"
             Next
             s동문자열 = s동문자열 & " ,추가동리스트=''"
         End If
@@ -397,11 +407,13 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' On failure the previous DataSource stays in place.
         If Not SqlConnections.Database.GetDatatable(s동문자열, _dataAdapter7, _resultTable4) Then
+            SummaryGrid.ResumeLayout()
+            Exit Sub
         Else
             SummaryGrid.DataSource = _resultTable4
         End If
 
-        ' The flag is set even when the query failed, so later calls will not query again.
+        ' The flag is set only after a successful query, so a failed load is tried again later.
         _isGridLoaded2 = True
         SummaryGrid.Columns("동리스트").Visible = False
         SummaryGrid.Columns("정렬순서").Visible = False
@@ -413,6 +425,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         SummaryGrid.Columns("추가동리스트").Visible = False
         SummaryGrid.Columns("하위리스트").Visible = False
         SummaryGrid.Columns("포인트").Visible = False
+        For x = 1 To i동갯수 - 1
+            SummaryGrid.Columns("동리스트" & x).Visible = False
+            SummaryGrid.Columns("정렬순서" & x).Visible = False
+        Next
 
 
         ' Row count is taken once here and is not updated if the grid later changes.
@@ -453,8 +469,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             s동문자열 = s동문자열 & ",동리스트 = '" & Replace(s동Array(0), "'", "''") & "'"
             s동문자열 = s동문자열 & ",정렬순서 = charindex('" & Replace(s동Array(0), "'", "''") & "',동리스트)"
             For x = 1 To i동갯수 - 1
-                s동문자열 = s동문자열 & ",동리스트 = '" & Replace(s동Array(x), "'", "''") & "'"
-                s동문자열 = s동문자열 & ",정렬순서 = charindex('" & Replace(s동Array(x), "'", "''") & "',동리스트)"
+                s동문자열 = s동문자열 & ",동리스트" & x & " = '" & Replace(s동Array(x), "'", "''") & "'"
+                s동문자열 = s동문자열 & ",정렬순서" & x & " = charindex('" & Replace(s동Array(x), "'", "''") & "',동리스트)"
             Next
             s동문자열 = s동문자열 & " ,추가동리스트=''"
         End If
@@ -464,6 +480,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         s동문자열 = s동문자열 & " ORDER BY 정렬순서"
 
         If Not SqlConnections.Database.GetDatatable(s동문자열, _dataAdapter7, _resultTable4) Then
+            Exit Sub
         Else
             SummaryGrid.DataSource = _resultTable4
         End If
@@ -479,6 +496,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         SummaryGrid.Columns("추가동리스트").Visible = False
         SummaryGrid.Columns("하위리스트").Visible = False
         SummaryGrid.Columns("포인트").Visible = False
+        For x = 1 To i동갯수 - 1
+            SummaryGrid.Columns("동리스트" & x).Visible = False
+            SummaryGrid.Columns("정렬순서" & x).Visible = False
+        Next
 
 
         _rowCount = SummaryGrid.RowCount
