@@ -52,7 +52,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         L_주문일자 = GetStoreComboBox2().Text & " "
         Dim LS_In_tr_Date_Temp As String = Format(DateAdd("d", 1, L_주문일자), "yyyyMMdd")
 
-        L_종료일자 = Format(DateAdd("d", -1, LS_In_tr_Date_Temp), "yyyyMMdd")
+        L_종료일자 = DateAdd("d", -1, DateAdd("d", 1, L_주문일자)).Date
         Dim L_In_FromDate As String = ""
         Dim L_In_ToDate As String = ""
         ' 2020-11-25 08:37:01 시작일자 종료일자를 통합가상계좌에 맞게 만들기 
