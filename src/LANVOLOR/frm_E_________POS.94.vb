@@ -86,9 +86,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                     End If
 
                     '--------------- 공지 노출-------------------
-                    If Not (공지시리얼.Trim() = "") Then
-                        If (공지시리얼.ToLower.IndexOf("<") >= 0) Then
-                            SessionState.PubNew_Version_url = 공지시리얼
+                    If Not (공지내용.Trim() = "") Then
+                        If (공지내용.ToLower.IndexOf("<") >= 0) Then
+                            SessionState.PubNew_Version_url = 공지내용
                             SessionState.pubUpdate_urlCase = 공지내용
                             FRM_0_Url공지전달.ShowDialog()
                         End If
