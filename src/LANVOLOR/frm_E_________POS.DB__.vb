@@ -17,12 +17,12 @@ Namespace LANVOLOR
 
             Dim intTodayNumber As Integer
             Dim NowDay As String = Format(Now, "yyyy-MM")
-            intTodayNumber = Format(Now, "d")
+            intTodayNumber = Now.Day
 
             조회시작날짜 = CDate(GetProductComboBox().Text & "-01")
 
             Dim mstrQueery As String
-            Dim 조회종료날 As String = Format(DateAdd("d", 1, 조회시작날짜), "yyyy-MM-dd")
+            Dim 조회종료날 As String = Format(DateAdd("m", 1, 조회시작날짜), "yyyy-MM-dd")
             조회종료날짜 = CDate(Format(DateAdd("d", -1, 조회종료날), "yyyy-MM-dd 23:59:59"))
 
             ' For the current month, rows run only up to today's day number, so days still to come
@@ -138,7 +138,7 @@ Namespace LANVOLOR
             Dim mstrQueery As String = ""
 
             Dim strStartDay As String = Format(CDate(GetProductComboBox().Text & " 00:00:00"), "yyyy-MM-dd HH:mm:ss")
-            Dim strEndDay As String = Format(DateAdd("d", 1, strStartDay), "yyyy-MM-dd")
+            Dim strEndDay As String = Format(DateAdd("m", 1, strStartDay), "yyyy-MM-dd")
 
             Dim strStartDay2 As String = Format(DateAdd("d", -1, strEndDay), "yyyy-MM-dd")
 
@@ -156,7 +156,7 @@ Namespace LANVOLOR
             mstrQueery = mstrQueery & vbCrLf & " and 계좌번호 = '" & Replace(Monitoring.SessionState.AccountNumber, "'", "''") & "' "
             mstrQueery = mstrQueery & vbCrLf & ""
             mstrQueery = mstrQueery & vbCrLf & "        AND CreateDT >= '" & strStartDay & "'"
-            mstrQueery = mstrQueery & vbCrLf & "        AND CreateDT <= '" & strStartDay2 & "'"
+            mstrQueery = mstrQueery & vbCrLf & "        AND CreateDT < '" & strEndDay & "'"
             mstrQueery = mstrQueery & vbCrLf & "        ) A"
             mstrQueery = mstrQueery & vbCrLf & "        ) A group by convert(char(10), CreateDT, 120)"
             mstrQueery = mstrQueery & vbCrLf & " order by Create_dt desc "
