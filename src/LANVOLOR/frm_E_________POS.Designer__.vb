@@ -50,9 +50,12 @@ Partial Class frm_E상점주문지도포함_POS
             ' File number 1 must not already be open here, or FileOpen throws and the catch path
             ' applies. The first value read becomes the volume, and 0 is replaced by 50.
             FileOpen(1, My.Application.Info.DirectoryPath + StringTable.GetString(445152), OpenMode.Input)
-            Input(1, _volumeLevel)
-            If (_volumeLevel = 0) Then _volumeLevel = 50
-            FileClose(1)
+            Try
+                Input(1, _volumeLevel)
+                If (_volumeLevel = 0) Then _volumeLevel = 50
+            Finally
+                FileClose(1)
+            End Try
         Catch tmpEX1
             ' On any failure the level already held is kept, unless it is 0, in which case 50 is
             ' used. The load continues either way.
