@@ -207,8 +207,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         lMsgIndex = 0
 
         For i = 0 To Me.ItemsGrid2.RowCount - 1
-            lsBusok = Me.ItemsGrid2.Rows(i).Cells(2).Value.ToString().Trim()
-            lsMsg = Me.ItemsGrid2.Rows(i).Cells(4).Value.ToString().Trim()
+            lsBusok = Me.ItemsGrid2.Rows(i).Cells(1).Value.ToString().Trim()
+            lsMsg = Me.ItemsGrid2.Rows(i).Cells(2).Value.ToString().Trim()
             ' After the loop, LastMessageIndex holds the U_NO of the latest unread message.
             SessionState.LastMessageIndex = Me.ItemsGrid2.Rows(i).Cells(0).Value
             lMsgIndex = SessionState.LastMessageIndex
