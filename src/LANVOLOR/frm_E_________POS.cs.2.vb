@@ -310,7 +310,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             If roadAddressName_ <> "" Then
                 전체주소Data = roadAddressName_
             Else
-                roadAddressName_ = addressName_
+                전체주소Data = addressName_
             End If
 
             주소검색2024_지번_도로명_해당동_및시군구_구하기(전체주소Data) '<도로명우선 해야한다>
