@@ -329,13 +329,13 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Monitoring.SessionState.queryText = "Update  customer SET " & _
             _columnCaptions(1) & " = '" & SqlText(Trim(_addressLines(1))) & "'," & _
-            _columnCaptions(6) & " = '" & SqlText(Trim(_columnCaptions(3))) & "'," & _
-            _columnCaptions(7) & " = '" & SqlText(Trim(_columnCaptions(4))) & "'," & _
-            _columnCaptions(9) & " = '" & SqlText(Trim(_columnCaptions(8))) & "'," & _
-            _columnCaptions(11) & " = '" & SqlText(Trim(_columnCaptions(10))) & "'," & _
-            _columnCaptions(13) & " = '" & SqlText(Trim(_columnCaptions(12))) & "'," & _
-            _columnCaptions(16) & " = '" & SqlText(Trim(_columnCaptions(14))) & "'," & _
-            _columnCaptions(17) & " = '" & SqlText(Trim(_columnCaptions(15))) & "'," & _
+            _columnCaptions(6) & " = '" & SqlText(Trim(_addressLines(6))) & "'," & _
+            _columnCaptions(7) & " = '" & SqlText(Trim(_addressLines(7))) & "'," & _
+            _columnCaptions(9) & " = '" & SqlText(Trim(_addressLines(9))) & "'," & _
+            _columnCaptions(11) & " = '" & SqlText(Trim(_addressLines(11))) & "'," & _
+            _columnCaptions(13) & " = '" & SqlText(Trim(_addressLines(13))) & "'," & _
+            _columnCaptions(16) & " = '" & SqlText(Trim(_addressLines(16))) & "'," & _
+            _columnCaptions(17) & " = '" & SqlText(Trim(_addressLines(17))) & "'," & _
             _columnCaptions(3) & " = '" & SqlText(Trim(_addressLines(6))) & "'," & _
             _columnCaptions(4) & " = '" & SqlText(Trim(_addressLines(7))) & "'," & _
             _columnCaptions(8) & " = '" & SqlText(Trim(_addressLines(9))) & "'," & _
@@ -368,8 +368,6 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " where RCV_GRCODE = '" & SqlText(Monitoring.SessionState.Title) & "'"
 
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " AND RCV_TEL= '" & SqlText(Monitoring.SessionState.CurrentUserId) & "'"
-
         ' The trimmed company box text is matched against both RCV_TEL and RCV_PER.
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " AND RCV_TEL= '" & SqlText(GetFaxPhoneBox().Text().Trim) & "'"
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " AND RCV_PER= '" & SqlText(GetFaxPhoneBox().Text().Trim) & "'"
@@ -389,7 +387,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' A click on the column header row gives RowIndex -1, so the method returns before
         ' indexing Rows.
-        If tmp_holdRowIndex < 0 Then
+        If tmp_holdRowIndex < 0 OrElse tmp_holdcolumnIndex < 0 Then
             Exit Sub
         End If
 
