@@ -39,9 +39,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The combo text must form a parsable date once "월1일" is appended; this runs before On
         ' Error Resume Next, so a bad value raises here.
         stdate = CDate(Me.GetCustomerComboBox2().Text & "월1일")
-        T월마지막날짜 = Format(DateAdd("d", 1, stdate), "dd")
+        T월마지막날짜 = CStr(DateAdd("m", 1, stdate))
         '// 다음달과 동일날짜에서 하루전날
-        endate = Format(DateAdd("d", -1, T월마지막날짜), "dd")
+        endate = DateAdd("d", -1, T월마지막날짜)
 
         '// -1은 날짜를 하날로 줄이는것입니다 
 
@@ -82,7 +82,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' Both date bounds are inclusive.
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "WHERE  RecordDate >= '" & str_start_date & "' AND RecordDate <= '" & str_end_date & "' "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " GROUP BY  [STORE_ID] "
-                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY State "
+                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY [STORE_ID] "
             Else
                 Monitoring.SessionState.queryText = ""
                 Monitoring.SessionState.queryText = "SELECT [STORE_ID] "
@@ -94,7 +94,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "FROM [SC] "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "WHERE  RecordDate >= '" & str_start_date & "' AND RecordDate <= '" & str_end_date & "' "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " GROUP BY  [STORE_ID] "
-                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY State "
+                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY [STORE_ID] "
             End If
 
         Else
@@ -112,7 +112,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "FROM [SC] "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "WHERE  RecordDate >= '" & str_start_date & "' AND RecordDate <= '" & str_end_date & "' "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " GROUP BY  [STORE_ID] "
-                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY State "
+                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY [STORE_ID] "
             Else
                 Monitoring.SessionState.queryText = ""
                 Monitoring.SessionState.queryText = "SELECT [STORE_ID] "
@@ -124,7 +124,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "FROM [SC] "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "WHERE  RecordDate >= '" & str_start_date & "' AND RecordDate <= '" & str_end_date & "' "
                 Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " GROUP BY  [STORE_ID] "
-                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY State "
+                Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & "ORDER BY [STORE_ID] "
             End If
 
         End If
@@ -160,15 +160,15 @@ Partial Public Class frm_E상점주문지도포함_POS
                         ' is added.
                         value6 = value6 + Me.GetPaymentGrid().Rows(I).Cells(1).Value
 
-                        Me.GetItemsGrid4().Rows(i_start_year).Cells(3).Value = Me.GetPaymentGrid().Rows(I).Cells(3).Value
-                        value9 = value9 + Me.GetPaymentGrid().Rows(I).Cells(3).Value
+                        Me.GetItemsGrid4().Rows(i_start_year).Cells(3).Value = Me.GetPaymentGrid().Rows(I).Cells(2).Value
+                        value9 = value9 + Me.GetPaymentGrid().Rows(I).Cells(2).Value
 
-                        Me.GetItemsGrid4().Rows(i_start_year).Cells(2).Value = Me.GetPaymentGrid().Rows(I).Cells(2).Value - Me.GetPaymentGrid().Rows(I).Cells(3).Value
-                        value8 = value8 + (Me.GetPaymentGrid().Rows(I).Cells(2).Value - Me.GetPaymentGrid().Rows(I).Cells(3).Value)
+                        Me.GetItemsGrid4().Rows(i_start_year).Cells(2).Value = Me.GetPaymentGrid().Rows(I).Cells(1).Value - Me.GetPaymentGrid().Rows(I).Cells(2).Value
+                        value8 = value8 + (Me.GetPaymentGrid().Rows(I).Cells(1).Value - Me.GetPaymentGrid().Rows(I).Cells(2).Value)
 
-                        Me.GetItemsGrid4().Rows(i_start_year).Cells(4).Value = Me.GetPaymentGrid().Rows(I).Cells(4).Value
+                        Me.GetItemsGrid4().Rows(i_start_year).Cells(4).Value = Me.GetPaymentGrid().Rows(I).Cells(5).Value
 
-                        value10 = value10 + Me.GetPaymentGrid().Rows(I).Cells(4).Value
+                        value10 = value10 + Me.GetPaymentGrid().Rows(I).Cells(5).Value
                         ' Only the first ItemsGrid4 row with a given id is filled.
                         Exit For
                     End If
