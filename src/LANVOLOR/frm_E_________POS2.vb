@@ -26,11 +26,12 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
         sql = "SELECT * "
         sql = sql & vbCrLf & " FROM    T_고객주문내역 "
-        sql = sql & vbCrLf & " WHERE Left(일자,10) = convert(nvarchar,getdate(),120)"   '같은날의 데이타
+        sql = sql & vbCrLf & " WHERE Left(일자,10) = convert(nvarchar(10),getdate(),120)"   '같은날의 데이타
         sql = sql & vbCrLf & " AND  번호 = " & _recordId
 
-        ' Only these three are cleared, so a missing row leaves them blank for the dialog, while
-        ' MartMatchNo and PhoneNumber keep whatever an earlier load left.
+        ' These are cleared, so a missing row leaves them blank for the dialog, while
+        ' PhoneNumber keeps whatever an earlier load left.
+        SessionState.MartMatchNo = ""
         SessionState.OrderContent = ""
         SessionState.DeliveryAddress = ""
         SessionState.PaymentInfo = ""
@@ -41,19 +42,20 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
             ' If several rows match, the last one read wins.
             While reader.Read()
-                SessionState.OrderContent = reader.Item("주문내용")
-                SessionState.DeliveryAddress = reader.Item("배달지")
-                SessionState.PaymentInfo = reader.Item("결제내용")
-                SessionState.MartMatchNo = reader.Item("마트상품고객매칭번호")
-                SessionState.PhoneNumber = reader.Item("전화번호")
+                SessionState.OrderContent = reader.Item("주문내용").ToString
+                SessionState.DeliveryAddress = reader.Item("배달지").ToString
+                SessionState.PaymentInfo = reader.Item("결제내용").ToString
+                SessionState.MartMatchNo = reader.Item("마트상품고객매칭번호").ToString
+                SessionState.PhoneNumber = reader.Item("전화번호").ToString
             End While
 
             SqlConnections.DbConnection1.CloseReader(connection, reader)
 
         Catch ex As Exception
-            ' The reader is closed on failure too. The dialog still opens with whatever was read
-            ' before the error.
+            ' The reader is closed on failure too, and the edit is abandoned so the dialog does
+            ' not open with partial data.
             SqlConnections.DbConnection1.CloseReader(connection, reader)
+            Exit Sub
 
         End Try
 
@@ -113,9 +115,9 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
         updateSql = "UPDATE T_고객주문내역 SET "
         ' Single quotes are doubled because every value is embedded as an SQL string literal.
-        updateSql &= "주문내용 = '" & Replace(paymentText, "'", "''") & "' ,"
+        updateSql &= "주문내용 = '" & Replace(SessionState.OrderContent, "'", "''") & "' ,"
         updateSql &= "배달지 = '" & Replace(SessionState.DeliveryAddress, "'", "''") & "',"
-        updateSql &= "결제내용 = '" & Replace(SessionState.OrderContent, "'", "''") & "',"
+        updateSql &= "결제내용 = '" & Replace(paymentText, "'", "''") & "',"
         ' The match number comes from the grid's current row, not from the loaded order. A current
         ' row must exist.
         updateSql &= "마트상품고객매칭번호 = '" & Replace(Trim(GetOrderListGrid().CurrentRow.Cells("마트상품고객매칭번호").Value.ToString()), "'", "''") & "'"
