@@ -159,7 +159,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Looks for the first saved item containing the GPS text with "<color=red>" removed. A
             ' matched item replaces the value; with no match the session text is kept as it was.
             For i As Integer = 0 To i도착지저장건수
-                If GetCustomerComboBox().Items(i).ToString.IndexOf(Replace(s어플_접속_GPS좌표_임시, "<color=red>", "")) >= 0 Then
+                If Replace(s어플_접속_GPS좌표_임시, "<color=red>", "") <> "" AndAlso GetCustomerComboBox().Items(i).ToString.IndexOf(Replace(s어플_접속_GPS좌표_임시, "<color=red>", "")) >= 0 Then
                     s어플_접속_GPS좌표_임시 = GetCustomerComboBox().Items(i).ToString
                     Exit For
                 End If
@@ -240,7 +240,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         PendingAddressName = GetLinesGrid().Rows(i).Cells(3).Value.ToString
                         PendingAddressDetail = GetLinesGrid().Rows(i).Cells(4).Value.ToString
                         MapX = PendingAddressName
-                        MapX = PendingAddressDetail
+                        MapY = PendingAddressDetail
                         b존재여부 = True
                         Exit For
                     End If
@@ -264,8 +264,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub OnCustomerGridCellClick(ByVal sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
-        ' Header clicks give a row index of -1 and are ignored.
-        If e.RowIndex < 0 Then
+        ' Header clicks give a row or column index of -1 and are ignored.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
             Exit Sub
         End If
 
