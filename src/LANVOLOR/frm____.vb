@@ -49,15 +49,17 @@ Public Class frm_채팅창
     End Sub
 
     ''' <summary>
-    ''' Closing is cancelled and the form is only hidden, so this instance and its grids survive for
+    ''' When the user closes the form, closing is cancelled and the form is only hidden, so this instance and its grids survive for
     ''' the next open. The two flags are cleared first so the next timer tick takes the "not open"
     ''' branch.
     ''' </summary>
     Private Sub frm_채팅창_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         SessionState.IsChatFormOpen = False
         SessionState.IsChatOpenRequested = False
-        Me.Hide()
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.Hide()
+            e.Cancel = True
+        End If
     End Sub
 
     Public Sub 개인_MSG_추가하기()
@@ -254,7 +256,7 @@ Public Class frm_채팅창
         Else
             DBG_읽지않은단체_메세지.DataSource = OKX_MSG_읽기_단체메세지
 
-            IL_PUSH_최초_Read = (Me.DBG_읽지않은단체_메세지.RowCount)
+            IL_PUSH_최초_Read = CLng(OKX_MSG_읽기_단체메세지.Rows(0)("갯수"))
         End If
     End Sub
     Public Sub MSG_읽지않은개인메세지_최종읽은_시간확인()
@@ -262,7 +264,7 @@ Public Class frm_채팅창
         SessionState.queryText = "select COUNT(*) 갯수 From GAMS.dbo.CHTR011_MSG_Detail (nolock) "
         SessionState.queryText = SessionState.queryText & " WHERE 받는사람 = '" & SqlQuote(SessionState.vTmpNname) & "'  "
         SessionState.queryText = SessionState.queryText & " and 보낸사람 <> 받는사람 "
-        SessionState.queryText = SessionState.queryText & " and Room_Idx =  " & CStr(Me.lRoom_Index_단체) & " "
+        SessionState.queryText = SessionState.queryText & " and Room_Idx =  " & CStr(Me.lRoom_Index_개인) & " "
         SessionState.queryText = SessionState.queryText & " AND 읽은시간 < '1991-01-01 00:00:00' "
 
         If SqlConnections.DbConnection1.GetDatatable(SessionState.queryText, XkiAdapter_6, OKX_MSG_읽기_개인메세지) = False Then
@@ -270,7 +272,7 @@ Public Class frm_채팅창
         Else
             DBG_읽지않은개인_메세지.DataSource = OKX_MSG_읽기_개인메세지
 
-            IL_PUSH_최근_Read = (DBG_읽지않은개인_메세지.RowCount)
+            IL_PUSH_최근_Read = CLng(OKX_MSG_읽기_개인메세지.Rows(0)("갯수"))
         End If
     End Sub
 
@@ -674,10 +676,10 @@ Public Class frm_채팅창
 
         Dim STRD_NOW As String
         ' The query window ends at 11:59:59 on the next day. The start is midnight today, or
-        ' 23:59:59 today when the hour is 0 to 7. At 10:00 on day D, for example, the window is D
+        ' 23:59:59 yesterday when the hour is 0 to 7. At 10:00 on day D, for example, the window is D
         ' 00:00:00 through D+1 11:59:59.
         If Hour(Now()) >= 0 And Hour(Now()) <= 7 Then
-            STRD_NOW = STRD_TODAY & " 23:59:59"
+            STRD_NOW = DateAdd("d", -1, STRD_TODAY) & " 23:59:59"
         Else
             STRD_NOW = STRD_TODAY & " 00:00:00"
         End If
