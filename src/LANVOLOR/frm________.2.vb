@@ -51,11 +51,12 @@ Public Class frm_상점메세지작성
         s_반송 = s_반송 & " )"
 
         If SqlConnections.DbConnection1.ExecuteSQL(s_반송) = -1 Then
-
+            MsgBox("메세지 전송에 실패했습니다.")
+            Exit Sub
         End If
 
 
-        ' Runs whether or not the insert succeeded.
+        ' Runs only after the insert succeeded.
         Call SettingsLoader.WaitAndWriteLog(S_현재DT, gl_상점REC)
 
         Me.Close()
