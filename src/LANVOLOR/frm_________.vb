@@ -49,10 +49,12 @@ Public Class frm_카드결제금액입력
     Private Sub txt결제금액_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmountInput.TextChanged
 
         If SessionState.CardPayMode = 1 Then
-            ' This handler only ever enables the button; it is disabled only in Load and
-            ' Activated. Amounts of 100 or less never enable it in mode 1.
+            ' This handler enables the button above 100 and disables it otherwise. Amounts of
+            ' 100 or less never enable it in mode 1.
             If Val(AmountInput.TextNoComma) > 100 Then
                 ConfirmButton.Enabled = True
+            Else
+                ConfirmButton.Enabled = False
             End If
         End If
     End Sub
@@ -282,7 +284,7 @@ Public Class frm_카드결제금액입력
                 Case 6, 7, 8, 9, 10
                     ImmediateRadio.Enabled = False
                     Delay5Radio.Enabled = False
-                    Delay10Radio.Enabled = False
+                    Delay10Radio.Enabled = True
                     Exit Sub
                 Case 11, 12, 13, 14, 15
                     ImmediateRadio.Enabled = False
