@@ -46,7 +46,9 @@ Public Class COMPortInfo
 
         Using (comPortSearcher)
             Dim caption As String = Nothing
-            For Each obj As ManagementObject In comPortSearcher.Get()
+            Using comPortResults As ManagementObjectCollection = comPortSearcher.Get()
+            For Each obj As ManagementObject In comPortResults
+                Using obj
                 If (obj Is Nothing) Then
                     Continue For
                 End If
@@ -66,7 +68,9 @@ Public Class COMPortInfo
                     comPortInfo.Description = caption
                     comPortsInfo.Add(comPortInfo)
                 End If
+                End Using
             Next
+            End Using
         End Using
 
         Return comPortsInfo
@@ -117,6 +121,7 @@ Public Class COMPortInfo
         Dim strCOMPort As String = ""
         Dim strFirstCOMDescription As String = ""
         Dim strDefaultCOMPort As String = ""
+        Dim bFoundAvailable As Boolean = False
 
         For Each objItem As COMPortInfo In GetCOMPortsInfo()
             strCOMPort = objItem.Name
@@ -138,10 +143,11 @@ Public Class COMPortInfo
                 ' listed first.
                 Continue For
                 'check is com port available
-            ElseIf COMPortInfo.IsPortAvailable(strCOMPort) Then
-                ' An openable port overwrites the fallback, so the last openable port wins, not
-                ' the first; if none opens, the first listed description is returned.
+            ElseIf Not bFoundAvailable AndAlso COMPortInfo.IsPortAvailable(strCOMPort) Then
+                ' The first openable port replaces the fallback and later ports are not probed;
+                ' if none opens, the first listed description is returned.
                 strFirstCOMDescription = strCOMDescription
+                bFoundAvailable = True
             End If
         Next
 
