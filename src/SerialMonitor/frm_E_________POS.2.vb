@@ -25,9 +25,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         For i = nIndex To Me.HistoryGrid.RowCount - 1
 
             ' Text comparison, so 주문시간 must sort in time order with the same layout as S_선택일자 plus
-            ' " HH:mm". Orders before 03:00 are left out, and the end is exclusive, so an order at
-            ' 23:59 is also left out.
-            If (Me.HistoryGrid.Rows(i).Cells("주문시간").Value >= sPayOrderStartTime And Me.HistoryGrid.Rows(i).Cells("주문시간").Value < sPayOrderEndTime) Then
+            ' " HH:mm". Orders before 03:00 are left out, and the end is inclusive, so an order at
+            ' 23:59 is kept.
+            If (Me.HistoryGrid.Rows(i).Cells("주문시간").Value >= sPayOrderStartTime And Me.HistoryGrid.Rows(i).Cells("주문시간").Value <= sPayOrderEndTime) Then
 
                 Dim S As String
 
@@ -121,7 +121,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Next
                         ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
 
-                        HistoryGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
                         ItemsGrid.Rows(nOutRow).Cells(6).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
                 End Select
 
