@@ -31,7 +31,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim 조회_시작일자 As String = ""
 
         종료일자 = RegionBox.Text & ""
-        Dim 시작일자 As String = Format(DateAdd(DateInterval.Day, 1, 종료일자), "yyyy-MM-dd")
+        Dim 시작일자 As String = Format(DateAdd(DateInterval.Month, 1, 종료일자), "yyyy-MM-dd")
         조회종료일자 = Format(DateAdd(DateInterval.Day, -1, CDate(시작일자)), "yyyy-MM-dd")
 
         P시작종료일자계산하기(종료일자, 조회종료일자, 조회_시작일자, 조회_종료일자)
@@ -190,7 +190,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim 조회_시작일자 As String = ""
 
         종료일자 = CouponMonthBox.Text & ""
-        Dim 시작일자 As String = Format(DateAdd(DateInterval.Day, 1, 종료일자), "yyyy-MM-dd")
+        Dim 시작일자 As String = Format(DateAdd(DateInterval.Month, 1, 종료일자), "yyyy-MM-dd")
         조회종료일자 = Format(DateAdd(DateInterval.Day, -1, CDate(시작일자)), "yyyy-MM-dd")
 
         조회_시작일자 = Format(종료일자, "yyyy-MM-dd") & " 00:00:00"
