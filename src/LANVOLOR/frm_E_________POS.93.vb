@@ -56,7 +56,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim L_In_FromDate As String = ""
         Dim L_In_ToDate As String = ""
         ' 2020-11-25 08:37:01 시작일자 종료일자를 통합가상계좌에 맞게 만들기 
-        P시작종료일자계산하기(L_주문일자, L_종료일자, L_In_FromDate, L_In_ToDate)
+        P시작종료일자계산하기(Format(L_주문일자, "yyyy-MM"), Format(L_종료일자, "yyyy-MM"), L_In_FromDate, L_In_ToDate)
 
 
         I_row = 1
