@@ -50,6 +50,35 @@ Public Class CallCustomerAddressTests
     End Sub
 
     <Fact>
+    Public Sub CustomerPickedFromTheListIsTheOneAnEditChanges()
+        UiThread.Run(Sub()
+            Dim f = Screen()
+            f.고객관리항목초기화()
+            f.MainTabs.SelectedIndex = 1
+            ' Another user's customer saved between two of this user's leaves a gap in this user's ids.
+            LoginSteps.Execute("INSERT INTO tCustomerComm (CM_Title, CM_사용자코드, CM_생성일, CM_MainTitle, CM_전화번호, CM_차량번호) VALUES (@p0, 'B01', '2026-01-02', '010-2200-0001', '서울 중구 세종대로 1', '010-9200-0001')", Store)
+            LoginSteps.Execute("INSERT INTO tCustomerComm (CM_Title, CM_사용자코드, CM_생성일, CM_MainTitle, CM_전화번호, CM_차량번호) VALUES (@p0, 'B02', '2026-01-02', '010-2200-0002', '서울 중구 세종대로 2', '010-9200-0002')", Store)
+            f.actionButton17.PerformClick()
+            f.ContactPhoneBox.Text = "010-2200-0003"
+            f.TitleLabel5.Text = "서울 중구 세종대로 3"
+            f.CustomerPhoneBox.Text = "010-9200-0003"
+            f.scanInput.Text = "9200-000"
+            LoginSteps.Answered(Sub() f.ConfirmButton2.PerformClick())
+
+            ' The older customer of the two in the list is picked, its address changed and saved.
+            Dim row = f.OrderGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("CM_차량번호").Value) = "010-9200-0001").Index
+            Raise(f.OrderGrid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+            Assert.Equal("서울 중구 세종대로 1", f.TitleLabel5.Text)
+            f.TitleLabel5.Text = "서울 중구 세종대로 11"
+            LoginSteps.Answered(Sub() f.ConfirmButton2.PerformClick())
+
+            Dim addresses = f.OrderGrid.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells("CM_차량번호").Value), Function(r) CStr(r.Cells("CM_전화번호").Value))
+            Assert.Equal("서울 중구 세종대로 11", addresses("010-9200-0001"))
+            Assert.Equal("서울 중구 세종대로 3", addresses("010-9200-0003"))
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CustomerTabButtonsAndSavedFieldsAreWhereAUserReachesThem()
         UiThread.Run(Sub()
             Dim f = Screen()
