@@ -240,7 +240,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub 고객관리_데이터그리드뷰_MouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles OrderGrid.CellMouseClick
         Dim TestValue As Boolean
 
-        TestValue = e.RowIndex < 0
+        TestValue = e.RowIndex < 0 OrElse e.ColumnIndex < 0
         If TestValue Then Exit Sub
 
         TestValue = _lastRowIndex <> e.RowIndex
