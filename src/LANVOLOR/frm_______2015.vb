@@ -440,7 +440,7 @@ Public Class frm_메세지전송_2015
     End Sub
 
     Private Sub DealerNoticeGrid_CellMouseUp(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DealerNoticeGrid.CellMouseUp
-        If e.RowIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         DealerNoticeGrid.CurrentCell = DealerNoticeGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
         현재라인내용보여주기()
 
