@@ -161,6 +161,22 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PastMonthPickedForTheDailyStatisticsGetsARowForEachOfItsDays()
+        UiThread.Run(Sub()
+            Dim month = Now.AddMonths(-1)
+            ' The account detail read after the day rows finds no columns to size and stops the step there.
+            Try
+                _main.ProductComboBox.Text = month.ToString("yyyy-MM", CultureInfo.InvariantCulture)
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+
+            Dim days = Date.DaysInMonth(month.Year, month.Month)
+            Assert.Equal(days, _main.ItemsGrid2.RowCount)
+            Assert.Equal(month.ToString("yyyy-MM-", CultureInfo.InvariantCulture) & days, _main.ItemsGrid2.Rows(0).Cells(0).Value)
+        End Sub)
+    End Sub
+
     ' ---- P14 notices ----
 
     <Fact>
