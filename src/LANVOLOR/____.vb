@@ -30,8 +30,10 @@ Public Class frm_공지작성
     Private Sub frm_공지작성_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Hiding and cancelling keeps this form instance alive, so it can be shown again with its
         ' text, dates and grids as they were.
-        Me.Hide()
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.Hide()
+            e.Cancel = True
+        End If
     End Sub
 
     '-------------------------------------------------------------------------------
