@@ -30,8 +30,10 @@ Public Class frm_메세지전송_2015
 
     Private Sub frm_메세지전송_2015_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '닫기누르면 감추기만 한다.
-        Me.Hide()
-        e.Cancel = True '종료하지 않음
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.Hide()
+            e.Cancel = True '종료하지 않음
+        End If
     End Sub
 
     Public Sub 상점읽어오기()
