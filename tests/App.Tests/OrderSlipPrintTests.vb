@@ -137,13 +137,19 @@ Public Class OrderSlipPrintTests
                 For Each confirmed As Boolean In {False, True}
                     d.Messages.Clear()
                     f.GetSearchBox2().Text = "12000"
+                    Dim cutBackEnabled As Boolean = True
                     d.Answer(Of frm_카드결제금액입력)(Sub(w)
+                                                     ' An amount cut back to 100 or less counts as not entered.
+                                                     w.AmountInput.Text = "15000"
+                                                     w.AmountInput.Text = "100"
+                                                     cutBackEnabled = w.ConfirmButton.Enabled
                                                      w.AmountInput.Text = "15000"
                                                      If confirmed Then w.ConfirmButton.PerformClick() Else w.CancelButton.PerformClick()
                                                  End Sub)
                     Raise(f.SubmitButton, "OnClick", EventArgs.Empty)
 
                     Assert.Contains("frm_카드결제금액입력", d.Opened)
+                    Assert.False(cutBackEnabled)
                     Assert.Equal(confirmed, d.Messages.Contains("상점 성격 정보 읽기에 실패하였습니다. 관리자에게 문의하십시요."))
                     If confirmed Then Assert.Equal(15000L, SessionState.CardPayAmount)
                 Next
