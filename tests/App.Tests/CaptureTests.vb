@@ -79,25 +79,15 @@ Public Class CaptureTests
     Public Sub BaeminReportFileDroppedInTheFolderAddsACall()
         OnCaptureThread(Sub()
             Start()
-            File.WriteAllText(Path.Combine(Folder, "baemin", "Sales" & Now.Ticks & ".csv"), "000-CED-1298,1,2015-03-17 13:29,2015-03-17,13:29,OWNER_WRITE,짜장면[1],그룹[1],채널[1],7000,1", Encoding.UTF8)
-            Dim deadline = Now.AddSeconds(10)
-            While Capture.CheckDataCount() = 0 AndAlso Now < deadline
-                Pump(100)
-            End While
-            Assert.Equal("<DATA1><TEL></TEL><TEXT>[테이블:2015-03-17 13:29][주문:2015-03-17,13:29,채널][성명:짜장면[1]][요청:가개오더][타입:메뉴지정]</TEXT></DATA1>", Capture.GetDataXml())
-        End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub BaeminReportWithAnEmptyGroupKeepsTheFieldsAfterIt()
-        OnCaptureThread(Sub()
-            Start()
-            File.WriteAllText(Path.Combine(Folder, "baemin", "Sales" & Now.Ticks & ".csv"), "000-CED-1298,1,2015-03-17 13:29,2015-03-17,13:29,OWNER_WRITE,짜장면[1],,채널[1],7000,1", Encoding.UTF8)
-            Dim deadline = Now.AddSeconds(10)
-            While Capture.CheckDataCount() = 0 AndAlso Now < deadline
-                Pump(100)
-            End While
-            Assert.Equal("<DATA1><TEL></TEL><TEXT>[테이블:2015-03-17 13:29][주문:2015-03-17,13:29,채널][성명:짜장면[1]][요청:가개오더][타입:메뉴지정]</TEXT></DATA1>", Capture.GetDataXml())
+            ' A report with an empty group field keeps the fields after it.
+            For Each group In {"그룹[1]", ""}
+                File.WriteAllText(Path.Combine(Folder, "baemin", "Sales" & Now.Ticks & ".csv"), "000-CED-1298,1,2015-03-17 13:29,2015-03-17,13:29,OWNER_WRITE,짜장면[1]," & group & ",채널[1],7000,1", Encoding.UTF8)
+                Dim deadline = Now.AddSeconds(10)
+                While Capture.CheckDataCount() = 0 AndAlso Now < deadline
+                    Pump(100)
+                End While
+                Assert.Equal("<DATA1><TEL></TEL><TEXT>[테이블:2015-03-17 13:29][주문:2015-03-17,13:29,채널][성명:짜장면[1]][요청:가개오더][타입:메뉴지정]</TEXT></DATA1>", Capture.GetDataXml())
+            Next
         End Sub)
     End Sub
 
