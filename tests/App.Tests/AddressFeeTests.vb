@@ -2,8 +2,8 @@ Imports Accounting
 Imports AddressLookup
 
 ''' <summary>
-''' P4: the district (동) taken from an address against the screen's delivery-area list;
-''' P5: the delivery fee with the surcharge settings PayCalculator holds.
+''' The district (동) taken from an address against the screen's delivery-area list;
+''' the delivery fee with the surcharge settings PayCalculator holds.
 ''' </summary>
 <Collection("program")>
 Public Class AddressFeeTests

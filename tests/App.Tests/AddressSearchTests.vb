@@ -1,7 +1,7 @@
 Imports AddressLookup
 
 ''' <summary>
-''' P4: an address taken apart by the address service (AddressBuilder.ParseLocation, answered by the
+''' An address taken apart by the address service (AddressBuilder.ParseLocation, answered by the
 ''' stand-in stubs/AddressService from its addresses.tsv): the district and the lot number.
 ''' </summary>
 <Collection("program")>

@@ -3,7 +3,7 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' Incoming call, customer records, delivery district and fee (P2–P5) on the main order screen,
+''' Incoming call, customer records, delivery district and fee on the main order screen,
 ''' opened as the login opens it (its default instance), and the address split they rest on.
 ''' </summary>
 <Collection("program")>

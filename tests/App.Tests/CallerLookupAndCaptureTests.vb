@@ -3,7 +3,7 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' The caller lookup by phone (P2) and the hand-on of captured order text (P11), on the main
+''' The caller lookup by phone and the hand-on of captured order text, on the main
 ''' order screen as the login shows it.
 ''' </summary>
 <Collection("program")>
@@ -14,7 +14,7 @@ Public Class CallerLookupAndCaptureTests
         OrderScreen.Pump(Function() False, 1)
     End Sub
 
-    ' P2: a number typed on the order tab is looked up among the store's saved customers; a match
+    ' A number typed on the order tab is looked up among the store's saved customers; a match
     ' prepares the order as an existing customer's.
     <Fact>
     Public Sub PhoneTypedOnTheOrderTabFindsTheCustomerSavedWithIt()
@@ -34,7 +34,7 @@ Public Class CallerLookupAndCaptureTests
         End Sub)
     End Sub
 
-    ' P11: captured text waits until the serial port is chosen; then the print check hands it on.
+    ' Captured text waits until the serial port is chosen; then the print check hands it on.
     <Fact>
     Public Sub CapturedTextIsHandedOnOnceTheSerialPortIsChosen()
         UiThread.Run(Sub()

@@ -7,8 +7,8 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' The order screen's jobs P11 (orders handed in by other programs), P15 (messages with the agency
-''' and riders) and P17 (preferences), each driven through the control or event the screen wires.
+''' The order screen's jobs of orders handed in by other programs, messages with the agency
+''' and riders, and preferences, each driven through the control or event the screen wires.
 ''' </summary>
 <Collection("program")>
 Public Class CaptureChatPrefsTests
@@ -43,7 +43,7 @@ Public Class CaptureChatPrefsTests
             ' A new screen for each test, as the login shows it.
             Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
             _main = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-            ' The screen's own start-up (P1) is not under test here; what it throws is left to it.
+            ' The screen's own start-up is not under test here; what it throws is left to it.
             Try
                 _main.Show()
             Catch ex As Exception
@@ -97,7 +97,7 @@ Public Class CaptureChatPrefsTests
         End Using
     End Function
 
-    ' ---------------------------------------------------------------- P11
+    ' ---------------------------------------------------------------- orders from other programs
 
     <Fact>
     Public Sub WmCopyDataTextReachesTheCapture()
@@ -142,7 +142,7 @@ Public Class CaptureChatPrefsTests
         End Sub)
     End Sub
 
-    ' ---------------------------------------------------------------- P15
+    ' ---------------------------------------------------------------- messages
 
     <Fact>
     Public Sub OrderMemoIsSentToTheAgencyAndPublished()
@@ -213,7 +213,7 @@ Public Class CaptureChatPrefsTests
         End Sub)
     End Sub
 
-    ' ---------------------------------------------------------------- P17
+    ' ---------------------------------------------------------------- preferences
 
     <Fact>
     Public Sub SavedSettingsAreReadBack()

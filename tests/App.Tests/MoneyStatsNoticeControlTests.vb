@@ -4,8 +4,8 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' The controls and timers of the order screen that start its money (P12), statistics (P13),
-''' notice (P14) and store-status (P9) dialogs and reads, used the way a user or the screen's
+''' The controls and timers of the order screen that start its money, statistics,
+''' notice and store-status dialogs and reads, used the way a user or the screen's
 ''' start uses them.
 ''' </summary>
 <Collection("program")>

@@ -4,7 +4,7 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' The order screen's jobs P12 (prepaid money), P13 (payment statistics) and P14 (notices), each
+''' The order screen's jobs of prepaid money, payment statistics and notices, each
 ''' started at the control or timer the screen wires, on the main screen the login shows. The
 ''' program writes and reads its date texts the way the Korean Windows it runs on formats them, so
 ''' these tests run under ko-KR and put the thread's culture back afterwards.
@@ -66,7 +66,7 @@ Public Class MoneyStatsNoticeTests
         Return Now.ToString(format, CultureInfo.InvariantCulture)
     End Function
 
-    ' ---- P12 prepaid money ----
+    ' ---- prepaid money ----
 
     <Fact>
     Public Sub TopUpFromTheBalanceLabelShowsTheAccountBalanceLessTheCountedUse()
@@ -121,7 +121,7 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
-    ' ---- P13 payment statistics ----
+    ' ---- payment statistics ----
 
     <Fact>
     Public Sub KovanTotalsOpenFromTheStatisticsTabAndTheScreenReturnsToOrders()
@@ -177,7 +177,7 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
-    ' ---- P14 notices ----
+    ' ---- notices ----
 
     <Fact>
     Public Sub TodaysNoticesOfTheStoreAreListedUnreadFirstAndAClickMarksOneRead()

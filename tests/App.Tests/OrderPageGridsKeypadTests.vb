@@ -5,7 +5,7 @@ Imports Monitoring
 
 ''' <summary>
 ''' The order page's amount box and order button, the call list beside the customer list, the
-''' received-call grid and the consonant keypad (P2–P4, P6), used where a user finds them on the
+''' received-call grid and the consonant keypad, used where a user finds them on the
 ''' main order screen as the login opens it.
 ''' </summary>
 <Collection("program")>

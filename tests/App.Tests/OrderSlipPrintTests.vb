@@ -62,7 +62,7 @@ Public Class OrderSlipPrintTests
     End Sub
 
     ''' <summary>
-    ''' The order screen as the login shows it: a new default instance. Its start-up (P1) is tested
+    ''' The order screen as the login shows it: a new default instance. Its start-up is tested
     ''' elsewhere; an error it raises is kept with the others, and the screen is used as shown.
     ''' </summary>
     Private Shared Function Screen() As frm_E상점주문지도포함_POS
@@ -120,7 +120,7 @@ Public Class OrderSlipPrintTests
         f.GetGridMenu().Close()
     End Sub
 
-    ' P6: the call button with a prepaid amount asks the card amount; only a confirmed amount
+    ' The call button with a prepaid amount asks the card amount; only a confirmed amount
     ' starts the slip save, which takes the request memo the fare step builds and runs until the
     ' store-type check that the hidden column names of 상점정보 stop.
     <Fact>
@@ -157,7 +157,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P7: 요금변경 on a slip's menu opens the amount dialog and writes the new price, with the
+    ' 요금변경 on a slip's menu opens the amount dialog and writes the new price, with the
     ' change noted in the slip's state.
     <Fact>
     Public Sub ChangingTheAmountFromTheSlipMenuUpdatesTheSlip()
@@ -178,7 +178,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P7: 추가요금 on a slip's menu adds the fee chosen in Frm_배달요금_추가 to that slip.
+    ' 추가요금 on a slip's menu adds the fee chosen in Frm_배달요금_추가 to that slip.
     <Fact>
     Public Sub AddingADeliveryFeeFromTheSlipMenuChargesTheSlip()
         UiThread.Run(Sub()
@@ -199,7 +199,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P10: the bundle check needs at least two delivery calls; the hide button closes the panel.
+    ' The bundle check needs at least two delivery calls; the hide button closes the panel.
     <Fact>
     Public Sub BundleNeedsTwoDeliveryCallsAndItsPanelCloses()
         UiThread.Run(Sub()
@@ -215,7 +215,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P16: the test print of each printer slot sends an ESC/POS job to the USB printer named in
+    ' The test print of each printer slot sends an ESC/POS job to the USB printer named in
     ' that slot's own boxes.
     <Fact>
     Public Sub UsbTestPrintSendsAnEscPosJobToThatSlotsPrinter()
@@ -245,7 +245,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P16: turning the receipt printer slot on shows that slot's boxes with their test-print button.
+    ' Turning the receipt printer slot on shows that slot's boxes with their test-print button.
     <Fact>
     Public Sub ReceiptPrinterSlotShowsItsTestPrintButton()
         UiThread.Run(Sub()
@@ -268,7 +268,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P16: a serial test print on a port the system does not have says so and sends nothing.
+    ' A serial test print on a port the system does not have says so and sends nothing.
     <Fact>
     Public Sub SerialTestPrintOnAMissingPortSaysSo()
         UiThread.Run(Sub()
@@ -284,7 +284,7 @@ Public Class OrderSlipPrintTests
         End Sub)
     End Sub
 
-    ' P16: switching the receipt printer on stores its port in Table_main and writes the six
+    ' Switching the receipt printer on stores its port in Table_main and writes the six
     ' printer fields, in order, to the settings file.
     <Fact>
     Public Sub ReceiptPrinterChoiceIsStoredInTableMainAndTheSettingsFile()

@@ -46,7 +46,7 @@ Public Class SlipMenuTests
         Application.DoEvents()
     End Sub
 
-    ' P7: a click on a stage-3 row opens the slip menu over the list with that stage's items (the
+    ' A click on a stage-3 row opens the slip menu over the list with that stage's items (the
     ' slip click runs on the same row), and the re-submission item copies that row's slip anew.
     <Fact>
     Public Sub ClickOnAnOrderRowOpensTheSlipMenuAndItsItemRuns()
@@ -76,7 +76,7 @@ Public Class SlipMenuTests
         End Sub)
     End Sub
 
-    ' P7: the cash/card items of the slip menu change the payment of the clicked row's order.
+    ' The cash/card items of the slip menu change the payment of the clicked row's order.
     <Fact>
     Public Sub PaymentItemChangesTheClickedOrder()
         UiThread.Run(Sub()
@@ -92,7 +92,7 @@ Public Class SlipMenuTests
         End Sub)
     End Sub
 
-    ' P7: after a right click on a row, the re-registration item re-registers that row's completed
+    ' After a right click on a row, the re-registration item re-registers that row's completed
     ' slip; its given SELECT names one column, so the slip's read stops there and is logged.
     <Fact>
     Public Sub ReRegistrationItemReadsTheRightClickedRowsCompletedSlip()
@@ -111,7 +111,7 @@ Public Class SlipMenuTests
         End Sub)
     End Sub
 
-    ' P10: the bundle takes its calls from the order list: delivery calls in status 2 are copied
+    ' The bundle takes its calls from the order list: delivery calls in status 2 are copied
     ' into the bundle grid.
     <Fact>
     Public Sub BundleCollectsTheDeliveryCallsOfTheOrderList()
@@ -136,7 +136,7 @@ Public Class SlipMenuTests
         End Sub)
     End Sub
 
-    ' P8: after a header click, moving a column of the order list saves the list's column order.
+    ' After a header click, moving a column of the order list saves the list's column order.
     <Fact>
     Public Sub MovingAColumnOfTheOrderListSavesItsOrder()
         UiThread.Run(Sub()

@@ -90,7 +90,7 @@ End Class
 
 <Collection("program")>
 Public Class StartupTests
-    ' P1: the login's Show of the default instance runs Load (start-up sequence, clock and business
+    ' The login's Show of the default instance runs Load (start-up sequence, clock and business
     ' hours), starts both background workers and their progress steps, and Shown.
     <Fact>
     Public Sub ShowRunsTheStartupSequenceAndItsWorkers()
@@ -121,7 +121,7 @@ End Class
 
 <Collection("program")>
 Public Class OrderListTests
-    ' P8: a search check box saves the five search conditions to their file and reloads the list
+    ' A search check box saves the five search conditions to their file and reloads the list
     ' with the condition it stands for: the list is rebuilt from the order query, which its hidden
     ' WHERE keeps from answering, so rows shown before are gone.
     <Fact>
@@ -164,7 +164,7 @@ End Class
 
 <Collection("program")>
 Public Class StoreStatusTests
-    ' P9: the status refresh tick reads the store's row: P_State 1 takes the store out of use.
+    ' The status refresh tick reads the store's row: P_State 1 takes the store out of use.
     <Fact>
     Public Sub StatusTickReadsTheStoreState()
         UiThread.Run(Sub()
@@ -208,7 +208,7 @@ End Class
 Public Class LogoutTests
     Private Shared ReadOnly Samsu As String = Path.Combine(OrderScreen.AppFolder, "samsu.mdb")
 
-    ' P18: closing asks to log out; Yes removes the local data file, sends the logout record and
+    ' Closing asks to log out; Yes removes the local data file, sends the logout record and
     ' closes the screen and its capture.
     <Fact>
     Public Sub ClosingWithYesLogsOut()
