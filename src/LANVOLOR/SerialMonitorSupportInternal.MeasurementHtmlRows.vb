@@ -60,9 +60,9 @@ Partial Public Class SerialMonitorSupportInternal
             unitText = TrimUnwantedEdges(unitText)
         End If
 
-        ' These checks overwrite one another, so order sets priority. The check at 57 beats those
-        ' at 53 and 54, and the check at 56 beats the one at 55. When nothing matches, the field
-        ' stays empty.
+        ' These checks overwrite one another, so order sets priority. The last check beats the
+        ' first two, and the fourth beats the third. When nothing matches, the field stays
+        ' empty.
         If reply.IndexOf(StringTable.StringTable.GetString(22992)) >= 0 Then noteText = StringTable.StringTable.GetString(23000)
         If reply.IndexOf(StringTable.StringTable.GetString(23006)) >= 0 Then noteText = StringTable.StringTable.GetString(23014)
         If reply.IndexOf(StringTable.StringTable.GetString(23020)) >= 0 Then flagText = StringTable.StringTable.GetString(23028)

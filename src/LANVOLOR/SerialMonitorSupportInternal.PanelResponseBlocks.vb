@@ -278,7 +278,7 @@ Partial Public Class SerialMonitorSupportInternal
         status = TrimUnwantedEdges(status)
 
         ' The state set here can be overridden below. The checks run in order and the last match
-        ' wins, so the check at 260 takes precedence over the one at 257.
+        ' wins, so the last marker check takes precedence over the one before it.
         If status.Equals(StringTable.StringTable.GetString(75500)) Then
             state = StringTable.StringTable.GetString(75506)
         Else

@@ -34,7 +34,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         ' ClassifyMessage sets the unit heading and column text first. The marker checks below
-        ' override it, and the check at 40 wins over 34 when both match.
+        ' override it, and the third check wins over the first when both match.
         ClassifyMessage(s, sTotalUnitHead, sTotalColumnsOut)
         If s.IndexOf(StringTable.StringTable.GetString(46788)) >= 0 Then
             sTotalColumnsOut = StringTable.StringTable.GetString(46798)
@@ -71,7 +71,7 @@ Partial Public Class SerialMonitorSupportInternal
         retstr = TrimUnwantedEdges(retstr)
         retstr = CollapseRepeats(retstr)
 
-        ' Cleanup already ran at 61 to 63, so text that cleaned down to nothing also falls through
+        ' Cleanup already ran just above, so text that cleaned down to nothing also falls through
         ' to this pair.
         If retstr.Equals("") Then
             Call TryExtractBetween(s, StringTable.StringTable.GetString(46958), StringTable.StringTable.GetString(46972), retstr)
@@ -81,8 +81,8 @@ Partial Public Class SerialMonitorSupportInternal
         retstr = TrimUnwantedEdges(retstr)
         retstr = CollapseRepeats(retstr)
 
-        ' These three fallbacks test the raw extraction, and cleanup waits until 85. A match that
-        ' later cleans down to empty still stops the search.
+        ' These three fallbacks test the raw extraction, and cleanup waits until after the last
+        ' of them. A match that later cleans down to empty still stops the search.
         If retstr.Equals("") Then
             Call TryExtractBetween(s, StringTable.StringTable.GetString(46978), StringTable.StringTable.GetString(46992), retstr)
         End If
@@ -225,7 +225,7 @@ Partial Public Class SerialMonitorSupportInternal
             Call TryExtractBetween(ss4, StringTable.StringTable.GetString(47710), StringTable.StringTable.GetString(47720), ss3)
         End If
 
-        ' These four paired removals run only on non-empty text. The removal at 209 runs either
+        ' These four paired removals run only on non-empty text. The pair after them runs either
         ' way.
         If Not ss3.Equals("") Then
             ss3 = ss3.Replace(StringTable.StringTable.GetString(47736), "").Replace(StringTable.StringTable.GetString(47742), "").Trim
@@ -247,8 +247,8 @@ Partial Public Class SerialMonitorSupportInternal
             Call TryExtractBetween(ss4, StringTable.StringTable.GetString(47898), StringTable.StringTable.GetString(47908), ss3)
         End If
 
-        ' The length check at 239 measures this joined text. A non-empty ss3 can therefore carry a
-        ' short ss1 past it.
+        ' The length check further down measures this joined text. A non-empty ss3 can therefore
+        ' carry a short ss1 past it.
         ss1 = ss1 + StringTable.StringTable.GetString(47932) + ss3
         ss1 = CollapseRepeats(ss1)
 

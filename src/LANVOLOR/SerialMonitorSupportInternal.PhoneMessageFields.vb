@@ -41,7 +41,7 @@ Partial Public Class SerialMonitorSupportInternal
         sStringIn = sStringIn.Replace(StringTable.HvPHXslaSw0(27632), "")
 
         ' ClassifyMessage supplies the defaults for sSt and sZp. The marker checks below overwrite
-        ' them, and the check at 48 runs last, so it wins over 39 and 43.
+        ' them, and the third check runs last, so it wins over the first two.
         ClassifyMessage(sStringIn, sSt, sZp)
 
         If sStringIn.IndexOf(StringTable.HvPHXslaSw0(27646)) >= 0 Or sStringIn.IndexOf(StringTable.HvPHXslaSw0(27656)) >= 0 Then
