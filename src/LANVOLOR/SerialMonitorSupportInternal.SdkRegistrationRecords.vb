@@ -83,7 +83,8 @@ Partial Public Class SerialMonitorSupportInternal
 
     End Function
 
-' Built from piece 38; this second body of the same name stays in the tree, out of the build.
+' Kept out of the build. A different method from BuildDetailedReport, which is in
+' SerialMonitorSupportInternal.ProductCommandReports.vb.
 #If False Then
     ''' <summary>
     ''' PCB
@@ -91,7 +92,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' P_SDK103＜検索＞
     ''' P_SDK108＜検索＞
     ''' </summary>
-    Private Function BuildDetailedReport(ByVal a As Integer, ByVal fldatV0 As String) As String
+    Private Function BuildDetailedSdkReport(ByVal a As Integer, ByVal fldatV0 As String) As String
         Dim rethenID1 As String = ""
 
         '
@@ -234,7 +235,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' "000" -> "00"
         '
         If (ParseIntegerOrZero(torokuName) = 0) Then
-            ' Here a name parsing to zero gives "00", unlike "02" in BuildDetailedReport.
+            ' Here a name parsing to zero gives "00", unlike "02" in BuildDetailedSdkReport.
             rethenID1 = "00"
         End If
 
