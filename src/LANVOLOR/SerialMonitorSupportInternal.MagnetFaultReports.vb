@@ -6,7 +6,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds the per-zone tagged report from one raw reply. Returns "No faults", an empty string
     ''' or "DEGASSING Requires Connection" early, and only the full path sets LastResult.
     ''' </summary>
-    Private Function ExtractStatusReport(ByVal MmmZone As Integer, ByVal RecData1 As String) As String
+    Private Function ExtractStatusReport(ByVal Zone As Integer, ByVal Reply As String) As String
         Dim i As Integer
         Dim LastFault As String
         Dim EndStr As String
@@ -27,10 +27,10 @@ Partial Public Class SerialMonitorSupportInternal
         RedundantFault = ""
         TempStr = ""
 
-        TryExtractBetween(RecData1, "+S_MAG_STATUS=", "!@!", TempStr)
+        TryExtractBetween(Reply, "+S_MAG_STATUS=", "!@!", TempStr)
         TempStr = CollapseRepeats(TempStr)
         If TempStr.Equals("") Then
-            TryExtractBetween(RecData1, "+MAG_STATUS=", "!@!", TempStr)
+            TryExtractBetween(Reply, "+MAG_STATUS=", "!@!", TempStr)
             TempStr = TempStr.Replace("DEGASSING Disabled", "")
         End If
         TempStr = CollapseRepeats(TempStr)
@@ -38,17 +38,17 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' This check runs before the connection check, so a zero fault code wins even when
         ' connected.
-        If RecData1.IndexOf("+FAULT_CODE=000") >= 0 Then
+        If Reply.IndexOf("+FAULT_CODE=000") >= 0 Then
             Return "No faults"
         End If
 
         ' The connection check and the RED Path message are skipped for replies holding the
         ' offline prompt.
-        If RecData1.IndexOf("OFFLINE Connect either") < 0 Then  'Dont do Fault from degass
+        If Reply.IndexOf("OFFLINE Connect either") < 0 Then  'Dont do Fault from degass
             If SerialMonitorSupport.BaeMinCheckConnected() = True Then
                 Return ""
             End If
-            If RecData1.IndexOf("RED Path") >= 0 Then
+            If Reply.IndexOf("RED Path") >= 0 Then
                 Return "DEGASSING Requires Connection"
             End If
         End If
@@ -56,13 +56,13 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' A "*UID" reply is an alarm, so the loop below searches for "Alarm=" instead of
         ' "FAULT_CODE=" and no redundant fault is read.
-        If RecData1.IndexOf("*UID") >= 0 Then
+        If Reply.IndexOf("*UID") >= 0 Then
             FaultCode = "Alarm"
             RedundantFault = ""
         Else
             FaultCode = "FAULT_CODE"
 
-            TryExtractBetween(RecData1, "+REDUNDANT_FAULT=", "!@!", RedundantFault)
+            TryExtractBetween(Reply, "+REDUNDANT_FAULT=", "!@!", RedundantFault)
             RedundantFault = RedundantFault.Trim
             LastPos = RedundantFault.IndexOf("*")
             ' The cut needs a "*" after index 0, so a leading "*" keeps the whole text.
@@ -72,16 +72,16 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         ' Decided on the raw reply, before CleanXmlText can change the markers.
-        If RecData1.IndexOf("+FAULT_") >= 0 Or RecData1.IndexOf("+S_FAULT_") >= 0 Then
+        If Reply.IndexOf("+FAULT_") >= 0 Or Reply.IndexOf("+S_FAULT_") >= 0 Then
             AdditionalInfo = "FAULTS"
         Else
             AdditionalInfo = "CODES"        'just show code
         End If
 
-        RecData1 = CleanXmlText(RecData1)
+        Reply = CleanXmlText(Reply)
 
 
-        LastFault = RecData1
+        LastFault = Reply
         EndStr = ""
         i = 1
         Do
@@ -149,9 +149,9 @@ Partial Public Class SerialMonitorSupportInternal
         FaultStr = FaultStr.Replace("\n", vbLf)
 
         EndStr = ""
-        TryExtractBetween(RecData1, "RECENT_FAULT=" + vbCr + vbLf, HEADER_TERMINATOR, EndStr)
+        TryExtractBetween(Reply, "RECENT_FAULT=" + vbCr + vbLf, HEADER_TERMINATOR, EndStr)
         If EndStr.Equals("") Then
-            TryExtractBetween(RecData1, "RECENT_FAULT=" + vbLf, HEADER_TERMINATOR, EndStr)
+            TryExtractBetween(Reply, "RECENT_FAULT=" + vbLf, HEADER_TERMINATOR, EndStr)
         End If
         EndStr = EndStr.Replace("=", "")
         EndStr = EndStr.Replace(vbLf, "")
@@ -165,7 +165,7 @@ Partial Public Class SerialMonitorSupportInternal
         FaultStr = FaultStr + vbCr + EndStr
         FaultStr = CollapseRepeats(FaultStr)
 
-        TryExtractBetween(RecData1, "RECENT_MAG=" + vbCr + vbLf, HEADER_TERMINATOR, MagStatus)
+        TryExtractBetween(Reply, "RECENT_MAG=" + vbCr + vbLf, HEADER_TERMINATOR, MagStatus)
         MagStatus = MagStatus.Replace("=", "")
         MagStatus = SanitizeResponse(MagStatus)
         MagStatus = TrimUnwantedEdges(MagStatus)
@@ -173,12 +173,12 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Status runs up to "MAG_STATUS" first. Failing that, it runs to HEADER_TERMINATOR, and if
         ' that gives more than 8 characters, to "END_HEADER".
-        TryExtractBetween(RecData1, "STATUS=" & vbCr & vbLf, "MAG_STATUS", StatusStr)
+        TryExtractBetween(Reply, "STATUS=" & vbCr & vbLf, "MAG_STATUS", StatusStr)
         If StatusStr.Equals("") Then
-            TryExtractBetween(RecData1, "STATUS=" & vbCr & vbLf, HEADER_TERMINATOR, StatusStr)
+            TryExtractBetween(Reply, "STATUS=" & vbCr & vbLf, HEADER_TERMINATOR, StatusStr)
             StatusStr = StatusStr.Replace("MAG_STATUS", "").Trim
             If StatusStr.Length > 8 Then
-                TryExtractBetween(RecData1, "STATUS=" & vbCr & vbLf, "END_HEADER", StatusStr)
+                TryExtractBetween(Reply, "STATUS=" & vbCr & vbLf, "END_HEADER", StatusStr)
                 StatusStr = StatusStr.Replace("MAG_STATUS", "").Trim
             End If
         End If
@@ -193,11 +193,11 @@ Partial Public Class SerialMonitorSupportInternal
 
         CodeStr = ""
         ' Tags carry the zone number, so zone 3 gives <FAULT_CODE_3>.
-        CodeStr = CodeStr & "<MESSAGE_TYPE_" & CStr(MmmZone) & ">" & FaultCode & "</MESSAGE_TYPE_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<S_MAG_STATUS_" & CStr(MmmZone) & ">" & MagStatus & "</S_MAG_STATUS_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<FAULT_CODE_" & CStr(MmmZone) & ">" & FaultStr & "</FAULT_CODE_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<STATUS_" & CStr(MmmZone) & ">" & StatusStr & "</STATUS_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<DETAILS_" & CStr(MmmZone) & ">" & AdditionalInfo & "</DETAILS_" & CStr(MmmZone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<MESSAGE_TYPE_" & CStr(Zone) & ">" & FaultCode & "</MESSAGE_TYPE_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<S_MAG_STATUS_" & CStr(Zone) & ">" & MagStatus & "</S_MAG_STATUS_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<FAULT_CODE_" & CStr(Zone) & ">" & FaultStr & "</FAULT_CODE_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<STATUS_" & CStr(Zone) & ">" & StatusStr & "</STATUS_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<DETAILS_" & CStr(Zone) & ">" & AdditionalInfo & "</DETAILS_" & CStr(Zone) & ">" & vbCr & vbLf
         CodeStr = CodeStr & vbCr & vbLf
         Monitoring.SessionState.LastResult = vbCr & vbLf & "# UIS Event 0x2504" & vbCr & vbLf & _
                                 "<event type=""9251"" status=""0x00000a"">" & vbCr & vbLf & _
@@ -214,10 +214,10 @@ Partial Public Class SerialMonitorSupportInternal
     ''' <summary>
     ''' Returns "No faults" without BEGIN_FAULT_DATA, and "EOM" whenever a later marker is missing.
     ''' </summary>
-    Private Function ExtractDeviceReport(ByVal MmmZone As Integer, ByVal RecData1 As String) As String
+    Private Function ExtractDeviceReport(ByVal Zone As Integer, ByVal Reply As String) As String
 
         Dim i As Integer
-        Dim HdrStr3 As String
+        Dim HeaderStr As String
         Dim FaultStr As String            'Returned fault string
         Dim StatusStr As String            'Returned status bits
         Dim CycleStr As String            'Returned cycle bits
@@ -228,38 +228,38 @@ Partial Public Class SerialMonitorSupportInternal
         CycleStr = ""
         StatusStr = ""
         FaultCode = ""
-        HdrStr3 = ""
+        HeaderStr = ""
 
         ' Start at the beginning of the fault string.
-        i = RecData1.IndexOf("BEGIN_FAULT_DATA")
+        i = Reply.IndexOf("BEGIN_FAULT_DATA")
         If i < 0 Then
             Return "No faults"
         End If
 
         'TRY TO GET CURRENT FAULTS
-        RecData1 = RecData1.Substring(i)
+        Reply = Reply.Substring(i)
 
         ' Verify that we have an end marker for fault data.
-        i = RecData1.IndexOf("END_FAULT_DATA")
+        i = Reply.IndexOf("END_FAULT_DATA")
         If i < 0 Then
             Return "EOM"
         End If
 
         'TRY TO GET RECENT FAULTS TOO
-        RecData1 = RecData1.Substring(0, i + "END_FAULT_DATA".Length)
+        Reply = Reply.Substring(0, i + "END_FAULT_DATA".Length)
 
         ' The reply was cut just after END_FAULT_DATA, so every search from here on looks only up
         ' to that marker.
-        TryExtractBetween(RecData1, "+FAULT_STATUS=", ";", StatusStr)
+        TryExtractBetween(Reply, "+FAULT_STATUS=", ";", StatusStr)
         StatusStr = SanitizeResponse(StatusStr)
         StatusStr = TrimUnwantedEdges(StatusStr)
         If StatusStr.Equals("") Then
-            TryExtractBetween(RecData1, "FAULT_STATUS=", ";", StatusStr)
+            TryExtractBetween(Reply, "FAULT_STATUS=", ";", StatusStr)
             StatusStr = SanitizeResponse(StatusStr)
             StatusStr = TrimUnwantedEdges(StatusStr)
         End If
         TempStatus = ""
-        TryExtractBetween(RecData1, "+TEMP_STATUS=", ";", TempStatus)
+        TryExtractBetween(Reply, "+TEMP_STATUS=", ";", TempStatus)
         TempStatus = SanitizeResponse(TempStatus)
         TempStatus = TrimUnwantedEdges(TempStatus)
 
@@ -270,53 +270,53 @@ Partial Public Class SerialMonitorSupportInternal
             FaultCode = "FAULT_CODE"
         End If
 
-        i = RecData1.IndexOf("NON_REDUNDANT_FAULTS=")
+        i = Reply.IndexOf("NON_REDUNDANT_FAULTS=")
         If i < 0 Then
             Return "EOM"
         End If
 
-        RecData1 = RecData1.Substring(i)
+        Reply = Reply.Substring(i)
 
         ' This matches inside the "NON_REDUNDANT_FAULTS=" the text now starts with, at index 4.
-        i = RecData1.IndexOf("REDUNDANT_FAULTS=")
+        i = Reply.IndexOf("REDUNDANT_FAULTS=")
         If i < 0 Then
             Return "EOM"
         End If
 
-        RecData1 = RecData1.Substring(i)
+        Reply = Reply.Substring(i)
 
-        i = RecData1.IndexOf("FAULT_CODES=")
+        i = Reply.IndexOf("FAULT_CODES=")
         If i < 0 Then
             Return "EOM"
         End If
 
         ' Skipping "FAU" stops the extract below from ending at this same marker. The prefixed
         ' header gives it a start at index 0.
-        RecData1 = RecData1.Substring(i + 3)
+        Reply = Reply.Substring(i + 3)
 
-        HdrStr3 = "FAULT_DATA::"
+        HeaderStr = "FAULT_DATA::"
 
-        TryExtractBetween(HdrStr3 & RecData1, HdrStr3, "FAULT_CODES=", CycleStr)
+        TryExtractBetween(HeaderStr & Reply, HeaderStr, "FAULT_CODES=", CycleStr)
         CycleStr = SanitizeResponse(CycleStr)
         CycleStr = CollapseRepeats(CycleStr)
         CycleStr = TrimResponsePrefix(CycleStr)
-        i = RecData1.IndexOf("SYSTEM_CONFIG=")
+        i = Reply.IndexOf("SYSTEM_CONFIG=")
         If i < 0 Then
             Return "EOM"
         End If
         ' Skipping "SYS" works the same way, so the fault text starts at "TEM_CONFIG=".
-        RecData1 = RecData1.Substring(i + 3)
+        Reply = Reply.Substring(i + 3)
 
-        TryExtractBetween(HdrStr3 & RecData1, HdrStr3, "END_FAULT_DATA", FaultStr)      'Returns the first one in the string
+        TryExtractBetween(HeaderStr & Reply, HeaderStr, "END_FAULT_DATA", FaultStr)      'Returns the first one in the string
         FaultStr = SanitizeResponse(FaultStr)
         FaultStr = TrimUnwantedEdges(FaultStr)
         FaultStr = CollapseRepeats(FaultStr)
 
         CodeStr = ""
-        CodeStr = CodeStr & "<MESSAGE_TYPE_" & CStr(MmmZone) & ">" & FaultCode & "</MESSAGE_TYPE_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<FAULT_CODE_" & CStr(MmmZone) & ">" & FaultStr & "</FAULT_CODE_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<CYCLE_" & CStr(MmmZone) & ">" & CycleStr & "</CYCLE_" & CStr(MmmZone) & ">" & vbCr & vbLf
-        CodeStr = CodeStr & "<STATUS_" & CStr(MmmZone) & ">" & StatusStr & "</STATUS_" & CStr(MmmZone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<MESSAGE_TYPE_" & CStr(Zone) & ">" & FaultCode & "</MESSAGE_TYPE_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<FAULT_CODE_" & CStr(Zone) & ">" & FaultStr & "</FAULT_CODE_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<CYCLE_" & CStr(Zone) & ">" & CycleStr & "</CYCLE_" & CStr(Zone) & ">" & vbCr & vbLf
+        CodeStr = CodeStr & "<STATUS_" & CStr(Zone) & ">" & StatusStr & "</STATUS_" & CStr(Zone) & ">" & vbCr & vbLf
         CodeStr = CodeStr & vbCr & vbLf
         Monitoring.SessionState.LastResult = vbCr & vbLf & "# LANVOLOR_INTERFACE" & vbCr & vbLf
 
