@@ -3,7 +3,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function ParseFullReport(ByVal Unit As Integer, ByVal line1 As String) As String
 
-        Dim j1 As Integer
+        Dim pos As Integer
         Dim TopTempString As String = ""
         Dim TemperatureSetPointEditString As String = ""
         Dim AirTempString As String = ""
@@ -11,10 +11,10 @@ Partial Public Class SerialMonitorSupportInternal
         Dim TempCompString As String = ""
         Dim TopTempPart As String = ""
 
-        Dim r3 As String = ""
-        Dim r4 As String = ""
+        Dim kindText As String = ""
+        Dim statusText As String = ""
 
-        j1 = 0
+        pos = 0
         Dim linedata() As String
 
         ' Each of these four markers short-circuits with a fixed reply before any parsing, so
@@ -31,14 +31,14 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The checks below run after ClassifyMessage, so when their markers are present they
         ' replace whatever it set.
-        ClassifyMessage(line1, r3, r4)
+        ClassifyMessage(line1, kindText, statusText)
 
-        ' A match on either marker sets r4 alone. The next check runs later, so it wins when both
-        ' marker sets are present.
-        If line1.IndexOf(StringTable.GetString(17832)) >= 0 Or line1.IndexOf(StringTable.GetString(17846)) >= 0 Then r4 = StringTable.GetString(17860)
+        ' A match on either marker sets statusText alone. The next check runs later, so it wins
+        ' when both marker sets are present.
+        If line1.IndexOf(StringTable.GetString(17832)) >= 0 Or line1.IndexOf(StringTable.GetString(17846)) >= 0 Then statusText = StringTable.GetString(17860)
         If line1.IndexOf(StringTable.GetString(17866)) >= 0 Then
-            r4 = StringTable.GetString(17886)
-            r3 = StringTable.GetString(17892)
+            statusText = StringTable.GetString(17886)
+            kindText = StringTable.GetString(17892)
         End If
 
         TryExtractBetween(line1, StringTable.GetString(17898), StringTable.GetString(17912), TempCompString)
@@ -60,9 +60,9 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' A match at index 0 is ignored. Only a marker found later in the string cuts the text
         ' from that point on.
-        j1 = TopTempString.IndexOf(StringTable.GetString(18020))
-        If 0 < j1 Then
-            TopTempPart = TopTempString.Substring(j1).Replace(StringTable.GetString(18036), "")
+        pos = TopTempString.IndexOf(StringTable.GetString(18020))
+        If 0 < pos Then
+            TopTempPart = TopTempString.Substring(pos).Replace(StringTable.GetString(18036), "")
             TopTempPart = CollapseRepeats(TopTempPart)
             ' The cut part is kept only if something is left after removing the marker and
             ' collapsing repeats. Otherwise the full text stays.
@@ -86,38 +86,38 @@ Partial Public Class SerialMonitorSupportInternal
         TemperatureSetPointEditString = TrimUnwantedEdges(TemperatureSetPointEditString)
         TemperatureSetPointEditString = CollapseRepeats(TemperatureSetPointEditString)
 
-        Dim s1 As String = ""
+        Dim report As String = ""
         ' Each block has eight slots: the report so far, a label, the unit, a separator, the
         ' value, a label, the unit again and a closing piece. Unit is an Integer stored in a
         ' String slot, so it appears as decimal text. For unit 3, both unit slots read "3".
         linedata = New String(7) {}
         ' Slot 0 carries the text built so far, so each block appends one field. Field order in
         ' the output follows block order.
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18158)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18176)
-        linedata(4) = r4
+        linedata(4) = statusText
         linedata(5) = StringTable.GetString(18182)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18202)
 
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18208)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18222)
-        linedata(4) = r3
+        linedata(4) = kindText
         linedata(5) = StringTable.GetString(18228)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18244)
 
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18250)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18262)
@@ -126,10 +126,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18282)
 
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18288)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18302)
@@ -138,10 +138,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18324)
 
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18330)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18346)
@@ -150,19 +150,19 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18370)
 
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
-        s1 += StringTable.GetString(18376)
+        report += StringTable.GetString(18376)
 
         ' LastResult is set only after the full report is built, never on the early returns above.
         Monitoring.SessionState.LastResult = StringTable.GetString(18448)
 
-        Return s1
+        Return report
     End Function
 
     Private Function ParseShortReport2(ByVal Unit As Integer, ByVal line1 As String) As String
 
-        Dim j1 As Integer
+        Dim pos As Integer
         Dim AmbientTempString As String = ""
         Dim SuctionString As String = ""
         Dim SetPointEditString As String = ""
@@ -170,14 +170,14 @@ Partial Public Class SerialMonitorSupportInternal
         Dim TopTempString As String = ""
         Dim DefrostStatusString As String = ""
         Dim TempCompString As String = ""
-        j1 = 0
+        pos = 0
 
         ' Without this marker the reply is treated as not a short report. A fixed answer is
         ' returned and LastResult stays unchanged.
-        j1 = line1.IndexOf(StringTable.GetString(18458))
-        If j1 < 0 Then Return StringTable.GetString(18472)
+        pos = line1.IndexOf(StringTable.GetString(18458))
+        If pos < 0 Then Return StringTable.GetString(18472)
         ' Parsing starts at the marker, so delimiters that occur before it are never matched.
-        line1 = line1.Substring(j1)
+        line1 = line1.Substring(pos)
 
         TryExtractBetween(line1, StringTable.GetString(18516), StringTable.GetString(18536), AmbientTempString)
         ' The fallback delimiter pair is used only when the first pair found nothing.
@@ -196,10 +196,10 @@ Partial Public Class SerialMonitorSupportInternal
         HotspotTempString = TrimUnwantedEdges(HotspotTempString)
         HotspotTempString = CollapseRepeats(HotspotTempString)
 
-        Dim s1 As String = ""
+        Dim report As String = ""
 
         Dim linedata(7) As String
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18618)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18630)
@@ -207,10 +207,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(18636)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18650)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18656)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18670)
@@ -218,10 +218,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(18676)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18692)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(18698)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(18714)
@@ -229,34 +229,34 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(18720)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(18738)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
-        s1 += StringTable.GetString(18744)
+        report += StringTable.GetString(18744)
 
         ' Set only on the success path, after the report text is complete.
         Monitoring.SessionState.LastResult = StringTable.GetString(18816)
 
-        Return s1
+        Return report
     End Function
 
     Private Function ParseAuxiliaryReport(ByVal Unit As Integer, ByVal line1 As String) As String
 
-        Dim j1 As Integer
+        Dim pos As Integer
         Dim TopTempString As String = ""
         Dim CoolStatusString As String = ""
         Dim SetPoint As String = ""
         Dim AuxTempString As String = ""
         Dim DefrostStatusString As String = ""
         Dim TempCompString As String = ""
-        j1 = 0
+        pos = 0
 
         ' Without this marker a fixed answer is returned and the rest is skipped, including the
         ' LastResult update.
-        j1 = line1.IndexOf(StringTable.GetString(18826))
-        If j1 < 0 Then Return StringTable.GetString(18838)
+        pos = line1.IndexOf(StringTable.GetString(18826))
+        If pos < 0 Then Return StringTable.GetString(18838)
         ' Text before the marker is dropped, so every search below sees only the reply from the
         ' marker on.
-        line1 = line1.Substring(j1)
+        line1 = line1.Substring(pos)
 
         TryExtractBetween(line1, StringTable.GetString(18882), StringTable.GetString(18894), SetPoint)
         SetPoint = SanitizeResponse(SetPoint)
@@ -289,19 +289,19 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Here a match at index 0 also counts and leaves an empty string. This differs from the
         ' index check in ParseFullReport.
-        j1 = AuxTempString.IndexOf(StringTable.GetString(19034))
+        pos = AuxTempString.IndexOf(StringTable.GetString(19034))
         ' Truncation happens before sanitizing, so the marker is searched for in the raw extracted
         ' text.
-        If j1 >= 0 Then AuxTempString = AuxTempString.Substring(0, j1)
+        If pos >= 0 Then AuxTempString = AuxTempString.Substring(0, pos)
 
         AuxTempString = SanitizeResponse(AuxTempString)
         AuxTempString = CollapseRepeats(AuxTempString)
         AuxTempString = TrimResponsePrefix(AuxTempString)
 
-        Dim s1 As String = ""
+        Dim report As String = ""
 
         Dim linedata(7) As String
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(19044)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(19062)
@@ -309,10 +309,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(19068)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(19088)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(19094)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(19106)
@@ -320,10 +320,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(19112)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(19126)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(19132)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(19146)
@@ -331,10 +331,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(19152)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(19168)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(19174)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(19190)
@@ -342,10 +342,10 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(19196)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(19214)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
         linedata = New String(7) {}
-        linedata(0) = s1
+        linedata(0) = report
         linedata(1) = StringTable.GetString(19220)
         linedata(2) = Unit
         linedata(3) = StringTable.GetString(19234)
@@ -353,14 +353,14 @@ Partial Public Class SerialMonitorSupportInternal
         linedata(5) = StringTable.GetString(19240)
         linedata(6) = Unit
         linedata(7) = StringTable.GetString(19256)
-        s1 = String.Concat(linedata)
+        report = String.Concat(linedata)
 
-        s1 += StringTable.GetString(19262)
+        report += StringTable.GetString(19262)
 
         ' LastResult is written only when this report completes, after the text is built.
         Monitoring.SessionState.LastResult = StringTable.GetString(19334)
 
-        Return s1
+        Return report
     End Function
 
 End Class
