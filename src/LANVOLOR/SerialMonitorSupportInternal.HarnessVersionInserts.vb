@@ -2,14 +2,14 @@ Namespace LANVOLOR
     Partial Public Class SerialMonitorSupportInternal
 
         Private Function ParseStatusBlock(ByVal node As Integer, ByVal reply As String) As String
-            Dim p1 As String = ""
-            Dim p2 As String = ""
+            Dim p_ver As String = ""
+            Dim p_sn As String = ""
             Dim p2_start As String = ""
             Dim p2_end As String = ""
-            Dim p3 As String = ""
+            Dim p_dt As String = ""
             Dim p3_start As String = ""
             Dim p3_end As String = ""
-            Dim r As String = ""
+            Dim p_time As String = ""
             Dim i As Integer = 0
             Dim n As Integer = 0
             Dim s As String = ""
@@ -19,36 +19,36 @@ Namespace LANVOLOR
             reply = reply.Substring(i)
 
             'версия:
-            TryExtractBetween(reply, "ID_Rev", " ", p1)
-            p1 = SanitizeResponse(p1)
-            p1 = TrimUnwantedEdges(p1)
-            p1 = CollapseRepeats(p1)
+            TryExtractBetween(reply, "ID_Rev", " ", p_ver)
+            p_ver = SanitizeResponse(p_ver)
+            p_ver = TrimUnwantedEdges(p_ver)
+            p_ver = CollapseRepeats(p_ver)
 
             'серийный номер:
-            TryExtractBetween(reply, "SN", " ", p2)
-            If p2.Equals("") Then TryExtractBetween(reply, "SN", ": ", p2)
+            TryExtractBetween(reply, "SN", " ", p_sn)
+            If p_sn.Equals("") Then TryExtractBetween(reply, "SN", ": ", p_sn)
 
-            p2 = SanitizeResponse(p2)
-            p2 = CollapseRepeats(p2)
-            p2 = TrimResponsePrefix(p2)
+            p_sn = SanitizeResponse(p_sn)
+            p_sn = CollapseRepeats(p_sn)
+            p_sn = TrimResponsePrefix(p_sn)
 
-            TryExtractBetween(reply, "DisassembleTime", " ", r)
-            r = SanitizeResponse(r)
-            r = CollapseRepeats(r)
-            If Not r.Equals("") Then
-                p2 = p2 & ";" & r
-                p2 = CollapseRepeats(p2)
+            TryExtractBetween(reply, "DisassembleTime", " ", p_time)
+            p_time = SanitizeResponse(p_time)
+            p_time = CollapseRepeats(p_time)
+            If Not p_time.Equals("") Then
+                p_sn = p_sn & ";" & p_time
+                p_sn = CollapseRepeats(p_sn)
             End If
 
-            TryExtractBetween(reply, "ID_DateCS", " ", p3)
-            If p3.IndexOf("20") >= 0 Then
-                p3 = p3.Substring(0, p3.IndexOf("20"))
-                p3 = SanitizeResponse(p3)
-                p3 = TrimUnwantedEdges(p3)
-                p3 = CollapseRepeats(p3)
+            TryExtractBetween(reply, "ID_DateCS", " ", p_dt)
+            If p_dt.IndexOf("20") >= 0 Then
+                p_dt = p_dt.Substring(0, p_dt.IndexOf("20"))
+                p_dt = SanitizeResponse(p_dt)
+                p_dt = TrimUnwantedEdges(p_dt)
+                p_dt = CollapseRepeats(p_dt)
             End If
 
-            If p3.Equals("") Then
+            If p_dt.Equals("") Then
                 Dim t As Integer = 0
                 i = reply.IndexOf("***010")
                 If i < 0 Then Return "00001"
@@ -81,22 +81,22 @@ Namespace LANVOLOR
                 Next n
 
                 If t <= 100 Then Return "00004"
-                p3 = t.ToString
+                p_dt = t.ToString
             End If
 
-            p3 = SanitizeResponse(p3)
-            p3 = TrimUnwantedEdges(p3)
-            p3 = CollapseRepeats(p3)
+            p_dt = SanitizeResponse(p_dt)
+            p_dt = TrimUnwantedEdges(p_dt)
+            p_dt = CollapseRepeats(p_dt)
             'само в БД текст:
-            Dim mol As String = ""
+            Dim sql As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p1.Replace("'", "''") & "',"
-            mol = mol & " '" & p2.Replace("'", "''") & "',"
-            mol = mol & " '" & p3.Replace("'", "''") & "' "
-            mol = mol & ") "
+            sql = sql & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
+            sql = sql & " '" & p_sn.Replace("'", "''") & "',"
+            sql = sql & " '" & p_dt.Replace("'", "''") & "' "
+            sql = sql & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
-            Return mol
+            Return sql
         End Function
 
         Private Function ParseDetailBlock(ByVal node As Integer, ByVal reply As String) As String
@@ -191,15 +191,15 @@ Namespace LANVOLOR
             p_s = TrimUnwantedEdges(p_s)
             p_s = CollapseRepeats(p_s)
             'само в БД текст:
-            Dim mol As String = ""
+            Dim sql As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
-            mol = mol & " '" & p_d.Replace("'", "''") & "',"
-            mol = mol & " '" & p_s.Replace("'", "''") & "' "
-            mol = mol & ") "
+            sql = sql & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
+            sql = sql & " '" & p_d.Replace("'", "''") & "',"
+            sql = sql & " '" & p_s.Replace("'", "''") & "' "
+            sql = sql & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
-            Return mol
+            Return sql
         End Function
 
         Private Function ParseCompactBlock(ByVal node As Integer, ByVal reply As String) As String
@@ -252,15 +252,15 @@ Namespace LANVOLOR
             p_s = TrimUnwantedEdges(p_s)
             p_s = CollapseRepeats(p_s)
             'само в БД текст:
-            Dim mol As String = ""
+            Dim sql As String = ""
 
-            mol = mol & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
-            mol = mol & " '" & p_d.Replace("'", "''") & "',"
-            mol = mol & " '" & p_s.Replace("'", "''") & "' "
-            mol = mol & ") "
+            sql = sql & "; insert into i_versions (harness_id, node, version, sn, dt) values (" & node & ", " & node & ",'" & p_ver.Replace("'", "''") & "',"
+            sql = sql & " '" & p_d.Replace("'", "''") & "',"
+            sql = sql & " '" & p_s.Replace("'", "''") & "' "
+            sql = sql & ") "
 
             Monitoring.SessionState.LastResult = "insert ver 27.0425 "
-            Return mol
+            Return sql
         End Function
 
     End Class
