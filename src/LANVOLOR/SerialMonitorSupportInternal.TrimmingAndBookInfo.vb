@@ -8,19 +8,19 @@ Imports System.Management
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function TrimResponsePrefix(e As String) As String
+    Private Function TrimResponsePrefix(text As String) As String
 
         ' Trimming first matters because the position limits below (6, 8, 10) count from the first
         ' non-blank character.
-        e = e.Trim
+        text = text.Trim
 
-        Dim index As Integer = e.IndexOf(StringTable.StringTable.GetString(31242))
+        Dim index As Integer = text.IndexOf(StringTable.StringTable.GetString(31242))
 
-        If index < 0 Then Return e
+        If index < 0 Then Return text
 
         ' The candidate is the text before the first marker, minus one fixed string. It must equal
         ' a listed value exactly, or nothing is cut here.
-        Dim icCandidate As String = e.Substring(0, index).Replace(StringTable.StringTable.GetString(31248), "")
+        Dim icCandidate As String = text.Substring(0, index).Replace(StringTable.StringTable.GetString(31248), "")
 
         ' Both case lists do the same thing: cut the text so it starts at the marker. Any other
         ' candidate leaves the text unchanged.
@@ -28,18 +28,18 @@ Partial Public Class SerialMonitorSupportInternal
 
             Case StringTable.StringTable.GetString(31254), StringTable.StringTable.GetString(31262), StringTable.StringTable.GetString(31270), StringTable.StringTable.GetString(31278), StringTable.StringTable.GetString(31286), StringTable.StringTable.GetString(31294), StringTable.StringTable.GetString(31302), StringTable.StringTable.GetString(31310), StringTable.StringTable.GetString(31318), StringTable.StringTable.GetString(31326), StringTable.StringTable.GetString(31334), StringTable.StringTable.GetString(31342), StringTable.StringTable.GetString(31350), StringTable.StringTable.GetString(31358), StringTable.StringTable.GetString(31366), StringTable.StringTable.GetString(31374)
 
-                e = e.Substring(index).Trim
+                text = text.Substring(index).Trim
 
             Case StringTable.StringTable.GetString(31382), StringTable.StringTable.GetString(31394), StringTable.StringTable.GetString(31406), StringTable.StringTable.GetString(31418), StringTable.StringTable.GetString(31430), StringTable.StringTable.GetString(31442), StringTable.StringTable.GetString(31454), StringTable.StringTable.GetString(31464), StringTable.StringTable.GetString(31474), StringTable.StringTable.GetString(31484), StringTable.StringTable.GetString(31494), StringTable.StringTable.GetString(31504), StringTable.StringTable.GetString(31514), StringTable.StringTable.GetString(31524), StringTable.StringTable.GetString(31534), StringTable.StringTable.GetString(31548), StringTable.StringTable.GetString(31562), StringTable.StringTable.GetString(31576), StringTable.StringTable.GetString(31590), StringTable.StringTable.GetString(31604), StringTable.StringTable.GetString(31614), StringTable.StringTable.GetString(31632), StringTable.StringTable.GetString(31642), StringTable.StringTable.GetString(31660), StringTable.StringTable.GetString(31674), StringTable.StringTable.GetString(31684), StringTable.StringTable.GetString(31698), StringTable.StringTable.GetString(31708)
 
-                e = e.Substring(index).Trim
+                text = text.Substring(index).Trim
 
         End Select
 
 
-        Dim indexQ1 As Integer = e.IndexOf(StringTable.StringTable.GetString(31718))
-        Dim indexQ2 As Integer = e.IndexOf(StringTable.StringTable.GetString(31726))
-        Dim indexColon As Integer = e.IndexOf(StringTable.StringTable.GetString(31734))
+        Dim indexQ1 As Integer = text.IndexOf(StringTable.StringTable.GetString(31718))
+        Dim indexQ2 As Integer = text.IndexOf(StringTable.StringTable.GetString(31726))
+        Dim indexColon As Integer = text.IndexOf(StringTable.StringTable.GetString(31734))
         ' A first marker at position 6 or later is ignored, so only one near the start counts.
         If indexQ1 >= 6 Then indexQ1 = -1
         ' A colon more than 5 characters past the second marker is ignored. For example, marker at
@@ -51,7 +51,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' CollapseRepeats.
         If indexQ1 < 0 And indexQ2 < 0 Then
             indexColon = -1
-            Return e
+            Return text
         End If
 
         ' A colon at or before the second marker becomes 0. That fails the "indexQ2 < indexColon"
@@ -60,53 +60,53 @@ Partial Public Class SerialMonitorSupportInternal
 
         If indexQ1 >= 0 And indexQ2 >= 0 And indexColon >= 0 And indexQ1 < indexQ2 And indexQ2 < indexColon Then
 
-            index = e.LastIndexOf(StringTable.StringTable.GetString(31742), indexColon)
-            If index < 0 Then Return e
+            index = text.LastIndexOf(StringTable.StringTable.GetString(31742), indexColon)
+            If index < 0 Then Return text
 
-            index = e.IndexOf(StringTable.StringTable.GetString(31748), indexQ2)
-            If index < 0 Or index > indexColon Then Return e
+            index = text.IndexOf(StringTable.StringTable.GetString(31748), indexQ2)
+            If index < 0 Or index > indexColon Then Return text
 
-            e = e.Substring(index).Trim
+            text = text.Substring(index).Trim
         ElseIf indexQ1 >= 0 And indexQ2 < 0 And indexColon >= 0 And indexQ1 < indexColon Then
 
             ' The colon style is chosen when any of three strings appears anywhere, or when the
             ' colon sits at position 10 or later.
-            Dim cln As Boolean = e.IndexOf(StringTable.StringTable.GetString(31754)) >= 0 Or e.IndexOf(StringTable.StringTable.GetString(31764)) >= 0 Or e.IndexOf(StringTable.StringTable.GetString(31772)) >= 0 Or indexColon >= 10
+            Dim colonStyle As Boolean = text.IndexOf(StringTable.StringTable.GetString(31754)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(31764)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(31772)) >= 0 Or indexColon >= 10
 
-            If cln Then
+            If colonStyle Then
 
-                index = e.IndexOf(StringTable.StringTable.GetString(31782), indexQ1)
-                If index < 0 Then Return e
+                index = text.IndexOf(StringTable.StringTable.GetString(31782), indexQ1)
+                If index < 0 Then Return text
 
-                e = e.Substring(index).Trim
+                text = text.Substring(index).Trim
             Else
 
-                index = e.LastIndexOf(StringTable.StringTable.GetString(31788), indexColon)
-                If index < 0 Then Return e
+                index = text.LastIndexOf(StringTable.StringTable.GetString(31788), indexColon)
+                If index < 0 Then Return text
 
-                e = e.Substring(index).Trim
+                text = text.Substring(index).Trim
             End If
 
         ElseIf indexQ1 < 0 And indexQ2 >= 0 And indexColon >= 0 And indexQ2 < indexColon Then
 
-            index = e.IndexOf(StringTable.StringTable.GetString(31794))
+            index = text.IndexOf(StringTable.StringTable.GetString(31794))
             ' This also returns when the string is absent (-1). It goes on only if the string
             ' first occurs at or after the second marker.
-            If index < indexQ2 Then Return e
+            If index < indexQ2 Then Return text
 
-            index = e.IndexOf(StringTable.StringTable.GetString(31800), indexQ2)
-            If index < 0 Then Return e
+            index = text.IndexOf(StringTable.StringTable.GetString(31800), indexQ2)
+            If index < 0 Then Return text
 
-            e = e.Substring(index).Trim
+            text = text.Substring(index).Trim
 
         ElseIf 0 < indexQ1 And indexQ1 < 8 And indexQ2 > 0 And indexQ1 < indexQ2 And indexQ2 < indexQ1 + 10 Then
-            e = e.Substring(indexQ2 + 1).Trim
+            text = text.Substring(indexQ2 + 1).Trim
         End If
 
-        e = RemoveMarkedSegments(e)
-        e = CollapseRepeats(e)
+        text = RemoveMarkedSegments(text)
+        text = CollapseRepeats(text)
 
-        Return e
+        Return text
 
     End Function
 
@@ -115,13 +115,13 @@ Partial Public Class SerialMonitorSupportInternal
     ''' range.
     ''' </summary>
     Private Function SafeSubstring(text As String, iStart As Integer, iLength As Integer) As String
-        Dim nowMx As String
+        Dim part As String
         Try
-            nowMx = text.Substring(iStart, iLength)
+            part = text.Substring(iStart, iLength)
         Catch ex As Exception
-            nowMx = ""
+            part = ""
         End Try
-        Return nowMx
+        Return part
     End Function
 
     Private Function RemoveMarkedSegments(ByVal str As String) As String
@@ -133,17 +133,17 @@ Partial Public Class SerialMonitorSupportInternal
         pagePatternCollection = pageRegex.Matches(str)
 
         Dim pageNumber As String
-        Dim nowMx As String
+        Dim textBefore As String
 
         ' Matches are found once, on the text as it was before any removal.
         For Each match As Match In pagePatternCollection
 
             pageNumber = match.Groups(1).Value
-            nowMx = SafeSubstring(str, 0, match.Index)
+            textBefore = SafeSubstring(str, 0, match.Index)
 
             ' A segment is removed only when its group 1 text already occurs earlier. Replace then
             ' removes every identical copy of the whole match.
-            If nowMx.Contains(pageNumber) Then
+            If textBefore.Contains(pageNumber) Then
 
                 str = str.Replace(match.Value, "")
             End If
@@ -161,7 +161,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Checks run in order and later hits overwrite earlier ones, so the last matching string
     ''' decides filterFromIndex and the publisher.
     ''' </summary>
-    Private Function BuildStatusMessage2(serialMonitorBookStatus As Integer, e As String) As String
+    Private Function BuildStatusMessage2(serialMonitorBookStatus As Integer, reply As String) As String
 
         Dim bookFirstSupTitle As String = ""
         Dim bookFirstSupAuthor As String = ""
@@ -171,7 +171,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim filterFromIndex As String = ""
 
-        If e.IndexOf(StringTable.StringTable.GetString(31848)) >= 0 Then
+        If reply.IndexOf(StringTable.StringTable.GetString(31848)) >= 0 Then
 
             filterFromIndex = StringTable.StringTable.GetString(31858)
 
@@ -179,7 +179,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
 
-        If e.IndexOf(StringTable.StringTable.GetString(31864)) >= 0 Then
+        If reply.IndexOf(StringTable.StringTable.GetString(31864)) >= 0 Then
 
             filterFromIndex = StringTable.StringTable.GetString(31876)
 
@@ -187,45 +187,45 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
 
-        If e.IndexOf(StringTable.StringTable.GetString(31882)) >= 0 Then
+        If reply.IndexOf(StringTable.StringTable.GetString(31882)) >= 0 Then
 
             bookFirstSupPublisher = StringTable.StringTable.GetString(31890)
 
         End If
 
-        If e.IndexOf(StringTable.StringTable.GetString(31896)) >= 0 Then
+        If reply.IndexOf(StringTable.StringTable.GetString(31896)) >= 0 Then
 
             bookFirstSupPublisher = StringTable.StringTable.GetString(31904)
 
         End If
 
-        If e.IndexOf(StringTable.StringTable.GetString(31910)) >= 0 Then
+        If reply.IndexOf(StringTable.StringTable.GetString(31910)) >= 0 Then
 
             bookFirstSupPublisher = StringTable.StringTable.GetString(31922)
 
         End If
 
-        TryExtractBetween(e, StringTable.StringTable.GetString(31928), StringTable.StringTable.GetString(31950), bookFirstSupISBNOrISSNOrISMNOrIPTC)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(31928), StringTable.StringTable.GetString(31950), bookFirstSupISBNOrISSNOrISMNOrIPTC)
 
         ' The second marker pair is tried only when the first pair left the value empty.
         If bookFirstSupISBNOrISSNOrISMNOrIPTC.Equals("") Then
 
-            TryExtractBetween(e, StringTable.StringTable.GetString(31974), StringTable.StringTable.GetString(31984), bookFirstSupISBNOrISSNOrISMNOrIPTC)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(31974), StringTable.StringTable.GetString(31984), bookFirstSupISBNOrISSNOrISMNOrIPTC)
 
         End If
 
         bookFirstSupISBNOrISSNOrISMNOrIPTC = SanitizeResponse(bookFirstSupISBNOrISSNOrISMNOrIPTC)
 
-        TryExtractBetween(e, StringTable.StringTable.GetString(31990), StringTable.StringTable.GetString(32014), bookFirstSupTitle)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(31990), StringTable.StringTable.GetString(32014), bookFirstSupTitle)
 
         If bookFirstSupTitle.Equals("") Then
 
-            TryExtractBetween(e, StringTable.StringTable.GetString(32034), StringTable.StringTable.GetString(32044), bookFirstSupTitle)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(32034), StringTable.StringTable.GetString(32044), bookFirstSupTitle)
 
             ' If the fallback title contains this string, a third marker pair is tried for the
             ' title.
             If bookFirstSupTitle.IndexOf(StringTable.StringTable.GetString(32052)) >= 0 Then
-                TryExtractBetween(e, StringTable.StringTable.GetString(32058), StringTable.StringTable.GetString(32068), bookFirstSupTitle)
+                TryExtractBetween(reply, StringTable.StringTable.GetString(32058), StringTable.StringTable.GetString(32068), bookFirstSupTitle)
             End If
 
         End If
@@ -236,11 +236,11 @@ Partial Public Class SerialMonitorSupportInternal
         ' The title gets CollapseRepeats here and, on most paths, again inside TrimResponsePrefix.
         bookFirstSupTitle = TrimResponsePrefix(bookFirstSupTitle)
 
-        TryExtractBetween(e, StringTable.StringTable.GetString(32074), StringTable.StringTable.GetString(32094), bookFirstSupAuthor)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(32074), StringTable.StringTable.GetString(32094), bookFirstSupAuthor)
 
         If bookFirstSupAuthor.Equals("") Then
 
-            TryExtractBetween(e, StringTable.StringTable.GetString(32100), StringTable.StringTable.GetString(32110), bookFirstSupAuthor)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(32100), StringTable.StringTable.GetString(32110), bookFirstSupAuthor)
 
         End If
 
@@ -248,7 +248,7 @@ Partial Public Class SerialMonitorSupportInternal
         bookFirstSupAuthor = TrimUnwantedEdges(bookFirstSupAuthor)
         bookFirstSupAuthor = CollapseRepeats(bookFirstSupAuthor)
 
-        TryExtractBetween(e, StringTable.StringTable.GetString(32116), StringTable.StringTable.GetString(32138), bookFirstSupOriginal)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(32116), StringTable.StringTable.GetString(32138), bookFirstSupOriginal)
 
         bookFirstSupOriginal = SanitizeResponse(bookFirstSupOriginal)
         bookFirstSupOriginal = TrimUnwantedEdges(bookFirstSupOriginal)
