@@ -5,9 +5,9 @@ Partial Public Class SerialMonitorSupportInternal
 
     ''' <summary>
     ''' Returns "neterror" as soon as an expected marker is missing; otherwise returns one table row
-    ''' whose element ids all end in e.
+    ''' whose element ids all end in entryNo.
     ''' </summary>
-    Private Function BuildDetailedRecord(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDetailedRecord(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim st As String = ""
         Dim s1 As String = ""
         Dim s2 As String = ""
@@ -23,11 +23,11 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Everything up to the first line break is dropped, using CR first and LF only when there
         ' is no CR.
-        ind = g.IndexOf(Chr(13))
+        ind = reply.IndexOf(Chr(13))
         If ind < 0 Then
 
 
-            ind = g.IndexOf(Chr(10))
+            ind = reply.IndexOf(Chr(10))
 
 
             If ind < 0 Then
@@ -36,16 +36,16 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
 
-        g = g.Substring(ind)
+        reply = reply.Substring(ind)
 
         ' All later searches run only on the text from " telnet" onward.
-        ind = g.IndexOf(" telnet")
+        ind = reply.IndexOf(" telnet")
         If ind < 0 Then
             Return "neterror"
         End If
-        g = g.Substring(ind)
+        reply = reply.Substring(ind)
 
-        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+        TryExtractBetween(reply, "software version:", Chr(13), rpacks)
 
         ' The first marker found wins, in this order: "Tapeout", "tapeout", then "Subver".
         ind = rpacks.IndexOf("Tapeout")
@@ -96,31 +96,31 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The second version part is the text after "OK: " (found after " Net") up to "Ok". The
         ' search is case-sensitive, so "OK" and "Ok" are different markers.
-        ind = g.IndexOf(" Net")
+        ind = reply.IndexOf(" Net")
 
         If ind < 0 Then
             Return "neterror"
         End If
 
-        g = g.Substring(ind + 1)
-        ind = g.IndexOf("OK: ")
+        reply = reply.Substring(ind + 1)
+        ind = reply.IndexOf("OK: ")
 
         If ind < 0 Then
             Return "neterror"
         End If
 
-        g = g.Substring(ind + 4)
+        reply = reply.Substring(ind + 4)
 
         ' Keeps the first-line version before vers is reused for the "OK" segment.
         s1 = vers
 
-        ind = g.IndexOf("Ok")
+        ind = reply.IndexOf("Ok")
 
         If ind < 0 Then
             Return "neterror"
         End If
 
-        vers = g.Substring(0, ind)
+        vers = reply.Substring(0, ind)
         vers = vers.Replace(Chr(13), "").Replace(Chr(10), "")
         vers = vers.Replace("> ", "").Replace("  ", " ").Trim
 
@@ -134,9 +134,9 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The project name ends at ")". When nothing is found that way, it is retried on collapsed
         ' text ending at "Ok".
-        TryExtractBetween(g, "Tapeout", ")", ate)
+        TryExtractBetween(reply, "Tapeout", ")", ate)
         If ate.Equals("") Then
-            g0 = CollapseRepeats(g)
+            g0 = CollapseRepeats(reply)
             TryExtractBetween(g0, "Tapeout", "Ok", ate)
             ate = SanitizeResponse(ate)
         End If
@@ -155,22 +155,22 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         ' "NOP Device" anywhere in the remaining text overrides the device type.
-        If g.IndexOf("NOP Device") >= 0 Then
+        If reply.IndexOf("NOP Device") >= 0 Then
             ado = "NOP Device"
         End If
 
         exflash = "N/A"
         ' Only the presence of the marker is checked; no flash value is parsed.
-        If g.IndexOf("Exflash: ") >= 0 Then
+        If reply.IndexOf("Exflash: ") >= 0 Then
             exflash = "YES"
         End If
 
-        ind = g.IndexOf("SID")
+        ind = reply.IndexOf("SID")
 
         If ind >= 0 Then
-            g = g.Substring(ind)
+            reply = reply.Substring(ind)
 
-            TryExtractBetween(g, "SID", Chr(13), sid)
+            TryExtractBetween(reply, "SID", Chr(13), sid)
 
             If Not sid.Equals("") Then
                 sid = SanitizeResponse(sid)
@@ -182,11 +182,11 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim stW As String = ""
 
-        stW = stW & "<tr id='rrrDevice" & e & "'><td data-title='Device Type'>" & ado & "</td><td data-title='Subver.' id='Subversion0" & e & "'>"
-        stW = stW & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Taq Ver.' id='Version0" & e & "'>"
-        stW = stW & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Project Name' id='ProjectName0" & e & "'>"
-        stW = stW & "<span id='ProjectNameText" & e & "'>" & ate & "</span></td><td data-title='M Exflash' id='Mexflash" & e & "'>"
-        stW = stW & "<span id='MexflashText" & e & "'>" & exflash & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+        stW = stW & "<tr id='rrrDevice" & entryNo & "'><td data-title='Device Type'>" & ado & "</td><td data-title='Subver.' id='Subversion0" & entryNo & "'>"
+        stW = stW & "<span id='SubversionText" & entryNo & "'>" & s2 & "</span></td><td data-title='Taq Ver.' id='Version0" & entryNo & "'>"
+        stW = stW & "<span id='VersionText" & entryNo & "'>" & vers & "</span></td><td data-title='Project Name' id='ProjectName0" & entryNo & "'>"
+        stW = stW & "<span id='ProjectNameText" & entryNo & "'>" & ate & "</span></td><td data-title='M Exflash' id='Mexflash" & entryNo & "'>"
+        stW = stW & "<span id='MexflashText" & entryNo & "'>" & exflash & "</span></td><td data-title='Action' id='Cellaction" & entryNo & "'>"
 
         ' Only this builder also closes the tbody.
         stW = stW & "</td></tr></tbody>"
@@ -201,7 +201,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' The version is the text before "Tapeout", and the subversion is the rest, with the flash and
     ''' chip flags stripped. The columns are in a different order from the detailed row.
     ''' </summary>
-    Private Function BuildSummaryRecord(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildSummaryRecord(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim st As String = ""
         Dim s1 As String = ""
         Dim s2 As String = ""
@@ -213,15 +213,15 @@ Partial Public Class SerialMonitorSupportInternal
         Dim g0 As String = ""
         Dim ind As Integer = 0
 
-        ind = g.IndexOf("Angie:")
+        ind = reply.IndexOf("Angie:")
 
         If ind < 0 Then
             Return "neterror"
         End If
 
-        g = g.Substring(ind)
+        reply = reply.Substring(ind)
 
-        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+        TryExtractBetween(reply, "software version:", Chr(13), rpacks)
 
         ind = rpacks.IndexOf("Tapeout")
 
@@ -243,7 +243,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The device number is the text between "Angie:" and "AGATE: ". A value of "N/A" marks the
         ' unit as "Angie Attic".
-        TryExtractBetween(g, "Angie:", "AGATE: ", ate)
+        TryExtractBetween(reply, "Angie:", "AGATE: ", ate)
 
         ate = SanitizeResponse(ate)
         ate = ate.Replace(Chr(13), "").Replace(Chr(10), "").Trim
@@ -255,10 +255,10 @@ Partial Public Class SerialMonitorSupportInternal
             ado = "Angie"
         End If
         st = ""
-        st = st & "<tr id='rrrDevice" & e & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & e & "'>"
-        st = st & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & e & "'>"
-        st = st & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & e & "'>"
-        st = st & "<span id='DeviceNoText" & e & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+        st = st & "<tr id='rrrDevice" & entryNo & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & entryNo & "'>"
+        st = st & "<span id='VersionText" & entryNo & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & entryNo & "'>"
+        st = st & "<span id='SubversionText" & entryNo & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & entryNo & "'>"
+        st = st & "<span id='DeviceNoText" & entryNo & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & entryNo & "'>"
         st = st & "</td></tr>"
 
         Monitoring.SessionState.LastResult = "Received SID"
@@ -270,7 +270,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Same as the summary row, but without anchoring at "Angie:". The device number here runs from
     ''' "AGATE:" to the next LF.
     ''' </summary>
-    Private Function BuildCompactRecord(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildCompactRecord(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim st As String = ""
         Dim s1 As String = ""
         Dim s2 As String = ""
@@ -282,7 +282,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim g0 As String = ""
         Dim ind As Integer = 0
 
-        TryExtractBetween(g, "software version:", Chr(13), rpacks)
+        TryExtractBetween(reply, "software version:", Chr(13), rpacks)
 
         ind = rpacks.IndexOf("Tapeout")
 
@@ -302,7 +302,7 @@ Partial Public Class SerialMonitorSupportInternal
         vers = SanitizeResponse(vers)
         vers = CollapseRepeats(vers).Trim
 
-        TryExtractBetween(g, "AGATE:", Chr(10), ate)
+        TryExtractBetween(reply, "AGATE:", Chr(10), ate)
 
         ate = SanitizeResponse(ate)
         ate = ate.Replace(Chr(13), "").Replace(Chr(10), "").Trim
@@ -314,10 +314,10 @@ Partial Public Class SerialMonitorSupportInternal
             ado = "Angie"
         End If
         st = ""
-        st = st & "<tr id='rrrDevice" & e & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & e & "'>"
-        st = st & "<span id='VersionText" & e & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & e & "'>"
-        st = st & "<span id='SubversionText" & e & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & e & "'>"
-        st = st & "<span id='DeviceNoText" & e & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & e & "'>"
+        st = st & "<tr id='rrrDevice" & entryNo & "'><td data-title='Project Name'>" & ado & "</td><td data-title='Taq Ver.' id='Version0" & entryNo & "'>"
+        st = st & "<span id='VersionText" & entryNo & "'>" & vers & "</span></td><td data-title='Subver.' id='Subversion0" & entryNo & "'>"
+        st = st & "<span id='SubversionText" & entryNo & "'>" & s2 & "</span></td><td data-title='Device #' id='DeviceNo" & entryNo & "'>"
+        st = st & "<span id='DeviceNoText" & entryNo & "'>" & ate & "</span></td><td data-title='Action' id='Cellaction" & entryNo & "'>"
         st = st & "</td></tr>"
 
         Monitoring.SessionState.LastResult = "Received SID"

@@ -1,10 +1,11 @@
 Namespace LANVOLOR
     Partial Public Class SerialMonitorSupportInternal
         ''' <summary>
-        ''' Builds the HTML report fragment for a GSM-style response. e is written into every row,
-        ''' and g is the raw response text. The session's last result is recorded before returning.
+        ''' Builds the HTML report fragment for a GSM-style response. entryNo is written into every
+        ''' row, and reply is the raw response text. The session's last result is recorded before
+        ''' returning.
         ''' </summary>
-        Private Function BuildSerialFrame(ByVal e As Integer, ByVal g As String) As String
+        Private Function BuildSerialFrame(ByVal entryNo As Integer, ByVal reply As String) As String
 
 
             Dim result As String = ""
@@ -20,20 +21,20 @@ Namespace LANVOLOR
             Dim sSignal As String = ""
             Dim gin As String = ""
 
-            Dim ss As String = g
+            Dim ss As String = reply
             Dim s0 As String = ""
             Dim s1 As String = ""
             Dim result1 As String = ""
 
             ' ClassifyMessage gives starting values for the error and signal text. The pattern
             ' checks below overwrite them.
-            Call ClassifyMessage(g, sError, sSignal)
+            Call ClassifyMessage(reply, sError, sSignal)
 
             'GSM Error
             '    |Signal -67dBm|xx|
             '|Fault **Status|Error|Vbatt=3982mV|STAT=UNDEF|SIM=READY|PIN=READY|FN=FULL|RX=0|TX=0|S=SIM302|V=3_1192B01SIM302M32|Res:6
             '|SMS Out Of Service
-            If (g.IndexOf("Fault **Status|Error") >= 0) Then
+            If (reply.IndexOf("Fault **Status|Error") >= 0) Then
                 sSignal = "Error"
                 sError = "Fault"
             End If
@@ -45,10 +46,10 @@ Namespace LANVOLOR
             ' |Cell=36cA976|Rscp=7|EcN0=52|MCC=310410|SYS=5200|SB=600|ns=0|
             '   |Fault ***ERROR<4:2|xx|
             '   |Battery Voltage Fail
-            TryExtractBetween(g, "|Cell=", "SB=", sStatus)
+            TryExtractBetween(reply, "|Cell=", "SB=", sStatus)
             ' Falls back to a match without the leading pipe when the cell field is the first
             ' thing on its line.
-            If (sStatus.Equals("")) Then TryExtractBetween(g, "Cell=", "SB=", sStatus)
+            If (sStatus.Equals("")) Then TryExtractBetween(reply, "Cell=", "SB=", sStatus)
             sStatus = sStatus.Replace("|", "")
             sStatus = SanitizeResponse(sStatus)
             ' Replace removes every "00" pair anywhere in the status, not only at the edges.
@@ -60,31 +61,31 @@ Namespace LANVOLOR
             If ParseIntegerOrZero(sStatus) = 0 Then sSignal = "Empty Response"
 
             ' The status was read from the full response above. Only the fault and search text
-            ' below use the part from "GSM Error" onward. A match at position 0 leaves g
+            ' below use the part from "GSM Error" onward. A match at position 0 leaves reply
             ' unchanged.
-            nPos = g.IndexOf("GSM Error")
-            If (0 < nPos) Then g = g.Substring(nPos)
+            nPos = reply.IndexOf("GSM Error")
+            If (0 < nPos) Then reply = reply.Substring(nPos)
 
             'example: |Fault| Cell=323aF61|Rscp=4|EcN0=69|MCC=222010|SYS=2000|SB=890|ns=1|
             '  Fault |Cell=323aF61|Rscp=4|EcN0=69|MCC=222010|SYS=2000|SB=890|ns=1|
-            TryExtractBetween(g, "Fault", "Cell=", sFault)
+            TryExtractBetween(reply, "Fault", "Cell=", sFault)
             sFault = sFault.Replace("|", "").Replace("disconnected", "").Trim()
             sFault = SanitizeResponse(sFault)
             sFault = CollapseRepeats(sFault).Trim()
             sFault = TrimResponsePrefix(sFault).Trim()
             sFault = CollapseRepeats(sFault)
 
-            TryExtractBetween(g, "Error |", "Fault", srch)
+            TryExtractBetween(reply, "Error |", "Fault", srch)
             srch = SanitizeResponse(srch)
             srch = CollapseRepeats(srch)
             srch = TrimUnwantedEdges(srch)
 
             result = ""
-            result = result & StringTable.GetString(125560) & e & StringTable.GetString(125578) & sSignal & StringTable.GetString(125584) & e & StringTable.GetString(125604)
-            result = result & StringTable.GetString(125610) & e & StringTable.GetString(125622) & srch & StringTable.GetString(125628) & e & StringTable.GetString(125642)
-            result = result & StringTable.GetString(125648) & e & StringTable.GetString(125662) & sFault & StringTable.GetString(125668) & e & StringTable.GetString(125684)
-            result = result & StringTable.GetString(125690) & e & StringTable.GetString(125706) & sStatus & StringTable.GetString(125712) & e & StringTable.GetString(125730)
-            result = result & StringTable.GetString(125736) & e & StringTable.GetString(125750) & sError & StringTable.GetString(125756) & e & StringTable.GetString(125772)
+            result = result & StringTable.GetString(125560) & entryNo & StringTable.GetString(125578) & sSignal & StringTable.GetString(125584) & entryNo & StringTable.GetString(125604)
+            result = result & StringTable.GetString(125610) & entryNo & StringTable.GetString(125622) & srch & StringTable.GetString(125628) & entryNo & StringTable.GetString(125642)
+            result = result & StringTable.GetString(125648) & entryNo & StringTable.GetString(125662) & sFault & StringTable.GetString(125668) & entryNo & StringTable.GetString(125684)
+            result = result & StringTable.GetString(125690) & entryNo & StringTable.GetString(125706) & sStatus & StringTable.GetString(125712) & entryNo & StringTable.GetString(125730)
+            result = result & StringTable.GetString(125736) & entryNo & StringTable.GetString(125750) & sError & StringTable.GetString(125756) & entryNo & StringTable.GetString(125772)
             result &= StringTable.GetString(125778)
 
             ' Records the outcome for the session whatever was parsed, including an empty
@@ -96,9 +97,9 @@ Namespace LANVOLOR
 
         ''' <summary>
         ''' Builds the HTML report fragment for a multi-technology response. Radio type, modem
-        ''' version, fault text, cell status and error state each get a row keyed by e.
+        ''' version, fault text, cell status and error state each get a row keyed by entryNo.
         ''' </summary>
-        Private Function BuildSerialPacket(ByVal e As Integer, ByVal g As String) As String
+        Private Function BuildSerialPacket(ByVal entryNo As Integer, ByVal reply As String) As String
 
 
             Dim result As String = ""
@@ -117,48 +118,48 @@ Namespace LANVOLOR
             Dim sModemVersion As String = ""
             Dim sInjectTech As String = ""
 
-            Dim ss As String = g
+            Dim ss As String = reply
             Dim s0 As String = ""
             Dim s1 As String = ""
 
             sInjectTech = "LTE"
             ' The checks below run in order, so the last matching marker decides the signal. A
             ' response naming both LTE and WCDMA reports WCDMA.
-            Call ClassifyMessage(g, sError, sSignal)
+            Call ClassifyMessage(reply, sError, sSignal)
 
-            If (g.IndexOf("|LTE@") >= 0) Then
+            If (reply.IndexOf("|LTE@") >= 0) Then
                 sSignal = "LTE"
                 sError = "Fault"
             End If
 
-            If (g.IndexOf("Error GSM|") >= 0) Then
+            If (reply.IndexOf("Error GSM|") >= 0) Then
                 sSignal = "GSM"
                 sError = "Error"
             End If
 
             ' GPRS sets only the signal, so the error text from earlier checks or from
             ' ClassifyMessage stays as it is.
-            If (g.IndexOf("Error GPRS|") >= 0) Then sSignal = "GPRS"
+            If (reply.IndexOf("Error GPRS|") >= 0) Then sSignal = "GPRS"
 
-            If (g.IndexOf("|EDGE@") >= 0) Then
+            If (reply.IndexOf("|EDGE@") >= 0) Then
                 sSignal = "EDGE"
                 sError = "Fault"
             End If
 
-            If (g.IndexOf("|WCDMA@") >= 0) Then
+            If (reply.IndexOf("|WCDMA@") >= 0) Then
                 sSignal = "WCDMA"
                 sError = "Fault"
             End If
 
-            TryExtractBetween(g, "Fault ***LTE>4:1", "|Cell=", sLteFault)
+            TryExtractBetween(reply, "Fault ***LTE>4:1", "|Cell=", sLteFault)
             If (sLteFault.Equals("")) Then
-                TryExtractBetween(g, "Fault *LTE:", "|Cell=", sLteFault)
+                TryExtractBetween(reply, "Fault *LTE:", "|Cell=", sLteFault)
                 ' Only the fallback match has its pipes stripped here.
                 sLteFault = sLteFault.Replace("|", "").Trim()
             End If
-            TryExtractBetween(g, StringTable.GetString(126068), StringTable.GetString(126084), sAltFault)
+            TryExtractBetween(reply, StringTable.GetString(126068), StringTable.GetString(126084), sAltFault)
             If (sAltFault.Equals("")) Then
-                TryExtractBetween(g, StringTable.GetString(126096), StringTable.GetString(126108), sAltFault)
+                TryExtractBetween(reply, StringTable.GetString(126096), StringTable.GetString(126108), sAltFault)
                 sAltFault = sAltFault.Replace(StringTable.GetString(126114), "").Trim()
             End If
             sAltFault = sAltFault.Replace(StringTable.GetString(126120), "").Replace(StringTable.GetString(126126), "").Trim()
@@ -175,9 +176,9 @@ Namespace LANVOLOR
             sFault = TrimResponsePrefix(sFault).Trim()
             sFault = CollapseRepeats(sFault)
 
-            TryExtractBetween(g, "|Cell=", "SB=", sStatus)
-            If (sStatus.Equals("")) Then TryExtractBetween(g, "Cell=", "SB=", sStatus)
-            TryExtractBetween(g, StringTable.GetString(126192), StringTable.GetString(126204), sDetail)
+            TryExtractBetween(reply, "|Cell=", "SB=", sStatus)
+            If (sStatus.Equals("")) Then TryExtractBetween(reply, "Cell=", "SB=", sStatus)
+            TryExtractBetween(reply, StringTable.GetString(126192), StringTable.GetString(126204), sDetail)
             sStatus = sStatus.Replace("|", "")
             sStatus = SanitizeResponse(sStatus)
             sStatus = TrimUnwantedEdges(sStatus).Replace("00", "")
@@ -187,14 +188,14 @@ Namespace LANVOLOR
             ' found above.
             If ParseIntegerOrZero(sStatus) = 0 Then sSignal = "GSM"
 
-            TryExtractBetween(g, "ME Version >Rigado:", "|", sModemVersion)
+            TryExtractBetween(reply, "ME Version >Rigado:", "|", sModemVersion)
             sModemVersion = SanitizeResponse(sModemVersion)
             sModemVersion = CollapseRepeats(sModemVersion)
             sModemVersion = TrimUnwantedEdges(sModemVersion)
 
-            TryExtractBetween(g, "L)>4:", ">Rigado", sFullFault)
+            TryExtractBetween(reply, "L)>4:", ">Rigado", sFullFault)
             ' Falls back to a shorter prefix when the longer one is not present.
-            If (sFullFault.Equals("")) Then TryExtractBetween(g, ")>4:", ">Rigado:", sFullFault)
+            If (sFullFault.Equals("")) Then TryExtractBetween(reply, ")>4:", ">Rigado:", sFullFault)
             sFullFault = SanitizeResponse(sFullFault)
             sFullFault = CollapseRepeats(sFullFault)
             nPos = sFullFault.IndexOf(StringTable.GetString(126294))
@@ -209,11 +210,11 @@ Namespace LANVOLOR
             End If
 
             result = ""
-            result = result & StringTable.GetString(126322) & e & StringTable.GetString(126340) & sSignal & StringTable.GetString(126346) & e & StringTable.GetString(126366)
-            result = result & StringTable.GetString(126372) & e & StringTable.GetString(126384) & sModemVersion & StringTable.GetString(126390) & e & StringTable.GetString(126404)
-            result = result & StringTable.GetString(126410) & e & StringTable.GetString(126424) & sFault & StringTable.GetString(126430) & e & StringTable.GetString(126446)
-            result = result & StringTable.GetString(126452) & e & StringTable.GetString(126468) & sStatus & StringTable.GetString(126474) & e & StringTable.GetString(126492)
-            result = result & StringTable.GetString(126498) & e & StringTable.GetString(126512) & sError & StringTable.GetString(126518) & e & StringTable.GetString(126534)
+            result = result & StringTable.GetString(126322) & entryNo & StringTable.GetString(126340) & sSignal & StringTable.GetString(126346) & entryNo & StringTable.GetString(126366)
+            result = result & StringTable.GetString(126372) & entryNo & StringTable.GetString(126384) & sModemVersion & StringTable.GetString(126390) & entryNo & StringTable.GetString(126404)
+            result = result & StringTable.GetString(126410) & entryNo & StringTable.GetString(126424) & sFault & StringTable.GetString(126430) & entryNo & StringTable.GetString(126446)
+            result = result & StringTable.GetString(126452) & entryNo & StringTable.GetString(126468) & sStatus & StringTable.GetString(126474) & entryNo & StringTable.GetString(126492)
+            result = result & StringTable.GetString(126498) & entryNo & StringTable.GetString(126512) & sError & StringTable.GetString(126518) & entryNo & StringTable.GetString(126534)
             result &= StringTable.GetString(126540)
 
             ' Records the outcome for the session on every call.

@@ -5,7 +5,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Returns a fixed text when the start marker is missing; otherwise builds the detailed report
     ''' and records it as the last result.
     ''' </summary>
-    Private Function BuildDetailedStatus(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDetailedStatus(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim strTx As String = ""
         Dim str1 As String = ""
@@ -14,34 +14,34 @@ Partial Public Class SerialMonitorSupportInternal
         Dim strT As String = ""
         Dim index7 As Integer = 0
 
-        index7 = g.IndexOf(ChrW(12012))
+        index7 = reply.IndexOf(ChrW(12012))
         If index7 < 0 Then Return ChrW(12028)
         ' Later searches only see text from the marker onward, so delimiters before it are
         ' ignored.
-        g = g.Substring(index7)
-        TryExtractBetween(g, ChrW(12060), ChrW(12076), strTx)
+        reply = reply.Substring(index7)
+        TryExtractBetween(reply, ChrW(12060), ChrW(12076), strTx)
         strTx = SanitizeResponse(strTx)
         strTx = TrimUnwantedEdges(strTx)
         strTx = CollapseRepeats(strTx)
 
-        TryExtractBetween(g, ChrW(12092), ChrW(12108), str1)
+        TryExtractBetween(reply, ChrW(12092), ChrW(12108), str1)
         ' The second delimiter pair is tried only when the first pair leaves the field empty.
-        If str1.Equals("") Then TryExtractBetween(g, ChrW(12134), ChrW(12152), str1)
+        If str1.Equals("") Then TryExtractBetween(reply, ChrW(12134), ChrW(12152), str1)
         str1 = SanitizeResponse(str1)
         str1 = CollapseRepeats(str1)
         str1 = TrimResponsePrefix(str1)
 
-        TryExtractBetween(g, ChrW(12182), ChrW(12196), str2)
-        If str2.Equals("") Then TryExtractBetween(g, ChrW(12200), ChrW(12222), str2)
+        TryExtractBetween(reply, ChrW(12182), ChrW(12196), str2)
+        If str2.Equals("") Then TryExtractBetween(reply, ChrW(12200), ChrW(12222), str2)
         str2 = SanitizeResponse(str2)
         str2 = TrimUnwantedEdges(str2)
         str2 = CollapseRepeats(str2).Trim()
         If str2.Equals(ChrW(12238)) Then str3 = ChrW(12244) Else str3 = ChrW(12250)
 
         strT = ""
-        strT = strT & ChrW(12340) & e & ChrW(12346) & strTx & ChrW(12352) & e & ChrW(12358)
-        strT = strT & ChrW(12364) & e & ChrW(12372) & str1 & ChrW(12380) & e & ChrW(12398)
-        strT = strT & ChrW(12404) & e & ChrW(12408) & str2 & ChrW(12414) & e & ChrW(12418)
+        strT = strT & ChrW(12340) & entryNo & ChrW(12346) & strTx & ChrW(12352) & entryNo & ChrW(12358)
+        strT = strT & ChrW(12364) & entryNo & ChrW(12372) & str1 & ChrW(12380) & entryNo & ChrW(12398)
+        strT = strT & ChrW(12404) & entryNo & ChrW(12408) & str2 & ChrW(12414) & entryNo & ChrW(12418)
         strT = strT & ChrW(12420)
         ' Set only after the report is built, so the early return above keeps the previous value.
         Monitoring.SessionState.LastResult = ChrW(12466)
@@ -52,7 +52,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' <summary>
     ''' Returns a fixed text when neither transmit nor time data is found.
     ''' </summary>
-    Private Function BuildSummaryStatus(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildSummaryStatus(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim timing As String = ""
         Dim status As String = ""
         Dim strTx As String = ""
@@ -62,7 +62,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim strS As String = ""
         Dim strT As String = ""
 
-        strS = g
+        strS = reply
         If (strS.IndexOf(ChrW(12478)) >= 0) Then
             status = ChrW(12486)
         ElseIf (strS.IndexOf(ChrW(12492)) >= 0) Then
@@ -95,7 +95,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         ' From here on, searches run on the input with repeats collapsed, not the raw input used
         ' above.
-        strS = CollapseRepeats(g)
+        strS = CollapseRepeats(reply)
         ' Segment extraction is a fallback used only when the delimited time produced nothing.
         If time.Equals("") Then
             If (strS.IndexOf(ChrW(12714)) >= 0) Or (strS.IndexOf(ChrW(12722)) >= 0) Then
@@ -140,11 +140,11 @@ Partial Public Class SerialMonitorSupportInternal
             Return result
         End If
         strT = ""
-        strT = result & ChrW(12964) & e & ChrW(12970) & timing & ChrW(12976) & e & ChrW(12982)
-        strT = strT & ChrW(12988) & e & ChrW(12994) & strTx & ChrW(13000) & e & ChrW(13006)
-        strT = strT & ChrW(13012) & e & ChrW(13018) & time & ChrW(13024) & e & ChrW(13030)
-        strT = strT & ChrW(13036) & e & ChrW(13042) & str & ChrW(13048) & e & ChrW(13054)
-        strT = strT & ChrW(13060) & e & ChrW(13066) & status & ChrW(13072) & e & ChrW(13078)
+        strT = result & ChrW(12964) & entryNo & ChrW(12970) & timing & ChrW(12976) & entryNo & ChrW(12982)
+        strT = strT & ChrW(12988) & entryNo & ChrW(12994) & strTx & ChrW(13000) & entryNo & ChrW(13006)
+        strT = strT & ChrW(13012) & entryNo & ChrW(13018) & time & ChrW(13024) & entryNo & ChrW(13030)
+        strT = strT & ChrW(13036) & entryNo & ChrW(13042) & str & ChrW(13048) & entryNo & ChrW(13054)
+        strT = strT & ChrW(13060) & entryNo & ChrW(13066) & status & ChrW(13072) & entryNo & ChrW(13078)
         strT = strT & ChrW(13084)
         Monitoring.SessionState.LastResult = ChrW(13122)
         Return strT
@@ -155,7 +155,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Returns a fixed text only when both transmit and the first field are empty; an empty time
     ''' still produces a report.
     ''' </summary>
-    Private Function BuildShortStatus(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildShortStatus(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim timing As String = ""
         Dim status As String = ""
         Dim strTx As String = ""
@@ -165,7 +165,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim strS As String = ""
         Dim strT As String = ""
 
-        strS = CollapseRepeats(g)
+        strS = CollapseRepeats(reply)
         If (strS.IndexOf(ChrW(13132)) >= 0) Or (strS.IndexOf(ChrW(13140)) >= 0) Then
             str = ExtractSegment(strS, ChrW(13150))
         End If
@@ -200,9 +200,9 @@ Partial Public Class SerialMonitorSupportInternal
             Return result
         End If
         strT = ""
-        strT = result & ChrW(13382) & e & ChrW(13388) & strTx & ChrW(13394) & e & ChrW(13400)
-        strT = strT & ChrW(13406) & e & ChrW(13412) & str & ChrW(13416) & e & ChrW(13422)
-        strT = strT & ChrW(13428) & e & ChrW(13434) & time & ChrW(13438) & e & ChrW(13444)
+        strT = result & ChrW(13382) & entryNo & ChrW(13388) & strTx & ChrW(13394) & entryNo & ChrW(13400)
+        strT = strT & ChrW(13406) & entryNo & ChrW(13412) & str & ChrW(13416) & entryNo & ChrW(13422)
+        strT = strT & ChrW(13428) & entryNo & ChrW(13434) & time & ChrW(13438) & entryNo & ChrW(13444)
         strT = strT & ChrW(13450)
         Monitoring.SessionState.LastResult = ChrW(13506)
         Return strT
