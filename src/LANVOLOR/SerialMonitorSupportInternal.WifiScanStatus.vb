@@ -12,11 +12,11 @@ Partial Public Class SerialMonitorSupportInternal
 
 #Region "1540R2"
     ''' <summary>
-    ''' Builds one numbered status block from the scan text y. x goes into every opening and closing
+    ''' Builds one numbered status block from scanText. entryNo goes into every opening and closing
     ''' tag so several blocks can share one report. A full block is always returned, with empty
     ''' fields where nothing matched, and the last-parse outcome is always recorded.
     ''' </summary>
-    Private Function BuildPrimaryStatus(ByVal x As Integer, ByVal y As String) As String
+    Private Function BuildPrimaryStatus(ByVal entryNo As Integer, ByVal scanText As String) As String
         Dim LOCrssi As String = ""
         Dim LOCssid As String = ""
         Dim LOCAPinfo As String = ""
@@ -29,60 +29,60 @@ Partial Public Class SerialMonitorSupportInternal
         Dim i As Integer = 0
         Dim LOCresult As String
 
-        ' This If/ElseIf/Else always sets a starting operation mode. The single checks further
-        ' down may then replace it, and the last marker found in y wins. Reordering those checks
-        ' changes the reported mode when y holds several markers.
-        If y.IndexOf(StringTable.StringTable.GetString(115536)) >= 0 Then
+        ' This If/ElseIf/Else always sets a starting operation mode. The single checks further down
+        ' may then replace it, and the last marker found in scanText wins. Reordering those checks
+        ' changes the reported mode when scanText holds several markers.
+        If scanText.IndexOf(StringTable.StringTable.GetString(115536)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115544)
-        ElseIf y.IndexOf(StringTable.StringTable.GetString(115550)) >= 0 Then
+        ElseIf scanText.IndexOf(StringTable.StringTable.GetString(115550)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115558)
         Else
             LOCoperation = StringTable.StringTable.GetString(115564)
         End If
 
-        If y.IndexOf(StringTable.StringTable.GetString(115570)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115570)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115578)
         End If
         ' Every path through this If/Else assigns the encryption. Only the checks after it can
         ' change the value, and among them the last match wins.
-        If y.IndexOf(StringTable.StringTable.GetString(115584)) >= 0 Or y.IndexOf(StringTable.StringTable.GetString(115592)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115584)) >= 0 Or scanText.IndexOf(StringTable.StringTable.GetString(115592)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115600)
         Else
             LOCencryption = StringTable.StringTable.GetString(115606)
         End If
         ' Operation-mode override: it replaces whatever the checks above chose whenever its marker
         ' is present.
-        If y.IndexOf(StringTable.StringTable.GetString(115612)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115612)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115624)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115630)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115630)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115640)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115646)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115646)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115658)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115664)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115664)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115676)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115682)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115682)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115696)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115702)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115702)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115716)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115722)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115722)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(115734)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115740)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115740)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115750)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(115756)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(115756)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(115780)
         End If
 
         ' The replacements run on the extracted text before SanitizeResponse, so they see the
         ' characters as the device sent them.
-        TryExtractBetween(y, StringTable.StringTable.GetString(115786), StringTable.StringTable.GetString(115802), LOCssid)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(115786), StringTable.StringTable.GetString(115802), LOCssid)
         LOCssid = LOCssid.Replace(StringTable.StringTable.GetString(115818), StringTable.StringTable.GetString(115824)).Replace(StringTable.StringTable.GetString(115830), StringTable.StringTable.GetString(115836))
         LOCssid = SanitizeResponse(LOCssid)
         LOCssid = CollapseRepeats(LOCssid).Trim()
@@ -90,7 +90,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The signal text has one marker removed before it is sanitized, collapsed and
         ' edge-trimmed.
-        TryExtractBetween(y, StringTable.StringTable.GetString(115842), StringTable.StringTable.GetString(115856), LOCrssi)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(115842), StringTable.StringTable.GetString(115856), LOCrssi)
         LOCrssi = LOCrssi.Replace(StringTable.StringTable.GetString(115862), "")
         LOCrssi = SanitizeResponse(LOCrssi)
         LOCrssi = CollapseRepeats(LOCrssi)
@@ -98,18 +98,18 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' A second marker pair is tried only when the first yields an empty string, so the first
         ' pair takes priority when both are present.
-        TryExtractBetween(y, StringTable.StringTable.GetString(115878), StringTable.StringTable.GetString(115894), LOCAPinfo)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(115878), StringTable.StringTable.GetString(115894), LOCAPinfo)
         If LOCAPinfo.Equals("") Then
-            TryExtractBetween(y, StringTable.StringTable.GetString(115900), StringTable.StringTable.GetString(115916), LOCAPinfo)
+            TryExtractBetween(scanText, StringTable.StringTable.GetString(115900), StringTable.StringTable.GetString(115916), LOCAPinfo)
         End If
         LOCAPinfo = SanitizeResponse(LOCAPinfo)
         LOCAPinfo = TrimUnwantedEdges(LOCAPinfo).Replace(StringTable.StringTable.GetString(115922), "")
         LOCAPinfo = CollapseRepeats(LOCAPinfo).Trim()
 
         ' The mode uses the same two-pair fallback as the access point info.
-        TryExtractBetween(y, StringTable.StringTable.GetString(115928), StringTable.StringTable.GetString(115944), LOCmode)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(115928), StringTable.StringTable.GetString(115944), LOCmode)
         If LOCmode.Equals("") Then
-            TryExtractBetween(y, StringTable.StringTable.GetString(115960), StringTable.StringTable.GetString(115972), LOCmode)
+            TryExtractBetween(scanText, StringTable.StringTable.GetString(115960), StringTable.StringTable.GetString(115972), LOCmode)
         End If
         LOCmode = LOCmode.Replace(StringTable.StringTable.GetString(115980), "")
         LOCmode = LOCmode.Replace(StringTable.StringTable.GetString(116002), "")
@@ -123,17 +123,17 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         ' Fields are emitted as encryption, signal, name, access point info, operation. Each field
-        ' is an opening tag carrying x, the value, and a closing tag carrying x. For example, x =
-        ' 2 puts 2 into all ten tags.
+        ' is an opening tag carrying entryNo, the value, and a closing tag carrying entryNo. For
+        ' example, entryNo = 2 puts 2 into all ten tags.
         LOCresult = ""
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116032) & x & StringTable.StringTable.GetString(116050) & LOCencryption & StringTable.StringTable.GetString(116056) & x & StringTable.StringTable.GetString(116076)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116082) & x & StringTable.StringTable.GetString(116094) & LOCrssi & StringTable.StringTable.GetString(116100) & x & StringTable.StringTable.GetString(116114)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116120) & x & StringTable.StringTable.GetString(116134) & LOCssid & StringTable.StringTable.GetString(116140) & x & StringTable.StringTable.GetString(116156)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116162) & x & StringTable.StringTable.GetString(116178) & LOCAPinfo & StringTable.StringTable.GetString(116184) & x & StringTable.StringTable.GetString(116202)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116208) & x & StringTable.StringTable.GetString(116222) & LOCoperation & StringTable.StringTable.GetString(116228) & x & StringTable.StringTable.GetString(116244)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116032) & entryNo & StringTable.StringTable.GetString(116050) & LOCencryption & StringTable.StringTable.GetString(116056) & entryNo & StringTable.StringTable.GetString(116076)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116082) & entryNo & StringTable.StringTable.GetString(116094) & LOCrssi & StringTable.StringTable.GetString(116100) & entryNo & StringTable.StringTable.GetString(116114)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116120) & entryNo & StringTable.StringTable.GetString(116134) & LOCssid & StringTable.StringTable.GetString(116140) & entryNo & StringTable.StringTable.GetString(116156)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116162) & entryNo & StringTable.StringTable.GetString(116178) & LOCAPinfo & StringTable.StringTable.GetString(116184) & entryNo & StringTable.StringTable.GetString(116202)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116208) & entryNo & StringTable.StringTable.GetString(116222) & LOCoperation & StringTable.StringTable.GetString(116228) & entryNo & StringTable.StringTable.GetString(116244)
         LOCresult &= StringTable.StringTable.GetString(116250)
 
-        ' This is set on every call, whether or not any field was found in y.
+        ' This is set on every call, whether or not any field was found in scanText.
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(116322)
         Return LOCresult
     End Function
@@ -143,7 +143,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' The network name tries three marker pairs, there is no mode step, and the signal text gets
     ''' no replacement before sanitizing.
     ''' </summary>
-    Private Function BuildSecondaryStatus(ByVal x As Integer, ByVal y As String) As String
+    Private Function BuildSecondaryStatus(ByVal entryNo As Integer, ByVal scanText As String) As String
         Dim LOCrssi As String = ""
         Dim LOCssid As String = ""
         Dim LOCAPinfo As String = ""
@@ -158,58 +158,58 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The last match wins here as well, so the order of these checks decides the reported
         ' operation mode and encryption.
-        If y.IndexOf(StringTable.StringTable.GetString(116332)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116332)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116340)
-        ElseIf y.IndexOf(StringTable.StringTable.GetString(116346)) >= 0 Then
+        ElseIf scanText.IndexOf(StringTable.StringTable.GetString(116346)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116354)
         Else
             LOCoperation = StringTable.StringTable.GetString(116360)
         End If
 
-        If y.IndexOf(StringTable.StringTable.GetString(116366)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116366)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116374)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116380)) >= 0 Or y.IndexOf(StringTable.StringTable.GetString(116388)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116380)) >= 0 Or scanText.IndexOf(StringTable.StringTable.GetString(116388)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116396)
         Else
             LOCencryption = StringTable.StringTable.GetString(116402)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116408)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116408)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116420)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116426)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116426)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116436)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116442)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116442)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116454)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116460)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116460)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116472)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116478)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116478)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116492)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116498)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116498)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116512)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116518)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116518)) >= 0 Then
             LOCoperation = StringTable.StringTable.GetString(116530)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116536)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116536)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116546)
         End If
-        If y.IndexOf(StringTable.StringTable.GetString(116552)) >= 0 Then
+        If scanText.IndexOf(StringTable.StringTable.GetString(116552)) >= 0 Then
             LOCencryption = StringTable.StringTable.GetString(116564)
         End If
 
         ' Up to three marker pairs are tried in turn. The first one that yields a non-empty name
         ' is kept.
-        TryExtractBetween(y, StringTable.StringTable.GetString(116570), StringTable.StringTable.GetString(116588), LOCssid)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(116570), StringTable.StringTable.GetString(116588), LOCssid)
         If LOCssid.Equals("") Then
-            TryExtractBetween(y, StringTable.StringTable.GetString(116604), StringTable.StringTable.GetString(116622), LOCssid)
+            TryExtractBetween(scanText, StringTable.StringTable.GetString(116604), StringTable.StringTable.GetString(116622), LOCssid)
         End If
         If LOCssid.Equals("") Then
-            TryExtractBetween(y, StringTable.StringTable.GetString(116638), StringTable.StringTable.GetString(116654), LOCssid)
+            TryExtractBetween(scanText, StringTable.StringTable.GetString(116638), StringTable.StringTable.GetString(116654), LOCssid)
         End If
         LOCssid = LOCssid.Replace(StringTable.StringTable.GetString(116670), StringTable.StringTable.GetString(116688))
         LOCssid = LOCssid.Replace(StringTable.StringTable.GetString(116694), StringTable.StringTable.GetString(116708))
@@ -217,15 +217,15 @@ Partial Public Class SerialMonitorSupportInternal
         LOCssid = CollapseRepeats(LOCssid).Trim()
         LOCssid = TrimResponsePrefix(LOCssid).Trim()
 
-        TryExtractBetween(y, StringTable.StringTable.GetString(116714), StringTable.StringTable.GetString(116732), LOCrssi)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(116714), StringTable.StringTable.GetString(116732), LOCrssi)
         LOCrssi = SanitizeResponse(LOCrssi)
         LOCrssi = CollapseRepeats(LOCrssi)
         LOCrssi = TrimUnwantedEdges(LOCrssi)
 
         ' The second access point marker pair is used only when the first gives an empty string.
-        TryExtractBetween(y, StringTable.StringTable.GetString(116738), StringTable.StringTable.GetString(116754), LOCAPinfo)
+        TryExtractBetween(scanText, StringTable.StringTable.GetString(116738), StringTable.StringTable.GetString(116754), LOCAPinfo)
         If LOCAPinfo.Equals("") Then
-            TryExtractBetween(y, StringTable.StringTable.GetString(116760), StringTable.StringTable.GetString(116768), LOCAPinfo)
+            TryExtractBetween(scanText, StringTable.StringTable.GetString(116760), StringTable.StringTable.GetString(116768), LOCAPinfo)
         End If
         LOCAPinfo = SanitizeResponse(LOCAPinfo)
         LOCAPinfo = TrimUnwantedEdges(LOCAPinfo).Replace(StringTable.StringTable.GetString(116774), "")
@@ -234,11 +234,11 @@ Partial Public Class SerialMonitorSupportInternal
         ' The field order and tag layout match BuildPrimaryStatus, so both kinds of block read the
         ' same in the report.
         LOCresult = ""
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116780) & x & StringTable.StringTable.GetString(116798) & LOCencryption & StringTable.StringTable.GetString(116804) & x & StringTable.StringTable.GetString(116824)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116830) & x & StringTable.StringTable.GetString(116842) & LOCrssi & StringTable.StringTable.GetString(116848) & x & StringTable.StringTable.GetString(116862)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116868) & x & StringTable.StringTable.GetString(116882) & LOCssid & StringTable.StringTable.GetString(116888) & x & StringTable.StringTable.GetString(116904)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116910) & x & StringTable.StringTable.GetString(116926) & LOCAPinfo & StringTable.StringTable.GetString(116932) & x & StringTable.StringTable.GetString(116950)
-        LOCresult = LOCresult & StringTable.StringTable.GetString(116956) & x & StringTable.StringTable.GetString(116970) & LOCoperation & StringTable.StringTable.GetString(116976) & x & StringTable.StringTable.GetString(116992)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116780) & entryNo & StringTable.StringTable.GetString(116798) & LOCencryption & StringTable.StringTable.GetString(116804) & entryNo & StringTable.StringTable.GetString(116824)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116830) & entryNo & StringTable.StringTable.GetString(116842) & LOCrssi & StringTable.StringTable.GetString(116848) & entryNo & StringTable.StringTable.GetString(116862)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116868) & entryNo & StringTable.StringTable.GetString(116882) & LOCssid & StringTable.StringTable.GetString(116888) & entryNo & StringTable.StringTable.GetString(116904)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116910) & entryNo & StringTable.StringTable.GetString(116926) & LOCAPinfo & StringTable.StringTable.GetString(116932) & entryNo & StringTable.StringTable.GetString(116950)
+        LOCresult = LOCresult & StringTable.StringTable.GetString(116956) & entryNo & StringTable.StringTable.GetString(116970) & LOCoperation & StringTable.StringTable.GetString(116976) & entryNo & StringTable.StringTable.GetString(116992)
         LOCresult &= StringTable.StringTable.GetString(116998)
 
         ' This is recorded on every call, regardless of what was extracted.
