@@ -5,9 +5,9 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Returns the settings message, or "未找到IP" when the access point, strIP or CenterIP is empty.
     ''' User and apn come from ClassifyMessage and are never checked.
     ''' </summary>
-    Private Function BuildStatusMessage(ByVal ckey As Integer, ByVal s1 As String) As String
-        Dim readrfinfo_1 As String = ""
-        Dim tc As String = ""
+    Private Function BuildStatusMessage(ByVal entryNo As Integer, ByVal reply As String) As String
+        Dim accessPoint As String = ""
+        Dim text As String = ""
         Dim apn As String = ""
         Dim User As String = ""
         Dim CenterIP As String = ""
@@ -15,22 +15,22 @@ Partial Public Class SerialMonitorSupportInternal
         Dim strResult As String = ""
 
 
-        tc = CollapseRepeats(s1)
+        text = CollapseRepeats(reply)
 
         ' Turns CRLF into a single CR so extracted segments end at one separator.
-        tc = tc.Replace(Chr(13) & Chr(10), Chr(13))
+        text = text.Replace(Chr(13) & Chr(10), Chr(13))
 
 
-        ClassifyMessage(tc, apn, User)
+        ClassifyMessage(text, apn, User)
 
-        ' e is taken before the LF and doubled-CR cleanup below, so lookups in e see the text as
-        ' it was at this point.
-        Dim e As String = tc.Replace("APN=", "")
+        ' strippedText is taken before the LF and doubled-CR cleanup below, so lookups in
+        ' strippedText see the text as it was at this point.
+        Dim strippedText As String = text.Replace("APN=", "")
 
 
-        If tc.IndexOf("IP=") >= 0 Or tc.IndexOf("中心端地址") >= 0 Then strIP = ExtractSegment(tc, "IP=")
+        If text.IndexOf("IP=") >= 0 Or text.IndexOf("中心端地址") >= 0 Then strIP = ExtractSegment(text, "IP=")
 
-        If strIP.Equals("") And (tc.IndexOf("%GPRS_Settings") >= 0 Or tc.IndexOf("服务器IP地址") >= 0) Then strIP = ExtractSegment(tc, "%serverIPAdd:")
+        If strIP.Equals("") And (text.IndexOf("%GPRS_Settings") >= 0 Or text.IndexOf("服务器IP地址") >= 0) Then strIP = ExtractSegment(text, "%serverIPAdd:")
 
 
 
@@ -46,97 +46,97 @@ Partial Public Class SerialMonitorSupportInternal
 
 
 
-        tc = tc.Replace(Chr(10), Chr(13))
+        text = text.Replace(Chr(10), Chr(13))
 
-        tc = tc.Replace(Chr(13) & Chr(13), Chr(13))
+        text = text.Replace(Chr(13) & Chr(13), Chr(13))
 
-        ' Each branch below runs only while readrfinfo_1 is still empty, so the first match wins
+        ' Each branch below runs only while accessPoint is still empty, so the first match wins
         ' and their order sets the priority.
-        readrfinfo_1 = ""
+        accessPoint = ""
 
 
-        If readrfinfo_1.Equals("") And e.IndexOf("APN=") >= 0 Then
-            readrfinfo_1 = ExtractSegment(e, "APN=")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
-
-        End If
-
-        If readrfinfo_1.Equals("") And e.IndexOf("接入点") >= 0 Then
-            readrfinfo_1 = ExtractSegment(e, "接入点名称:")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And strippedText.IndexOf("APN=") >= 0 Then
+            accessPoint = ExtractSegment(strippedText, "APN=")
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
-        If readrfinfo_1.Equals("") And e.IndexOf("网络接入点") >= 0 Then
-            readrfinfo_1 = ExtractSegment(e, "网络接入点：")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And strippedText.IndexOf("接入点") >= 0 Then
+            accessPoint = ExtractSegment(strippedText, "接入点名称:")
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
-
-        If readrfinfo_1.Equals("") And (tc.IndexOf("APN") >= 0 Or tc.IndexOf("APNHardware") >= 0) Then
-            readrfinfo_1 = ExtractSegment(tc, "APN")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And strippedText.IndexOf("网络接入点") >= 0 Then
+            accessPoint = ExtractSegment(strippedText, "网络接入点：")
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
 
-        If readrfinfo_1.Equals("") And e.IndexOf("%APN") >= 0 Then
-            readrfinfo_1 = ExtractSegment(e, "%APN:")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
-
-        End If
-
-        If readrfinfo_1.Equals("") And e.IndexOf("APN:") >= 0 Then
-            readrfinfo_1 = ExtractSegment(e, "APN:")
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And (text.IndexOf("APN") >= 0 Or text.IndexOf("APNHardware") >= 0) Then
+            accessPoint = ExtractSegment(text, "APN")
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
 
-        If readrfinfo_1.Equals("") And (e.IndexOf(StringTable.StringTable.GetString(50066)) >= 0 Or tc.IndexOf(StringTable.StringTable.GetString(50078)) >= 0) Then
+        If accessPoint.Equals("") And strippedText.IndexOf("%APN") >= 0 Then
+            accessPoint = ExtractSegment(strippedText, "%APN:")
+            accessPoint = TrimUnwantedEdges(accessPoint)
+
+        End If
+
+        If accessPoint.Equals("") And strippedText.IndexOf("APN:") >= 0 Then
+            accessPoint = ExtractSegment(strippedText, "APN:")
+            accessPoint = TrimUnwantedEdges(accessPoint)
+
+        End If
+
+
+        If accessPoint.Equals("") And (strippedText.IndexOf(StringTable.StringTable.GetString(50066)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(50078)) >= 0) Then
             ' The search runs on an uppercased copy, so a match here is returned in upper case.
-            readrfinfo_1 = ExtractSegment(tc.ToUpper(), StringTable.StringTable.GetString(50090))
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+            accessPoint = ExtractSegment(text.ToUpper(), StringTable.StringTable.GetString(50090))
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
-            If readrfinfo_1.Equals("") Then
-                readrfinfo_1 = ExtractSegment(tc.ToUpper(), StringTable.StringTable.GetString(50102))
-                readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+            If accessPoint.Equals("") Then
+                accessPoint = ExtractSegment(text.ToUpper(), StringTable.StringTable.GetString(50102))
+                accessPoint = TrimUnwantedEdges(accessPoint)
             End If
 
         End If
 
-        If readrfinfo_1.Equals("") And (tc.IndexOf(StringTable.StringTable.GetString(50114)) >= 0 Or tc.IndexOf(StringTable.StringTable.GetString(50124)) >= 0) Then
-            readrfinfo_1 = ExtractSegment(tc, StringTable.StringTable.GetString(50138))
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And (text.IndexOf(StringTable.StringTable.GetString(50114)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(50124)) >= 0) Then
+            accessPoint = ExtractSegment(text, StringTable.StringTable.GetString(50138))
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
-        If readrfinfo_1.Equals("") And (tc.IndexOf(StringTable.StringTable.GetString(50152)) >= 0 Or tc.IndexOf(StringTable.StringTable.GetString(50160)) >= 0) Then
-            readrfinfo_1 = ExtractSegment(tc, StringTable.StringTable.GetString(50170))
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And (text.IndexOf(StringTable.StringTable.GetString(50152)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(50160)) >= 0) Then
+            accessPoint = ExtractSegment(text, StringTable.StringTable.GetString(50170))
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
-        If readrfinfo_1.Equals("") And (tc.IndexOf(StringTable.StringTable.GetString(50180)) >= 0 Or tc.IndexOf(StringTable.StringTable.GetString(50190)) >= 0) Then
-            readrfinfo_1 = ExtractSegment(tc.ToUpper(), StringTable.StringTable.GetString(50200))
-            readrfinfo_1 = TrimUnwantedEdges(readrfinfo_1)
+        If accessPoint.Equals("") And (text.IndexOf(StringTable.StringTable.GetString(50180)) >= 0 Or text.IndexOf(StringTable.StringTable.GetString(50190)) >= 0) Then
+            accessPoint = ExtractSegment(text.ToUpper(), StringTable.StringTable.GetString(50200))
+            accessPoint = TrimUnwantedEdges(accessPoint)
 
         End If
 
         ' With no colon, IndexOf gives -1 and Substring(0) keeps the whole string.
-        If readrfinfo_1.IndexOf("APN") >= 0 Then
-            readrfinfo_1 = readrfinfo_1.Substring(readrfinfo_1.IndexOf(":") + 1)
-            readrfinfo_1 = CollapseRepeats(readrfinfo_1)
+        If accessPoint.IndexOf("APN") >= 0 Then
+            accessPoint = accessPoint.Substring(accessPoint.IndexOf(":") + 1)
+            accessPoint = CollapseRepeats(accessPoint)
 
         End If
 
         ' Substring(1, 3) needs at least 4 characters. For "xCMWAP" the result is "CMWAP".
-        If readrfinfo_1.Length <= 3 Then
+        If accessPoint.Length <= 3 Then
 
         Else
 
-            If readrfinfo_1.Substring(1, 3).Equals("CMW") Then readrfinfo_1 = readrfinfo_1.Substring(1)
+            If accessPoint.Substring(1, 3).Equals("CMW") Then accessPoint = accessPoint.Substring(1)
 
 
         End If
@@ -144,22 +144,22 @@ Partial Public Class SerialMonitorSupportInternal
 
         CenterIP = ""
 
-        If tc.IndexOf("IP") >= 0 Or tc.IndexOf("Center IP") >= 0 Then
-            CenterIP = ExtractSegment(tc, "IP")
+        If text.IndexOf("IP") >= 0 Or text.IndexOf("Center IP") >= 0 Then
+            CenterIP = ExtractSegment(text, "IP")
             CenterIP = TrimUnwantedEdges(CenterIP)
 
         End If
 
         ' And binds tighter than Or, so the second label alone forces this step even when CenterIP
         ' already has more than 3 characters.
-        If CenterIP.Length <= 3 And tc.IndexOf("IP:") >= 0 Or tc.IndexOf("供电IP:") >= 0 Then
-            CenterIP = ExtractSegment(tc, "IP:")
+        If CenterIP.Length <= 3 And text.IndexOf("IP:") >= 0 Or text.IndexOf("供电IP:") >= 0 Then
+            CenterIP = ExtractSegment(text, "IP:")
             CenterIP = TrimUnwantedEdges(CenterIP)
 
         End If
 
-        If CenterIP.Length <= 3 And tc.IndexOf("CenterIP:") >= 0 Or tc.IndexOf("CenterIP1:") >= 0 Then
-            CenterIP = ExtractSegment(tc, "CenterIP")
+        If CenterIP.Length <= 3 And text.IndexOf("CenterIP:") >= 0 Or text.IndexOf("CenterIP1:") >= 0 Then
+            CenterIP = ExtractSegment(text, "CenterIP")
             CenterIP = TrimUnwantedEdges(CenterIP)
 
         End If
@@ -167,7 +167,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         strResult = ""
 
-        If readrfinfo_1.Equals("") Or strIP.Equals("") Or CenterIP.Equals("") Then
+        If accessPoint.Equals("") Or strIP.Equals("") Or CenterIP.Equals("") Then
 
             strResult = "未找到IP"
 
@@ -175,13 +175,13 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
 
-        ' Each field sits between table strings with ckey inserted, in this order: User, access
+        ' Each field sits between table strings with entryNo inserted, in this order: User, access
         ' point, strIP, CenterIP, apn.
-        strResult &= StringTable.StringTable.GetString(50444) & ckey & StringTable.StringTable.GetString(50462) & User & StringTable.StringTable.GetString(50468) & ckey & StringTable.StringTable.GetString(50488)
-        strResult &= StringTable.StringTable.GetString(50494) & ckey & StringTable.StringTable.GetString(50506) & readrfinfo_1 & StringTable.StringTable.GetString(50512) & ckey & StringTable.StringTable.GetString(50526)
-        strResult &= StringTable.StringTable.GetString(50532) & ckey & StringTable.StringTable.GetString(50546) & strIP & StringTable.StringTable.GetString(50552) & ckey & StringTable.StringTable.GetString(50568)
-        strResult &= StringTable.StringTable.GetString(50574) & ckey & StringTable.StringTable.GetString(50590) & CenterIP & StringTable.StringTable.GetString(50596) & ckey & StringTable.StringTable.GetString(50614)
-        strResult &= StringTable.StringTable.GetString(50620) & ckey & StringTable.StringTable.GetString(50634) & apn & StringTable.StringTable.GetString(50640) & ckey & StringTable.StringTable.GetString(50656)
+        strResult &= StringTable.StringTable.GetString(50444) & entryNo & StringTable.StringTable.GetString(50462) & User & StringTable.StringTable.GetString(50468) & entryNo & StringTable.StringTable.GetString(50488)
+        strResult &= StringTable.StringTable.GetString(50494) & entryNo & StringTable.StringTable.GetString(50506) & accessPoint & StringTable.StringTable.GetString(50512) & entryNo & StringTable.StringTable.GetString(50526)
+        strResult &= StringTable.StringTable.GetString(50532) & entryNo & StringTable.StringTable.GetString(50546) & strIP & StringTable.StringTable.GetString(50552) & entryNo & StringTable.StringTable.GetString(50568)
+        strResult &= StringTable.StringTable.GetString(50574) & entryNo & StringTable.StringTable.GetString(50590) & CenterIP & StringTable.StringTable.GetString(50596) & entryNo & StringTable.StringTable.GetString(50614)
+        strResult &= StringTable.StringTable.GetString(50620) & entryNo & StringTable.StringTable.GetString(50634) & apn & StringTable.StringTable.GetString(50640) & entryNo & StringTable.StringTable.GetString(50656)
         strResult &= StringTable.StringTable.GetString(50662)
 
         ' This is set only on the success path. The failure return leaves it unchanged.
