@@ -7,7 +7,7 @@ Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
     'Operational Margins Audit
-    Private Function BuildPrimaryReport2(ByVal n3 As Integer, ByVal _SerialBuffer As String) As String
+    Private Function BuildPrimaryReport2(ByVal channelNo As Integer, ByVal serialText As String) As String
         Dim Result As String
         Dim H3 As String : H3 = ""
         Dim Ambient_Temperature As String : Ambient_Temperature = ""
@@ -15,86 +15,86 @@ Partial Public Class SerialMonitorSupportInternal
         Dim Supply_Current As String : Supply_Current = ""
         Dim Input_Voltage_at_Band_Edge As String : Input_Voltage_at_Band_Edge = ""
         Dim Testmode As String : Testmode = ""
-        Dim f As String : f = ""
+        Dim channelList As String : channelList = ""
         Dim Duty_Cycle As String : Duty_Cycle = ""
         Dim Extra As String : Extra = ""
-        Dim i4 As Integer : i4 = 0
+        Dim pos As Integer : pos = 0
 
 
-        i4 = _SerialBuffer.IndexOf("uC Version")
+        pos = serialText.IndexOf("uC Version")
 
-        If (i4 < 0) Then
+        If (pos < 0) Then
             Return "No Operational Margins found in buffer"
         End If
 
         ' Cutting the buffer at the version marker means every later search only sees text from
         ' this run onward, so any earlier output in the capture is ignored.
-        _SerialBuffer = _SerialBuffer.Substring(i4)
+        serialText = serialText.Substring(pos)
 
-        TryExtractBetween(_SerialBuffer, "uC Version", "(Build Date:", Ambient_Temperature)
+        TryExtractBetween(serialText, "uC Version", "(Build Date:", Ambient_Temperature)
         Ambient_Temperature = SanitizeResponse(Ambient_Temperature)
         Ambient_Temperature = TrimUnwantedEdges(Ambient_Temperature).Replace("_", "")
         Ambient_Temperature = CollapseRepeats(Ambient_Temperature).Trim()
 
         ' Either marker spelling counts as a multi-chip unit; "1Chip" is reported only when
         ' neither appears after the version marker.
-        If _SerialBuffer.IndexOf("Chip 1 Start") >= 0 Then
+        If serialText.IndexOf("Chip 1 Start") >= 0 Then
             Supply_Voltage = "Above1Chip"
         Else
-            If _SerialBuffer.IndexOf("CHIP 1") >= 0 Then
+            If serialText.IndexOf("CHIP 1") >= 0 Then
                 Supply_Voltage = "Above1Chip"
             Else
                 Supply_Voltage = "1Chip"
             End If
         End If
 
-        If _SerialBuffer.IndexOf("Start TX Scan") >= 0 Then
+        If serialText.IndexOf("Start TX Scan") >= 0 Then
             Input_Voltage_at_Band_Edge = "HasTx"
         Else
             Input_Voltage_at_Band_Edge = "RxOnly"
         End If
 
-        TryExtractBetween(_SerialBuffer, "Start TX", "CHIP", f)
-        ' The "CHIP 1" end marker is tried only when the first pass leaves f empty.
-        If (f.Equals("")) Then
-            TryExtractBetween(_SerialBuffer, "Start TX", "CHIP 1", f)
+        TryExtractBetween(serialText, "Start TX", "CHIP", channelList)
+        ' The "CHIP 1" end marker is tried only when the first pass leaves channelList empty.
+        If (channelList.Equals("")) Then
+            TryExtractBetween(serialText, "Start TX", "CHIP 1", channelList)
         End If
         ' "Start" is removed before "Scan" becomes ":", so "Start TX Scan 11 12" ends up as "TX :
         ' 11 12".
-        f = f.Replace("Start", "").Replace("Scan", ":").Trim()
-        f = SanitizeResponse(f)
-        f = CollapseRepeats(f).Trim()
-        f = TrimResponsePrefix(f).Trim()
+        channelList = channelList.Replace("Start", "").Replace("Scan", ":").Trim()
+        channelList = SanitizeResponse(channelList)
+        channelList = CollapseRepeats(channelList).Trim()
+        channelList = TrimResponsePrefix(channelList).Trim()
 
-        TryExtractBetween(_SerialBuffer, "RSSI Level ", "Break Enabled", Supply_Current)
+        TryExtractBetween(serialText, "RSSI Level ", "Break Enabled", Supply_Current)
         Supply_Current = SanitizeResponse(Supply_Current)
         Supply_Current = TrimUnwantedEdges(Supply_Current)
 
         ' Each chip section found is added to the channel list, and repeats are collapsed after
         ' every addition.
-        TryExtractBetween(_SerialBuffer, "CHIP 1", "CHIP 2", Extra)
+        TryExtractBetween(serialText, "CHIP 1", "CHIP 2", Extra)
         If Not Extra.Equals("") Then
             Extra = SanitizeResponse(Extra)
-            f = f & " " & Extra
-            f = CollapseRepeats(f)
+            channelList = channelList & " " & Extra
+            channelList = CollapseRepeats(channelList)
         End If
 
-        TryExtractBetween(_SerialBuffer, "CHIP 2", "CHIP 3", Extra)
+        TryExtractBetween(serialText, "CHIP 2", "CHIP 3", Extra)
         If Not Extra.Equals("") Then
             Extra = SanitizeResponse(Extra)
-            f = f & " " & Extra
-            f = CollapseRepeats(f)
+            channelList = channelList & " " & Extra
+            channelList = CollapseRepeats(channelList)
         End If
 
         Result = ""
         ' Each row is a tab, the channel, three tabs, the label, a tab, the value, a tab and "Ch"
-        ' plus the channel. For example, n3 = 2 gives
+        ' plus the channel. For example, channelNo = 2 gives
         ' "<tab>2<tab><tab><tab>Supply_Voltage<tab>Above1Chip<tab>Ch2".
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Supply_Voltage" & Chr(9) & Supply_Voltage & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & f & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Input_Voltage_at_Band_Edge" & Chr(9) & Input_Voltage_at_Band_Edge & Chr(9) & "Ch" & n3 & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Supply_Voltage" & Chr(9) & Supply_Voltage & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & channelList & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Input_Voltage_at_Band_Edge" & Chr(9) & Input_Voltage_at_Band_Edge & Chr(9) & "Ch" & channelNo & vbNewLine
         ' The trailing blank line separates this channel's block from the next one.
         Result = Result & vbNewLine
 
@@ -105,7 +105,7 @@ Partial Public Class SerialMonitorSupportInternal
 
 
     'Operational Margins Audit
-    Private Function BuildSecondaryReport4(ByVal n3 As Integer, ByVal _SerialBuffer As String) As String
+    Private Function BuildSecondaryReport4(ByVal channelNo As Integer, ByVal serialText As String) As String
         Dim Result As String
         Dim H3 As String : H3 = ""
         Dim Ambient_Temperature As String : Ambient_Temperature = ""
@@ -113,65 +113,66 @@ Partial Public Class SerialMonitorSupportInternal
         Dim Supply_Current As String : Supply_Current = ""
         Dim Input_Voltage_at_Band_Edge As String : Input_Voltage_at_Band_Edge = ""
         Dim Testmode As String : Testmode = ""
-        Dim f As String : f = ""
+        Dim channelList As String : channelList = ""
         Dim Duty_Cycle As String : Duty_Cycle = ""
         Dim Extra As String : Extra = ""
-        Dim i4 As Integer : i4 = 0
+        Dim pos As Integer : pos = 0
 
 
         ' This firmware variant prints its version after "SX: v" instead of "uC Version".
-        i4 = _SerialBuffer.IndexOf("SX: v")
+        pos = serialText.IndexOf("SX: v")
 
-        If (i4 < 0) Then
+        If (pos < 0) Then
             Return "No Operational Margins found in buffer"
         End If
 
-        _SerialBuffer = _SerialBuffer.Substring(i4)
+        serialText = serialText.Substring(pos)
 
-        TryExtractBetween(_SerialBuffer, "SX: v", "(Build Date ", Ambient_Temperature)
+        TryExtractBetween(serialText, "SX: v", "(Build Date ", Ambient_Temperature)
         Ambient_Temperature = SanitizeResponse(Ambient_Temperature)
         Ambient_Temperature = TrimUnwantedEdges(Ambient_Temperature).Replace("_", "")
         Ambient_Temperature = CollapseRepeats(Ambient_Temperature).Trim()
 
-        If _SerialBuffer.IndexOf("Chip 1 Start") >= 0 Then
+        If serialText.IndexOf("Chip 1 Start") >= 0 Then
             Supply_Voltage = "Above1Chip"
         Else
-            If _SerialBuffer.IndexOf("CHIP 1") >= 0 Then
+            If serialText.IndexOf("CHIP 1") >= 0 Then
                 Supply_Voltage = "Above1Chip"
             Else
                 Supply_Voltage = "1Chip"
             End If
         End If
 
-        If _SerialBuffer.IndexOf("Start TX Scan") >= 0 Then
+        If serialText.IndexOf("Start TX Scan") >= 0 Then
             Input_Voltage_at_Band_Edge = "RxOnly"
         Else
             Input_Voltage_at_Band_Edge = "HasTx"
         End If
 
-        TryExtractBetween(_SerialBuffer, "RSSI Level ", "Break Enabled", Supply_Current)
+        TryExtractBetween(serialText, "RSSI Level ", "Break Enabled", Supply_Current)
         Supply_Current = SanitizeResponse(Supply_Current)
         Supply_Current = TrimUnwantedEdges(Supply_Current)
 
-        TryExtractBetween(_SerialBuffer, "Start TX", "CHIP", f)
-        If (f.Equals("")) Then
-            TryExtractBetween(_SerialBuffer, "Start TX", "CHIP 1", f)
+        TryExtractBetween(serialText, "Start TX", "CHIP", channelList)
+        If (channelList.Equals("")) Then
+            TryExtractBetween(serialText, "Start TX", "CHIP 1", channelList)
         End If
-        ' As a third try, the mixed-case "Chip 1" end marker is used, still only while f is empty.
-        If (f.Equals("")) Then
-            TryExtractBetween(_SerialBuffer, "Start TX", "Chip 1", f)
+        ' As a third try, the mixed-case "Chip 1" end marker is used, still only while channelList
+        ' is empty.
+        If (channelList.Equals("")) Then
+            TryExtractBetween(serialText, "Start TX", "Chip 1", channelList)
         End If
-        f = f.Replace("Start", "").Replace("Scan", ":").Trim()
-        f = SanitizeResponse(f)
-        f = CollapseRepeats(f).Trim()
-        f = TrimResponsePrefix(f).Trim()
+        channelList = channelList.Replace("Start", "").Replace("Scan", ":").Trim()
+        channelList = SanitizeResponse(channelList)
+        channelList = CollapseRepeats(channelList).Trim()
+        channelList = TrimResponsePrefix(channelList).Trim()
 
         Result = ""
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Supply_Voltage" & Chr(9) & Supply_Voltage & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & f & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Input_Voltage_at_Band_Edge" & Chr(9) & Input_Voltage_at_Band_Edge & Chr(9) & "Ch" & n3 & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Supply_Voltage" & Chr(9) & Supply_Voltage & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & channelList & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Input_Voltage_at_Band_Edge" & Chr(9) & Input_Voltage_at_Band_Edge & Chr(9) & "Ch" & channelNo & vbNewLine
         Result = Result & vbNewLine
 
         Monitoring.SessionState.LastResult = "Completed"
@@ -179,7 +180,7 @@ Partial Public Class SerialMonitorSupportInternal
     End Function
 
     'Operational Margins Audit
-    Private Function BuildExtendedReport2(ByVal n3 As Integer, ByVal _SerialBuffer As String) As String
+    Private Function BuildExtendedReport2(ByVal channelNo As Integer, ByVal serialText As String) As String
         Dim Result As String
         Dim H3 As String : H3 = ""
         Dim Ambient_Temperature As String : Ambient_Temperature = ""
@@ -187,60 +188,60 @@ Partial Public Class SerialMonitorSupportInternal
         Dim Supply_Current As String : Supply_Current = ""
         Dim Input_Voltage_at_Band_Edge As String : Input_Voltage_at_Band_Edge = ""
         Dim Testmode As String : Testmode = ""
-        Dim f As String : f = ""
+        Dim channelList As String : channelList = ""
         Dim Duty_Cycle As String : Duty_Cycle = ""
         Dim Extra As String : Extra = ""
-        Dim i4 As Integer : i4 = 0
+        Dim pos As Integer : pos = 0
 
 
-        i4 = _SerialBuffer.IndexOf("Chip Purchased :")
+        pos = serialText.IndexOf("Chip Purchased :")
 
-        If (i4 < 0) Then
+        If (pos < 0) Then
             Return "No Operational Margins found in buffer"
         End If
 
-        _SerialBuffer = _SerialBuffer.Substring(i4)
+        serialText = serialText.Substring(pos)
 
-        TryExtractBetween(_SerialBuffer, "Ambient Temperature:", "Chip Purchased :", f)
-        f = f.Replace("_", "").Replace("C", "Chip Purchased").Trim()
-        f = SanitizeResponse(f)
-        f = CollapseRepeats(f).Trim()
-        f = TrimResponsePrefix(f).Trim()
+        TryExtractBetween(serialText, "Ambient Temperature:", "Chip Purchased :", channelList)
+        channelList = channelList.Replace("_", "").Replace("C", "Chip Purchased").Trim()
+        channelList = SanitizeResponse(channelList)
+        channelList = CollapseRepeats(channelList).Trim()
+        channelList = TrimResponsePrefix(channelList).Trim()
 
         ' Each narrowing step has its own message, so the report shows which section was missing.
-        i4 = _SerialBuffer.IndexOf("CTune cal")
+        pos = serialText.IndexOf("CTune cal")
 
-        If (i4 < 0) Then
+        If (pos < 0) Then
             Return "Narrower width not found in buffer"
         End If
 
-        _SerialBuffer = _SerialBuffer.Substring(i4)
+        serialText = serialText.Substring(pos)
 
-        i4 = _SerialBuffer.IndexOf("Start TX Scan")
+        pos = serialText.IndexOf("Start TX Scan")
 
-        If (i4 < 0) Then
+        If (pos < 0) Then
             Return "Narrower width TX not found in buffer"
         End If
 
         ' Skipping one character past the match means the "Start TX" at the cut point no longer
         ' matches, so the later "Start TX" search finds the next occurrence.
-        _SerialBuffer = _SerialBuffer.Substring(i4 + 1)
+        serialText = serialText.Substring(pos + 1)
 
         ' This takes the text between the first chip's start and the next TX section.
-        TryExtractBetween(_SerialBuffer, "Chip 1 Start", "Start TX", Supply_Current)
+        TryExtractBetween(serialText, "Chip 1 Start", "Start TX", Supply_Current)
         Supply_Current = SanitizeResponse(Supply_Current)
         Supply_Current = TrimUnwantedEdges(Supply_Current)
 
-        TryExtractBetween(_SerialBuffer, "Start TX", "CHIP", Ambient_Temperature)
+        TryExtractBetween(serialText, "Start TX", "CHIP", Ambient_Temperature)
         Ambient_Temperature = SanitizeResponse(Ambient_Temperature)
         Ambient_Temperature = TrimUnwantedEdges(Ambient_Temperature).Replace("_", "")
         Ambient_Temperature = CollapseRepeats(Ambient_Temperature).Trim()
 
         ' This variant reports only three rows, with no chip count or TX status.
         Result = ""
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & f & Chr(9) & "Ch" & n3 & vbNewLine
-        Result = Result & Chr(9) & n3 & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & n3 & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Supply_Current" & Chr(9) & Supply_Current & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "f_or_Channel" & Chr(9) & channelList & Chr(9) & "Ch" & channelNo & vbNewLine
+        Result = Result & Chr(9) & channelNo & Chr(9) & Chr(9) & Chr(9) & "Ambient_Temperature" & Chr(9) & Ambient_Temperature & Chr(9) & "Ch" & channelNo & vbNewLine
         Result = Result & vbNewLine
 
         Monitoring.SessionState.LastResult = "Completed"

@@ -1,7 +1,7 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function ParseResponse2(ByVal k As Integer, ByVal myResponse As String) As String
+    Private Function ParseResponse2(ByVal entryNo As Integer, ByVal myResponse As String) As String
         Dim myLname As String = ""
         Dim myName As String
         Dim myGLname As String
@@ -143,13 +143,13 @@ Partial Public Class SerialMonitorSupportInternal
             retStruDev = "NO DEVICE CONNECTED"
             Return retStruDev
         Else
-            ' Each line has the form "StruDev,k,Field,Dev,value,Dev,k", for example
+            ' Each line has the form "StruDev,entryNo,Field,Dev,value,Dev,entryNo", for example
             ' "StruDev,2,Type,Dev,REV H,Dev,2".
-            retStruDev = retStruDev & "StruDev," & k & ",Version,Dev," & myVersion & ",Dev," & k & vbCrLf
-            retStruDev = retStruDev & "StruDev," & k & ",Lname,Dev," & myLname & ",Dev," & k & vbCrLf
-            retStruDev = retStruDev & "StruDev," & k & ",Name,Dev," & myName & ",Dev," & k & vbCrLf
-            retStruDev = retStruDev & "StruDev," & k & ",GLName,Dev," & myGLname & ",Dev," & k & vbCrLf
-            retStruDev = retStruDev & "StruDev," & k & ",Type,Dev," & myType & ",Dev," & k & vbCrLf
+            retStruDev = retStruDev & "StruDev," & entryNo & ",Version,Dev," & myVersion & ",Dev," & entryNo & vbCrLf
+            retStruDev = retStruDev & "StruDev," & entryNo & ",Lname,Dev," & myLname & ",Dev," & entryNo & vbCrLf
+            retStruDev = retStruDev & "StruDev," & entryNo & ",Name,Dev," & myName & ",Dev," & entryNo & vbCrLf
+            retStruDev = retStruDev & "StruDev," & entryNo & ",GLName,Dev," & myGLname & ",Dev," & entryNo & vbCrLf
+            retStruDev = retStruDev & "StruDev," & entryNo & ",Type,Dev," & myType & ",Dev," & entryNo & vbCrLf
             retStruDev = retStruDev & "CPU_Mon NO_ERROR from_function_ParseStruDevRegister," & vbCrLf
             ' LastResult is set only on this path; the invalid-response and no-device returns
             ' leave it as it was.
