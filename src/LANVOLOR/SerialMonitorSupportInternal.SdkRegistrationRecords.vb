@@ -8,7 +8,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' P_SDK102＜検索＞
     ''' P_SDK107＜検索＞
     ''' </summary>
-    Private Function BuildBasicReport(ByVal a As Integer, ByVal fldatV0 As String) As String
+    Private Function BuildBasicReport(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim rethenID1 As String = ""
 
         '取得データ
@@ -28,11 +28,11 @@ Partial Public Class SerialMonitorSupportInternal
         Dim KengenID As String = ""
         Dim KengenID2 As String = ""
 
-        ClassifyMessage(fldatV0, torokuNO, rethenID1)
+        ClassifyMessage(reply, torokuNO, rethenID1)
 
         ' This check and the P_SDK112 check run after ClassifyMessage, so they win over any status
         ' it left. If both markers appear, the status ends as "03" but the number stays "FFFF".
-        If (fldatV0.IndexOf("P_SDK107") >= 0) Then
+        If (reply.IndexOf("P_SDK107") >= 0) Then
             rethenID1 = "0C"
             torokuNO = "FFFF"
         End If
@@ -42,44 +42,45 @@ Partial Public Class SerialMonitorSupportInternal
         ' 名称２ データ
         ' P_SDK112
         '
-        If (fldatV0.IndexOf("P_SDK112") >= 0) Then
+        If (reply.IndexOf("P_SDK112") >= 0) Then
             rethenID1 = "03"
         End If
 
-        TryExtractBetween(fldatV0, "S=", "E=", torokuName)
+        TryExtractBetween(reply, "S=", "E=", torokuName)
         torokuName = SanitizeResponse(torokuName)
         torokuName = TrimUnwantedEdges(torokuName).Replace("PX", "")
         torokuName = CollapseRepeats(torokuName).Trim
 
-        TryExtractBetween(fldatV0, "C=", "F=", MSKvalu)
+        TryExtractBetween(reply, "C=", "F=", MSKvalu)
         MSKvalu = SanitizeResponse(MSKvalu)
         MSKvalu = CollapseRepeats(MSKvalu)
         MSKvalu = TrimUnwantedEdges(MSKvalu)
 
         ' If nothing is found before ";;", the flag falls back to ending at ">>".
-        TryExtractBetween(fldatV0, "F=", ";;", flaguID)
+        TryExtractBetween(reply, "F=", ";;", flaguID)
         If (flaguID.Equals("")) Then
-            TryExtractBetween(fldatV0, "F=", ">>", flaguID)
+            TryExtractBetween(reply, "F=", ">>", flaguID)
         End If
         flaguID = flaguID.Replace(";", "")
         flaguID = SanitizeResponse(flaguID)
         flaguID = CollapseRepeats(flaguID).Trim
         flaguID = TrimResponsePrefix(flaguID).Trim
 
-        Dim tmpcd As String = ""
-        ' Each field is written as [a,value,a]. For example, a=2 and status 0C give "[2,0C,2],".
+        Dim record As String = ""
+        ' Each field is written as [entryNo,value,entryNo]. For example, entryNo=2 and status 0C
+        ' give "[2,0C,2],".
         ' The last field has no comma and is followed by ">>".
-        tmpcd = tmpcd & "[" & a & "," & rethenID1 & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & MSKvalu & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & flaguID & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuName & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuNO & "," & a & "]"
-        tmpcd = tmpcd & ">>"
+        record = record & "[" & entryNo & "," & rethenID1 & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & MSKvalu & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & flaguID & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuName & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuNO & "," & entryNo & "]"
+        record = record & ">>"
 
         ' The same marker is stored for P_SDK102 and P_SDK107 input.
         Monitoring.SessionState.LastResult = "⑦P_SDK102"
 
-        Return tmpcd
+        Return record
 
     End Function
 
@@ -92,7 +93,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' P_SDK103＜検索＞
     ''' P_SDK108＜検索＞
     ''' </summary>
-    Private Function BuildDetailedSdkReport(ByVal a As Integer, ByVal fldatV0 As String) As String
+    Private Function BuildDetailedSdkReport(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim rethenID1 As String = ""
 
         '
@@ -108,15 +109,15 @@ Partial Public Class SerialMonitorSupportInternal
         Dim KengenID As String = ""
         Dim KengenID2 As String = ""
 
-        ClassifyMessage(fldatV0, torokuNO, rethenID1)
+        ClassifyMessage(reply, torokuNO, rethenID1)
 
-        If (fldatV0.IndexOf("P_SDK108") >= 0) Then
+        If (reply.IndexOf("P_SDK108") >= 0) Then
             ' This status can still be replaced by the checks below. Only P_SDK113 forces "0C"
             ' after the name comparison.
             rethenID1 = "0C"
         End If
 
-        TryExtractBetween(fldatV0, "S=", "E=", torokuName)
+        TryExtractBetween(reply, "S=", "E=", torokuName)
         torokuName = SanitizeResponse(torokuName)
         torokuName = TrimUnwantedEdges(torokuName).Replace("PX", "")
         torokuName = CollapseRepeats(torokuName).Trim
@@ -124,7 +125,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' 名称２ データ(取得)　0文字（付加）
         '
         Dim torokuM1 As String = ""
-        TryExtractBetween(fldatV0, "S2=", "E2=", torokuM1)
+        TryExtractBetween(reply, "S2=", "E2=", torokuM1)
 
         ' Order matters here. A name equal to S2 gives "00", a name parsing to zero gives "02"
         ' instead, and P_SDK113 overrides both.
@@ -135,34 +136,34 @@ Partial Public Class SerialMonitorSupportInternal
             rethenID1 = "02"
         End If
         '
-        If (fldatV0.IndexOf("P_SDK113") >= 0) Then
+        If (reply.IndexOf("P_SDK113") >= 0) Then
             rethenID1 = "0C"
         End If
 
 
         ' The first non-empty match wins. The C2= and CH2= forms end at ">" rather than at "F=".
-        TryExtractBetween(fldatV0, "C=", "F=", MSKvalu)
+        TryExtractBetween(reply, "C=", "F=", MSKvalu)
         If (MSKvalu.Equals("")) Then
-            TryExtractBetween(fldatV0, "CH=", "F=", MSKvalu)
+            TryExtractBetween(reply, "CH=", "F=", MSKvalu)
         End If
         If (MSKvalu.Equals("")) Then
-            TryExtractBetween(fldatV0, "C2=", ">", MSKvalu)
+            TryExtractBetween(reply, "C2=", ">", MSKvalu)
         End If
         If (MSKvalu.Equals("")) Then
-            TryExtractBetween(fldatV0, "CH2=", ">", MSKvalu)
+            TryExtractBetween(reply, "CH2=", ">", MSKvalu)
         End If
 
         MSKvalu = SanitizeResponse(MSKvalu)
         MSKvalu = CollapseRepeats(MSKvalu).Trim
 
-        TryExtractBetween(fldatV0, "F=", ";;", flaguID)
+        TryExtractBetween(reply, "F=", ";;", flaguID)
         flaguID = SanitizeResponse(flaguID)
         flaguID = CollapseRepeats(flaguID)
         flaguID = TrimUnwantedEdges(flaguID)
 
 
         Dim flaguID2 As String = ""
-        TryExtractBetween(fldatV0, "F2=", ";;", flaguID2)
+        TryExtractBetween(reply, "F2=", ";;", flaguID2)
         ' VB strings have no escape sequences, so these remove the literal two-character texts \F,
         ' \r and \f, not control characters.
         flaguID2 = flaguID2.Replace("\F", "")
@@ -174,18 +175,18 @@ Partial Public Class SerialMonitorSupportInternal
         MSKvalu = MSKvalu & " " & flaguID2
         MSKvalu = CollapseRepeats(MSKvalu)
 
-        Dim tmpcd As String = ""
-        tmpcd = tmpcd & "[" & a & "," & rethenID1 & "," & a & "],"
+        Dim record As String = ""
+        record = record & "[" & entryNo & "," & rethenID1 & "," & entryNo & "],"
         ' Flag comes before mask here, the reverse of BuildBasicReport.
-        tmpcd = tmpcd & "[" & a & "," & flaguID & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & MSKvalu & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuName & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuNO & "," & a & "]"
-        tmpcd = tmpcd & ">>"
+        record = record & "[" & entryNo & "," & flaguID & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & MSKvalu & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuName & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuNO & "," & entryNo & "]"
+        record = record & ">>"
 
         Monitoring.SessionState.LastResult = "⑦P_SDK103"
 
-        Return tmpcd
+        Return record
 
     End Function
 #End If
@@ -197,7 +198,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' P_SDK101＜検索＞
     ''' P_SDK106＜検索＞
     ''' </summary>
-    Private Function BuildExtendedReport(ByVal a As Integer, ByVal fldatV0 As String) As String
+    Private Function BuildExtendedReport(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim rethenID1 As String = ""
 
         '
@@ -219,13 +220,13 @@ Partial Public Class SerialMonitorSupportInternal
         Dim JoyRet As String = ""
 
 
-        ClassifyMessage(fldatV0, torokuNO, rethenID1)
+        ClassifyMessage(reply, torokuNO, rethenID1)
 
-        If (fldatV0.IndexOf("P_SDK106") >= 0) Then
+        If (reply.IndexOf("P_SDK106") >= 0) Then
             torokuNO = "FFFF"
         End If
 
-        TryExtractBetween(fldatV0, "S=", "E=", torokuName)
+        TryExtractBetween(reply, "S=", "E=", torokuName)
         torokuName = SanitizeResponse(torokuName)
         torokuName = TrimUnwantedEdges(torokuName).Replace("PX", "")
         torokuName = CollapseRepeats(torokuName).Trim
@@ -243,19 +244,19 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Without J006, only "SERV1" is returned. No bracketed record is built and LastResult is
         ' not set.
-        nr = fldatV0.IndexOf("J006")
+        nr = reply.IndexOf("J006")
         If (nr < 0) Then
             Return ("SERV1")
         End If
         ' From here on, every extraction except the J00 mask sees only the text from J006 onward.
         ' F2= or S2= fields placed before it are not found.
-        Dim fldatAll As String = fldatV0
-        fldatV0 = fldatV0.Substring(nr)
+        Dim fullReply As String = reply
+        reply = reply.Substring(nr)
 
         Joy = ""
         JoyMk = ""
 
-        TryExtractBetween(fldatV0, "J006", "W", JoyMk)
+        TryExtractBetween(reply, "J006", "W", JoyMk)
         JoyMk = JoyMk.Replace(" ", "").Replace(";", "").Trim
         JoyMk = JoyMk.Replace("?", "")
         JoyMk = SanitizeResponse(JoyMk)
@@ -289,13 +290,13 @@ Partial Public Class SerialMonitorSupportInternal
         JoyMk2 = JoyMk2.Replace(vbCrLf, "")
         JoyMk2 = SanitizeResponse(JoyMk2)
 
-        TryExtractBetween(fldatAll, "J00", "W", MSKvalu)
+        TryExtractBetween(fullReply, "J00", "W", MSKvalu)
         MSKvalu = SanitizeResponse(MSKvalu)
         MSKvalu = CollapseRepeats(MSKvalu)
         MSKvalu = TrimUnwantedEdges(MSKvalu)
 
-        TryExtractBetween(fldatV0, "F2=", ";;", flaguID2)
-        TryExtractBetween(fldatV0, "S2=", "E2=", torokuM1)
+        TryExtractBetween(reply, "F2=", ";;", flaguID2)
+        TryExtractBetween(reply, "S2=", "E2=", torokuM1)
         flaguID2 = flaguID2 & " " & torokuM1
         flaguID2 = SanitizeResponse(flaguID2)
         flaguID2 = CollapseRepeats(flaguID2)
@@ -303,19 +304,19 @@ Partial Public Class SerialMonitorSupportInternal
         JoyRet = JoyRet & " " & flaguID2
         JoyRet = CollapseRepeats(JoyRet)
 
-        Dim tmpcd As String = ""
+        Dim record As String = ""
         ' This record has six fields, with both J006 forms placed between mask and name.
-        tmpcd = tmpcd & "[" & a & "," & rethenID1 & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & MSKvalu & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & JoyRet & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & JoyMk2 & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuName & "," & a & "],"
-        tmpcd = tmpcd & "[" & a & "," & torokuNO & "," & a & "]"
-        tmpcd = tmpcd & ">>"
+        record = record & "[" & entryNo & "," & rethenID1 & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & MSKvalu & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & JoyRet & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & JoyMk2 & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuName & "," & entryNo & "],"
+        record = record & "[" & entryNo & "," & torokuNO & "," & entryNo & "]"
+        record = record & ">>"
 
         Monitoring.SessionState.LastResult = "⑦P_SDK101"
 
-        Return tmpcd
+        Return record
 
     End Function
 

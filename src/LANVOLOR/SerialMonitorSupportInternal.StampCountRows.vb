@@ -18,7 +18,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds numbered report rows from one message line. Fields are pulled out by start and end
     ''' markers, and a marker that is not found leaves its field empty.
     ''' </summary>
-    Private Function BuildPrimaryReport3(ByVal hpt As Integer, ByVal line As String) As String
+    Private Function BuildPrimaryReport3(ByVal entryNo As Integer, ByVal line As String) As String
         Dim mergedText As String = ""
         Dim primaryText As String
         Dim combinedText As String
@@ -101,14 +101,14 @@ Partial Public Class SerialMonitorSupportInternal
         mergedText = CollapseRepeats(mergedText)
 
         report = ""
-        ' Each row places hpt twice around its value, giving numbered rows for status, detail,
+        ' Each row places entryNo twice around its value, giving numbered rows for status, detail,
         ' merged text, combined text, count and category, followed by a closing piece.
-        report = report & StringTable.GetString(123916) & hpt & StringTable.GetString(123934) & status & StringTable.GetString(123940) & hpt & StringTable.GetString(123960)
-        report = report & StringTable.GetString(123966) & hpt & StringTable.GetString(123978) & detailText & StringTable.GetString(123984) & hpt & StringTable.GetString(123998)
-        report = report & StringTable.GetString(124004) & hpt & StringTable.GetString(124018) & mergedText & StringTable.GetString(124024) & hpt & StringTable.GetString(124040)
-        report = report & StringTable.GetString(124046) & hpt & StringTable.GetString(124068) & combinedText & StringTable.GetString(124074) & hpt & StringTable.GetString(124098)
-        report = report & StringTable.GetString(124104) & hpt & StringTable.GetString(124120) & countText & StringTable.GetString(124126) & hpt & StringTable.GetString(124144)
-        report = report & StringTable.GetString(124150) & hpt & StringTable.GetString(124164) & category & StringTable.GetString(124170) & hpt & StringTable.GetString(124186)
+        report = report & StringTable.GetString(123916) & entryNo & StringTable.GetString(123934) & status & StringTable.GetString(123940) & entryNo & StringTable.GetString(123960)
+        report = report & StringTable.GetString(123966) & entryNo & StringTable.GetString(123978) & detailText & StringTable.GetString(123984) & entryNo & StringTable.GetString(123998)
+        report = report & StringTable.GetString(124004) & entryNo & StringTable.GetString(124018) & mergedText & StringTable.GetString(124024) & entryNo & StringTable.GetString(124040)
+        report = report & StringTable.GetString(124046) & entryNo & StringTable.GetString(124068) & combinedText & StringTable.GetString(124074) & entryNo & StringTable.GetString(124098)
+        report = report & StringTable.GetString(124104) & entryNo & StringTable.GetString(124120) & countText & StringTable.GetString(124126) & entryNo & StringTable.GetString(124144)
+        report = report & StringTable.GetString(124150) & entryNo & StringTable.GetString(124164) & category & StringTable.GetString(124170) & entryNo & StringTable.GetString(124186)
         report &= StringTable.GetString(124192)
 
         ' LastResult is written only after the report has been fully built.
@@ -120,7 +120,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Like the primary report, but it needs one marker in the line. Without it, only the fallback
     ''' text is returned.
     ''' </summary>
-    Private Function BuildSecondaryReport(ByVal hpt As Integer, ByVal line As String) As String
+    Private Function BuildSecondaryReport(ByVal entryNo As Integer, ByVal line As String) As String
         Dim position As Integer = 0
         Dim mergedText As String = ""
         Dim countText As String = ""
@@ -172,11 +172,11 @@ Partial Public Class SerialMonitorSupportInternal
             mergedText = CollapseRepeats(mergedText)
 
             report = ""
-            report = report & StringTable.GetString(124478) & hpt & StringTable.GetString(124496) & status & StringTable.GetString(124502) & hpt & StringTable.GetString(124522)
-            report = report & StringTable.GetString(124528) & hpt & StringTable.GetString(124540) & detailText & StringTable.GetString(124546) & hpt & StringTable.GetString(124560)
-            report = report & StringTable.GetString(124566) & hpt & StringTable.GetString(124580) & mergedText & StringTable.GetString(124586) & hpt & StringTable.GetString(124602)
-            report = report & StringTable.GetString(124608) & hpt & StringTable.GetString(124624) & countText & StringTable.GetString(124630) & hpt & StringTable.GetString(124648)
-            report = report & StringTable.GetString(124654) & hpt & StringTable.GetString(124668) & category & StringTable.GetString(124674) & hpt & StringTable.GetString(124690)
+            report = report & StringTable.GetString(124478) & entryNo & StringTable.GetString(124496) & status & StringTable.GetString(124502) & entryNo & StringTable.GetString(124522)
+            report = report & StringTable.GetString(124528) & entryNo & StringTable.GetString(124540) & detailText & StringTable.GetString(124546) & entryNo & StringTable.GetString(124560)
+            report = report & StringTable.GetString(124566) & entryNo & StringTable.GetString(124580) & mergedText & StringTable.GetString(124586) & entryNo & StringTable.GetString(124602)
+            report = report & StringTable.GetString(124608) & entryNo & StringTable.GetString(124624) & countText & StringTable.GetString(124630) & entryNo & StringTable.GetString(124648)
+            report = report & StringTable.GetString(124654) & entryNo & StringTable.GetString(124668) & category & StringTable.GetString(124674) & entryNo & StringTable.GetString(124690)
             report &= StringTable.GetString(124696)
 
             Monitoring.SessionState.LastResult = StringTable.GetString(124768)
@@ -188,7 +188,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Extended report. It reads the detail first, then narrows the line step by step before
     ''' reading the stamp and the merged text.
     ''' </summary>
-    Private Function BuildExtendedReport3(ByVal hpt As Integer, ByVal line As String) As String
+    Private Function BuildExtendedReport3(ByVal entryNo As Integer, ByVal line As String) As String
         Dim position As Integer = 0
         Dim mergedText As String = ""
         Dim headText As String = ""
@@ -274,11 +274,11 @@ Partial Public Class SerialMonitorSupportInternal
         mergedText = CollapseRepeats(mergedText)
 
         report = ""
-        report = report & StringTable.GetString(125094) & hpt & StringTable.GetString(125112) & status & StringTable.GetString(125118) & hpt & StringTable.GetString(125138)
-        report = report & StringTable.GetString(125144) & hpt & StringTable.GetString(125156) & detailText & StringTable.GetString(125162) & hpt & StringTable.GetString(125176)
-        report = report & StringTable.GetString(125182) & hpt & StringTable.GetString(125196) & mergedText & StringTable.GetString(125202) & hpt & StringTable.GetString(125218)
-        report = report & StringTable.GetString(125224) & hpt & StringTable.GetString(125240) & countText & StringTable.GetString(125246) & hpt & StringTable.GetString(125264)
-        report = report & StringTable.GetString(125270) & hpt & StringTable.GetString(125284) & category & StringTable.GetString(125290) & hpt & StringTable.GetString(125306)
+        report = report & StringTable.GetString(125094) & entryNo & StringTable.GetString(125112) & status & StringTable.GetString(125118) & entryNo & StringTable.GetString(125138)
+        report = report & StringTable.GetString(125144) & entryNo & StringTable.GetString(125156) & detailText & StringTable.GetString(125162) & entryNo & StringTable.GetString(125176)
+        report = report & StringTable.GetString(125182) & entryNo & StringTable.GetString(125196) & mergedText & StringTable.GetString(125202) & entryNo & StringTable.GetString(125218)
+        report = report & StringTable.GetString(125224) & entryNo & StringTable.GetString(125240) & countText & StringTable.GetString(125246) & entryNo & StringTable.GetString(125264)
+        report = report & StringTable.GetString(125270) & entryNo & StringTable.GetString(125284) & category & StringTable.GetString(125290) & entryNo & StringTable.GetString(125306)
         report &= StringTable.GetString(125312)
 
         Monitoring.SessionState.LastResult = StringTable.GetString(125384)
