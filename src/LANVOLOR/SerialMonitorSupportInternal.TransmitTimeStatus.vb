@@ -11,14 +11,14 @@ Partial Public Class SerialMonitorSupportInternal
         Dim str1 As String = ""
         Dim str2 As String = ""
         Dim str3 As String = ""
-        Dim strT As String = ""
-        Dim index7 As Integer = 0
+        Dim report As String = ""
+        Dim pos As Integer = 0
 
-        index7 = reply.IndexOf(ChrW(12012))
-        If index7 < 0 Then Return ChrW(12028)
+        pos = reply.IndexOf(ChrW(12012))
+        If pos < 0 Then Return ChrW(12028)
         ' Later searches only see text from the marker onward, so delimiters before it are
         ' ignored.
-        reply = reply.Substring(index7)
+        reply = reply.Substring(pos)
         TryExtractBetween(reply, ChrW(12060), ChrW(12076), strTx)
         strTx = SanitizeResponse(strTx)
         strTx = TrimUnwantedEdges(strTx)
@@ -38,14 +38,14 @@ Partial Public Class SerialMonitorSupportInternal
         str2 = CollapseRepeats(str2).Trim()
         If str2.Equals(ChrW(12238)) Then str3 = ChrW(12244) Else str3 = ChrW(12250)
 
-        strT = ""
-        strT = strT & ChrW(12340) & entryNo & ChrW(12346) & strTx & ChrW(12352) & entryNo & ChrW(12358)
-        strT = strT & ChrW(12364) & entryNo & ChrW(12372) & str1 & ChrW(12380) & entryNo & ChrW(12398)
-        strT = strT & ChrW(12404) & entryNo & ChrW(12408) & str2 & ChrW(12414) & entryNo & ChrW(12418)
-        strT = strT & ChrW(12420)
+        report = ""
+        report = report & ChrW(12340) & entryNo & ChrW(12346) & strTx & ChrW(12352) & entryNo & ChrW(12358)
+        report = report & ChrW(12364) & entryNo & ChrW(12372) & str1 & ChrW(12380) & entryNo & ChrW(12398)
+        report = report & ChrW(12404) & entryNo & ChrW(12408) & str2 & ChrW(12414) & entryNo & ChrW(12418)
+        report = report & ChrW(12420)
         ' Set only after the report is built, so the early return above keeps the previous value.
         Monitoring.SessionState.LastResult = ChrW(12466)
-        Return strT
+        Return report
 
     End Function
 
@@ -60,7 +60,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim time As String = ""
         Dim result As String = ""
         Dim strS As String = ""
-        Dim strT As String = ""
+        Dim report As String = ""
 
         strS = reply
         If (strS.IndexOf(ChrW(12478)) >= 0) Then
@@ -139,15 +139,15 @@ Partial Public Class SerialMonitorSupportInternal
             result = ChrW(12920)
             Return result
         End If
-        strT = ""
-        strT = result & ChrW(12964) & entryNo & ChrW(12970) & timing & ChrW(12976) & entryNo & ChrW(12982)
-        strT = strT & ChrW(12988) & entryNo & ChrW(12994) & strTx & ChrW(13000) & entryNo & ChrW(13006)
-        strT = strT & ChrW(13012) & entryNo & ChrW(13018) & time & ChrW(13024) & entryNo & ChrW(13030)
-        strT = strT & ChrW(13036) & entryNo & ChrW(13042) & str & ChrW(13048) & entryNo & ChrW(13054)
-        strT = strT & ChrW(13060) & entryNo & ChrW(13066) & status & ChrW(13072) & entryNo & ChrW(13078)
-        strT = strT & ChrW(13084)
+        report = ""
+        report = result & ChrW(12964) & entryNo & ChrW(12970) & timing & ChrW(12976) & entryNo & ChrW(12982)
+        report = report & ChrW(12988) & entryNo & ChrW(12994) & strTx & ChrW(13000) & entryNo & ChrW(13006)
+        report = report & ChrW(13012) & entryNo & ChrW(13018) & time & ChrW(13024) & entryNo & ChrW(13030)
+        report = report & ChrW(13036) & entryNo & ChrW(13042) & str & ChrW(13048) & entryNo & ChrW(13054)
+        report = report & ChrW(13060) & entryNo & ChrW(13066) & status & ChrW(13072) & entryNo & ChrW(13078)
+        report = report & ChrW(13084)
         Monitoring.SessionState.LastResult = ChrW(13122)
-        Return strT
+        Return report
     End Function
 
 
@@ -163,7 +163,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim time As String = ""
         Dim result As String = ""
         Dim strS As String = ""
-        Dim strT As String = ""
+        Dim report As String = ""
 
         strS = CollapseRepeats(reply)
         If (strS.IndexOf(ChrW(13132)) >= 0) Or (strS.IndexOf(ChrW(13140)) >= 0) Then
@@ -199,13 +199,13 @@ Partial Public Class SerialMonitorSupportInternal
             result = ChrW(13338)
             Return result
         End If
-        strT = ""
-        strT = result & ChrW(13382) & entryNo & ChrW(13388) & strTx & ChrW(13394) & entryNo & ChrW(13400)
-        strT = strT & ChrW(13406) & entryNo & ChrW(13412) & str & ChrW(13416) & entryNo & ChrW(13422)
-        strT = strT & ChrW(13428) & entryNo & ChrW(13434) & time & ChrW(13438) & entryNo & ChrW(13444)
-        strT = strT & ChrW(13450)
+        report = ""
+        report = result & ChrW(13382) & entryNo & ChrW(13388) & strTx & ChrW(13394) & entryNo & ChrW(13400)
+        report = report & ChrW(13406) & entryNo & ChrW(13412) & str & ChrW(13416) & entryNo & ChrW(13422)
+        report = report & ChrW(13428) & entryNo & ChrW(13434) & time & ChrW(13438) & entryNo & ChrW(13444)
+        report = report & ChrW(13450)
         Monitoring.SessionState.LastResult = ChrW(13506)
-        Return strT
+        Return report
     End Function
 
 
