@@ -8,7 +8,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds the label-update command for one screen line from the agent page HTML in temps;
     ''' buddy_line is the number written into every label reference.
     ''' </summary>
-    Private Function FormatSerialReport(ByVal buddy_line As Integer, ByVal temps As String) As String
+    Private Function BuildAgentLabelUpdates(ByVal buddy_line As Integer, ByVal temps As String) As String
 
         Dim f As Integer
 

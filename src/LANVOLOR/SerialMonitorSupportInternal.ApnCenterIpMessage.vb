@@ -5,7 +5,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Returns the settings message, or "未找到IP" when the access point, strIP or CenterIP is empty.
     ''' User and apn come from ClassifyMessage and are never checked.
     ''' </summary>
-    Private Function BuildStatusMessage(ByVal entryNo As Integer, ByVal reply As String) As String
+    Private Function BuildApnSettingsMessage(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim accessPoint As String = ""
         Dim text As String = ""
         Dim apn As String = ""

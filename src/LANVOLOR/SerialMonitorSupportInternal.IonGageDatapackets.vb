@@ -11,7 +11,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' IR Process Ion gage short form datapacket response
     ''' add/update value in output db table
     ''' </summary>
-    Private Function BuildEntryReport(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
+    Private Function BuildIrDatapacketSql(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
 
         ' extract the data from response string
         Dim TIME As String = ""
@@ -156,7 +156,7 @@ Partial Public Class SerialMonitorSupportInternal
     '01 = portnumber
     '#VALUES=CMP_DETECTED,NO,HPC_LEVEL_DETECTED,NO,END#
     '===> MPT,01,0,CMP_DETECTED,NO,HPC_LEVEL_DETECTED,NO,END#
-    Private Function BuildDetectionReport(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
+    Private Function BuildMptDatapacketSql(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
         Dim strsql As String
         Dim whole As String = ""
         Dim Value As String = ""
@@ -217,7 +217,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Format data from
     ''' CP003
     ''' </summary>
-    Private Function BuildTertiaryReport2(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
+    Private Function BuildCp003DatapacketSql(ByVal iPortNumA As Integer, ByVal sResponseA As String) As String
         Dim strsql As String
         Dim whole As String = ""
         Dim Value As String = ""

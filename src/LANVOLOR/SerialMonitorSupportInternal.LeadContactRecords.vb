@@ -7,7 +7,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' From line and the second name from the To line. The id is repeated around each field value.
     ''' If the marker is missing, it returns an error text instead of throwing.
     ''' </summary>
-    Private Function FormatPortRecord(id As Integer, body As String) As String
+    Private Function FormatLeadFromSection(id As Integer, body As String) As String
         Dim ptr As Integer
 
         Dim firstname As String = ""
@@ -94,7 +94,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Same output shape as the longer form, but only e-mail and the full name are written. The
     ''' section must start at "Full Name:".
     ''' </summary>
-    Private Function FormatPortRecordShort(id As Integer, ByVal body As String) As String
+    Private Function FormatLeadFullNameSection(id As Integer, ByVal body As String) As String
         Dim ptr As Integer
 
         Dim firstname As String = ""
@@ -155,7 +155,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds company, phone, first name and last name fields. There is no required marker, so
     ''' missing labels simply leave a field empty.
     ''' </summary>
-    Private Function FormatDeviceRecord(id As Integer, ByVal body As String) As String
+    Private Function FormatLeadCompanyFields(id As Integer, ByVal body As String) As String
         Dim phone As String = ""
         Dim firstname As String = ""
         Dim lastname As String = ""
@@ -220,7 +220,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' The body is cut at "Request Received From:". The name is the text after the underscore line,
     ''' up to the carriage return.
     ''' </summary>
-    Private Function FormatSerialRecord2(id As Integer, ByVal body As String) As String
+    Private Function FormatLeadRequestSection(id As Integer, ByVal body As String) As String
         Dim ptr As Integer
 
         Dim firstname As String = ""

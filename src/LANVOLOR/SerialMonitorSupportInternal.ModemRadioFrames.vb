@@ -5,7 +5,7 @@ Namespace LANVOLOR
         ''' row, and reply is the raw response text. The session's last result is recorded before
         ''' returning.
         ''' </summary>
-        Private Function BuildSerialFrame(ByVal entryNo As Integer, ByVal reply As String) As String
+        Private Function BuildGsmReport(ByVal entryNo As Integer, ByVal reply As String) As String
 
 
             Dim result As String = ""
@@ -99,7 +99,7 @@ Namespace LANVOLOR
         ''' Builds the HTML report fragment for a multi-technology response. Radio type, modem
         ''' version, fault text, cell status and error state each get a row keyed by entryNo.
         ''' </summary>
-        Private Function BuildSerialPacket(ByVal entryNo As Integer, ByVal reply As String) As String
+        Private Function BuildMultiRadioReport(ByVal entryNo As Integer, ByVal reply As String) As String
 
 
             Dim result As String = ""

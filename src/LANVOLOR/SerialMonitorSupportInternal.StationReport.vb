@@ -1,7 +1,7 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function BuildReport4(ByVal deviceno As Integer, ByVal sResponse As String) As String
+    Private Function BuildStationReport(ByVal deviceno As Integer, ByVal sResponse As String) As String
         Dim nEntry As Integer
         Dim nPos As Integer
         Dim sEntryText As String

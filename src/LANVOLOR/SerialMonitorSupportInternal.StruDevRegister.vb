@@ -1,7 +1,7 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function ParseResponse2(ByVal entryNo As Integer, ByVal myResponse As String) As String
+    Private Function ParseStruDevRegister(ByVal entryNo As Integer, ByVal myResponse As String) As String
         Dim myLname As String = ""
         Dim myName As String
         Dim myGLname As String

@@ -161,7 +161,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Checks run in order and later hits overwrite earlier ones, so the last matching string
     ''' decides filterFromIndex and the publisher.
     ''' </summary>
-    Private Function BuildStatusMessage2(serialMonitorBookStatus As Integer, reply As String) As String
+    Private Function BuildBookRecord(serialMonitorBookStatus As Integer, reply As String) As String
 
         Dim bookFirstSupTitle As String = ""
         Dim bookFirstSupAuthor As String = ""
