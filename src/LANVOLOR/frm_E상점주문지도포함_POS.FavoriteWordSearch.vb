@@ -112,7 +112,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 GetLinesGrid().Rows(i_시작).Cells(4).Value = S_업소좌표X값
 
-                ' The fee shows in red only when PolicyMode is 1 and PolicyPoints is positive.
+                ' The fee shows in red only when SurchargeActive is 1 and SurchargeAmount is positive.
                 If Accounting.PayCalculator.SurchargeActive = 1 And Accounting.PayCalculator.SurchargeAmount > 0 Then
                     GetLinesGrid().Rows(i_시작).Cells(1).Style.ForeColor = System.Drawing.Color.Red
                 Else
@@ -169,7 +169,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             tbx_요금.Text = ""
             MsgBox(StringTable.GetString(392374), MsgBoxStyle.Critical, Monitoring.SessionState.Title & StringTable.GetString(392402) & Monitoring.SessionState.선택거리 & StringTable.GetString(392408))
         Else
-            ' Red when PolicyMode times PolicyPoints is positive.
+            ' Red when SurchargeActive times SurchargeAmount is positive.
             If Accounting.PayCalculator.SurchargeActive * Accounting.PayCalculator.SurchargeAmount > 0 Then
                 GetMapLabel().ForeColor = System.Drawing.Color.Red
             Else

@@ -167,7 +167,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         tSQL = tSQL & StringTable.StringTable.GetString(354796)
         tSQL = tSQL & tFROM접수
 
-        ' The user-level choice here must match the one for the second part at 179. Otherwise the
+        ' The user-level choice here must match the one for the second part below. Otherwise the
         ' two parts would filter different shops.
         If SessionState.UserLevel = StringTable.StringTable.GetString(354838) Then
             tSQL = tSQL & StringTable.StringTable.GetString(354848)
@@ -175,7 +175,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             tSQL = tSQL & StringTable.StringTable.GetString(354868) & SessionState.Title & StringTable.StringTable.GetString(354908) & SessionState.Title & StringTable.StringTable.GetString(354942) & SessionState.BranchCode & StringTable.StringTable.GetString(354980)
         End If
 
-        ' The date bounds and order-type filter here must stay identical to those at 184.
+        ' The date bounds and order-type filter here must stay identical to those of the second part.
         tSQL = tSQL & StringTable.StringTable.GetString(355006) & sSllDate1 & StringTable.StringTable.GetString(355036) & sSllDate2 & StringTable.StringTable.GetString(355074) & tWhere순번
 
         tSQL = tSQL & StringTable.StringTable.GetString(355086)
