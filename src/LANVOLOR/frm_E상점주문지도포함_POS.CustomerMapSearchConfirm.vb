@@ -291,7 +291,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' From here on, a failing statement is skipped and the next one runs, so later lines can
         ' run even when earlier ones did not.
         On Error Resume Next
-        InputTextBox.Text = "" : CType(GetFaxPhoneBox(), TextBox).Text = "" : 화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
+        InputTextBox.Text = "" : GetFaxPhoneBox().Text = "" : 화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
         Monitoring.SessionState.정확지명선택 = False : Dim 지명있음 As Boolean = False
         ' The combo placeholder text counts as no place name.
         If GetCustomerComboBox().Text <> "" And GetCustomerComboBox().Text <> StringTable.StringTable.GetString(371816) Then

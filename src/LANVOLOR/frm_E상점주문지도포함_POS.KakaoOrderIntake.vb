@@ -242,7 +242,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 		If Mode = 1 Then
 			ContentPanel2.Visible = True
 		Else
-			CType(QuantityInput, TextBox).Text = "포스 시작하기버턴 클릭시 전화번호가 자동적으로 보입니다."
+			QuantityInput.Text = "포스 시작하기버턴 클릭시 전화번호가 자동적으로 보입니다."
 		End If
 	End Sub
 

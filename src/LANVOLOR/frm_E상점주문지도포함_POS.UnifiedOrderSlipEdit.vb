@@ -337,7 +337,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Me._pendingAmount = 0
         DataAccess.SettingsLoader.ParseItemList(Me.AreaCode, Me._pendingAmount, Me.StatusMessage)
 
-        CType(Me.QuantityInput, TextBox).Text = Format(Me._pendingAmount, L_str("T_P_H_ONE_zip_N"))
+        Me.QuantityInput.Text = Format(Me._pendingAmount, L_str("T_P_H_ONE_zip_N"))
 
         Monitoring.SessionState.PendingRowId = 9999999
         Me.IsLoaded = True
