@@ -5,8 +5,8 @@ Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 
-    Dim _resultTable As DataTable
-    Dim _dataAdapter6 As SqlClient.SqlDataAdapter
+    Dim _cashStatsTable As DataTable
+    Dim _cashStatsAdapter As SqlClient.SqlDataAdapter
 
     Sub 결제내역_현금_한달_통계내역보기()
 
@@ -117,12 +117,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         TotalText = TotalText + Msg(440264) & sDate2
         TotalText = TotalText + Msg(440284)
 
-        If SqlConnections.Database.GetDatatable(TotalText, _dataAdapter6, _resultTable) = False Then
+        If SqlConnections.Database.GetDatatable(TotalText, _cashStatsAdapter, _cashStatsTable) = False Then
             Me.OrdersGrid.RowCount = 0
             Me.InfoLabel11.Text = Format(0, Msg(440656))
             Exit Sub
         Else
-            Me.StockGrid.DataSource = _resultTable
+            Me.StockGrid.DataSource = _cashStatsTable
         End If
 
 

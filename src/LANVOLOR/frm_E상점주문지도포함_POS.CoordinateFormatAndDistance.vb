@@ -14,10 +14,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 #Region "콜시작 "
 
-    Dim _orderTable2 As DataTable
-    Dim _dataAdapter5 As SqlDataAdapter
+    Dim _driverTable As DataTable
+    Dim _driverAdapter As SqlDataAdapter
 
-    Dim _pageRowCount As Integer
+    Dim _driverRowCount As Integer
     Dim IsSearchActive As Boolean
 
     Dim _isSending2 As Boolean
@@ -361,15 +361,15 @@ Partial Public Class frm_E상점주문지도포함_POS
         query += " GROUP BY M2.I_WCompanyMemberID "
 
         ' The grid is rebound only when GetDatatable returns False; on True it keeps its previous
-        ' source, and _pageRowCount still counts that grid.
-        If SqlConnections.Database.GetDatatable(query, _dataAdapter5, _
-                                                    _orderTable2) Then
+        ' source, and _driverRowCount still counts that grid.
+        If SqlConnections.Database.GetDatatable(query, _driverAdapter, _
+                                                    _driverTable) Then
         Else
-            GetItemsGrid5().DataSource = _orderTable2
+            GetItemsGrid5().DataSource = _driverTable
 
         End If
 
-        _pageRowCount = GetItemsGrid5().RowCount
+        _driverRowCount = GetItemsGrid5().RowCount
 
     End Sub
 

@@ -9,8 +9,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     '  =================================================================================================================
     '     한달(영업일) 쿠폰통계 내역 조회하기
     '  =================================================================================================================
-    Dim ADOR_object As DataTable
-    Dim _dataAdapter4 As SqlDataAdapter
+    Dim _couponStatsTable As DataTable
+    Dim _couponStatsAdapter As SqlDataAdapter
 
     ''' <summary>
     ''' Builds one month of daily totals from the current and history order tables and shows them in
@@ -109,8 +109,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         SelectSql = SelectSql & " FROM   " & 임시테이블명
         SelectSql = SelectSql & " ORDER BY 매출일자 DESC"
 
-        If SqlConnections.DbConnection1.GetDatatable(SelectSql, _dataAdapter4, ADOR_object) = True Then
-            CustomerGrid.DataSource = ADOR_object
+        If SqlConnections.DbConnection1.GetDatatable(SelectSql, _couponStatsAdapter, _couponStatsTable) = True Then
+            CustomerGrid.DataSource = _couponStatsTable
         End If
 
         intpos = 0

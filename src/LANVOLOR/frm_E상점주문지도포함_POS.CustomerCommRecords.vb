@@ -7,7 +7,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 
     Dim _customerTable As DataTable
-    Dim _dataAdapter2 As SqlDataAdapter
+    Dim _customerListAdapter As SqlDataAdapter
 
     Dim _columnCaptions() As String
     Dim _isItemsLoaded As Boolean
@@ -177,7 +177,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Query = Query + 조건문자열1 + " "
         Query = Query + " order by CM_고객SID desc "
 
-        If SqlConnections.DbConnection1.GetDatatable(Query, _dataAdapter2, _customerTable) = False Then
+        If SqlConnections.DbConnection1.GetDatatable(Query, _customerListAdapter, _customerTable) = False Then
             MessageBox.Show("가맹점 자료 읽기에서 문제가 발생하였습니다.")
             Exit Sub
         End If

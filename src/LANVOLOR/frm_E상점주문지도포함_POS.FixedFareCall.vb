@@ -10,8 +10,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
 
-    Dim _resultTable2 As DataTable
-    Dim _resultAdapter As SqlDataAdapter
+    Dim _slipHistoryTable As DataTable
+    Dim _slipHistoryAdapter As SqlDataAdapter
 
 
     Private _totalCallCount As Long
@@ -156,11 +156,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         '20181120
-        If Not SqlConnections.Database.GetDatatable(str_넣을쿼리, _resultAdapter, _resultTable2) Then
+        If Not SqlConnections.Database.GetDatatable(str_넣을쿼리, _slipHistoryAdapter, _slipHistoryTable) Then
             Exit Sub
         End If
 
-        maxNo = _resultTable2.Rows.Count
+        maxNo = _slipHistoryTable.Rows.Count
         If maxNo < 1 Then
             Exit Sub
         End If

@@ -2,8 +2,8 @@ Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 
-    Dim _dataTable As Global.System.Data.DataTable
-    Dim _dataAdapter As Global.System.Data.SqlClient.SqlDataAdapter
+    Dim _chargeHistoryTable As Global.System.Data.DataTable
+    Dim _chargeHistoryAdapter As Global.System.Data.SqlClient.SqlDataAdapter
     Private _noteText As String
     Private _lastInput As String
     Private _isSending As Boolean
@@ -60,10 +60,10 @@ Partial Public Class frm_E상점주문지도포함_POS
             Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(412906)
         End If
 
-        If DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(Monitoring.SessionState.queryText, _dataAdapter, _dataTable) = False Then _
+        If DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(Monitoring.SessionState.queryText, _chargeHistoryAdapter, _chargeHistoryTable) = False Then _
                 Exit Sub
 
-        GetTotalsGrid().DataSource = _dataTable
+        GetTotalsGrid().DataSource = _chargeHistoryTable
         Dim itable As Integer
         itable = GetTotalsGrid().RowCount
 

@@ -9,7 +9,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Inherits Form
 
     Dim _orderTable As DataTable
-    Dim _dataAdapter3 As SqlClient.SqlDataAdapter
+    Dim _deductionAdapter As SqlClient.SqlDataAdapter
     Dim _discardConfirmed As Boolean
 
 #Disable Warning BC42105 ' Function에서 값을 반환할 수 없기 때문에 함수에서 'Return <식>'을 사용할 수 없습니다.
@@ -105,7 +105,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         SessionState.queryText = SessionState.queryText & " ORDER BY 일자 ASC "
 
         ' On failure the grid stays bound to the previous table.
-        If SqlConnections.Database.GetDatatable(SessionState.queryText, _dataAdapter3, _orderTable) = False Then
+        If SqlConnections.Database.GetDatatable(SessionState.queryText, _deductionAdapter, _orderTable) = False Then
             Exit Sub
         End If
 
