@@ -8,13 +8,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Swaps the images of the button pair matching the two-character key back to their
         ' defaults. A key matching no case changes nothing.
-        Dim sw1 As String = S_버턴
 
         ' Values above 100 select the dark button set, which draws through BackgroundImage.
         ' Otherwise the same pairs are set through Image, so both branches must list the same keys
         ' and sources.
         If Monitoring.SessionState.gUSE_BLACK_BTN > 100 Then
-            Select Case sw1
+            Select Case S_버턴
                 Case Chr(213) + Chr(76)
                     GetPicture06.BackgroundImage = ProductImage15.Image
                     GetSlipPictureBox.BackgroundImage = GetImageSlot09.Image
@@ -66,7 +65,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     ConsonantQButton.BackgroundImage = GetImageSlot06.Image
             End Select
         Else
-            Select Case sw1
+            Select Case S_버턴
                 Case Chr(213) + Chr(76)
                     GetPicture06.Image = ProductImage15.Image
                     GetSlipPictureBox.Image = GetImageSlot09.Image
@@ -175,9 +174,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' The font is rebuilt at 9 points, keeping its name and style, because a Font's size
         ' cannot be changed in place.
-        Dim savedSize As Single = 9
-
-        GetOrderStatusLabel.Font = New Font(GetOrderStatusLabel.Font.Name, savedSize,
+        GetOrderStatusLabel.Font = New Font(GetOrderStatusLabel.Font.Name, 9,
                        GetOrderStatusLabel.Font.Style)
 
 

@@ -46,17 +46,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub 전화고객_DB_저장하기()
         Dim CurData, ExecSQL As String
-        Dim a1 As String
-        Dim TestValue As Boolean
 
-        TestValue = SessionState.접속_전화번호 = "" And SessionState.접속_지점코드 = ""
-        If TestValue Then Exit Sub
+        If SessionState.접속_전화번호 = "" And SessionState.접속_지점코드 = "" Then Exit Sub
 
         ExecSQL = ""
         CurData = Format(Now(), "yyyy-MM-dd")
-        a1 = ""
-        TestValue = SessionState.접속시_WEB주소 = ""
-        If TestValue Then SessionState.접속시_WEB주소 = SessionState.접속_전화번호 + "|" + SessionState.접속_지점코드
+        If SessionState.접속시_WEB주소 = "" Then SessionState.접속시_WEB주소 = SessionState.접속_전화번호 + "|" + SessionState.접속_지점코드
 
         ExecSQL = ExecSQL + " insert into tCustomerComm "
         ExecSQL = ExecSQL + " (CM_사용자코드, CM_Title, CM_주문유형, CM_전화번호, CM_지점코드, CM_메모1, CM_메모3, CM_메모4, CM_메모9, CM_분류1, CM_소비일시) "
@@ -74,8 +69,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ExecSQL = ExecSQL + ", '" + CurData + "'"
         ExecSQL = ExecSQL + " ) ; "
 
-        TestValue = SqlConnections.DbConnection1.ExecuteSQL(ExecSQL) <> (-1)
-        If TestValue Then Exit Sub
+        If SqlConnections.DbConnection1.ExecuteSQL(ExecSQL) <> (-1) Then Exit Sub
 
         MsgBox("DB처리에서 문제가 발생했습니다. 전화상담을 종료하여 주시기 바랍니다.", MsgBoxStyle.Critical)
     End Sub
@@ -238,13 +232,9 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Private Sub 고객관리_데이터그리드뷰_MouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles OrderGrid.CellMouseClick
-        Dim TestValue As Boolean
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
 
-        TestValue = e.RowIndex < 0 OrElse e.ColumnIndex < 0
-        If TestValue Then Exit Sub
-
-        TestValue = _lastRowIndex <> e.RowIndex
-        If TestValue Then
+        If _lastRowIndex <> e.RowIndex Then
             _lastRowIndex = e.RowIndex
         Else
             Exit Sub
@@ -331,7 +321,6 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim QueryBegin As String
         Dim Index As Integer
         Dim tryNum As Integer
-        Dim DataChanged As Boolean
 
         tryNum = 0
 
@@ -341,8 +330,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         QueryBegin = "update tCustomerComm set "
         For Index = 1 To 19
             If _addressLines(Index) <> _originalValues(Index) Then
-                DataChanged = tryNum > 0
-                If DataChanged Then
+                If tryNum > 0 Then
                     QueryBegin = QueryBegin + ", " + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
                 Else
                     QueryBegin = QueryBegin + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
@@ -351,12 +339,10 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
         Next Index
 
-        DataChanged = tryNum = 0
-        If DataChanged Then Exit Sub
+        If tryNum = 0 Then Exit Sub
 
         SessionState.queryText = QueryBegin + " where CM_고객SID = " + CStr(_customerId)
-        DataChanged = SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) <> (-1)
-        If DataChanged Then Else MsgBox("SQL: " + SessionState.queryText + "에서 문제가 발생했습니다.", MsgBoxStyle.Critical)
+        If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) <> (-1) Then Else MsgBox("SQL: " + SessionState.queryText + "에서 문제가 발생했습니다.", MsgBoxStyle.Critical)
     End Sub
 
 End Class

@@ -200,11 +200,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub POS_test주소()
 
-        Dim b_t1 As Boolean
         ' The address search runs only when a slip number or an extra note is present.
-        b_t1 = Not (_orderSlipNo = "") Or Not (ExtraNote = "")
-
-        If b_t1 = True Then
+        If Not (_orderSlipNo = "") Or Not (ExtraNote = "") Then
             POS_선택_연동_전화_주소검색하기_신주소_구주소_구분을먼저한다_20190401()
 
             If MatchStatus = 0 Then

@@ -160,12 +160,8 @@ Partial Public Class frm_E상점주문지도포함_POS
    End Sub
 
    Private Sub DG_MiANExcel_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles orderGrid2.CellClick
-      Dim nRow As Integer
-
       ' A header click gives RowIndex -1, and that value is passed on unchanged.
-      nRow = e.RowIndex
-
-      POS_DB_선택라인_바로표시하기_20170615(nRow)
+      POS_DB_선택라인_바로표시하기_20170615(e.RowIndex)
 
    End Sub
 
