@@ -100,8 +100,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             Me.GetItemGrid3().Left = (GetPaymentPanel2().Left + 1)
             Me.GetSummaryPanel6().Visible = True
             Me.GetItemGrid3().Width = 366
-            If SubTabs.Width - GetItemGrid3().Width > FieldCount Then
-                Me.GetItemGrid3().Width = SubTabs.Width - FieldCount
+            If SubTabs.Width - GetItemGrid3().Width > 20 Then
+                Me.GetItemGrid3().Width = SubTabs.Width - 20
             End If
 
             If IsSearchActive = True Then
@@ -275,7 +275,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnFormResize(ByVal sender As Object, ByVal e As EventArgs)
         Dim ADD_LEFT As Integer
         Dim ADD_TOP As Integer
-        ADD_LEFT = Me.Width - 414 - 10 + 75 - 30 - FieldCount - 10 - FieldCount - 40 - 10 - 4
+        ADD_LEFT = Me.Width - 414 - 10 + 75 - 30 - 20 - 10 - 20 - 40 - 10 - 4
         ADD_TOP = Me.Height - 85
         Dim I_글자크기 As Single = 14.0
         If GetOrderStatusLabel().Font.Size <> I_글자크기 Then

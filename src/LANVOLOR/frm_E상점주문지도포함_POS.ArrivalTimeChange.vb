@@ -182,8 +182,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             Else
 
-                ' Widths below FieldCount (20) are reset to 100.
-                If _columnWidths2(i) < FieldCount Then Me._columnWidths2(i) = 100
+                ' Widths below 20 are reset to 100.
+                If _columnWidths2(i) < 20 Then Me._columnWidths2(i) = 100
 
                 GetHistoryGrid2().Columns(i).Width = Me._columnWidths2(i)
             End If

@@ -169,7 +169,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim 로딩패널_height As Integer
         Dim 로딩패널_width As Integer
 
-        로딩패널_width = Me.Width - 414 - 10 + 86 - FieldCount - 10
+        로딩패널_width = Me.Width - 414 - 10 + 86 - 20 - 10
         로딩패널_height = Me.Height - 62
 
         ' The font is rebuilt at 9 points, keeping its name and style, because a Font's size
@@ -180,10 +180,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         GetOrderStatusLabel.Width = 344
         ' The label is 21 high. In the dark set it sits 21 below MainTabs, otherwise 13 below.
-        GetOrderStatusLabel.Height = DelayLevel21
+        GetOrderStatusLabel.Height = 21
         GetOrderStatusLabel.Left = 로딩패널_width
         If Monitoring.SessionState.gUSE_BLACK_BTN > 100 Then
-            GetOrderStatusLabel.Top = MainTabs.Height + DelayLevel21
+            GetOrderStatusLabel.Top = MainTabs.Height + 21
         Else
             GetOrderStatusLabel.Top = MainTabs.Height + 13
         End If

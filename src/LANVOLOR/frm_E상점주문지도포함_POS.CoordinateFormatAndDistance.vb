@@ -80,8 +80,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             s위도 = Mid(s위도, 1, 5)
 
         End If
-        If Len(s경도) > FieldCount Then
-            s경도 = Mid(s경도, 1, FieldCount)
+        If Len(s경도) > 20 Then
+            s경도 = Mid(s경도, 1, 20)
 
         End If
 
@@ -91,10 +91,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' gets one leading dash and a five-character one loses the dash again.
         s위도 = Mid(sWkCoordinate, Len(sWkCoordinate) - 4)
 
-        ' Pads the longitude to FieldCount (20) characters, so a full result is 25 characters, the
+        ' Pads the longitude to 20 characters, so a full result is 25 characters, the
         ' length MAPNormalizeCoordinates expects.
         sWkCoordinate = s경도 & "000000000000000"
-        s경도 = Mid(sWkCoordinate, 1, FieldCount)
+        s경도 = Mid(sWkCoordinate, 1, 20)
 
         MAPCoordinate520 = s위도 & s경도
 
@@ -113,7 +113,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         sNewCoord = Mid(sCoordinate520, 1, 5)
-        sPreCoord = Mid(sCoordinate520, 6, FieldCount)
+        sPreCoord = Mid(sCoordinate520, 6, 20)
 
         ' A latitude made only of dashes ends up empty here and is then set to "0".
         Do While Mid(sNewCoord, 1, 1) = "-"

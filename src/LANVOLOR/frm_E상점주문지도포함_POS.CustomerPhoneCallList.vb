@@ -264,8 +264,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' which rewrites the width file.
         P예약콜_확대_축소 = True
         For k = 0 To ItemGrid.ColumnCount - 1
-            ' Widths below FieldCount are treated as unusable and replaced with 100.
-            If key컬럼저장(k) < FieldCount Then
+            ' Widths below 20 are treated as unusable and replaced with 100.
+            If key컬럼저장(k) < 20 Then
                 key컬럼저장(k) = 100
             End If
             ItemGrid.Columns(k).Width = key컬럼저장(k)
@@ -294,7 +294,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         For k = 0 To ItemGrid.ColumnCount - 1
             Input(1, key컬럼저장(k))
-            If key컬럼저장(k) < FieldCount Then
+            If key컬럼저장(k) < 20 Then
                 key컬럼저장(k) = 100
             End If
 

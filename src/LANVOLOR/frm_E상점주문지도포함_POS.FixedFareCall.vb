@@ -43,7 +43,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case 1
                     GetLabel5.Visible = True
                     If _totalCallCount >= SessionState.제한_콜수 Then
-                        GetLabel5.BackColor = Color.FromArgb(255, BlueLevel, BlueLevel)
+                        GetLabel5.BackColor = Color.FromArgb(255, 128, 128)
                     Else
                         GetLabel5.BackColor = Color.White
                     End If
@@ -51,7 +51,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 Case 2
                     If _monthlyCallTotal >= SessionState.회사제한_KT콜수 Then
-                        GetLabel5.BackColor = Color.FromArgb(255, BlueLevel, BlueLevel)
+                        GetLabel5.BackColor = Color.FromArgb(255, 128, 128)
                     Else
                         GetLabel5.BackColor = Color.White
                     End If
@@ -60,7 +60,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 Case 3
                     If _totalCallCount >= SessionState.제한_콜수 Or _monthlyCallTotal >= SessionState.회사제한_KT콜수 Then
-                        GetLabel5.BackColor = Color.FromArgb(255, BlueLevel, BlueLevel)
+                        GetLabel5.BackColor = Color.FromArgb(255, 128, 128)
                     Else
                         GetLabel5.BackColor = Color.White
                     End If

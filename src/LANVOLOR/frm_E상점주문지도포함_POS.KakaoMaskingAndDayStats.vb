@@ -30,7 +30,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Next
         _cycleCounter += 1
         ' The counter runs 0 to 20 and then wraps to 0, giving 21 steps per cycle.
-        If _cycleCounter > (FieldCount) Then
+        If _cycleCounter > 20 Then
             _cycleCounter = 0
         End If
     End Sub

@@ -282,11 +282,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             ' When closed, all five labels are tinted (255,128,128) and the two call buttons are
             ' disabled; nothing in this method re-enables them.
-            HeaderLabel.BackColor = System.Drawing.Color.FromArgb(255, BlueLevel, BlueLevel)
-            InfoLabel4.BackColor = System.Drawing.Color.FromArgb(255, BlueLevel, BlueLevel)
-            InfoLabel3.BackColor = System.Drawing.Color.FromArgb(255, BlueLevel, BlueLevel)
-            InfoLabel2.BackColor = System.Drawing.Color.FromArgb(255, BlueLevel, BlueLevel)
-            InfoLabel1.BackColor = System.Drawing.Color.FromArgb(255, BlueLevel, BlueLevel)
+            HeaderLabel.BackColor = System.Drawing.Color.FromArgb(255, 128, 128)
+            InfoLabel4.BackColor = System.Drawing.Color.FromArgb(255, 128, 128)
+            InfoLabel3.BackColor = System.Drawing.Color.FromArgb(255, 128, 128)
+            InfoLabel2.BackColor = System.Drawing.Color.FromArgb(255, 128, 128)
+            InfoLabel1.BackColor = System.Drawing.Color.FromArgb(255, 128, 128)
             GetEighthButton().Enabled = False
             GetNinthButton2().Enabled = False
         End If

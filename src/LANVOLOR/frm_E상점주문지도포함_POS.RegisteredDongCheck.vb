@@ -69,7 +69,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     S_동위치 = S_비교문자.IndexOf(S_동명)
 
                     If S_동위치 >= 0 And S_동명 = StringTable.GetString(425418) Then
-                        For i54 As Integer = 1 To FieldCount
+                        For i54 As Integer = 1 To 20
 
                             If S_비교문자.IndexOf(StringTable.GetString(425444)) >= 0 Then
                                 S_동위치 = -1

@@ -295,7 +295,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                             POS_Serial_해당내용을_고객관리주문전표에저장하기_170908()
                         End If
 
-                        If _lastInput.Length > FieldCount Then
+                        If _lastInput.Length > 20 Then
                             If _lastInput.IndexOf(StringTable.StringTable.GetString(414250)) >=
                                 0 Then
 

@@ -232,7 +232,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         For n_pos = 0 To GetItemsGrid.ColumnCount - 1
             ' Widths below 20, including 0 from a never-filled slot, become 100.
-            If _columnWidths3(n_pos) < FieldCount Then _columnWidths3(n_pos) = 100
+            If _columnWidths3(n_pos) < 20 Then _columnWidths3(n_pos) = 100
             GetItemsGrid.Columns.Item(n_pos).Width = _columnWidths3(n_pos)
         Next
 
@@ -264,7 +264,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         For n_pos = 0 To GetItemsGrid.ColumnCount - 1
             Input(1, _columnWidths3(n_pos))
-            If _columnWidths3(n_pos) < FieldCount Then _columnWidths3(n_pos) = 100
+            If _columnWidths3(n_pos) < 20 Then _columnWidths3(n_pos) = 100
         Next
 
         FileClose(1)
