@@ -29,8 +29,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim cds As SerialMonitorSupport.COPYDATASTRUCT
         Dim sData As String
 
-        ' 74 is WM_COPYDATA; lpData is read as an ANSI null-terminated string.
-        If m.Msg = 74 Then
+        ' lpData is read as an ANSI null-terminated string.
+        If m.Msg = SerialMonitorSupport.WM_COPYDATA Then
             Try
                 cds = CType(Marshal.PtrToStructure(m.LParam, GetType(SerialMonitorSupport.COPYDATASTRUCT)), SerialMonitorSupport.COPYDATASTRUCT)
                 sData = Marshal.PtrToStringAnsi(cds.lpData)
