@@ -320,9 +320,9 @@ Partial Public Class frm_E상점주문지도포함_POS
     Public Sub 고객관리_내용변경하기()
         Dim QueryBegin As String
         Dim Index As Integer
-        Dim tryNum As Integer
+        Dim changedCount As Integer
 
-        tryNum = 0
+        changedCount = 0
 
         _addressLines(1) = Format(Now(), "yyyy-MM-dd")
 
@@ -330,16 +330,16 @@ Partial Public Class frm_E상점주문지도포함_POS
         QueryBegin = "update tCustomerComm set "
         For Index = 1 To 19
             If _addressLines(Index) <> _originalValues(Index) Then
-                If tryNum > 0 Then
+                If changedCount > 0 Then
                     QueryBegin = QueryBegin + ", " + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
                 Else
                     QueryBegin = QueryBegin + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
                 End If
-                tryNum = tryNum + 1
+                changedCount = changedCount + 1
             End If
         Next Index
 
-        If tryNum = 0 Then Exit Sub
+        If changedCount = 0 Then Exit Sub
 
         SessionState.queryText = QueryBegin + " where CM_고객SID = " + CStr(_customerId)
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) <> (-1) Then Else MsgBox("SQL: " + SessionState.queryText + "에서 문제가 발생했습니다.", MsgBoxStyle.Critical)

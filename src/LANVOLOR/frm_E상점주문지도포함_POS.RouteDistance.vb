@@ -177,9 +177,9 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
     ''' <summary>
     ''' On Error Resume Next makes any failing step fall through to the next line. The caller reads
-    ''' only isNewOrder, which is True only when DistanceText ends up non-zero.
+    ''' only hasDistance, which is True only when DistanceText ends up non-zero.
     ''' </summary>
-    Private Sub TryCalculateDistance(ByRef isNewOrder As Boolean)
+    Private Sub TryCalculateDistance(ByRef hasDistance As Boolean)
         On Error Resume Next
         DistanceText = ""
 
@@ -191,9 +191,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             DataAccess.SettingsLoader.GetValueIfExists(CustomerToken, _storeCode, MapX, MapY, DistanceText)
 
             If Val(DistanceText) = 0 Then
-                isNewOrder = False
+                hasDistance = False
             Else
-                isNewOrder = True
+                hasDistance = True
                 GoTo ApplyDistanceScale
             End If
 
@@ -204,7 +204,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' SubmitReport.
                 DistanceText = "" & Fix(DistanceCalculator.CalculateDistance(CDbl(MAPNormalizeCoordinates(CustomerToken)), CDbl(MAPNormalizeCoordinates(_storeCode)), CDbl(MAPNormalizeCoordinates(MapX)), CDbl(MAPNormalizeCoordinates(MapY)), DistanceCalculator.DistanceUnit.Kilometers))
                 If Val(DistanceText) = 0 Then
-                    isNewOrder = False
+                    hasDistance = False
                     MsgBox("[MESSAGE]", MsgBoxStyle.Critical, Monitoring.SessionState.Title & "[SEPARATOR1]" & Monitoring.SessionState.접속단말기_고유식별키_대문자 & "[SEPARATOR2]")
                     Exit Sub
                 End If
@@ -219,22 +219,22 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 ApplyDistanceScale:
         If Val(DistanceText) = 0 Then
-            isNewOrder = False
+            hasDistance = False
         Else
-            isNewOrder = True
+            hasDistance = True
 
             ' Scaling applies only above 1.0. For example, 1500 with 거리_배율 1.2 gives "1800".
             ' Math.Round uses banker's rounding, so 2.5 becomes "2".
             If (Monitoring.SessionState.거리_배율) > 1.0F Then
-                Dim overlayDistanceFloat As Single = 0.0
-                If Single.TryParse(DistanceText, overlayDistanceFloat) Then
+                Dim scaledDistance As Single = 0.0
+                If Single.TryParse(DistanceText, scaledDistance) Then
                 Else
                     ' If the text does not parse, 1 is used, so the result is just the multiplier
                     ' rounded.
-                    overlayDistanceFloat = 1.0F
+                    scaledDistance = 1.0F
                 End If
-                overlayDistanceFloat *= Monitoring.SessionState.거리_배율
-                DistanceText = Math.Round(overlayDistanceFloat).ToString
+                scaledDistance *= Monitoring.SessionState.거리_배율
+                DistanceText = Math.Round(scaledDistance).ToString
             End If
 
         End If
