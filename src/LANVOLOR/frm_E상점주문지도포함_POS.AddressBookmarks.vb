@@ -188,7 +188,7 @@ NEXT_STEP:
         ' The default screen keeps the search and notice text.
         If IsDefaultScreen = True Then Exit Sub
         GetSearchBox2().Text = "" 'notice clear.
-        CType(GetNoticeBox(), TextBox).Text = "" 'notice clear.
+        GetNoticeBox().Text = "" 'notice clear.
     End Sub
     ''' <summary>
     ''' Rebuilds the bookmark-address grid for one initial-consonant group and pins the matching
@@ -284,7 +284,7 @@ NEXT_STEP:
         Monitoring.SessionState.IsDongSelected = False
         SearchMode = 0
         InputTextBox.Text = "" '첨가지 clear.
-        CType(GetFaxPhoneBox(), TextBox).Text = "" '지점코드 clear.
+        GetFaxPhoneBox().Text = "" '지점코드 clear.
 
         화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
         GetNoticeBox().Enabled = True

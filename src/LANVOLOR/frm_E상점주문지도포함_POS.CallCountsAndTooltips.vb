@@ -192,10 +192,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' An empty result shows no message.
             If Not strResult = "" Then
-                strValue1 = CStr(ValueConverter.ExtractValue(strResult, ""))
-                strValue2 = CStr(ValueConverter.ExtractValue(strResult, ""))
-                strValue3 = CStr(ValueConverter.ExtractValue(strResult, ""))
-                strValue4 = CStr(ValueConverter.ExtractValue(strResult, ""))
+                strValue1 = ValueConverter.ExtractValue(strResult, "")
+                strValue2 = ValueConverter.ExtractValue(strResult, "")
+                strValue3 = ValueConverter.ExtractValue(strResult, "")
+                strValue4 = ValueConverter.ExtractValue(strResult, "")
 
                 strMessage = ""
                 strMessage = "" & strValue1 & ""
@@ -279,7 +279,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private Sub 지도사용중지_Tick(sender As System.Object, e As System.EventArgs)
 
-        If Val(GetQuantityInput().TextNoComma) > 100 Then CType(GetQuantityInput(), TextBox).Text = ""
+        If Val(GetQuantityInput().TextNoComma) > 100 Then GetQuantityInput().Text = ""
 
         GetScrollBar().Value = CInt(Val(GetQuantityInput().TextNoComma))
         _volumeLevel = GetScrollBar().Value

@@ -292,21 +292,21 @@ Partial Public Class frm_E상점주문지도포함_POS
         If IsDefaultScreen = True Then
 
             If SessionState.StoreDestinationAdd = "" Then
-                If CType(GetFaxPhoneBox(), TextBox).Text.Trim <> "" Then
-                    SessionState.StoreDestinationAdd = CType(GetFaxPhoneBox(), TextBox).Text
+                If GetFaxPhoneBox().Text.Trim <> "" Then
+                    SessionState.StoreDestinationAdd = GetFaxPhoneBox().Text
                 End If
             Else
-                CType(GetFaxPhoneBox(), TextBox).Text = SessionState.StoreDestinationAdd
+                GetFaxPhoneBox().Text = SessionState.StoreDestinationAdd
             End If
         End If
         ls_destination_add = ""
-        If CType(GetFaxPhoneBox(), TextBox).Text.Trim <> "" Then
-            ws_temp = CType(GetFaxPhoneBox(), TextBox).Text.Trim
+        If GetFaxPhoneBox().Text.Trim <> "" Then
+            ws_temp = GetFaxPhoneBox().Text.Trim
             SettingsLoader.FormatCode(ws_temp)
-            CType(GetFaxPhoneBox(), TextBox).Text = ws_temp
+            GetFaxPhoneBox().Text = ws_temp
         End If
 
-        ls_destination_add = CType(GetAddressBox(), TextBox).Text
+        ls_destination_add = GetAddressBox().Text
 
         ' The detail address is added in brackets only when it is non-empty and not already in the
         ' text: "A동" and "101호" give "A동[101호]".
@@ -316,19 +316,19 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         If Trim(InputTextBox.Text) = "" Then
-            If CType(GetFaxPhoneBox(), TextBox).Text.Trim = "" Then
+            If GetFaxPhoneBox().Text.Trim = "" Then
                 ls_destination_add = ls_destination_add & wst_dest
             Else
 
-                ls_destination_add = ls_destination_add & "  " & Trim(CType(GetFaxPhoneBox(), TextBox).Text) & "  " & wst_dest
+                ls_destination_add = ls_destination_add & "  " & Trim(GetFaxPhoneBox().Text) & "  " & wst_dest
 
             End If
         Else
-            If CType(GetFaxPhoneBox(), TextBox).Text.Trim = "" Then
+            If GetFaxPhoneBox().Text.Trim = "" Then
                 ls_destination_add = ls_destination_add & "  " & Trim(InputTextBox.Text) & wst_dest
             Else
                 ls_destination_add = ls_destination_add & "  " & Trim(InputTextBox.Text) _
-                                                    & "  " & Trim(CType(GetFaxPhoneBox(), TextBox).Text) & wst_dest
+                                                    & "  " & Trim(GetFaxPhoneBox().Text) & wst_dest
             End If
 
         End If

@@ -208,7 +208,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetDateLabel().Text = "현금매출"
                 If SessionState.ASD = 1 Then
                     SessionState.전표_입력원본 = "현금주문"
-                    GetOrderDateLabel().Text = CStr(SessionState.주문일자)
+                    GetOrderDateLabel().Text = SessionState.주문일자
                 Else
                     If SessionState.ASD = 2 Then
                         SessionState.전표_입력원본 = ""

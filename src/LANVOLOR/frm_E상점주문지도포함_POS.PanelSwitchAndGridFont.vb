@@ -34,7 +34,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Phone order mode keeps what was already typed; every other mode clears both input
             ' boxes.
             InputTextBox.Text = ""
-            CType(GetFaxPhoneBox(), TextBox).Text = ""
+            GetFaxPhoneBox().Text = ""
 
         End If
 

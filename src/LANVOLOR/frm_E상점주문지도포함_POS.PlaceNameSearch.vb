@@ -352,7 +352,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' filters.
         SearchMode = 0
 
-        CType(GetFaxPhoneBox, TextBox).Text = ""
+        GetFaxPhoneBox.Text = ""
         AddressSearchBox.Enabled = True
         IsSearchActive = False
         IsSearchActive = False

@@ -36,7 +36,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         IsDefaultScreen = False
         ContactPhone = ""
 
-        CType(QuantityInput, TextBox).Text = ""
+        QuantityInput.Text = ""
         ContentPanel2.Visible = False
         InfoLabel5.Text = ""
 

@@ -97,7 +97,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         nCallLocation = 0
         sCity = ""
 
-        s입력주소 = GetCustomerComboBox().Text & StringTable.StringTable.Get(453686) & CType(tb_RECP_PLOT, TextBox).Text.Trim
+        s입력주소 = GetCustomerComboBox().Text & StringTable.StringTable.Get(453686) & tb_RECP_PLOT.Text.Trim
 
         ' Tries each comma-separated category in turn and stops at the first one that yields both
         ' coordinates. If none does, b주소찾기 stays False.
@@ -106,13 +106,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             '-----------------------------------------------------------------
             If (Monitoring.SessionState.상점주소도로명 = True) And (s현주소_도로명 <> "") Then
 
-                If Mid(CType(tb_RECP_PLOT, TextBox).Text.Trim, 1, 1) >= StringTable.StringTable.Get(453692) And Mid(CType(tb_RECP_PLOT, TextBox).Text.Trim, 1, 1) <= StringTable.StringTable.Get(453698) Then
-                    DeliveryConfig.ConnectionConfig.HostName = s현주소_도로명 & StringTable.StringTable.Get(453704) & CType(tb_RECP_PLOT, TextBox).Text.Trim
+                If Mid(tb_RECP_PLOT.Text.Trim, 1, 1) >= StringTable.StringTable.Get(453692) And Mid(tb_RECP_PLOT.Text.Trim, 1, 1) <= StringTable.StringTable.Get(453698) Then
+                    DeliveryConfig.ConnectionConfig.HostName = s현주소_도로명 & StringTable.StringTable.Get(453704) & tb_RECP_PLOT.Text.Trim
                 Else
-                    If Mid(CType(tb_RECP_PLOT, TextBox).Text.Trim, 1, 1) = StringTable.StringTable.Get(453710) Then
-                        DeliveryConfig.ConnectionConfig.HostName = GetCustomerComboBox().Text & StringTable.StringTable.Get(453716) & CType(tb_RECP_PLOT, TextBox).Text.Trim
+                    If Mid(tb_RECP_PLOT.Text.Trim, 1, 1) = StringTable.StringTable.Get(453710) Then
+                        DeliveryConfig.ConnectionConfig.HostName = GetCustomerComboBox().Text & StringTable.StringTable.Get(453716) & tb_RECP_PLOT.Text.Trim
                     Else
-                        DeliveryConfig.ConnectionConfig.HostName = CType(tb_RECP_PLOT, TextBox).Text.Trim
+                        DeliveryConfig.ConnectionConfig.HostName = tb_RECP_PLOT.Text.Trim
                     End If
                 End If
 
@@ -144,7 +144,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             sGPSy = ""
             s동리명 = ""
 
-            s입력인출력주소 = CType(tb_RECP_PLOT, TextBox).Text.Trim
+            s입력인출력주소 = tb_RECP_PLOT.Text.Trim
             s원래찾은주소 = ""
 
             n주소찾기 = 0
@@ -221,7 +221,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     End If
 
                     s도로명비교 = s현주소_도로명.Replace(StringTable.StringTable.Get(453808), "")
-                    s입력비교 = s도로명비교 & CType(tb_RECP_PLOT, TextBox).Text.Trim.Replace(StringTable.StringTable.Get(453814), "")
+                    s입력비교 = s도로명비교 & tb_RECP_PLOT.Text.Trim.Replace(StringTable.StringTable.Get(453814), "")
                     s지번비교 = s현주소_지번.Trim.Replace(StringTable.StringTable.Get(453820), "")
 
                     ' When the input (with the road-name prefix) appears in the lot-number
@@ -260,7 +260,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         '--------------------------------------------------------
         If _phoneInputMode = 1 Then
-            CType(GetFaxPhoneBox(), TextBox).Text = Monitoring.SessionState.PhoneNumber
+            GetFaxPhoneBox().Text = Monitoring.SessionState.PhoneNumber
         End If
 
         ' A customer id above 50000 takes the not-found branch below only when no coordinates
@@ -296,7 +296,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             MessageBox.Show(StringTable.StringTable.Get(454088))
             AddressParsed = False
-            CType(tb_RECP_PLOT, TextBox).Text = ""
+            tb_RECP_PLOT.Text = ""
             InfoLabel5.Text = ""
         End If
     End Sub

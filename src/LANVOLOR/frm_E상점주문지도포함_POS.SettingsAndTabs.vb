@@ -100,7 +100,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             GetBorderPanel().Visible = False
             Mode = 0
-            CType(quantityInput, TextBox).Text = ""
+            quantityInput.Text = ""
 
             Select Case MainTabs.SelectedIndex
 
