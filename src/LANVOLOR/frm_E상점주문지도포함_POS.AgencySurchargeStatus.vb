@@ -123,9 +123,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     ' A value of 1 selects message 21. Any other value selects message 20.
                     If EndPage = 1 Then
-                        내용번호 = DelayLevel21
+                        내용번호 = 21
                     Else
-                        내용번호 = FieldCount
+                        내용번호 = 20
                     End If
 
                     할증내용_음성출력하기_20220512(내용번호)
@@ -170,9 +170,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If Not _previousSurchargeB = EndPage Then
 
                     If EndPage = 1 Then
-                        내용번호 = DelayLevel21
+                        내용번호 = 21
                     Else
-                        내용번호 = FieldCount
+                        내용번호 = 20
                     End If
 
                     할증내용_음성출력하기_20220512(내용번호)

@@ -153,7 +153,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             _marqueeTimer = New Timer
             AddHandler _marqueeTimer.Tick, AddressOf ScrollMarqueeFrame
-            _marqueeTimer.Interval = DefaultColumnWidth
+            _marqueeTimer.Interval = 50
             _marqueeTimer.Start()
             Return True
         End If

@@ -153,11 +153,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 callGrid.Rows(I_Rows_index).Cells(34).Value = "조회-중"
 
 
-                ' The color is (255, 50, 50) only because it borrows DefaultColumnWidth, so
-                ' changing that constant also changes every button color here. The style is set
-                ' after the cell is placed, and it still applies because the grid holds this same
-                ' cell object.
-                btn_cell.Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                ' The style is set after the cell is placed, and it still applies because the
+                ' grid holds this same cell object.
+                btn_cell.Style.BackColor = Color.FromArgb(255, 50, 50)
 
             Case 2 '배차됨 
                 btn_cell.Style.Font = New System.Drawing.Font("맑은 고딕", 8.0!, Drawing.FontStyle.Regular)
@@ -171,7 +169,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 callGrid.Rows(I_Rows_index).Cells(32).Value = "배차됨"
 
-                btn_cell.Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                btn_cell.Style.BackColor = Color.FromArgb(255, 50, 50)
 
             Case 3 '선택됨 
                 btn_cell.Style.Font = New System.Drawing.Font("맑은 고딕", 8.0!, Drawing.FontStyle.Regular)
@@ -182,7 +180,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 callGrid.Rows(I_Rows_index).Cells(34).Value = s카결
 
                 callGrid.Rows(I_Rows_index).Cells(32).Value = "선택됨"
-                btn_cell.Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                btn_cell.Style.BackColor = Color.FromArgb(255, 50, 50)
 
 
             Case 5, 10
@@ -195,7 +193,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Vkek = CLng(Val("0" & callGrid.Rows(I_Rows_index).Cells(25).Value.ToString))
                 callGrid.Rows(I_Rows_index).Cells(34).Value = "합계:" & Format(Vkek, "#,##0")
 
-                btn_cell.Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                btn_cell.Style.BackColor = Color.FromArgb(255, 50, 50)
             Case 6
                 btn_cell.Style.Font = New System.Drawing.Font("맑은 고딕", 8.0!, Drawing.FontStyle.Regular)
                 btn_cell.Value = "종료-합계"
@@ -205,7 +203,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ViB_price = CLng(Val("0" & callGrid.Rows(I_Rows_index).Cells(35).Value.ToString))
                 callGrid.Rows(I_Rows_index).Cells(34).Value = "합계:" & Format(ViB_price, "#,##0")
 
-                btn_cell.Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                btn_cell.Style.BackColor = Color.FromArgb(255, 50, 50)
             Case 7
                 ' This status only draws a button in screen mode 0.
                 If Monitoring.SessionState.ScreenMode = 0 Then

@@ -410,9 +410,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         MapDrawn = False
         MapBrowser().Visible = True
-        ' The drag panel fills what the browser leaves of the bottom panel, less FieldCount (20)
-        ' px.
-        DragPanel().Height = GetBottomPanel().Height - MapBrowser().Height - FieldCount
+        ' The drag panel fills what the browser leaves of the bottom panel, less 20 px.
+        DragPanel().Height = GetBottomPanel().Height - MapBrowser().Height - 20
 
         MainPanel().Visible = True
         SearchButton().Visible = True

@@ -106,7 +106,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private Sub JumpToMiddle(sender As Object, e As EventArgs)
 
-        If GetPaymentCombo().Items.Count <= FieldCount Then Exit Sub
+        If GetPaymentCombo().Items.Count <= 20 Then Exit Sub
 
         Dim iDong번호_20241021 As Integer = 0
 

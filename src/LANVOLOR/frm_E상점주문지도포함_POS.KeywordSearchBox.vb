@@ -540,7 +540,7 @@ Namespace LANVOLOR
 
                 ' The browser height leaves 50 pixels at a scale above 100, and 38 otherwise.
                 If Monitoring.SessionState.DisplayScale > 100 Then
-                    GetReportBrowser().Height = ThirdTabPage.Height - DefaultColumnWidth
+                    GetReportBrowser().Height = ThirdTabPage.Height - 50
                 Else
                     GetReportBrowser().Height = ThirdTabPage.Height - 38
                 End If

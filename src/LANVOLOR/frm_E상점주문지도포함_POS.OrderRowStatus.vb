@@ -383,18 +383,15 @@ Partial Public Class frm_E상점주문지도포함_POS
                             ' colour.
                             If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString = "현금결제:" Then
                                 현금결제_확인_버턴만들기_2018(I_전표LINE, 2)
-                                ' Color.FromArgb throws ArgumentException unless
-                                ' DefaultColumnWidth lies between 0 and 255, because it is used as
-                                ' a colour component here.
-                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                             Else
                                 If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("현금받음") >= 0 Then
-                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                                     음식혼수 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_혼수"
                                     dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식혼수
                                 Else
                                     If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("카드받음") >= 0 Then
-                                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
                                         음식온도1 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_온도"
                                         dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식온도1
                                     End If
@@ -422,7 +419,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                         색상값_짝수 = Color.Cyan
                         dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = "포장완료"
                         현금결제_확인_버턴만들기_2018(I_전표LINE, 0)
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                         색상값_짝수 = Color.SkyBlue
                     Case "포장접수"     '' 배달로변경 이지만 포장인경우에 문구가 다르다 
                         색상값_짝수 = Color.Cyan
@@ -436,8 +433,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                                 dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Value = Format(접수후경과시간_실시간_distance, "000") & "_" & Format(R0_값변환, "000") & "      "
                             End If
                         End If
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(50, 255, 50)
                         색상값_짝수 = Color.SkyBlue
                     Case "신규_배달_대행", "픽업포장접수"
                         색상값_짝수 = Color.Cyan
@@ -454,14 +451,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                             End If
                             dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = 색상값_짝수
                             현금결제_확인_버턴만들기_2018(I_전표LINE, 5)
-                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                             If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("현금결제") >= 0 Then
-                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                                 음식혼수2 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_혼수"
                                 dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식혼수2
                             Else
                                 If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("카드결제") >= 0 Then
-                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
                                     음식온도2 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_온도"
                                     dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식온도2
                                 End If
@@ -482,15 +479,15 @@ Partial Public Class frm_E상점주문지도포함_POS
                             dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = 색상값_짝수
                             If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString = "현금결제:" Then
                                 현금결제_확인_버턴만들기_2018(I_전표LINE, 3)
-                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                             Else
                                 If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("현금결제") >= 0 Then
-                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                                    dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                                     음식혼수3 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_혼수"
                                     dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식혼수3
                                 Else
                                     If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("카드결제") >= 0 Then
-                                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
                                         음식온도3 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_온도"
                                         dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식온도3
                                     End If
@@ -513,21 +510,21 @@ Partial Public Class frm_E상점주문지도포함_POS
                         End If
                         dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = 색상값_짝수
                     Case "배달완료"
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(50, 255, 50)
                         색상값_짝수 = Color.Cyan
                         ' Column 0 is addressed by position, not by an LL_ index.
                         dgv_전표.Rows(I_전표LINE).Cells(0).Value = "배달완료"
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
-                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번4).Style.BackColor = Color.FromArgb(50, 255, 50)
+                        dgv_전표.Rows(I_전표LINE).Cells(LL_배달순번).Style.BackColor = Color.FromArgb(50, 255, 50)
                         색상값_짝수 = Color.SkyBlue
                         If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("현금받음") >= 0 Then
-                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                             음식혼수4 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_혼수"
                             dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식혼수4
                         Else
                             If dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.IndexOf("카드결제") >= 0 Then
-                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
+                                dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(50, 255, 50)
                                 음식온도4 = dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value.ToString.Trim & "-음식_온도"
                                 dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = 음식온도4
                             End If
@@ -538,7 +535,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                             색상값_짝수 = Color.Cyan
                             dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Value = "포장접수"
                             현금결제_확인_버턴만들기_2018(I_전표LINE, 2)
-                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                            dgv_전표.Rows(I_전표LINE).Cells(LL_배달대행비3).Style.BackColor = Color.FromArgb(255, 50, 50)
                             색상값_짝수 = Color.SkyBlue
                         Else
                             ' This re-reads the status straight from the cell rather than using

@@ -426,7 +426,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
         _refreshTickCounter = _refreshTickCounter + 1
         '--------------------------------------------------콜리스트 새로 갱신 합시다.
-        If _refreshTickCounter > FieldCount Then
+        If _refreshTickCounter > 20 Then
             _refreshTickCounter = 0
             콜수_보기()
 
