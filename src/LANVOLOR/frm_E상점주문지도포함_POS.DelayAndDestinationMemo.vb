@@ -181,7 +181,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim wst_data As String
         Dim ls_chk_dong As String
         Dim i_cnt As Integer
-        Dim i_gijongedit1 As Integer
+        Dim summaryRow As Integer
         Dim ll_order_time As Long
         Dim wst_LineName As String
         Dim memoData As String
@@ -219,20 +219,20 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetLinesGrid().Columns(1).Width = 80
         i_cnt = 0
         ' Only the first _searchMode rows of the summary grid are scanned.
-        For i_gijongedit1 = 0 To Math.Min(_searchMode, GetSummaryGrid().RowCount) - 1
-            wst_data = Convert.ToString(GetSummaryGrid().Rows(i_gijongedit1).Cells("동").Value)
+        For summaryRow = 0 To Math.Min(_searchMode, GetSummaryGrid().RowCount) - 1
+            wst_data = Convert.ToString(GetSummaryGrid().Rows(summaryRow).Cells("동").Value)
             If wst_data.Trim.Length > 0 Then
                 ' IndexOf of an empty string returns 0, so empty input matches every non-blank
                 ' row.
                 If wst_data.ToString.IndexOf(ls_chk_dong) >= 0 Then
                     li_many = 0
                     ll_order_time = 0
-                    li_many = CLng(GetSummaryGrid().Rows(i_gijongedit1).Cells("계산").Value)
-                    ll_order_time = CLng(GetSummaryGrid().Rows(i_gijongedit1).Cells("주문시간").Value)
+                    li_many = CLng(GetSummaryGrid().Rows(summaryRow).Cells("계산").Value)
+                    ll_order_time = CLng(GetSummaryGrid().Rows(summaryRow).Cells("주문시간").Value)
                     PayCalculator.ApplySurcharge(PayCalculator.DateTimeKind, wa_amt_sum, ll_order_time)
 
-                    wst_LineName = Convert.ToString(GetSummaryGrid().Rows(i_gijongedit1).Cells("담당자").Value).Trim
-                    memoData = Convert.ToString(GetSummaryGrid().Rows(i_gijongedit1).Cells("메모").Value).Trim
+                    wst_LineName = Convert.ToString(GetSummaryGrid().Rows(summaryRow).Cells("담당자").Value).Trim
+                    memoData = Convert.ToString(GetSummaryGrid().Rows(summaryRow).Cells("메모").Value).Trim
                     GetLinesGrid().Rows.Add()
 
                     GetLinesGrid().Rows(i_cnt).Cells(0).Value = wst_data

@@ -43,22 +43,22 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub 해당갯수만큼_동표시하기_20241021()
 
-        Dim Z33 As Integer = 0
+        Dim slot As Integer = 0
         ' Runs 0 To 23, so there are 24 slots and _districtButtons must hold at least 24 buttons.
         ' Slots past the last combo item are hidden.
-        For Z33 = 0 To 23
+        For slot = 0 To 23
 #Disable Warning BC42016 ' 암시적 변환: 'Object' 형식에서 'String' 형식(으)로 변환합니다.
-            If Z33 + _firstIndex < GetPaymentCombo().Items.Count Then
+            If slot + _firstIndex < GetPaymentCombo().Items.Count Then
 
-                _districtButtons(Z33).Visible = True
-                _districtButtons(Z33).Text = GetPaymentCombo().Items(_firstIndex + Z33)
-                Dim Z39sr As String = _districtButtons(Z33).Text
+                _districtButtons(slot).Visible = True
+                _districtButtons(slot).Text = GetPaymentCombo().Items(_firstIndex + slot)
+                Dim districtName As String = _districtButtons(slot).Text
 
 
-                해당동_배달불가설정_확인하기_20241018(False, Z39sr, Z33)
+                해당동_배달불가설정_확인하기_20241018(False, districtName, slot)
 
             Else
-                _districtButtons(Z33).Visible = False
+                _districtButtons(slot).Visible = False
             End If
 
             ' DoEvents lets other handlers run mid-loop, so a click here can change _firstIndex
@@ -147,10 +147,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' Rounds the count down to a multiple of 3. With 50 items this gives 48, so
             ' _firstIndex is 28 and the slots show items 28 to 49.
-            Dim ValueOneBoxing As Double = Int(GetPaymentCombo().Items.Count / 3) * 3 '1)번호*3 => %3을 곱해준다.
+            Dim roundedCount As Double = Int(GetPaymentCombo().Items.Count / 3) * 3 '1)번호*3 => %3을 곱해준다.
 
-            If ValueOneBoxing - 20 > 0 Then
-                _firstIndex = ValueOneBoxing - 20
+            If roundedCount - 20 > 0 Then
+                _firstIndex = roundedCount - 20
             Else
                 _firstIndex = 0
             End If

@@ -25,16 +25,16 @@ Namespace LANVOLOR
 
             ' 문자열 포함 유무 저장 변수
             Dim intState As Integer
-            Dim i, Qwe As Integer
-            Dim Asd, LnTo_도로명 As String
+            Dim i, matchCount As Integer
+            Dim roadName, LnTo_도로명 As String
             Dim 포함여부 As Boolean
 
-            i = 0 : Qwe = 0
+            i = 0 : matchCount = 0
             If S_검색단어 = "판교과학기술정보단지" Then LnTo_도로명 = ""
 
             If _rowCount > 0 Then
                 ' The grid is sized to the full source count first so rows can be written by index
-                ' Qwe. It is cut back to the real match count after the loop.
+                ' matchCount. It is cut back to the real match count after the loop.
                 GetItemGrid3().RowCount = _rowCount
             Else
                 Exit Sub
@@ -42,43 +42,43 @@ Namespace LANVOLOR
 
             GetItemGrid3().SuspendLayout()
             For i = 0 To _rowCount - 1
-                Asd = UCase(Convert.ToString(SummaryGrid.Rows(i).Cells("도로명").Value)).Replace(도로명_제외문자, "")
+                roadName = UCase(Convert.ToString(SummaryGrid.Rows(i).Cells("도로명").Value)).Replace(도로명_제외문자, "")
                 intState = 0
 
                 ' 문자열 포함 유무를 리턴
-                If MatchHelpers.KeywordMatcher.ContainsKeyword(Asd, S_검색단어, intState) = True Then
+                If MatchHelpers.KeywordMatcher.ContainsKeyword(roadName, S_검색단어, intState) = True Then
                     포함여부 = True
 
                     If Not GetCustomerComboBox().Text = "(모두)" And Not GetCustomerComboBox().Text = "" Then
 
-                        Dim a5dswe As String
-                        a5dswe = Replace(SummaryGrid.Rows(i).Cells("지번").Value.ToString.Trim, "(경기도성남시분당구)", "", , , CompareMethod.Binary)
-                        해당동존재여부_검사하기_20180516(a5dswe, GetCustomerComboBox().Text, 포함여부)
+                        Dim lotAddress As String
+                        lotAddress = Replace(SummaryGrid.Rows(i).Cells("지번").Value.ToString.Trim, "(경기도성남시분당구)", "", , , CompareMethod.Binary)
+                        해당동존재여부_검사하기_20180516(lotAddress, GetCustomerComboBox().Text, 포함여부)
 
                     Else
                     End If
 
                     If 포함여부 = True Then
-                        GetItemGrid3().Rows(Qwe).Cells("아이디").Value = SummaryGrid.Rows(i).Cells("아이디").Value.ToString
-                        GetItemGrid3().Rows(Qwe).Cells("명칭").Value = SummaryGrid.Rows(i).Cells("명칭").Value.ToString
-                        GetItemGrid3().Rows(Qwe).Cells("명칭연관키").Value = SummaryGrid.Rows(i).Cells("명칭연관키").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("아이디").Value = SummaryGrid.Rows(i).Cells("아이디").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("명칭").Value = SummaryGrid.Rows(i).Cells("명칭").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("명칭연관키").Value = SummaryGrid.Rows(i).Cells("명칭연관키").Value.ToString
 
-                        GetItemGrid3().Rows(Qwe).Cells("전화번호").Value = SummaryGrid.Rows(i).Cells("전화번호").Value.ToString
-                        GetItemGrid3().Rows(Qwe).Cells("추가전화번호").Value = SummaryGrid.Rows(i).Cells("추가전화번호").Value.ToString
-                        GetItemGrid3().Rows(Qwe).Cells("도로명").Value = SummaryGrid.Rows(i).Cells("도로명").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("전화번호").Value = SummaryGrid.Rows(i).Cells("전화번호").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("추가전화번호").Value = SummaryGrid.Rows(i).Cells("추가전화번호").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("도로명").Value = SummaryGrid.Rows(i).Cells("도로명").Value.ToString
 
-                        GetItemGrid3().Rows(Qwe).Cells("지번").Value = SummaryGrid.Rows(i).Cells("지번").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("지번").Value = SummaryGrid.Rows(i).Cells("지번").Value.ToString
 
                         Dim 지역명값 As String = Replace(SummaryGrid.Rows(i).Cells("지역명").Value.ToString.Trim, "(경기도성남시분당구)", "", , , CompareMethod.Binary)
-                        GetItemGrid3().Rows(Qwe).Cells("지역명").Value = 지역명값
+                        GetItemGrid3().Rows(matchCount).Cells("지역명").Value = 지역명값
                         Dim x As Integer = SummaryGrid.Rows(i).Cells("명칭연관키").Value.ToString.Trim.IndexOf(S_검색단어)
                         ' The number values are joined as text, not added. Position 3, match state
                         ' 1 and a search variable "K" give "31K".
-                        GetItemGrid3().Rows(Qwe).Cells("행선택_인덱스").Value = x & intState & SummaryGrid.Rows(i).Cells("단순문자검색변수").Value.ToString
+                        GetItemGrid3().Rows(matchCount).Cells("행선택_인덱스").Value = x & intState & SummaryGrid.Rows(i).Cells("단순문자검색변수").Value.ToString
 
-                        GetItemGrid3().Rows(Qwe).Height = 지도정보표시_행높이
+                        GetItemGrid3().Rows(matchCount).Height = 지도정보표시_행높이
 
-                        Qwe = Qwe + 1
+                        matchCount = matchCount + 1
                     End If
 
                 Else
@@ -86,14 +86,14 @@ Namespace LANVOLOR
 
                 If Monitoring.SessionState.ResultLimitMode = 설정문자열("받을때마다지번을받아오겠습니다.thTjghghj") Then
                     ' Only in this result-limit mode: the loop stops once 36 rows have matched.
-                    If Qwe > 35 Then
+                    If matchCount > 35 Then
                         Exit For
                     End If
                 Else
                 End If
             Next
 
-            GetItemGrid3().RowCount = Qwe
+            GetItemGrid3().RowCount = matchCount
             ' Sorting comes after the row count is trimmed, so unused blank rows are not sorted
             ' in.
             GetItemGrid3().Sort(GetItemGrid3().Columns(정렬칼럼명), System.ComponentModel.ListSortDirection.Ascending)
@@ -450,7 +450,7 @@ Namespace LANVOLOR
             RefreshTimer2.Stop()
             IsTimerPending = False
             Monitoring.SessionState.IsDirectSearch = True
-            Dim 검색주소, Asd As String
+            Dim 검색주소, areaPrefix As String
 
             If txt_Reaserch.Text.Trim = "" And Monitoring.SessionState.DistrictFareMode = 1 And GetCustomerComboBox().Text <> "(모두)" Then
 
@@ -483,16 +483,16 @@ Namespace LANVOLOR
                     검색후_화면정리()
                 End If
 
-                Asd = ""
+                areaPrefix = ""
 
                 If GetCustomerComboBox().Text <> "(모두)" And GetCustomerComboBox().Text <> "" Then
                     ' The area name is joined with "+" to the typed text. Area "A동" and text "12"
                     ' give "A동+12"; with all areas selected it is "+12".
-                    Asd = GetCustomerComboBox().Text.Replace("(경기도성남시분당구)", "")
+                    areaPrefix = GetCustomerComboBox().Text.Replace("(경기도성남시분당구)", "")
                 End If
 
 
-                검색주소 = Asd & "+" & txt_Reaserch.Text.Trim
+                검색주소 = areaPrefix & "+" & txt_Reaserch.Text.Trim
 
                 검색주소 = 검색주소.Trim
 
@@ -510,10 +510,10 @@ Namespace LANVOLOR
                     End If
                 End If
 
-                Dim Asdqsd As String
-                Asdqsd = AddressService.AddressBuilder.BuildAddress(검색주소, "", "", "", "", "", "")
+                Dim builtAddress As String
+                builtAddress = AddressService.AddressBuilder.BuildAddress(검색주소, "", "", "", "", "", "")
 
-                If Asdqsd.IndexOf("해당검색결과없음") >= 0 Then
+                If builtAddress.IndexOf("해당검색결과없음") >= 0 Then
                     ' Set before the call; if the flag is still set afterwards, the search ends
                     ' here.
                     SkipNextSearch = True

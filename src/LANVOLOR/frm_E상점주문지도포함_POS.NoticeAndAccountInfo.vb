@@ -182,10 +182,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     GetOrderStatusLabel().Visible = True
 
-                    Dim KKKVDD_PUBBB As String = ""
+                    Dim formattedTid As String = ""
                     If Len(SessionState.pub_kvan_info) > 10 Then
-                        KKKVDD_PUBBB = Mid(SessionState.pub_kvan_info, 1, 4) & "-" & Mid(SessionState.pub_kvan_info, 5, 5) & "-" & Mid(SessionState.pub_kvan_info, 10, Len(SessionState.pub_kvan_info) - 9)
-                        GetOrderStatusLabel().Text = "" & SessionState.global_kvan_brand_name & "  TID " & KKKVDD_PUBBB & "" & SessionState.Email & ""
+                        formattedTid = Mid(SessionState.pub_kvan_info, 1, 4) & "-" & Mid(SessionState.pub_kvan_info, 5, 5) & "-" & Mid(SessionState.pub_kvan_info, 10, Len(SessionState.pub_kvan_info) - 9)
+                        GetOrderStatusLabel().Text = "" & SessionState.global_kvan_brand_name & "  TID " & formattedTid & "" & SessionState.Email & ""
                     Else
                         GetOrderStatusLabel().Text = "" & SessionState.global_kvan_brand_name & "  TID " & SessionState.pub_kvan_info & "" & SessionState.Email & ""
                     End If

@@ -396,96 +396,96 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' RecentOrderGrid is read by position (cells 0 to 16). Reordering its columns shifts
             ' every value copied below.
-            For i221 As Integer = 0 To RecentOrderGrid().RowCount - 1
+            For recentRow As Integer = 0 To RecentOrderGrid().RowCount - 1
 
 
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484660)).Value = RecentOrderGrid().Rows(i221).Cells(0).Value
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484680)).Value = RecentOrderGrid().Rows(i221).Cells(3).Value.ToString
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484704)).Value = RecentOrderGrid().Rows(i221).Cells(1).Value.ToString
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484724)).Value = RecentOrderGrid().Rows(i221).Cells(2).Value.ToString
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484744)).Value = RecentOrderGrid().Rows(i221).Cells(15).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484660)).Value = RecentOrderGrid().Rows(recentRow).Cells(0).Value
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484680)).Value = RecentOrderGrid().Rows(recentRow).Cells(3).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484704)).Value = RecentOrderGrid().Rows(recentRow).Cells(1).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484724)).Value = RecentOrderGrid().Rows(recentRow).Cells(2).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484744)).Value = RecentOrderGrid().Rows(recentRow).Cells(15).Value.ToString
 
                 ' '---20191222
-                If RecentOrderGrid().Rows(i221).Cells(6).Value = 1 Then
+                If RecentOrderGrid().Rows(recentRow).Cells(6).Value = 1 Then
                     ' Cell 6 equal to 1 and greater than 1 each get their own text. Zero, negative
                     ' and non-numeric values get the third text.
-                    GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484766)).Value = StringTable.StringTable.GetString(484786)
-                ElseIf RecentOrderGrid().Rows(i221).Cells(6).Value > 1 Then
-                    GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484798)).Value = StringTable.StringTable.GetString(484818)
+                    GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484766)).Value = StringTable.StringTable.GetString(484786)
+                ElseIf RecentOrderGrid().Rows(recentRow).Cells(6).Value > 1 Then
+                    GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484798)).Value = StringTable.StringTable.GetString(484818)
 
                 Else
-                    GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484828)).Value = StringTable.StringTable.GetString(484848)
+                    GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484828)).Value = StringTable.StringTable.GetString(484848)
                 End If
 
                 ' When cell 10 is empty, the line holds only cell 12 and cell 7, or only cell 7
                 ' when cell 12 equals the fixed text. Otherwise cell 10 is appended after a
                 ' separator.
-                If RecentOrderGrid().Rows(i221).Cells(10).Value.ToString.Trim = "" Then
+                If RecentOrderGrid().Rows(recentRow).Cells(10).Value.ToString.Trim = "" Then
 
-                    If RecentOrderGrid().Rows(i221).Cells(12).Value.ToString.Trim <> StringTable.StringTable.GetString(484856) Then
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484868)).Value = RecentOrderGrid().Rows(i221).Cells(12).Value.ToString.Trim & "/" & RecentOrderGrid().Rows(i221).Cells(7).Value.ToString.Trim
+                    If RecentOrderGrid().Rows(recentRow).Cells(12).Value.ToString.Trim <> StringTable.StringTable.GetString(484856) Then
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484868)).Value = RecentOrderGrid().Rows(recentRow).Cells(12).Value.ToString.Trim & "/" & RecentOrderGrid().Rows(recentRow).Cells(7).Value.ToString.Trim
 
                     Else
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484892)).Value = RecentOrderGrid().Rows(i221).Cells(7).Value.ToString.Trim
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484892)).Value = RecentOrderGrid().Rows(recentRow).Cells(7).Value.ToString.Trim
                     End If
                 Else
 
-                    If RecentOrderGrid().Rows(i221).Cells(12).Value.ToString.Trim <> StringTable.StringTable.GetString(484910) Then
+                    If RecentOrderGrid().Rows(recentRow).Cells(12).Value.ToString.Trim <> StringTable.StringTable.GetString(484910) Then
 
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484922)).Value = RecentOrderGrid().Rows(i221).Cells(12).Value.ToString.Trim & "/" & RecentOrderGrid().Rows(i221).Cells(7).Value.ToString.Trim & StringTable.StringTable.GetString(484946) & RecentOrderGrid().Rows(i221).Cells(10).Value.ToString.Trim
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484922)).Value = RecentOrderGrid().Rows(recentRow).Cells(12).Value.ToString.Trim & "/" & RecentOrderGrid().Rows(recentRow).Cells(7).Value.ToString.Trim & StringTable.StringTable.GetString(484946) & RecentOrderGrid().Rows(recentRow).Cells(10).Value.ToString.Trim
                     Else
 
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484956)).Value = RecentOrderGrid().Rows(i221).Cells(7).Value.ToString.Trim & StringTable.StringTable.GetString(484974) & RecentOrderGrid().Rows(i221).Cells(10).Value.ToString.Trim
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484956)).Value = RecentOrderGrid().Rows(recentRow).Cells(7).Value.ToString.Trim & StringTable.StringTable.GetString(484974) & RecentOrderGrid().Rows(recentRow).Cells(10).Value.ToString.Trim
                     End If
 
                 End If
 
 
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(484984)).Value = RecentOrderGrid().Rows(i221).Cells(12).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(484984)).Value = RecentOrderGrid().Rows(recentRow).Cells(12).Value.ToString
 
 
-                GetDataGridView2().Rows(startNO_0 + i221).Cells("inputName").Value = RecentOrderGrid().Rows(i221).Cells(8).Value.ToString
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485024)).Value = RecentOrderGrid().Rows(i221).Cells(9).Value.ToString
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485046)).Value = RecentOrderGrid().Rows(i221).Cells(11).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells("inputName").Value = RecentOrderGrid().Rows(recentRow).Cells(8).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485024)).Value = RecentOrderGrid().Rows(recentRow).Cells(9).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485046)).Value = RecentOrderGrid().Rows(recentRow).Cells(11).Value.ToString
 
                 ' Cell 11 fills two columns.
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485066)).Value = RecentOrderGrid().Rows(i221).Cells(11).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485066)).Value = RecentOrderGrid().Rows(recentRow).Cells(11).Value.ToString
 
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485090)).Value = RecentOrderGrid().Rows(i221).Cells(16).Value.ToString
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485090)).Value = RecentOrderGrid().Rows(recentRow).Cells(16).Value.ToString
 
-                If RecentOrderGrid().Rows(i221).Cells(14).Value.ToString = "" Then
-                    GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485106)).Value = ""
+                If RecentOrderGrid().Rows(recentRow).Cells(14).Value.ToString = "" Then
+                    GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485106)).Value = ""
 
                 Else
 
-                    GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485132)).Value = RecentOrderGrid().Rows(i221).Cells(14).Value.ToString
+                    GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485132)).Value = RecentOrderGrid().Rows(recentRow).Cells(14).Value.ToString
 
                 End If
 
-                Select Case RecentOrderGrid().Rows(i221).Cells(5).Value
+                Select Case RecentOrderGrid().Rows(recentRow).Cells(5).Value
                     Case 0
                         '매장전화 취소
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485158)).Value = StringTable.StringTable.GetString(485174)
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485158)).Value = StringTable.StringTable.GetString(485174)
 
                     ' Only this case also copies cell 13. Values other than 0, 1 and -1 leave the
                     ' column untouched.
                     Case 1
                         '매장전화
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485180)).Value = StringTable.StringTable.GetString(485196)
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485202)).Value = RecentOrderGrid().Rows(i221).Cells(13).Value
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485180)).Value = StringTable.StringTable.GetString(485196)
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485202)).Value = RecentOrderGrid().Rows(recentRow).Cells(13).Value
 
                     Case -1
                         '  대행사 전화로
-                        GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485222)).Value = StringTable.StringTable.GetString(485238)
+                        GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485222)).Value = StringTable.StringTable.GetString(485238)
 
                     Case Else
 
                 End Select
 
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485244)).Value = StringTable.StringTable.GetString(485262)
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485270)).Value = RecentOrderGrid().Rows(i221).Cells(StringTable.StringTable.GetString(485292)).Value
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485304)).Value = ""
-                GetDataGridView2().Rows(startNO_0 + i221).Cells(StringTable.StringTable.GetString(485324)).Value = StringTable.StringTable.GetString(485344)
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485244)).Value = StringTable.StringTable.GetString(485262)
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485270)).Value = RecentOrderGrid().Rows(recentRow).Cells(StringTable.StringTable.GetString(485292)).Value
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485304)).Value = ""
+                GetDataGridView2().Rows(startNO_0 + recentRow).Cells(StringTable.StringTable.GetString(485324)).Value = StringTable.StringTable.GetString(485344)
 
             Next
 
@@ -511,7 +511,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If GetDataGridView2().RowCount > 0 Then
             ' OrderListGrid takes its row count from GetDataGridView2 after the sort above. Row
-            ' zzzz then addresses the same order in both grids in the loop below.
+            ' rowIndex then addresses the same order in both grids in the loop below.
             OrderListGrid().RowCount = GetDataGridView2().RowCount
         Else
             OrderListGrid().RowCount = 0
@@ -527,62 +527,62 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
 
-        Dim zzzz As Integer
+        Dim rowIndex As Integer
 
         '20160620
-        For zzzz = 0 To GetDataGridView2().RowCount - 1
+        For rowIndex = 0 To GetDataGridView2().RowCount - 1
 
             ' The last column is not visited by this loop.
-            For qqq As Integer = 0 To GetDataGridView2().Columns.Count - 2
+            For colIndex As Integer = 0 To GetDataGridView2().Columns.Count - 2
 
                 ' Empty cells become 0. For columns 5, 6 and 35 only OrderListGrid gets the 0. The
                 ' source cell stays Nothing and is copied as such in its own case below.
-                If GetDataGridView2().Rows(zzzz).Cells(qqq).Value Is Nothing Then
+                If GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value Is Nothing Then
 
-                    If qqq = 5 Or qqq = 6 Or qqq = 35 Then
+                    If colIndex = 5 Or colIndex = 6 Or colIndex = 35 Then
 
-                        OrderListGrid().Rows(zzzz).Cells(qqq).Value = 0 '본사
+                        OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = 0 '본사
                     Else
 
-                        OrderListGrid().Rows(zzzz).Cells(qqq).Value = 0 '본사
-                        GetDataGridView2().Rows(zzzz).Cells(qqq).Value = 0
+                        OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = 0 '본사
+                        GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value = 0
                     End If
 
                 End If
 
                 ' This line runs once per column rather than once per row, and it writes the same
                 ' value each time.
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485370)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485386)).Value
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485370)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485386)).Value
 
-                Select Case qqq
+                Select Case colIndex
 
                     Case 41
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485404)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485426)).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485404)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485426)).Value
 
                     Case 40
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485450)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485468)).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485450)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485468)).Value
 
                     Case 1
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485488)).Value = ""
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485506)).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485488)).Value = ""
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485506)).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value
 
                     Case 2
-                        If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485524)).Value.ToString <> "" Then
+                        If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485524)).Value.ToString <> "" Then
 
                             ' When the text is not exactly 7 characters, nothing is written. The
                             ' cell then keeps the value it had before this pass.
-                            If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485544)).Value.ToString.Length = 7 Then
+                            If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485544)).Value.ToString.Length = 7 Then
 
-                                If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485564)).Value = 2 Or GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485580)).Value = 3 Then
-                                    OrderListGrid().Rows(zzzz).Cells(qqq).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value & StringTable.StringTable.GetString(485596) & StringTable.StringTable.GetString(485604) & GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485610)).Value & StringTable.StringTable.GetString(485630)
+                                If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485564)).Value = 2 Or GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485580)).Value = 3 Then
+                                    OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value & StringTable.StringTable.GetString(485596) & StringTable.StringTable.GetString(485604) & GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485610)).Value & StringTable.StringTable.GetString(485630)
                                 Else
-                                    OrderListGrid().Rows(zzzz).Cells(qqq).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value
+                                    OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value
                                 End If
 
                             End If
 
                         Else
-                            OrderListGrid().Rows(zzzz).Cells(qqq).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value.ToString.Trim
+                            OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value.ToString.Trim
                         End If
 
                     Case 3
@@ -590,10 +590,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                         ' already written with hyphens, such as "12-345-6789" (11 characters), is
                         ' reformatted. The same number without hyphens, "123456789", skips
                         ' reformatting and is only trimmed.
-                        If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485636)).Value.ToString.Length > 10 Then
+                        If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485636)).Value.ToString.Length > 10 Then
 
-                            Dim mystate3 As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Replace("-", "").Trim
-                            Dim myresult3 As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Trim
+                            Dim mystate3 As String = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Replace("-", "").Trim
+                            Dim myresult3 As String = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485656)).Value.ToString.Trim
 
                             ' After the hyphens are removed: 9 digits give 2-3-4 ("123456789"
                             ' becomes "12-345-6789"). 10 digits are rejoined without hyphens. 11
@@ -617,36 +617,36 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                             End Select
 
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485718)).Value = myresult3.Trim
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485718)).Value = myresult3.Trim
 
                         Else
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485736)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485754)).Value.ToString.Trim
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485736)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485754)).Value.ToString.Trim
 
                         End If
 
                     Case 5
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485774)).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485774)).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value
 
                     Case 6
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485792)).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485792)).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value
 
                     Case 35
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485810)).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485810)).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value
 
                     Case 14
                         ' ExtraFee is added to the numeric value of column 14.
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485828)).Value = Val(GetDataGridView2().Rows(zzzz).Cells(qqq).Value.ToString) + Me.ExtraFee
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485828)).Value = Val(GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value.ToString) + Me.ExtraFee
 
                         ' When the sum is 0 or less, the cell is rebuilt through Val from a fixed
                         ' prefix followed by its own text.
-                        If OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485848)).Value > 0 Then
+                        If OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485848)).Value > 0 Then
                         Else
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485868)).Value = Val(StringTable.StringTable.GetString(485888) & OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485894)).Value.ToString)
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485868)).Value = Val(StringTable.StringTable.GetString(485888) & OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485894)).Value.ToString)
                         End If
 
                     Case Else
 
-                        OrderListGrid().Rows(zzzz).Cells(qqq).Value = GetDataGridView2().Rows(zzzz).Cells(qqq).Value.ToString.Trim
+                        OrderListGrid().Rows(rowIndex).Cells(colIndex).Value = GetDataGridView2().Rows(rowIndex).Cells(colIndex).Value.ToString.Trim
 
                 End Select
 
@@ -661,16 +661,16 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 ' The Nothing check keeps the Int64 conversion from running on an empty cell. A
                 ' non-numeric value fails the conversion, and nOperatorTel stays 0.
-                If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485908)).Value Is Nothing Then
+                If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485908)).Value Is Nothing Then
                     nOperatorTel = 0
                 Else
-                    nOperatorTel = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485932)).Value
+                    nOperatorTel = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485932)).Value
                 End If
 
 
-                If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(485956)).Value = 0 Then
+                If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485956)).Value = 0 Then
 
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(485980)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486002)).Value.ToString.Trim
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(485980)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486002)).Value.ToString.Trim
 
                 Else
 
@@ -684,13 +684,13 @@ Partial Public Class frm_E상점주문지도포함_POS
                     ' query.
                     Dim nOrderNo As String = DataAccess.Connections.SqlConnections.DbConnection1.GetOneValue(strSharp)
 
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486164)).Value = nOrderNo
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486164)).Value = nOrderNo
 
                 End If
 
             Else
 
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486186)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486208)).Value.ToString.Trim
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486186)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486208)).Value.ToString.Trim
 
             End If
 
@@ -702,9 +702,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' This uses the same length rules as the phone formatting above. ReMakeOrderTime takes
             ' the formatted text, or the raw text without trimming, and is used again below.
-            If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486250)).Value.ToString.Length > 10 Then
+            If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486250)).Value.ToString.Length > 10 Then
 
-                Dim mystate2 As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486274)).Value.ToString.Replace("-", "").Trim
+                Dim mystate2 As String = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486274)).Value.ToString.Replace("-", "").Trim
                 Dim myresult2 As String = ""
 
                 Select Case mystate2.Length
@@ -725,19 +725,19 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 End Select
 
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486340)).Value = myresult2
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486340)).Value = myresult2
 
                 ReMakeOrderTime = myresult2
 
             Else
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486362)).Value = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486384)).Value.ToString.Trim
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486362)).Value = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486384)).Value.ToString.Trim
 
-                ReMakeOrderTime = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486408)).Value.ToString
+                ReMakeOrderTime = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486408)).Value.ToString
 
             End If
 
 
-            Dim strRequest As String = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486432)).Value.ToString.Trim
+            Dim strRequest As String = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486432)).Value.ToString.Trim
 
             If strRequest <> "" Then
 
@@ -749,25 +749,25 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If strTemp <> "" Then
                     ' DateTime.Parse follows the current culture. Text it cannot read makes the
                     ' statement fail, and the cell keeps its earlier value.
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486488)).Value = Format(DateTime.Parse(strTemp), StringTable.StringTable.GetString(486512))
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486488)).Value = Format(DateTime.Parse(strTemp), StringTable.StringTable.GetString(486512))
                 Else
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486554)).Value = ""
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486554)).Value = ""
                 End If
 
             Else
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486578)).Value = ""
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486578)).Value = ""
             End If
 
 
-            Dim aaa2 As String = ""
+            Dim orderTimePrefix As String = ""
 
-            If GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486602)).Value.ToString <> "" Then
-                aaa2 = GetDataGridView2().Rows(zzzz).Cells(StringTable.StringTable.GetString(486624)).Value.ToString.Trim
+            If GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486602)).Value.ToString <> "" Then
+                orderTimePrefix = GetDataGridView2().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486624)).Value.ToString.Trim
                 ' The prefix is joined to ReMakeOrderTime by a fixed separator. An empty prefix
                 ' leaves ReMakeOrderTime alone.
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486646)).Value = aaa2 & StringTable.StringTable.GetString(486664) & ReMakeOrderTime
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486646)).Value = orderTimePrefix & StringTable.StringTable.GetString(486664) & ReMakeOrderTime
             Else
-                OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486672)).Value = ReMakeOrderTime
+                OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486672)).Value = ReMakeOrderTime
             End If
 
 
@@ -776,17 +776,17 @@ Partial Public Class frm_E상점주문지도포함_POS
             Me._stateText2 = ""
 
             ' Values above 1 show both texts. Otherwise only the first one is shown.
-            If OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486690)).Value > 1 Then
-                Me._stateText1 = OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486704)).Value.ToString.Trim
-                Me._stateText2 = OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486726)).Value.ToString.Trim
+            If OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486690)).Value > 1 Then
+                Me._stateText1 = OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486704)).Value.ToString.Trim
+                Me._stateText2 = OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486726)).Value.ToString.Trim
             Else
-                Me._stateText1 = OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486744)).Value.ToString.Trim
+                Me._stateText1 = OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486744)).Value.ToString.Trim
             End If
 
 
             ' The state value decides which cell type replaces the column for this row: edit and
             ' dispatch buttons, fixed text, or rider text with colours.
-            Select Case OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486766)).Value
+            Select Case OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486766)).Value
 
                 Case StringTable.StringTable.GetString(486780)
 
@@ -795,7 +795,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     editCell.Value = StringTable.StringTable.GetString(486798)
                     ' Assigning a new cell object changes the cell type for this row only. The
                     ' other rows keep the column's default cell.
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486822)) = editCell
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486822)) = editCell
 
                     ' The dispatch button and its yellow background appear only when
                     ' EditButtonMode is 0.
@@ -803,8 +803,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Dim deliveryCell As New DataGridViewButtonCell
                         deliveryCell.Style.Font = New Font(StringTable.StringTable.GetString(486840), 8, FontStyle.Regular)
                         deliveryCell.Value = StringTable.StringTable.GetString(486852)
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486874)) = deliveryCell
-                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486888)).Style.BackColor = Color.Yellow
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486874)) = deliveryCell
+                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486888)).Style.BackColor = Color.Yellow
                     End If
 
                 Case StringTable.StringTable.GetString(486902)
@@ -812,14 +812,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Dim strState As String = StringTable.StringTable.GetString(486908)
                     Dim stateCell As New DataGridViewTextBoxCell
                     stateCell.Value = strState
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486920)) = stateCell
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486920)) = stateCell
 
                 Case StringTable.StringTable.GetString(486938)
 
                     Dim strState2 As String = StringTable.StringTable.GetString(486944)
                     Dim stateCell2 As New DataGridViewTextBoxCell
                     stateCell2.Value = strState2
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486956)) = stateCell2
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486956)) = stateCell2
 
                 Case Else
 
@@ -827,27 +827,27 @@ Partial Public Class frm_E상점주문지도포함_POS
                     ' riderCell is placed in the row here. Some of the states below rewrite it
                     ' with a different separator and assign it again.
                     riderCell.Value = Me._stateText1 & StringTable.StringTable.GetString(486974) & Me._stateText2
-                    OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(486982)) = riderCell
+                    OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(486982)) = riderCell
 
-                    Select Case OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487000)).Value
+                    Select Case OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487000)).Value
 
                         Case StringTable.StringTable.GetString(487014)
                             riderCell.Value = Me._stateText1 & StringTable.StringTable.GetString(487020) & Me._stateText2
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487028)) = riderCell
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487046)).Style.BackColor = Color.LightYellow
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487028)) = riderCell
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487046)).Style.BackColor = Color.LightYellow
 
                         Case StringTable.StringTable.GetString(487064)
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487070)).Style.BackColor = Color.SkyBlue
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487070)).Style.BackColor = Color.SkyBlue
 
                         Case StringTable.StringTable.GetString(487088)
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487094)).Style.BackColor = Color.FromArgb(255, 192, 192)
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487094)).Style.BackColor = Color.FromArgb(255, 192, 192)
 
                         Case Else
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487112)).Style.BackColor = Color.White
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487112)).Style.BackColor = Color.White
 
                     End Select
 
-                    Select Case OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487130)).Value
+                    Select Case OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487130)).Value
 
                         Case StringTable.StringTable.GetString(487144), StringTable.StringTable.GetString(487150), StringTable.StringTable.GetString(487156)
 
@@ -855,26 +855,26 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                                 ' The cell value is compared to a fixed string, so this test is a
                                 ' text comparison, not a time comparison.
-                                If OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487162)).Value < StringTable.StringTable.GetString(487176) Then
+                                If OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487162)).Value < StringTable.StringTable.GetString(487176) Then
 
                                     Dim timeCell As New DataGridViewButtonCell
                                     timeCell.Style.Font = New Font(StringTable.StringTable.GetString(487182), 8, FontStyle.Regular)
 
-                                    Dim strStartTime As String = Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487194)).Value, StringTable.StringTable.GetString(487212))
-                                    Dim strLimitTime As String = Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487228)).Value, StringTable.StringTable.GetString(487246))
+                                    Dim strStartTime As String = Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487194)).Value, StringTable.StringTable.GetString(487212))
+                                    Dim strLimitTime As String = Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487228)).Value, StringTable.StringTable.GetString(487246))
 
                                     ' Both sides are formatted strings, so the comparison is
                                     ' lexical. It orders times correctly only while the format
                                     ' gives fixed-width, zero-padded fields. Later than the limit
                                     ' gives blue; otherwise red.
                                     If strStartTime > strLimitTime Then
-                                        timeCell.Value = StringTable.StringTable.GetString(487262) & Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487290)).Value, StringTable.StringTable.GetString(487310))
-                                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487328)) = timeCell
-                                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487348)).Style.BackColor = Color.Blue
+                                        timeCell.Value = StringTable.StringTable.GetString(487262) & Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487290)).Value, StringTable.StringTable.GetString(487310))
+                                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487328)) = timeCell
+                                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487348)).Style.BackColor = Color.Blue
                                     Else
-                                        timeCell.Value = StringTable.StringTable.GetString(487368) & Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487392)).Value, StringTable.StringTable.GetString(487412))
-                                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487430)) = timeCell
-                                        OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487450)).Style.BackColor = Color.Red
+                                        timeCell.Value = StringTable.StringTable.GetString(487368) & Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487392)).Value, StringTable.StringTable.GetString(487412))
+                                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487430)) = timeCell
+                                        OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487450)).Style.BackColor = Color.Red
                                     End If
 
                                 Else
@@ -886,21 +886,21 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Case StringTable.StringTable.GetString(487470)
 
                             Dim timeCell2 As New DataGridViewTextBoxCell
-                            timeCell2.Value = Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487476)).Value, StringTable.StringTable.GetString(487496))
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487514)) = timeCell2
+                            timeCell2.Value = Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487476)).Value, StringTable.StringTable.GetString(487496))
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487514)) = timeCell2
                             ' BlueLevel is the blue component and must stay within 0 to 255, or
                             ' Color.FromArgb throws.
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487534)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487554)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487534)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487554)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
                             riderCell.Value = Me._stateText1 & StringTable.StringTable.GetString(487572) & Me._stateText2
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487580)) = riderCell
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487580)) = riderCell
 
                         Case Else
 
                             Dim timeCell3 As New DataGridViewTextBoxCell
-                            timeCell3.Value = Format(OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487598)).Value, StringTable.StringTable.GetString(487618))
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487636)) = timeCell3
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487656)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
+                            timeCell3.Value = Format(OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487598)).Value, StringTable.StringTable.GetString(487618))
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487636)) = timeCell3
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487656)).Style.BackColor = Color.FromArgb(255, 192, Me.BlueLevel)
 
                     End Select
 
@@ -908,7 +908,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
             ' Only rows with a value above 0 are looked up in FeeListGrid.
-            If OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487676)).Value > 0 Then
+            If OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487676)).Value > 0 Then
 
                 If FeeListGrid().RowCount > 0 Then
 
@@ -916,8 +916,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                     ' last match wins.
                     For feeRow As Integer = 0 To FeeListGrid().RowCount - 1
 
-                        If OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487698)).Value = FeeListGrid().Rows(feeRow).Cells(11).Value Then
-                            OrderListGrid().Rows(zzzz).Cells(StringTable.StringTable.GetString(487720)).Value = FeeListGrid().Rows(feeRow).Cells(14).Value.ToString
+                        If OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487698)).Value = FeeListGrid().Rows(feeRow).Cells(11).Value Then
+                            OrderListGrid().Rows(rowIndex).Cells(StringTable.StringTable.GetString(487720)).Value = FeeListGrid().Rows(feeRow).Cells(14).Value.ToString
                         End If
 
                     Next

@@ -343,14 +343,14 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim I As Integer = 0
 
         SessionState.GridFontSize = SessionState.GridFontSize - 1
-        Dim ABABAB As Boolean = False
+        Dim shrinkColumns As Boolean = False
 
         ' The size never goes below 9. When it is clamped, widths are left unchanged, so they stay
         ' in step with the font steps taken.
         If SessionState.GridFontSize < 9 Then
             SessionState.GridFontSize = 9
         Else
-            ABABAB = True
+            shrinkColumns = True
         End If
 
         totalLabel5.Font = New Font("맑은 고딕", CSng(SessionState.GridFontSize), FontStyle.Regular)
@@ -359,7 +359,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         폰트설정하기()
 
         '20180222
-        If ABABAB = True Then
+        If shrinkColumns = True Then
             For I = 0 To 18
                 _columnWidths2(I) = _columnWidths2(I) - 11
                 GetOrderGrid().Columns(I).Width = _columnWidths2(I)

@@ -22,21 +22,21 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' InputBox (empty string) ends the handler with nothing sent.
     ''' </summary>
     Private Sub OnInputBoxClick(sender As Object, e As EventArgs) Handles 접수입력_Trx.Click
-        Dim F As String = SessionState.ConnectionManager.GetDataXml()
+        Dim receiptText As String = SessionState.ConnectionManager.GetDataXml()
 
-        F = StringTable.StringTable.GetString(525330)
-        F = StringTable.StringTable.GetString(525608)
-        F = StringTable.StringTable.GetString(525914)
-        F = StringTable.StringTable.GetString(526220)
-        F = StringTable.StringTable.GetString(526468)
+        receiptText = StringTable.StringTable.GetString(525330)
+        receiptText = StringTable.StringTable.GetString(525608)
+        receiptText = StringTable.StringTable.GetString(525914)
+        receiptText = StringTable.StringTable.GetString(526220)
+        receiptText = StringTable.StringTable.GetString(526468)
         ' Only the InputBox result reaches the processor; the strings read above are each
         ' overwritten.
-        F = InputBox(StringTable.StringTable.GetString(526712))
-        If F = "" Then
+        receiptText = InputBox(StringTable.StringTable.GetString(526712))
+        If receiptText = "" Then
             Exit Sub
         Else
-            _lastInput = F
-            _kakaoOrderSource = F
+            _lastInput = receiptText
+            _kakaoOrderSource = receiptText
             ' _isSending and _kakaoOrderSource are set only for this one call, then cleared, so
             ' later code sees no pending send.
             _isSending = True

@@ -45,16 +45,16 @@ Partial Public Class frm_E상점주문지도포함_POS
                 g_동이름2 = SettingsLoader.ExtractTokenValue(g_동이름0, "출발_법정동이름", "")
 
                 Dim v_배달가능지역 As String = ""
-                Dim dfg As Boolean = False
+                Dim isListed As Boolean = False
 
                 If g_동이름2 <> "" Then
-                    cmb배달가능지역_확인하기(g_동이름2, dfg)
-                    If dfg = True Then v_배달가능지역 = g_동이름2
+                    cmb배달가능지역_확인하기(g_동이름2, isListed)
+                    If isListed = True Then v_배달가능지역 = g_동이름2
                 End If
 
-                dfg = False
-                cmb배달가능지역_확인하기(g_동이름1, dfg)
-                If dfg = True Then v_배달가능지역 = g_동이름1
+                isListed = False
+                cmb배달가능지역_확인하기(g_동이름1, isListed)
+                If isListed = True Then v_배달가능지역 = g_동이름1
 
                 If v_배달가능지역 <> "" Then
                     strSQL = ""

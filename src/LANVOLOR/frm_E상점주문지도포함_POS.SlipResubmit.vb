@@ -221,14 +221,14 @@ Namespace LANVOLOR
                 Exit Sub
             End If
 
-            Dim ChF As Integer
-            For ChF = 0 To GetMainGrid().RowCount - 1
+            Dim rowIndex As Integer
+            For rowIndex = 0 To GetMainGrid().RowCount - 1
 
                 ' The first matching row is scrolled to the top and selected.
-                If GetMainGrid().Rows(ChF).Cells("Header2").Value = L_위치찾기_전표번호 Then
+                If GetMainGrid().Rows(rowIndex).Cells("Header2").Value = L_위치찾기_전표번호 Then
                     GetMainGrid().ClearSelection()
-                    GetMainGrid().FirstDisplayedScrollingRowIndex = ChF
-                    GetMainGrid().Rows(ChF).Selected = True
+                    GetMainGrid().FirstDisplayedScrollingRowIndex = rowIndex
+                    GetMainGrid().Rows(rowIndex).Selected = True
                     Exit For
                 End If
             Next
