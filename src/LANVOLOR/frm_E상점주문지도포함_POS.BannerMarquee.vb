@@ -126,9 +126,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If _marqueeText.Trim = "" Then
             Return
         End If
-        Dim sTemp As String
-        sTemp = _marqueeText
-        LabelMarqueeShow2(GetAmountLabel2(), sTemp)
+        LabelMarqueeShow2(GetAmountLabel2(), _marqueeText)
     End Sub
 
     ''' <summary>

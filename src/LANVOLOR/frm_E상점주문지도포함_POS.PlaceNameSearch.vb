@@ -257,9 +257,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetPaymentPanel2.Visible = True
         p_요금제_추가입력_전화번호입력창_초기화_20180525()
         보이기_p_요금제_추가입력_전화번호입력창_20190117(0)
-        Dim S요금번호 As Integer
-        S요금번호 = 4
-        화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(S요금번호, False)
+        화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(4, False)
 
         FooterPanel.BringToFront() '버턴 가장 위로
         GetItemGrid3.Visible = False

@@ -229,9 +229,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         strTotalUpdatSQL = strTotalUpdatSQL & " WHERE 콜ID = " & Me._recordId
 
-        Dim lngResult = DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(strTotalUpdatSQL)
-
-        If lngResult <> -1 Then
+        If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(strTotalUpdatSQL) <> -1 Then
 
         Else
             MsgBox("첨가요금 업데이트 실패", MsgBoxStyle.Critical)

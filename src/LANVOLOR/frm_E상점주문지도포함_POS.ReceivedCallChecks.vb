@@ -109,8 +109,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         End If
 
-        Dim strY4 As String = Format(Now, "yyyy-MM-dd HH:mm:ss")
-        전표Push2015(strY4)
+        전표Push2015(Format(Now, "yyyy-MM-dd HH:mm:ss"))
         전표_접수내역다시보기_20170720()
 
         If ConnectionConfig.RetryCount = 0 Then

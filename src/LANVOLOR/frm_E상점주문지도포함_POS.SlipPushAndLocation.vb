@@ -102,16 +102,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Function POS주문전표가_이미접수되었는지_확인한다_20230907(ByVal L_전표번호 As Long) As Boolean
 
-        Dim s조회결과 As String
         Dim s전표번호 As String = ""
         s전표번호 = " SELECT COUNT(*) "
         s전표번호 = s전표번호 & "  FROM  AGENT_TR_MT     "
         s전표번호 = s전표번호 & " WHERE NVL(A_DISPATCHID,'0') = " & L_전표번호
 
-        s조회결과 = SqlConnections.DbConnection1.GetOneValue(s전표번호)
-
-
-        If Val(s조회결과) = 0 Then
+        If Val(SqlConnections.DbConnection1.GetOneValue(s전표번호)) = 0 Then
 
             Return True
 

@@ -42,8 +42,7 @@ Namespace LANVOLOR
         End Sub
 
         Private Sub OnBaeMinCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles printWorker.RunWorkerCompleted
-            Dim is_baeminXconnect As Boolean = SerialMonitorSupport.BaeMinCheckConnected()
-            If is_baeminXconnect = True Then
+            If SerialMonitorSupport.BaeMinCheckConnected() = True Then
                 GetLabel7().BackColor = Color.FromArgb(192, 255, 192)
                 GetLabel7().Text = "연결됨"
                 KDN_BaeMinConnectStatus = True
@@ -155,16 +154,14 @@ Namespace LANVOLOR
                 " And Single_Command In ('10', '11') " +
                 " And Left(call_state, 10) = '" + Replace(S_배민완료검사, "'", "''") + "' " + ""
 
-            Dim LastDoneEffectNumber As Long = SqlConnections.Database.ExecuteSQL(Cmd_Str)
             ' Only -1 counts as failure; an update that matched no rows still refreshes and
             ' pushes.
-            If LastDoneEffectNumber = -1 Then
+            If SqlConnections.Database.ExecuteSQL(Cmd_Str) = -1 Then
                 Return
             Else
                 전표_접수내역다시보기_20170720()
                 ' The push is stamped with database time, not the local clock.
-                Dim DB_NowTime As String = SqlConnections.Database.GetSqlDateTime2()
-                전표Push2015(DB_NowTime)
+                전표Push2015(SqlConnections.Database.GetSqlDateTime2())
             End If
         End Sub
 
@@ -277,8 +274,7 @@ Namespace LANVOLOR
                     animationTimer.Stop()
                     animationTimer.Start()
                 Else
-                    Dim Printer_State As Boolean = ConnectionManager.CheckStatusOnly
-                    If Printer_State = False Then     '< 에러
+                    If ConnectionManager.CheckStatusOnly = False Then     '< 에러
                         ConnectionManager.InitSerialOnly()
                     End If
                 End If
@@ -315,8 +311,7 @@ Namespace LANVOLOR
             End If
             Cmd_Str = Cmd_Str + " where Call_Number = " & OrderId & " "
 
-            Dim LastDoneEffectNumber As Long = SqlConnections.Database.ExecuteSQL(Cmd_Str)
-            If LastDoneEffectNumber = -1 Then
+            If SqlConnections.Database.ExecuteSQL(Cmd_Str) = -1 Then
                 MsgBox("DB 변경중 오류가 발생하였습니다.", MsgBoxStyle.Critical)
                 _isReceiving = False
                 Return
