@@ -40,7 +40,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' The timer is stopped first so a later tick cannot call RunWorkerAsync while the worker is
     ''' still busy, which would throw.
     ''' </summary>
-    Private Sub OnRefreshTimerTick2(sender As System.Object, e As System.EventArgs) Handles mapTimer.Tick
+    Private Sub OnMapTimerTick(sender As System.Object, e As System.EventArgs) Handles mapTimer.Tick
 
         MapTimer.Stop()
         PrintWorker.RunWorkerAsync()

@@ -11,7 +11,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _lastScanned As String
     Dim _elapsedTicks As Integer
 
-    Private Sub MoveWindowByKey(sender As Object, e As EventArgs) Handles TenthButton.Click
+    Private Sub PageDistrictButtons(sender As Object, e As EventArgs) Handles TenthButton.Click
         Dim namStr1 As String
 
         Dim iDong번호_20241021 As Integer = 0

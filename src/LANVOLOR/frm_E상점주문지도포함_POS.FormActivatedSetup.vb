@@ -22,7 +22,7 @@ Namespace LANVOLOR
 Partial Public Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles MyBase.Activated
         SessionState.진행로그 &= "틱다됨" & Format(Now, "")
 
         ' On Error Resume Next swallows every runtime error from here on, so a failing step is

@@ -389,7 +389,7 @@ Namespace LANVOLOR
         ''' Works only while all areas are selected. Otherwise it just cancels a pending timed
         ''' search.
         ''' </summary>
-        Private Sub Btt_onlystart_Click(sender As Object, e As EventArgs) Handles refreshTimer2.Tick
+        Private Sub OnSearchDelayTick(sender As Object, e As EventArgs) Handles refreshTimer2.Tick
             If GetCustomerComboBox().Text = "(모두)" Then
             Else
                 RefreshTimer2.Stop()

@@ -52,7 +52,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
     End Sub
 
-    Private Sub OnRefreshTimerTick5(sender As Object, e As EventArgs) Handles PollTimer.Tick
+    Private Sub OnAutoAcceptPollTick(sender As Object, e As EventArgs) Handles PollTimer.Tick
         ' Stopping first means no further poll ticks arrive while the check runs; the timer stays
         ' stopped until something starts it again.
         GetPollTimer().Stop()

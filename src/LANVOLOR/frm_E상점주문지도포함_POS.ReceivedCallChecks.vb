@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전표_접수내역다시보기_20170720()
     End Sub
 
-    Private Sub OnCodeLeave(sender As Object, e As EventArgs) Handles 주문식별코드등록ToolStripMenuItem.Click
+    Private Sub OnRegisterOrderCodeClick(sender As Object, e As EventArgs) Handles 주문식별코드등록ToolStripMenuItem.Click
         Dim strCode As String = SqlConnections.Database.GetOneValue("" & _recordId & "")
         Dim strSQL, strSQL2, strSQL3, strY4 As String
         If strCode = "" Then

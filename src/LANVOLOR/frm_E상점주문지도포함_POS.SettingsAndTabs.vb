@@ -80,7 +80,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnFormLoad4(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainTabs.SelectedIndexChanged
+    Private Sub OnMainTabChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainTabs.SelectedIndexChanged
 
         GetTimeLabel().Text = Format(Now, "시작일시 HH:mm:ss")
         ZipCodeBox.Text = Format(Now, "배달완료일시 HH:mm:ss")

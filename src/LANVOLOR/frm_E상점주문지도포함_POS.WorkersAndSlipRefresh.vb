@@ -186,7 +186,7 @@ Namespace LANVOLOR
         Private Sub OnSpareEvent(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Shown
+        Private Sub OnFormShownSetup(sender As Object, e As EventArgs) Handles MyBase.Shown
             KDN_TimeCheckInNumber += "" & Format(Now, "yy.MM.dd HH:mm:ss")
             가나다_즐겨찾기_사이즈조정_20170731()
             If KDN_OKPOS_Exist_2016 Then
@@ -281,7 +281,7 @@ Namespace LANVOLOR
             End If
         End Sub
 
-        Private Sub OnOrderCellClick(sender As Object, e As EventArgs) Handles saveMenuItem.Click
+        Private Sub OnBillPriceChangeClick(sender As Object, e As EventArgs) Handles saveMenuItem.Click
             ' This is cleared before the dialog so that a True left from an earlier edit cannot
             ' cause an update after a cancel.
             SessionState.AmountChanged = False
