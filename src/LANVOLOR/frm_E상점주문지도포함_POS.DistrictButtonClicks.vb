@@ -181,7 +181,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' empty list still yields one empty row.
     ''' </summary>
     Public Sub 배달가능지역넣기_거리요금제_2023()
-        Dim mm As String = Trim(Monitoring.SessionState.DeliveryAreas)
+        Dim areaList As String = Trim(Monitoring.SessionState.DeliveryAreas)
 
         Dim S_TEMP, S_동이름, S_동이름324 As String
         Dim ss() As String
@@ -191,7 +191,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 
         Dim nCount As Integer
-        ss = mm.Split(",")
+        ss = areaList.Split(",")
 
         S_동이름324 = ""
 
@@ -211,10 +211,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         dbg_동이름비교BF_2020 = GetProductGrid()
         cmb배달가능지역_지정요금제_2020 = GetCustomerComboBox()
         Dim K_아파트있음 As Boolean = False
-        Dim R1 As String = ""
+        Dim designatedList As String = ""
         _selectedAreasSummary = ""
         Dim c_아파트명 As String = ""
-        Dim t2 As String = ""
+        Dim summarySeparator As String = ""
 
 
         Monitoring.SessionState.DesignatedAreaCount = 0
@@ -241,16 +241,16 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             If K_아파트있음 = True Then
                 Monitoring.SessionState.DesignatedAreaCount = Monitoring.SessionState.DesignatedAreaCount + 1
-                R1 += c_아파트명 + C_DATA1
-                _selectedAreasSummary += t2 + C_DATA1
+                designatedList += c_아파트명 + C_DATA1
+                _selectedAreasSummary += summarySeparator + C_DATA1
                 nCount3 = nCount3 + 1
                 c_아파트명 = vbTab
 
                 ' The summary lays out three names per line, separated by tab 0 tab tab. A, B, C,
                 ' D gives "A\t0\t\tB\t0\t\tC" + newline, then "D".
-                t2 = vbTab + "0" + vbTab + vbTab
+                summarySeparator = vbTab + "0" + vbTab + vbTab
                 If nCount3 = 3 Then
-                    t2 = ""
+                    summarySeparator = ""
                     nCount3 = 0
                     _selectedAreasSummary += vbNewLine
                 End If
@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             C_데이타 = Replace(C_데이타, "(지정)", "")
             Dim D_비교 As Integer = 0
             Dim C_동이름 As String = ""
-            Dim C_JJJ As Integer = 0
+            Dim cutLength As Integer = 0
             D_비교 = Len(Trim(C_데이타))
             If D_비교 > 0 Then
                 If Mid(C_데이타, D_비교, 1) = " " Then
@@ -285,11 +285,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 C_동이름 = Mid(C_데이타, D_비교, 1)
                 If Mid(C_데이타, D_비교, 1) = "1" Or Mid(C_데이타, D_비교, 1) = "2" _
                Or Mid(C_데이타, D_비교, 1) = "3" Or Mid(C_데이타, D_비교, 1) = "4" Then
-                    C_JJJ = D_비교 - 1
-                    C_데이타 = Mid(C_데이타, 1, C_JJJ)
+                    cutLength = D_비교 - 1
+                    C_데이타 = Mid(C_데이타, 1, cutLength)
                 End If
             Else
-                C_JJJ = D_비교
+                cutLength = D_비교
             End If
             If n = 0 Then
                 S_동이름324 = ""
@@ -311,10 +311,10 @@ Partial Public Class frm_E상점주문지도포함_POS
             If Not _marqueeTimer Is Nothing Then
                 _marqueeTimer.Stop()
             End If
-            GetMarqueeLabel().Text = R1
+            GetMarqueeLabel().Text = designatedList
             GetHoverLabel().Text = vbTab + _selectedAreasSummary
 
-            MarqueeText = R1
+            MarqueeText = designatedList
             GetSummaryPanel5().Visible = True
             GetRefreshTimer().Start()
         Else

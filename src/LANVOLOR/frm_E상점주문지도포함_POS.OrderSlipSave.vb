@@ -522,18 +522,18 @@ Namespace LANVOLOR
                 _postpaidTotal = 0
                 Dim reader As SqlClient.SqlDataReader = Nothing
                 Dim my_sb_MySql_jugca_Connect As New SqlClient.SqlConnection()
-                Dim test_string_value As String = ""
+                Dim postpaidSumSql As String = ""
 
 
                 ' Rows with 출력구분 = 1 are subtracted and all others added. Example: 10000 (type 0)
                 ' and 3000 (type 1) give 7000.
-                test_string_value = "select Sum((case when 출력구분 = 1 then 출력금액*-1 else 출력금액 end)) as 전체총금액"
-                test_string_value += " from 후불금관리"
+                postpaidSumSql = "select Sum((case when 출력구분 = 1 then 출력금액*-1 else 출력금액 end)) as 전체총금액"
+                postpaidSumSql += " from 후불금관리"
                 ' Single quotes are doubled so the title and registration number stay inside their
                 ' SQL string literals.
-                test_string_value += " where 담당상점번호 = '" & Replace(Monitoring.SessionState.Title, "'", "''") & "' and 등록번호 = '" & Replace(Monitoring.SessionState.RegistrationNo, "'", "''") & "' "
+                postpaidSumSql += " where 담당상점번호 = '" & Replace(Monitoring.SessionState.Title, "'", "''") & "' and 등록번호 = '" & Replace(Monitoring.SessionState.RegistrationNo, "'", "''") & "' "
 
-                _postpaidTotal = CInt(Val("" + DataAccess.Connections.SqlConnections.DbConnection1.GetOneValue(test_string_value)))      ' 위의 경우 sum을 하면 값이 없을 때는 ""으로 리턴이 되기 때문에 빈문자열과 문자를 합하여 숫자로 리턴이 되도록 한다. 
+                _postpaidTotal = CInt(Val("" + DataAccess.Connections.SqlConnections.DbConnection1.GetOneValue(postpaidSumSql)))      ' 위의 경우 sum을 하면 값이 없을 때는 ""으로 리턴이 되기 때문에 빈문자열과 문자를 합하여 숫자로 리턴이 되도록 한다. 
                 Call 호출하기_20201211()
             End If
 
