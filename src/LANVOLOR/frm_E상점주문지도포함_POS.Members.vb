@@ -27,7 +27,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _object1 As Object
     Private _cardCode As String
 
-    ' 호출/재등록 (P6, P7)
+    ' 호출/재등록
     Private _autoPrint As Boolean
     Private _cancelAmountText As String
     Private _chargeMemo As String = ""
@@ -63,7 +63,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _roundTripAmount As Long
     Private _senderName As String = ""
 
-    ' 접수내역, 화면 (P1, P8)
+    ' 접수내역, 화면
     Private _columnsSized As Boolean
     Private _displayOption As Integer
     Private _doNotInitGrid As Boolean
@@ -114,7 +114,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private GetCount As Integer
     Private CallerPhoneNumber As String = ""
 
-    ' 배달가능지역, KT 인터넷전화 (P4, P9)
+    ' 배달가능지역, KT 인터넷전화
     Private G_KT_인터넷전화_설정내용 As Integer
     Private G_kt_id As String
     Private G_kt_pass As String
