@@ -52,10 +52,10 @@ Partial Public Class frm_E상점주문지도포함_POS
     Sub POS_에서넘어온_변수를_금액으로_변경()
         SessionState.V_거꾸로입력의_숫자_test = 0
         Dim S_변환테스트 As String
-        S_변환테스트 = CType(QuantityInput, TextBox).Text
+        S_변환테스트 = QuantityInput.Text
         ' Commas must go before Val, because Val stops at the first character that is not numeric:
         ' Val("1,234") is 1, not 1234.
-        If S_변환테스트 <> "" Then S_변환테스트 = Replace(CType(QuantityInput, TextBox).Text, ",", "").Trim
+        If S_변환테스트 <> "" Then S_변환테스트 = Replace(QuantityInput.Text, ",", "").Trim
         SessionState.V_거꾸로입력의_숫자_test = Val(S_변환테스트)
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The pressed key's Text is appended to the comma-free amount, then regrouped: "123" & "4"
         ' gives "1,234". "#,###" formats 0 as an empty string, so pressing 0 on an empty field
         ' leaves it empty.
-        CType(QuantityInput, TextBox).Text = Format(Val(S_keydat & sender.Text), "#,###")
+        QuantityInput.Text = Format(Val(S_keydat & sender.Text), "#,###")
     End Sub
 
     Private Sub OnSpareClick(sender As Object, e As EventArgs)
@@ -114,7 +114,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     '숫자판 클리어버턴
     Private Sub OnClearAmountClick(sender As Object, e As EventArgs)
-        CType(QuantityInput, TextBox).Text = ""
+        QuantityInput.Text = ""
     End Sub
 
 
@@ -142,19 +142,19 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         If S_버턴 = "MA" Then
-            If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "￦0" Then
+            If QuantityInput.Text = "" Or QuantityInput.Text = "￦0" Then
                 GetButton6().Image = GetButton192().Image
             Else
 
                 GetButton6().Image = GetButton182().Image
-                CType(QuantityInput, TextBox).Text = "￦0"
+                QuantityInput.Text = "￦0"
 
             End If
         Else
-            CType(QuantityInput, TextBox).Text = Format(Val(S_다음_단어 & S_버턴), "#,###")
+            QuantityInput.Text = Format(Val(S_다음_단어 & S_버턴), "#,###")
 
             POS_금액입력_숫자선택_20171204(S_버턴, 1)
-            If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "￦0" Then
+            If QuantityInput.Text = "" Or QuantityInput.Text = "￦0" Then
                 GetButton6().Image = GetButton192().Image
             Else
                 GetButton6().Image = MapLegendImage.Image
@@ -176,7 +176,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Select Case S_버턴
 
             Case "C"
-                If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "￦0" Then
+                If QuantityInput.Text = "" Or QuantityInput.Text = "￦0" Then
                     MapPanel4.Visible = False
                     상세_p상세위치_버턴_모음_닫기_20171205()
                 Else
@@ -229,7 +229,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Case ""
                         GetButton13().Image = ScanImage.Image
                     Case ""
-                        If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "" Then
+                        If QuantityInput.Text = "" Or QuantityInput.Text = "" Then
                             GetButton6().Image = GetButton192().Image
                         Else
                             GetButton6().Image = MapLegendImage.Image
@@ -261,7 +261,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Case ""
                         GetButton13().Image = AddImage.Image
                     Case ""
-                        If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "" Then
+                        If QuantityInput.Text = "" Or QuantityInput.Text = "" Then
                             GetButton6().Image = GetButton182().Image
                         Else
                             GetButton6().Image = RefreshImage.Image
@@ -293,7 +293,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     Case ""
                         GetButton13().Image = SaveImage.Image
                     Case ""
-                        If CType(QuantityInput, TextBox).Text = "" Or CType(QuantityInput, TextBox).Text = "" Then
+                        If QuantityInput.Text = "" Or QuantityInput.Text = "" Then
                             GetButton6().Image = GetButton172().Image
                         Else
                             GetButton6().Image = SearchCartImage.Image

@@ -192,7 +192,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetItemPanel.Top = 159 + _contentTop + 26
         GetItemPanel.Left = 3 + _contentLeft
         ' This is the same colour as ConsonantSearchPanel, so the two panels match.
-        GetItemPanel.BackColor = Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(213, Byte), Integer), CType(CType(181, Byte), Integer))
+        GetItemPanel.BackColor = Color.FromArgb(252, 213, 181)
 
         FooterPanel.Parent = GetPaymentPanel2
         FooterPanel.Top = 2
@@ -213,7 +213,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetHeaderLabel.BringToFront()
         GetFooterLabel.BringToFront()
 
-        ConsonantSearchPanel.BackColor = Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(213, Byte), Integer), CType(CType(181, Byte), Integer))
+        ConsonantSearchPanel.BackColor = Color.FromArgb(252, 213, 181)
         pnl_거리요금제포함_가나다입력용_숫자키패드.Visible = False
 
         txt_거리요금제_목적지_도로명_가나다요금제포함.HintDetails.HintText = "건물이름,도로명,지번 주소입력"

@@ -302,7 +302,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Call DataAccess.SettingsLoader.ParseItemList(AreaCode, _pendingAmount, StatusMessage)
 
 
-        CType(quantityInput, TextBox).Text = Format(_pendingAmount, "#,##0")
+        quantityInput.Text = Format(_pendingAmount, "#,##0")
 
         SessionState.AmountLimit = 9999999
 

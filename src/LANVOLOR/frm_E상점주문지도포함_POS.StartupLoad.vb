@@ -29,7 +29,7 @@ Partial Class frm_E상점주문지도포함_POS
         ' settlement mode is 1 or 11. Every other case sets it to 0, so a fee from an earlier load
         ' never carries over.
         If (Monitoring.SessionState.PosLinkMode = 3 And Monitoring.SessionState.PosNumber > 0 And (Monitoring.SessionState.SettlementMode = 1 Or Monitoring.SessionState.SettlementMode = 11)) Then
-            ExtraFee = CInt(Monitoring.SessionState.PosNumber)
+            ExtraFee = Monitoring.SessionState.PosNumber
             sql_where1 = StringTable.GetString(444886)
             ' Single quotes in Title and BranchCode are doubled so each value stays inside its
             ' quoted SQL literal.

@@ -407,7 +407,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         BookmarkMatched = 1
         GetSearchBox2().Text = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
-        CType(GetRegionInput(), TextBox).Text = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
+        GetRegionInput().Text = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
         GetRegionInput().Enabled = False
         _selectedCustomerId = CLng(GetLinesGrid().Rows(lv_index).Cells(1).Value) '고객코드
         Monitoring.SessionState.SelectedLotRowId = CLng(GetLinesGrid().Rows(lv_index).Cells(2).Value) '번지행번호
