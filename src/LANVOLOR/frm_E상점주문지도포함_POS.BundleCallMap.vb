@@ -34,7 +34,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If BrowserInitialized = False Then
             BrowserInitialized = True
 
-            CoInternetSetFeatureEnabled(DelayLevel21, 2, True)
+            CoInternetSetFeatureEnabled(21, 2, True)
 
             MapBrowser.ObjectForScripting = New ScriptInterface
             MapBrowser.Navigate("http://maps.example:8080/tmap25/tmap2.html?stx=" & MAPNormalizeCoordinates(CustomerToken.Trim) & "&sty=" & MAPNormalizeCoordinates(_storeCode.Trim) & "&width=" & (MapBrowser.Width - 10) & "&height=" & (MapBrowser.Height - 15))
@@ -162,7 +162,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim lngRideCallIdx As Long
         Dim iState As Integer
 
-        For i = 0 To DefaultColumnWidth '배열의 초기화
+        For i = 0 To 50 '배열의 초기화
             BundleCallIds(i) = 0
             OrderNumbers(i) = 0
         Next

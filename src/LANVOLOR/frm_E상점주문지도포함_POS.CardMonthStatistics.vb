@@ -161,17 +161,17 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Next
                         HistoryGrid.Rows(vRow).Cells(4).Value = Format(CartGrid.Rows(vRow).Cells("총금액").Value, "#,##0")
                         HistoryGrid.Rows(vRow).Cells(5).Value = Format(CartGrid.Rows(vRow).Cells("총세금").Value, "#,##0")
-                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                         If CartGrid.Rows(vRow).Cells("Byundong").Value.ToString = "1" Or CartGrid.Rows(vRow).Cells("Byundong").Value.ToString = "2" Or CartGrid.Rows(vRow).Cells("Byundong").Value.ToString = "3" Then
                             HistoryGrid.Rows(vRow).Cells(6).Value = "+"
-                            HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                            HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                             HistoryGrid.Rows(vRow).Cells(7).Value = "+"
-                            HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                            HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                         Else
                             HistoryGrid.Rows(vRow).Cells(6).Value = "-"
-                            HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                            HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                             HistoryGrid.Rows(vRow).Cells(7).Value = "-"
-                            HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                            HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                         End If
                     Case "4"
                         For vCol As Integer = 0 To 9 '셀의 색깔을 변경하기 위해서.
@@ -179,11 +179,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Next
                         HistoryGrid.Rows(vRow).Cells(4).Value = Format(CartGrid.Rows(vRow).Cells("총금액").Value, "#,##0")
                         HistoryGrid.Rows(vRow).Cells(5).Value = Format(CartGrid.Rows(vRow).Cells("총세금").Value, "#,##0")
-                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                         HistoryGrid.Rows(vRow).Cells(6).Value = "-"
-                        HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(DefaultColumnWidth, &HFF, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = System.Drawing.Color.FromArgb(50, &HFF, 50)
                         HistoryGrid.Rows(vRow).Cells(7).Value = "-"
-                        HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(7).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
 
                     Case "5", "55", "11"
                         HistoryGrid.Rows(vRow).Cells(4).Value = Format(CartGrid.Rows(vRow).Cells("총금액").Value, "#,##0")
@@ -196,11 +196,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Next
                         HistoryGrid.Rows(vRow).Cells(4).Value = Format(CartGrid.Rows(vRow).Cells("총금액").Value, "#,##0")
                         HistoryGrid.Rows(vRow).Cells(5).Value = Format(CartGrid.Rows(vRow).Cells("총세금").Value, "#,##0")
-                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(5).Style.ForeColor = System.Drawing.Color.FromArgb(&HFF, 50, 50)
                         HistoryGrid.Rows(vRow).Cells(6).Value = ""
-                        HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(6).Style.BackColor = Color.FromArgb(&HFF, 50, 50)
                         HistoryGrid.Rows(vRow).Cells(6).Value = ""
-                        HistoryGrid.Rows(vRow).Cells(6).Style.ForeColor = Color.FromArgb(&HFF, DefaultColumnWidth, DefaultColumnWidth)
+                        HistoryGrid.Rows(vRow).Cells(6).Style.ForeColor = Color.FromArgb(&HFF, 50, 50)
 
                 End Select
 

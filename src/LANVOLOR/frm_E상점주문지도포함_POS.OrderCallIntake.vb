@@ -160,9 +160,9 @@ Partial Public Class frm_E상점주문지도포함_POS
     Public Sub 묶음콜접수하기()
         Dim TodayString As String = Format(Now, StringTable.StringTable.GetString(503066))
         Dim SQL As String = ""
-        ' Visits slots 1 through DefaultColumnWidth (50), so slot 0 is never read and
+        ' Visits slots 1 through 50, so slot 0 is never read and
         ' BundleCallIds needs at least 51 elements. Slots holding 0 are skipped.
-        For i As Integer = 1 To DefaultColumnWidth
+        For i As Integer = 1 To 50
             If BundleCallIds(i) <> 0 Then
                 SQL = ""
                 SQL = StringTable.StringTable.GetString(503084)

@@ -82,16 +82,14 @@ Partial Public Class frm_E상점주문지도포함_POS
                             ItemsGrid.Rows(nOutRow).Cells(sy).Style.BackColor = Color.FromArgb(200, 255, 250) '전체 품목 배경색
                         Next
                         ItemsGrid.Rows(nOutRow).Cells(11).Style.BackColor = Color.FromArgb(200, 255, 250)
-                        ' DefaultColumnWidth is 50, so this colour and the ones below with it are
-                        ' (255, 50, 50) or (50, 255, 50).
-                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, 50, 50)
 
                         If o_pos_status = "사장님확인" Or o_pos_status = "배차대기" Or o_pos_status = "배차완료" Then
-                            ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
-                            ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                            ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, 50, 50)
+                            ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, 50, 50)
                         Else
-                            ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
-                            ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                            ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, 50, 50)
+                            ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, 50, 50)
                         End If
                     Case "결제실패"
                         ItemsGrid.Rows(nOutRow).Cells("처리상태_1").Value = "시도실패"
@@ -99,10 +97,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                             ItemsGrid.Rows(nOutRow).Cells(sy).Style.BackColor = Color.FromArgb(200, 255, 250) '전체 품목 배경색
                         Next
                         ItemsGrid.Rows(nOutRow).Cells(11).Style.BackColor = Color.FromArgb(200, 255, 250)
-                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, 50, 50)
 
-                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
-                        ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(50, 255, 50)
+                        ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, 50, 50)
                     Case "결제성공", "결제완료"
                         ItemsGrid.Rows(nOutRow).Cells("처리상태_1").Value = "결제성공"
                         For sy As Integer = 0 To 10
@@ -110,19 +108,19 @@ Partial Public Class frm_E상점주문지도포함_POS
                         Next
 
                         ItemsGrid.Rows(nOutRow).Cells(11).Style.BackColor = Color.FromArgb(210, 255, 210)
-                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, 50, 50)
 
-                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(DefaultColumnWidth, 255, DefaultColumnWidth)
-                        ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(50, 255, 50)
+                        ItemsGrid.Rows(nOutRow).Cells(7).Style.ForeColor = Color.FromArgb(255, 50, 50)
                     Case Else
                         '결제전
                         For sy As Integer = 0 To 10
                             ItemsGrid.Rows(nOutRow).Cells(sy).Style.BackColor = Color.FromArgb(192, 255, 192) '전체 품목 배경색
                         Next
-                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(5).Style.ForeColor = Color.FromArgb(255, 50, 50)
 
-                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
-                        ItemsGrid.Rows(nOutRow).Cells(6).Style.ForeColor = Color.FromArgb(255, DefaultColumnWidth, DefaultColumnWidth)
+                        ItemsGrid.Rows(nOutRow).Cells(6).Style.BackColor = Color.FromArgb(255, 50, 50)
+                        ItemsGrid.Rows(nOutRow).Cells(6).Style.ForeColor = Color.FromArgb(255, 50, 50)
                 End Select
 
 

@@ -14,10 +14,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         IsDestinationMode = False
         _flag1 = False
         _searchMode = 0
-        ' A VB array bound is the highest index, so each of these holds DelayLevel21 entries,
-        ' indexed 0 to DelayLevel21 - 1.
-        ConsonantTable = New String(DelayLevel21 - 1) {}
-        SpecialInitials = New String(DelayLevel21 - 1) {}
+        ' A VB array bound is the highest index, so each of these holds 21 entries, indexed 0
+        ' to 20.
+        ConsonantTable = New String(20) {}
+        SpecialInitials = New String(20) {}
         _value1 = 0
         _flag2 = False
         _businessDayFlag = 0
@@ -98,10 +98,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         IsMapSearchActive = False
         _phoneInputMode = 0
         _count4 = 0
-        _columnCaptions = New String(DelayLevel21 - 1) {}
+        _columnCaptions = New String(20) {}
         _isItemsLoaded = False
-        _addressLines = New String(DelayLevel21 - 1) {}
-        _originalValues = New String(DelayLevel21 - 1) {}
+        _addressLines = New String(20) {}
+        _originalValues = New String(20) {}
         ' -1 marks that no row has been seen yet, which keeps it apart from row 0.
         _lastRowIndex = -1
         _customerId = 0
@@ -269,7 +269,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _leaveLabelText = ""
         _enterLabelText = ""
         _welcomeShown = 0
-        _volumeLevel = DefaultColumnWidth
+        _volumeLevel = 50
         ExtraFee = 0
         _previousSurchargeA = 0
         _previousSurchargeB = 0
@@ -410,7 +410,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _value9 = 0
         _lastTickTime = 2000000
         _firstIndex = 0
-        _lastIndex = FieldCount
+        _lastIndex = 20
         _lastScanned = ""
         _elapsedTicks = 0
         IsDeferred = False
