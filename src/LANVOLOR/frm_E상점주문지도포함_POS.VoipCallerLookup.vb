@@ -169,18 +169,17 @@ Partial Public Class frm_E상점주문지도포함_POS
         If _reservationState.UseSaturday = 1 Then
             '///////////////////////////////////////////////////토요일시작
             Accounting.PayCalculator.SurchargeActive = 1
-            ' DayOfWeek counts Sunday as 0, Monday as 1 and Saturday as 6. The weekend surcharge
-            ' runs from Saturday 07:00 until Monday 07:00.
+            ' The weekend surcharge runs from Saturday 07:00 until Monday 07:00.
             Dim WeekDay_int As Integer = DateTime.Now.DayOfWeek
-            If WeekDay_int = 6 Then '토요일
+            If WeekDay_int = DayOfWeek.Saturday Then '토요일
                 If DateTime.Now.Hour >= 7 Then '7시부터..
                     Accounting.PayCalculator.SurchargeAmount = _reservationState.SaturdaySurcharge
                 Else
 
                 End If
-            ElseIf WeekDay_int = 0 Then ' 일요일
+            ElseIf WeekDay_int = DayOfWeek.Sunday Then ' 일요일
                 Accounting.PayCalculator.SurchargeAmount = _reservationState.SaturdaySurcharge
-            ElseIf WeekDay_int = 1 Then
+            ElseIf WeekDay_int = DayOfWeek.Monday Then
                 If DateTime.Now.Hour < 7 Then
                     Accounting.PayCalculator.SurchargeAmount = _reservationState.SaturdaySurcharge
                 Else
