@@ -64,7 +64,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
 
-    Private Sub OnGridCellClick2(sender As Object, e As DataGridViewCellEventArgs) Handles bundleCallGrid.CellClick
+    Private Sub OnBundleCallGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles bundleCallGrid.CellClick
         Dim checkCell As DataGridViewCheckBoxCell
         Dim dg As DataGridView
 

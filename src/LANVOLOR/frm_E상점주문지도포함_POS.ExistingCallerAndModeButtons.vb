@@ -320,7 +320,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OnBlankPanelClick(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub OnTimeLabelEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseEnter
+    Private Sub OnCoordinateLabelEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseEnter
         GetCustomerLabel2().BackColor = Color.FromArgb(192, 255, 255)
         ' Two digits each, y before x: y=3, x=12 gives "0312". A value above 99 keeps all its
         ' digits, so the text grows past four characters.
@@ -329,7 +329,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetCustomerLabel2().Text = _enterLabelText
     End Sub
 
-    Private Sub OnTimeLabelLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseLeave
+    Private Sub OnCoordinateLabelLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerLabel2.MouseLeave
         GetCustomerLabel2().BackColor = Color.White
         ' Same two-digit padding as on enter, but X comes before Y, the reverse of the enter
         ' order.

@@ -206,7 +206,7 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub HandleGridCellClick2(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles OrderListGrid.CellClick
+    Private Sub HandleOrderListCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles OrderListGrid.CellClick
 
         ' The busy flag is cleared on every click, including header clicks that leave right after.
         _cellClickBusy = False

@@ -309,7 +309,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnNoticeTimerTick(sender As Object, e As EventArgs) Handles StatusTimer.Tick
+    Private Sub OnSettingsReloadTimerTick(sender As Object, e As EventArgs) Handles StatusTimer.Tick
         StatusTimer.Stop()
         SettingsLoader.LoadSettingsRow(SessionState.G쇼핑몰코드)
     End Sub
@@ -319,7 +319,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전체가나다_주소즐겨찾기_읽어오기()
     End Sub
 
-    Private Sub OnSyncTimerTick(sender As Object, e As EventArgs) Handles ReloadTimer.Tick
+    Private Sub OnUpgradeTimerTick(sender As Object, e As EventArgs) Handles ReloadTimer.Tick
         ReloadTimer.Stop()
         Application.DoEvents()
         MsgBox("새 버젼이 있습니다. 프로그램을 업데이트합니다.", MsgBoxStyle.Critical)

@@ -17,11 +17,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetMapPanel4.BackgroundImage = GetContentPanel2.BackgroundImage
     End Sub
 
-    Private Sub CopyBackgroundImageOnClick(sender As Object, e As EventArgs) Handles mapPanel4.MouseEnter
+    Private Sub CopyBackgroundImageOnEnter(sender As Object, e As EventArgs) Handles mapPanel4.MouseEnter
         GetMapPanel4.BackgroundImage = GetContentPanel2.BackgroundImage
     End Sub
 
-    Private Sub CopyAlternateBackgroundImageOnClick(sender As Object, e As EventArgs) Handles mapPanel4.MouseLeave
+    Private Sub CopyAlternateBackgroundImageOnLeave(sender As Object, e As EventArgs) Handles mapPanel4.MouseLeave
         GetMapPanel4.BackgroundImage = GetStatusPanel.BackgroundImage
     End Sub
 

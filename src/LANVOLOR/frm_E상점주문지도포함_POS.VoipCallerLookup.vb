@@ -64,7 +64,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     '//////////////////////////////////////////////////////////////////
     '////ARS POS 기능관련/////////////////////
     '//////////////////////////////////////////////////////////////////
-    Private Sub OnSoundOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StoreOptionCheck.CheckedChanged
+    Private Sub OnArsPosOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StoreOptionCheck.CheckedChanged
 
         ' UseArsPos holds 1 or 0, and the settings files are written at once so the choice
         ' persists.
@@ -324,7 +324,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnPollTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
+    Private Sub OnIncomingCallPollTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
         ' The timer is stopped and is not restarted within this handler.
         GetPollTimer().Stop()
         If Not _internetPhoneDisabled Then
@@ -378,7 +378,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     End Sub
 
-    Private Sub OnOrderGridCellClick2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LinesGrid.CellMouseClick
+    Private Sub OnCustomerRowClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LinesGrid.CellMouseClick
 
         ' A RowIndex or ColumnIndex below 0 is a header.
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
