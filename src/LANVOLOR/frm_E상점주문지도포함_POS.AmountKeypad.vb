@@ -70,8 +70,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ") VALUES " &
             "('1업체포함POS', '" & Replace(Replace(SessionState.V_로그인POS코드, "\", "\\"), "'", "''") & "', '" & Replace(Replace(SessionState.Title, "\", "\\"), "'", "''") & "', '" & Replace(Replace(PS_XML, "\", "\\"), "'", "''") & "', now()) "
 
-        Dim V_에러코드 As Long = SqlConnections.DbConnection1.ExecuteSQL(strSQL)
-        If V_에러코드 = -1 Then
+        If SqlConnections.DbConnection1.ExecuteSQL(strSQL) = -1 Then
             Exit Sub
         End If
 

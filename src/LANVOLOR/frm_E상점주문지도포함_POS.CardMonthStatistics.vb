@@ -96,9 +96,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         vQryTotal = vQryTotal + "" + vSearchDate_E상점
         vQryTotal = vQryTotal + ""
 
-        Dim vRtn2 As Boolean = DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(vQryTotal, vDt_tmp_card_code, vDs_tmp_card_code)
-
-        If vRtn2 = False Then
+        If DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(vQryTotal, vDt_tmp_card_code, vDs_tmp_card_code) = False Then
         Else
             CartGrid.DataSource = vDs_tmp_card_code
         End If
@@ -114,9 +112,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         vQuery = vQuery + "" + Monitoring.SessionState.StoreCode + "" + Monitoring.SessionState.Title + ""
         vQuery = vQuery + "" + vSearhSDate + "" + vSearchEDate + ""
 
-        Dim vRtn3 As Boolean = DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(vQuery, vDt_tmp_card_code_detail, vDs_tmp_card_code_detail)
-
-        If vRtn3 = False Then
+        If DataAccess.Connections.SqlConnections.DbConnection1.GetDatatable(vQuery, vDt_tmp_card_code_detail, vDs_tmp_card_code_detail) = False Then
         Else
             DiscountGrid.DataSource = vDs_tmp_card_code_detail
         End If

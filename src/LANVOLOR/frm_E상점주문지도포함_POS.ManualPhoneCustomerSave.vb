@@ -345,11 +345,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             _columnCaptions(15) & " = '" & SqlText(Trim(_addressLines(17))) & "'" & _
             " where RCV_KEY = " & _customerId
 
-        Dim ar_rowaffect As Long = DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(Monitoring.SessionState.queryText)
-
-
         ' Only -1 is reported; an update that matches no row shows no message.
-        If ar_rowaffect = -1 Then
+        If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(Monitoring.SessionState.queryText) = -1 Then
             MsgBox("거래처관리에서 DB 내용 변경 중 오류 발생" & Monitoring.SessionState.queryText & "====", MsgBoxStyle.Critical)
         End If
 
