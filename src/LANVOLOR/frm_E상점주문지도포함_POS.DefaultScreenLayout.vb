@@ -24,7 +24,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' row whose phone or company cell is Nothing therefore keeps an empty cell instead of
         ' stopping the listing.
         On Error Resume Next
-        Dim ii4 As Integer = 0
+        Dim matchCount As Integer = 0
 
         For i = 0 To Me.ShippingGrid.RowCount - 1
 
@@ -33,30 +33,30 @@ Partial Public Class frm_E상점주문지도포함_POS
             Dim isDayMatch As Boolean = False
             isDayMatch = (Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_사용여부).Value = I_선택일자)
             If (isDayMatch) Then
-                ' The grid grows one row per match so that Rows(ii4) exists before its cells are
-                ' written. ii4 ends as the number of matching rows.
-                Me.InvoiceGrid.RowCount = ii4 + 1
+                ' The grid grows one row per match so that Rows(matchCount) exists before its
+                ' cells are written. matchCount ends as the number of matching rows.
+                Me.InvoiceGrid.RowCount = matchCount + 1
                 ' Mid is 1-based. This keeps up to 11 characters starting at the sixth, so a
                 ' 16-character value yields characters 6 to 16. A value shorter than six
                 ' characters yields an empty string.
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_콜사인).Value = Mid(Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_전화번호).Value.ToString.Trim, 6, 11)
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_콜사인).Value = Mid(Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_전화번호).Value.ToString.Trim, 6, 11)
                 ' This value is not trimmed, so leading spaces count toward the six-character
                 ' offset, unlike the call-sign column.
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_출발지전화번호).Value = Mid(Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_업체명).Value.ToString, 6, 11)
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_순번).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_순번).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_출력일자).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출력일자).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_출력시간).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출력시간).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_출발지).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출발지).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_도착지).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_도착지).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_출발지전화번호).Value = Mid(Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_업체명).Value.ToString, 6, 11)
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_순번).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_순번).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_출력일자).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출력일자).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_출력시간).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출력시간).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_출발지).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_출발지).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_도착지).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_도착지).Value
                 ' This is the same source cell as the call-sign column, copied whole and
                 ' untrimmed.
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_업체전화번호).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_전화번호).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_주문자전화번호).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_추가내용_반복횟수).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_요금).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_요금).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_주문건수).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_주문건수).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_기사메모).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_기사메모).Value
-                Me.InvoiceGrid.Rows(ii4).Cells(e_grd_쿠폰내역리스트.Column_접수방법).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_접수방법).Value
-                ii4 += 1
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_업체전화번호).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_전화번호).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_주문자전화번호).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_추가내용_반복횟수).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_요금).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_요금).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_주문건수).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_주문건수).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_기사메모).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_기사메모).Value
+                Me.InvoiceGrid.Rows(matchCount).Cells(e_grd_쿠폰내역리스트.Column_접수방법).Value = Me.ShippingGrid.Rows(i).Cells(e_dgr_POS_쿠폰내역.Column_접수방법).Value
+                matchCount += 1
             End If
 
         Next

@@ -15,8 +15,8 @@ Partial Class frm_E상점주문지도포함_POS
         Dim tmpInt01, tmpInt02 As Integer
         Dim rd1 As SqlClient.SqlDataReader
         Dim tmpValeur, sql_where1, sub_sql_where1 As String
-        Dim tmpEX1 As Exception
-        Dim tmpError12 As Exception
+        Dim volumeFileError As Exception
+        Dim dateTextError As Exception
 
         ' Only a flag of 1 is cleared; any other value is left as it is.
         If (Monitoring.SessionState.NewCheckFlag = 1) Then
@@ -56,7 +56,7 @@ Partial Class frm_E상점주문지도포함_POS
             Finally
                 FileClose(1)
             End Try
-        Catch tmpEX1
+        Catch volumeFileError
             ' On any failure the level already held is kept, unless it is 0, in which case 50 is
             ' used. The load continues either way.
             If (_volumeLevel = 0) Then _volumeLevel = 50
@@ -358,8 +358,8 @@ Partial Class frm_E상점주문지도포함_POS
         ' load carries on.
         Try
             GetCustomerComboBox2().Text = str_Date
-        Catch tmpError12
-            MsgBox(StringTable.GetString(448708) & tmpError12.Message, MsgBoxStyle.Critical)
+        Catch dateTextError
+            MsgBox(StringTable.GetString(448708) & dateTextError.Message, MsgBoxStyle.Critical)
         End Try
 
         ' The default and the current total-amount flag both start from the same session setting.

@@ -216,11 +216,11 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         On Error GoTo 카드합계오류
 
-        Dim nn1 As Long = 0
+        Dim cardTotal As Long = 0
 
         SqlConnections.DbConnection1.GetReader(Conn, sSQL, Reader)
         If Reader.Read() Then
-            nn1 = CLng(Reader("카드합계"))
+            cardTotal = CLng(Reader("카드합계"))
         End If
         SqlConnections.DbConnection1.CloseReader(Conn, Reader)
 
@@ -230,17 +230,17 @@ Partial Public Class frm_E상점주문지도포함_POS
         sSQL = sSQL & "    WHERE (배송.출발지역코드='" & SessionState.G쇼핑몰코드 & "' OR 배송.출발지상호='" & SessionState.Title & "') "
         sSQL = sSQL & "    AND (배송.수거시간IDX >= dbo.datetime2길이변환('" & s시작일자 & "')) and (배송.수거시간idx <= dbo.datetime2길이변환('" & s종료일자 & " 23:59:59')) AND 화물정보.결제방법='POS' and (화물정보.입금방법='CARD' or 화물정보.입금방법='CARD1') "
 
-        Dim nn2 As Long = 0
-        Dim nn3 As Long = 0
+        Dim depositTotal As Long = 0
+        Dim feeTotal As Long = 0
 
         SqlConnections.DbConnection1.GetReader(Conn, sSQL, Reader)
         If Reader.Read() Then
-            nn2 = CLng(Reader("입금액"))
-            nn3 = CLng(Reader("수수료"))
+            depositTotal = CLng(Reader("입금액"))
+            feeTotal = CLng(Reader("수수료"))
         End If
         SqlConnections.DbConnection1.CloseReader(Conn, Reader)
 
-        InfoLabel12.Text = Format(nn1 + nn2 - nn3, "#,##")
+        InfoLabel12.Text = Format(cardTotal + depositTotal - feeTotal, "#,##")
         Exit Sub
 
 카드합계오류:
