@@ -1,8 +1,6 @@
 Namespace Accounting
 ''' <summary>
-''' The names under which the screens and SettingsLoader reach the pay state. Where a caller's name
-''' stands for a member PayCalculator already has (the same test, the same formula), it is that
-''' member under the caller's name; the rest are the module's own fields, typed from their use.
+''' The names under which the screens and SettingsLoader reach the pay state.
 ''' </summary>
 Partial Module PayCalculator
 

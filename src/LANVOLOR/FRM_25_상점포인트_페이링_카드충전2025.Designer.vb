@@ -899,7 +899,7 @@ Partial Class FRM_25_상점포인트_페이링_카드충전2025
         Me.Panel1.PerformLayout()
         Me.ResumeLayout(False)
 
-        ' The English-named fields of the former SerialMonitor twin are the same controls.
+        ' The English-named fields are the same controls.
         Me._panelMain = Me.Panel1
         Me._labelPoint = Me.Label1
         Me._labelSubtitle = Me.Label2

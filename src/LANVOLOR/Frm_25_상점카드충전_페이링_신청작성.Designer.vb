@@ -926,7 +926,7 @@ Partial Class Frm_25_상점카드충전_페이링_신청작성
         CType(Me.RegisteredCardsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
-        ' The names the original declarations and the former SerialMonitor twin give the same controls.
+        ' The fields below are other names for the same controls.
         Me.DBG_등록카드보기 = Me.RegisteredCardsGrid
         Me.TXT_사업자1 = Me.OwnerNameBox
         Me.TXT_사업자2 = Me.AmountBox

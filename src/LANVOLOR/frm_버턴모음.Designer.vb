@@ -23,8 +23,7 @@ Partial Class frm_버턴모음
     '코드 편집기를 사용하여 수정하지 마십시오.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        ' The button images themselves are not in the tree: every picture box holds the same
-        ' blank placeholder image.
+        ' Every picture box holds the same blank placeholder image.
         Dim blankImage As System.Drawing.Image = New System.Drawing.Bitmap(1, 1)
         Me.picNormal01 = New System.Windows.Forms.PictureBox
         Me.picNormal02 = New System.Windows.Forms.PictureBox
