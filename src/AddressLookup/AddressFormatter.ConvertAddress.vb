@@ -200,8 +200,8 @@ Partial Module AddressFormatter
 			
 			
 			If s_시도 <> "" And s_시군구 <> "" Then
-				FirstPart = CStr(ApplicationExit.ValueConverter.Normalize(s_시도))
-				ExtraInfo = CStr(ApplicationExit.ValueConverter.Normalize(s_시군구))
+				FirstPart = ApplicationExit.ValueConverter.Normalize(s_시도)
+				ExtraInfo = ApplicationExit.ValueConverter.Normalize(s_시군구)
 				
 				' Unless the province begins with "강원특", the two values are swapped, so FirstPart
 				' holds the city.

@@ -310,8 +310,8 @@ Namespace AddressLookup
                 Else
                     ' Set on every pass where both values exist, even when the token block below
                     ' is skipped.
-                    FirstPart = CStr(ApplicationExit.ValueConverter.Normalize(strStreet))
-                    ExtraInfo = CStr(ApplicationExit.ValueConverter.Normalize(strDirStrip))
+                    FirstPart = ApplicationExit.ValueConverter.Normalize(strStreet)
+                    ExtraInfo = ApplicationExit.ValueConverter.Normalize(strDirStrip)
 
                     If bFound Then
                         If bDelete Then
@@ -319,8 +319,8 @@ Namespace AddressLookup
                             ' A grid row keeps the grid values. Otherwise both values are re-read
                             ' from the current parse, which may not be the parse that supplied
                             ' FirstPart and ExtraInfo above.
-                            strStreet = CStr(ApplicationExit.ValueConverter.Normalize(DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, "STREET", "")))
-                            strDirStrip = CStr(ApplicationExit.ValueConverter.Normalize(DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, "DIR_STRIP", "")))
+                            strStreet = ApplicationExit.ValueConverter.Normalize(DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, "STREET", ""))
+                            strDirStrip = ApplicationExit.ValueConverter.Normalize(DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, "DIR_STRIP", ""))
                         End If
 
                         sDirSuff = DataAccess.SettingsLoader.ExtractTokenValue(sLocStDir, StringTable.StringTable.GetString(711644), "")

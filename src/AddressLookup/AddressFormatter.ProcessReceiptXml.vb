@@ -56,21 +56,21 @@ Partial Module AddressFormatter
 
         PendingText = strXmlData
 
-        MainAddress = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715882)))
-        DefaultAddress = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715894)))
-        SearchToken = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715908)))
+        MainAddress = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715882))
+        DefaultAddress = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715894))
+        SearchToken = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715908))
         ' Val reads only leading digits, so a non-numeric token gives 0, and 0 is what the
         ' duplicate query then uses.
         _lastRowId = Val(SearchToken.Replace(StringTable.StringTable.GetString(715924), "").Trim)
 
-        PreviousQuery = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715930)))
-        ComparedValue = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715944)))
-        _fullAddress = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715962)))
-        _fallbackInput = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715984)))
-        _fallbackAddress = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716008)))
-        _legacyCode = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716022)))
-        _serialNumber = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716044)))
-        _buildingCode = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716062)))
+        PreviousQuery = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715930))
+        ComparedValue = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715944))
+        _fullAddress = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715962))
+        _fallbackInput = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(715984))
+        _fallbackAddress = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716008))
+        _legacyCode = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716022))
+        _serialNumber = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716044))
+        _buildingCode = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716062))
 
         ' The order matters. DefaultAddress is stripped from the fallback first, and the already
         ' stripped fallback is then removed from DefaultAddress below.
@@ -100,8 +100,8 @@ Partial Module AddressFormatter
         _cityName = ""
         InputText = ""
 
-        BuildingNumber = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716082)))
-        UnitNumber = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716100)))
+        BuildingNumber = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716082))
+        UnitNumber = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716100))
         _extraNote = ""
 
         Dim strFound, strCheckSQL As String
@@ -171,10 +171,10 @@ Partial Module AddressFormatter
         If BuildingNumber = StringTable.StringTable.GetString(716302) And SessionState.PrintNonOrders Then
             strGusuk1 = ""
             strGusuk2 = ""
-            strGusuk1 = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716326)))
-            strGusuk2 = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716344)))
-            strGusukAddress1 = CStr(ValueConverter.Normalize(strGusuk1))
-            strGusukAddress2 = CStr(ValueConverter.Normalize(strGusuk2))
+            strGusuk1 = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716326))
+            strGusuk2 = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716344))
+            strGusukAddress1 = ValueConverter.Normalize(strGusuk1)
+            strGusukAddress2 = ValueConverter.Normalize(strGusuk2)
             isConverted = True
             _primaryZoneDefault = strGusukAddress1
             _bindingText = strGusukAddress2
@@ -198,8 +198,8 @@ Partial Module AddressFormatter
             If SessionState.UsePrinterSave = 1 And BuildingNumber = StringTable.StringTable.GetString(716426) Then
                 _prefixText = _fallbackAddress
                 _serialNumber = ""
-                _serialNumber = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716440)))
-                _buildingCode = CStr(ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716458)))
+                _serialNumber = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716440))
+                _buildingCode = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716458))
                 ' The raw text goes to RunSqlStatement only when it is longer than 50 characters.
                 If strXmlData.Length > 50 Then
                     RunSqlStatement(g)

@@ -166,7 +166,7 @@ Namespace LANVOLOR
 
                     s_response = SqlConnections.Database.GetOneValue(sQuery5)
 
-                    s_RSLT_CD = CStr(ApplicationExit.ValueConverter.X1_GET_STRING(s_response, """RSLT_CD"":"""))
+                    s_RSLT_CD = ApplicationExit.ValueConverter.X1_GET_STRING(s_response, """RSLT_CD"":""")
 
                     Return """RSLT_CD"":""" & s_RSLT_CD
                 End If

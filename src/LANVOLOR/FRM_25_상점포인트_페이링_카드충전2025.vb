@@ -228,8 +228,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             End If
             SqlConnections.DbConnection1.CloseReader(sqlconn2, ds2)
 
-            CType(NUM_자동추가금액, TextBox).Text = CStr(_autoChargeAmount)
-            CType(num_대리점포인트유지잔액, TextBox).Text = CStr(_autoChargeMaximum)
+            NUM_자동추가금액.Text = CStr(_autoChargeAmount)
+            num_대리점포인트유지잔액.Text = CStr(_autoChargeMaximum)
 
             ' Only 1 counts as enabled. Any other stored value leaves the box unchecked.
             If _autoChargeFlag = 1 Then

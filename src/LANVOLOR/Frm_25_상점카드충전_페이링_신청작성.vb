@@ -93,7 +93,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
                 SQL = " select 가맹점상태팩스 from PayRing가맹점관리"
                 SQL = SQL + " where idx='" & ReVal & "'"
                 S상태 = SqlConnections.DbConnection1.GetOneValue(SQL)
-                G가맹점번호 = CStr(ApplicationExit.ValueConverter.ExtractTag(S상태, "[2]"))
+                G가맹점번호 = ApplicationExit.ValueConverter.ExtractTag(S상태, "[2]")
                 Return "PayRing상점등록:" & G가맹점번호
             End If
 
@@ -230,7 +230,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
 
             rt_paylring가맹점 = PayRing카드등록_202502(SessionState.PayRingMerchantId, StoreName, BusinessNumber, OwnerName, BusinessType, BusinessItem, Phone, MobilePhone, Email, "", Address1, "", Rt_errMsg, RequestSequence, CardNumber, ResidentNumber, 유효기간, 카드비밀번호)
             If rt_paylring가맹점.Equals("") Then
-                ErrorMessage = CStr(ApplicationExit.ValueConverter.ExtractTag(Rt_errMsg, "[2]"))
+                ErrorMessage = ApplicationExit.ValueConverter.ExtractTag(Rt_errMsg, "[2]")
                 go_rt = True
             Else
             End If
