@@ -23,8 +23,7 @@ Partial Module SettingsLoader
         queryBuilder.Append(StringTable.StringTable.GetString(737088))
         queryBuilder.Append(StringTable.StringTable.GetString(737100) + Replace(recordValue, "'", "''") + StringTable.StringTable.GetString(737106))
         queryBuilder.Append(StringTable.StringTable.GetString(737112))
-        Dim query As String = queryBuilder.ToString()
-        If DataAccess.Connections.SqlConnections.Database.ExecuteSQL(query) = -1 Then Exit Sub
+        If DataAccess.Connections.SqlConnections.Database.ExecuteSQL(queryBuilder.ToString()) = -1 Then Exit Sub
     End Sub
 
     Public Sub LoadConfiguration(ByVal accountKey As String, ByVal areaKey As String, ByRef displayName As String, ByRef accountName As String, ByRef firstLimit As Integer, ByRef secondLimit As Integer)

@@ -55,7 +55,6 @@ Partial Module SettingsLoader
     ''' Nothing, because Replace is called on it.
     ''' </summary>
     Public Function FetchPrimaryValue(ByVal key As String) As String
-        Dim result As String
         Dim sql As String
         sql = StringTable.StringTable.GetString(743664)
         sql = sql & StringTable.StringTable.GetString(743716)
@@ -74,15 +73,13 @@ Partial Module SettingsLoader
         sql = sql & StringTable.StringTable.GetString(744242)
         sql = sql & StringTable.StringTable.GetString(744280)
         sql = sql & StringTable.StringTable.GetString(744332)
-        result = DataAccess.Connections.SqlConnections.Database.GetOneValue(sql)
-        Return result
+        Return DataAccess.Connections.SqlConnections.Database.GetOneValue(sql)
     End Function
     ''' <summary>
     ''' Built the same way as FetchPrimaryValue, with the key put in twice; the key must not be
     ''' Nothing.
     ''' </summary>
     Public Function FetchSecondaryValue(ByVal key As String) As String
-        Dim result As String
         Dim sql As String
         sql = StringTable.StringTable.GetString(744338)
         sql = sql & StringTable.StringTable.GetString(744392)
@@ -102,8 +99,7 @@ Partial Module SettingsLoader
         sql = sql & StringTable.StringTable.GetString(744946)
         sql = sql & StringTable.StringTable.GetString(744984)
         sql = sql & StringTable.StringTable.GetString(745036)
-        result = DataAccess.Connections.SqlConnections.Database.GetOneValue(sql)
-        Return result
+        Return DataAccess.Connections.SqlConnections.Database.GetOneValue(sql)
     End Function
     ''' <summary>
     ''' Waits up to six tries of one second for the MQTT client, then publishes whether or not it

@@ -111,8 +111,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     Private Sub OnCardGridCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles RegisteredCardsGrid.CellMouseDown
         ' Header cells report -1 indexes and are ignored.
         If e.RowIndex < 0 Or e.ColumnIndex < 0 Then Return
-        Dim Sel_Row As Integer = e.RowIndex
-        해당카드_선택하기(Sel_Row)
+        해당카드_선택하기(e.RowIndex)
         카드충전_읽은내역_txt기록()
     End Sub
     ''' <summary>

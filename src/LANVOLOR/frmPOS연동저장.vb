@@ -633,7 +633,6 @@ Public Class frmPOS연동저장
         End If
 
         Dim CurrentRawData As String
-        Dim sPosXML As String
 
         Dim lNowTick As Long = Date.Now.Ticks \ TimeSpan.TicksPerMillisecond
         If lNowTick - lLastTick < 100 Then
@@ -655,8 +654,7 @@ Public Class frmPOS연동저장
             CurrentRawData = clsWinCapture.ReadWinAllTextXmlAndArrange(자동검출로_검출된포스명)
 
             'KeywordList를 순환하면서, XML데이터를 리턴한다.
-            sPosXML = FindPosValueFromKeysXml(CurrentRawData)
-            sSelectedPosItemXML = sPosXML
+            sSelectedPosItemXML = FindPosValueFromKeysXml(CurrentRawData)
 
             Return sSelectedPosItemXML
 
