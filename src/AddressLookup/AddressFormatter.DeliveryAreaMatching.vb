@@ -81,7 +81,7 @@ Partial Module AddressFormatter
 
                 '신율 2차 성정자이(e편한세상목련아파트)
 
-                soneAptName = frm_E상점주문지도포함_POS.dbg아파트검색_202005.Rows(ii).Cells(0).Value.ToString.Trim
+                soneAptName = frm_E상점주문지도포함_POS.dbg아파트검색_202005.Rows(ii).Cells(gm_knMapCol기본주소).Value.ToString.Trim
                 sparseAptName = soneAptName.Replace(gm_ksMapSgmGugunDong, "").Trim
 
                 aptindex = 0
@@ -352,7 +352,7 @@ Partial Module AddressFormatter
 
                     '신율 2차 성정자이(e편한세상목련아파트)
 
-                    sTAptName = frm_E상점주문지도포함_POS.dbg아파트검색_202005.Rows(ii).Cells(0).Value.ToString.Trim
+                    sTAptName = frm_E상점주문지도포함_POS.dbg아파트검색_202005.Rows(ii).Cells(gm_knMapCol기본주소).Value.ToString.Trim
                     ikounttlo = -1
 
                     ikounttlo = sTAptName.IndexOf(sNowSung)

@@ -231,7 +231,7 @@ Public Class Frm_0_암호입력_상점
         If BlnLoginChk = True Then
             Exit Sub
         End If
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' The guard is set and the button disabled before DoEvents. An Enter or click handled
             ' while messages are pumped then finds BlnLoginChk set and does nothing. Only a failed
             ' attempt resets it.

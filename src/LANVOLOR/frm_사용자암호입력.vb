@@ -8,7 +8,7 @@ Public Class frm_사용자암호입력
     ''' </summary>
     Private mb_실행되었었니 As Boolean = False
     Private Sub txt암호_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt암호.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Call 암호입력완료()
         End If
     End Sub
