@@ -5,26 +5,26 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     ' The controls that the code names by their role.
 
     ''' <summary>The registered cards read from TR_ST_PointPay_CardRegist.</summary>
-    Private Function GetHistoryGrid() As DataGridView
+    Private Function GetRegisteredCardGrid() As DataGridView
         Return DBG_등록카드보기
     End Function
 
     ''' <summary>The panel of registered-card buttons, shown when the store has cards.</summary>
-    Private Function GetCardGroupBox() As Panel
+    Private Function GetCardButtonPanel() As Panel
         Return P_카드선택
     End Function
 
     ' The four registered-card buttons; one more is shown for each card on file.
-    Private Function GetFirstCardPicture() As Button
+    Private Function GetCardButton1() As Button
         Return btn_카드선택1
     End Function
-    Private Function GetBackButton() As Button
+    Private Function GetCardButton2() As Button
         Return btn_카드선택2
     End Function
-    Private Function GetConfirmButton2() As Button
+    Private Function GetCardButton3() As Button
         Return btn_카드선택3
     End Function
-    Private Function GetCancelButton() As Button
+    Private Function GetCardButton4() As Button
         Return btn_카드선택4
     End Function
 
@@ -32,22 +32,19 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Private Function GetCardNumberBox1() As TextBox
         Return TXT_카드번호1
     End Function
-    Private Function GetCardIdPart1() As TextBox
-        Return TXT_카드번호1
-    End Function
-    Private Function GetPointInputBox() As TextBox
+    Private Function GetCardNumberBox2() As TextBox
         Return TXT_카드번호2
     End Function
-    Private Function GetChargeAmountBox() As TextBox
+    Private Function GetCardNumberBox3() As TextBox
         Return TXT_카드번호3
     End Function
-    Private Function GetPasswordBox() As TextBox
+    Private Function GetCardNumberBox4() As TextBox
         Return TXT_카드번호4
     End Function
-    Private Function GetRemarkBox() As TextBox
+    Private Function GetExpiryYearBox() As TextBox
         Return TXT_유효기간년
     End Function
-    Private Function GetReceiptBox() As TextBox
+    Private Function GetExpiryMonthBox() As TextBox
         Return TXT_유효기간월
     End Function
 
@@ -57,32 +54,32 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     End Function
 
     ''' <summary>Installment months for a charge by card number.</summary>
-    Private Function GetCardTypeCombo() As ComboBox
+    Private Function GetInstallmentCombo() As ComboBox
         Return CMB_할부개월
     End Function
 
     ''' <summary>Installment months for a charge by card ID.</summary>
-    Private Function GetInstallmentMonthsComboBox() As ComboBox
+    Private Function GetCardIdInstallmentCombo() As ComboBox
         Return Cmb_아이디사용_할부개월
     End Function
 
     ''' <summary>The card ID (member card key) for a charge by card ID.</summary>
-    Private Function GetAmountBox() As TextBox
+    Private Function GetCardIdBox() As TextBox
         Return TXT_CMSID
     End Function
 
     ''' <summary>The card ID panel, hidden when the card is entered anew.</summary>
-    Private Function GetCardInfoPanel() As Panel
+    Private Function GetCardIdPanel() As Panel
         Return P_CMSID보기
     End Function
 
     ''' <summary>The card number entry panel.</summary>
-    Private Function GetKeypadPanel() As Panel
+    Private Function GetCardNumberPanel() As Panel
         Return P_카드번호넣기
     End Function
 
     ''' <summary>The available points shown in the header.</summary>
-    Private Function GetStatusLabel() As Label
+    Private Function GetPointsLabel() As Label
         Return Label1
     End Function
 
@@ -91,13 +88,13 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     End Function
 
     ' The text lines of the card ID page, cleared on load.
-    Private Function GetFooterLabel() As Label
+    Private Function GetCardIdLabel2() As Label
         Return Label18
     End Function
-    Private Function GetPrintButton() As Label
+    Private Function GetCardIdLabel1() As Label
         Return Label17
     End Function
-    Private Function GetSaveButton() As Label
+    Private Function GetRegisteredCardLabel() As Label
         Return LAB_등록카드번호
     End Function
 

@@ -34,12 +34,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         I_충전기록 = ""
 
         If I_종류1_카드번호2_카드ID = 1 Then
-            If GetPointInputBox().Text.Trim = "미사용" Then
+            If GetCardNumberBox2().Text.Trim = "미사용" Then
                 I_카드번호 = Bootstrap.Initializer.ThirteenthText
                 I_충전기록 += "꼬미카드_사용합니다#"
             Else
 
-                I_카드번호 = GetCardIdPart1().Text.Trim & GetPointInputBox().Text.Trim & GetChargeAmountBox().Text.Trim & GetPasswordBox().Text.Trim
+                I_카드번호 = GetCardNumberBox1().Text.Trim & GetCardNumberBox2().Text.Trim & GetCardNumberBox3().Text.Trim & GetCardNumberBox4().Text.Trim
                 If I_카드번호.Length < 16 Then
                     I_충전기록 += "카드번호_15자리"
                 Else
@@ -50,15 +50,15 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
         Else
 
-            I_카드KEY = GetAmountBox().Text.Trim
+            I_카드KEY = GetCardIdBox().Text.Trim
             If I_카드KEY.Trim = "" Then
                 I_충전기록 += "회원카드번호_NONE_"
-                If GetPointInputBox().Text.Trim = "미사용" Then
+                If GetCardNumberBox2().Text.Trim = "미사용" Then
                     I_카드번호 = Bootstrap.Initializer.ThirteenthText
                     I_충전기록 += "꼬미_사용합니다_"
                 Else
 
-                    I_카드번호 = GetCardIdPart1().Text.Trim & GetPointInputBox().Text.Trim & GetChargeAmountBox().Text.Trim & GetPasswordBox().Text.Trim
+                    I_카드번호 = GetCardNumberBox1().Text.Trim & GetCardNumberBox2().Text.Trim & GetCardNumberBox3().Text.Trim & GetCardNumberBox4().Text.Trim
                     If I_카드번호.Length < 16 Then
                         I_충전기록 += "카드번호_15자리"
                     Else
@@ -75,30 +75,30 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
         End If
 
-        I_적용일자 = GetRemarkBox().Text
+        I_적용일자 = GetExpiryYearBox().Text
         ' Zero-pads the entry to two digits, e.g. "7" gives 107 and then "07". Values of 100 or
         ' more lose their leading digit.
-        I_카드인증처리 = Mid(Str(100 + Val(GetReceiptBox().Text)).Trim, 2, 2)
-        I_유효기간 = GetRemarkBox().Text & Mid(Str(100 + Val(GetReceiptBox().Text)).Trim, 2, 2)
+        I_카드인증처리 = Mid(Str(100 + Val(GetExpiryMonthBox().Text)).Trim, 2, 2)
+        I_유효기간 = GetExpiryYearBox().Text & Mid(Str(100 + Val(GetExpiryMonthBox().Text)).Trim, 2, 2)
         I_플래그 = False
         Dim I_인증번호사용 As Integer = 0
 
         If I_종류1_카드번호2_카드ID = 1 Then
 
-            If GetCardTypeCombo().Text = "확인" Then
+            If GetInstallmentCombo().Text = "확인" Then
                 I_인증번호사용 = 0 '확인
             Else
                 ' SelectedIndex + 1 makes the first item 1. With nothing selected, -1 + 1 gives 0,
                 ' the same as "확인".
-                I_인증번호사용 = GetCardTypeCombo().SelectedIndex + 1 'NO값
+                I_인증번호사용 = GetInstallmentCombo().SelectedIndex + 1 'NO값
             End If
 
         Else
             '카드ID 카드충전
-            If GetInstallmentMonthsComboBox().Text = "확인" Then
+            If GetCardIdInstallmentCombo().Text = "확인" Then
                 I_인증번호사용 = 0 '확인
             Else
-                I_인증번호사용 = GetInstallmentMonthsComboBox().SelectedIndex + 1 'NO값
+                I_인증번호사용 = GetCardIdInstallmentCombo().SelectedIndex + 1 'NO값
             End If
 
         End If

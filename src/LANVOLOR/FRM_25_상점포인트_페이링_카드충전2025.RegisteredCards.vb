@@ -32,43 +32,43 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         ' is read.
         Ssql += " Order by iSequence "
         If SqlConnections.Database.GetDatatable(Ssql, _registeredCardAdapter, _registeredCardTable) Then
-            GetHistoryGrid().DataSource = _registeredCardTable
+            GetRegisteredCardGrid().DataSource = _registeredCardTable
         End If
 
-        If GetHistoryGrid().RowCount > 0 Then
-            GetCardGroupBox().Visible = True
+        If GetRegisteredCardGrid().RowCount > 0 Then
+            GetCardButtonPanel().Visible = True
             ' Each further card shows one more picture button. A count above four matches no case
             ' and leaves the buttons as they were.
-            Select Case GetHistoryGrid().RowCount
+            Select Case GetRegisteredCardGrid().RowCount
                 Case 1
-                    GetFirstCardPicture().Visible = True
-                    GetBackButton().Visible = False
-                    GetConfirmButton2().Visible = False
-                    GetCancelButton().Visible = False
+                    GetCardButton1().Visible = True
+                    GetCardButton2().Visible = False
+                    GetCardButton3().Visible = False
+                    GetCardButton4().Visible = False
                 Case 2
-                    GetFirstCardPicture().Visible = True
-                    GetBackButton().Visible = True
-                    GetConfirmButton2().Visible = False
-                    GetCancelButton().Visible = False
+                    GetCardButton1().Visible = True
+                    GetCardButton2().Visible = True
+                    GetCardButton3().Visible = False
+                    GetCardButton4().Visible = False
                 Case 3
-                    GetFirstCardPicture().Visible = True
-                    GetBackButton().Visible = True
-                    GetConfirmButton2().Visible = True
-                    GetCancelButton().Visible = False
+                    GetCardButton1().Visible = True
+                    GetCardButton2().Visible = True
+                    GetCardButton3().Visible = True
+                    GetCardButton4().Visible = False
                 Case 4
-                    GetFirstCardPicture().Visible = True
-                    GetBackButton().Visible = True
-                    GetConfirmButton2().Visible = False '이 그림에서 문제가 있음 : 실제 값이 3보다 크면 로딩을 안함 2024.12.10
-                    GetCancelButton().Visible = False
+                    GetCardButton1().Visible = True
+                    GetCardButton2().Visible = True
+                    GetCardButton3().Visible = False '이 그림에서 문제가 있음 : 실제 값이 3보다 크면 로딩을 안함 2024.12.10
+                    GetCardButton4().Visible = False
             End Select
             ' The first card is selected by default. SeventhCount holds its 1-based row position,
             ' the same number passed to 카드내역표시하기, and SixteenthText holds that row's iSequence.
             Initializer.SixthCount = 1
-            Initializer.ThirteenthText = GetHistoryGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
-            Initializer.FourteenthText = GetHistoryGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
-            Initializer.FifteenthText = GetHistoryGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
+            Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+            Initializer.FourteenthText = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+            Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
             Initializer.SeventhCount = 1
-            Initializer.SixteenthText = GetHistoryGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+            Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
             카드내역표시하기(1)
 
         Else
@@ -81,7 +81,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Initializer.SeventhCount = 0
             Initializer.SixteenthText = ""
             카드내역표시하기(1)
-            GetCardGroupBox().Visible = False
+            GetCardButtonPanel().Visible = False
         End If
     End Sub
 
@@ -150,20 +150,20 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드충전_상점자료_읽어오기_20250302()
         ' The boxes are emptied first, and the selected card is written into them afterwards, so
         ' this order must stay.
-        GetFooterLabel().Text = ""
+        GetCardIdLabel2().Text = ""
         GetConfirmButton().Text = "현금영수증 등록"
-        GetPrintButton().Text = ""
-        GetStatusLabel().Text = "사용가능 포인트 : 0"
-        GetKeypadPanel().Visible = True
-        GetRemarkBox().Text = ""
-        GetReceiptBox().Text = ""
+        GetCardIdLabel1().Text = ""
+        GetPointsLabel().Text = "사용가능 포인트 : 0"
+        GetCardNumberPanel().Visible = True
+        GetExpiryYearBox().Text = ""
+        GetExpiryMonthBox().Text = ""
         GetCardNumberBox1().Text = ""
-        GetPointInputBox().Text = ""
-        GetChargeAmountBox().Text = ""
-        GetPasswordBox().Text = ""
+        GetCardNumberBox2().Text = ""
+        GetCardNumberBox3().Text = ""
+        GetCardNumberBox4().Text = ""
         GetAmountInput().Text = ""
-        GetCardTypeCombo().Text = ""
-        GetSaveButton().Text = ""
+        GetInstallmentCombo().Text = ""
+        GetRegisteredCardLabel().Text = ""
         ' Only a card number longer than 14 characters is split into the four boxes, the same
         ' 15-character minimum the save routine requires.
         If Initializer.SixthCount > 0 And Initializer.ThirteenthText.Trim.Length > 14 Then
@@ -172,11 +172,11 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             ' number leaves three digits and a space in the last box.
             Initializer.ThirteenthText = Initializer.ThirteenthText + "            "
             GetCardNumberBox1().Text = Mid(Initializer.ThirteenthText, 1, 4)
-            GetPointInputBox().Text = Mid(Initializer.ThirteenthText, 5, 4)
-            GetChargeAmountBox().Text = Mid(Initializer.ThirteenthText, 9, 4)
-            GetPasswordBox().Text = Mid(Initializer.ThirteenthText, 13, 4)
-            GetRemarkBox().Text = Initializer.FourteenthText
-            GetReceiptBox().Text = Initializer.FifteenthText
+            GetCardNumberBox2().Text = Mid(Initializer.ThirteenthText, 5, 4)
+            GetCardNumberBox3().Text = Mid(Initializer.ThirteenthText, 9, 4)
+            GetCardNumberBox4().Text = Mid(Initializer.ThirteenthText, 13, 4)
+            GetExpiryYearBox().Text = Initializer.FourteenthText
+            GetExpiryMonthBox().Text = Initializer.FifteenthText
         End If
         상점포인트_카드_자동충전여부_읽어오기20250302()
     End Sub
@@ -185,28 +185,28 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Private Sub OnFirstRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택1.Click
         ' This does nothing unless the list has at least one row. Each picture handler reads row
         ' n-1 and stores n as SeventhCount.
-        If GetHistoryGrid().RowCount < 1 Then
+        If GetRegisteredCardGrid().RowCount < 1 Then
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetHistoryGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetHistoryGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
-        Initializer.FifteenthText = GetHistoryGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
+        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 1
-        Initializer.SixteenthText = GetHistoryGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(1)
     End Sub
 
     Private Sub OnSecondRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택2.Click
-        If GetHistoryGrid().RowCount < 2 Then
+        If GetRegisteredCardGrid().RowCount < 2 Then
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetHistoryGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetHistoryGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
-        Initializer.FifteenthText = GetHistoryGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
+        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetRegisteredCardGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 2
-        Initializer.SixteenthText = GetHistoryGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
+        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(2)
     End Sub
 
@@ -214,28 +214,28 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
         ' This guard keeps a click on a picture whose card is not in the list from reading past
         ' the last row.
-        If GetHistoryGrid().RowCount < 3 Then
+        If GetRegisteredCardGrid().RowCount < 3 Then
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetHistoryGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetHistoryGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
-        Initializer.FifteenthText = GetHistoryGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
+        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetRegisteredCardGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 3
-        Initializer.SixteenthText = GetHistoryGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
+        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(3)
     End Sub
 
     Private Sub OnFourthRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택4.Click
-        If GetHistoryGrid().RowCount < 4 Then
+        If GetRegisteredCardGrid().RowCount < 4 Then
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetHistoryGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetHistoryGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
-        Initializer.FifteenthText = GetHistoryGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
+        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.FifteenthText = GetRegisteredCardGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 4
-        Initializer.SixteenthText = GetHistoryGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
+        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(4)
     End Sub
 
@@ -243,13 +243,13 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         ' Only the selected card's iSequence is cleared. The other shared card values stay until
         ' another card is picked or the form loads again.
         Initializer.SixteenthText = ""
-        GetCardInfoPanel().Visible = False
-        GetRemarkBox().Text = ""
-        GetReceiptBox().Text = ""
+        GetCardIdPanel().Visible = False
+        GetExpiryYearBox().Text = ""
+        GetExpiryMonthBox().Text = ""
         GetCardNumberBox1().Text = ""
-        GetPointInputBox().Text = ""
-        GetChargeAmountBox().Text = ""
-        GetPasswordBox().Text = ""
+        GetCardNumberBox2().Text = ""
+        GetCardNumberBox3().Text = ""
+        GetCardNumberBox4().Text = ""
     End Sub
 
 
