@@ -109,31 +109,31 @@ Partial Module AddressFormatter
     Private Sub ComputeTotal(ByVal e As String)
         SessionState.ChargeAmount = 0
 
-        Dim m As Long = 0
+        Dim bandFee As Long = 0
         For i As Integer = 0 To ConnectionConfig.StatusCodes.Length - 1
             If CurrentTotal >= ConnectionConfig.ResponseTimes(i) And CurrentTotal < ConnectionConfig.RequestCounts(i) Then
-                m = ConnectionConfig.StatusCodes(i)
+                bandFee = ConnectionConfig.StatusCodes(i)
                 Exit For
             End If
         Next
 
         RemainingAmount = CurrentTotal
-        RoundedCharge = m
+        RoundedCharge = bandFee
 
         If SessionState.HasSurcharge = True Then
-            SessionState.ChargeAmount = SessionState.BaseCharge + m + SessionState.Surcharge
+            SessionState.ChargeAmount = SessionState.BaseCharge + bandFee + SessionState.Surcharge
         Else
-            SessionState.ChargeAmount = SessionState.BaseCharge + m
+            SessionState.ChargeAmount = SessionState.BaseCharge + bandFee
         End If
 
-        Dim nResultCode As Long = 0
+        Dim lookedUpAmount As Long = 0
         Dim resultFlag As Integer = 0
-        Call FetchRecord(nResultCode, resultFlag)
+        Call FetchRecord(lookedUpAmount, resultFlag)
 
-        If resultFlag = 0 And nResultCode <> 0 Then
-            SessionState.ChargeAmount = nResultCode
-        ElseIf SharedUpdateStyle = True And nResultCode = 0 And resultFlag = 0 Then
-            SessionState.ChargeAmount = nResultCode
+        If resultFlag = 0 And lookedUpAmount <> 0 Then
+            SessionState.ChargeAmount = lookedUpAmount
+        ElseIf SharedUpdateStyle = True And lookedUpAmount = 0 And resultFlag = 0 Then
+            SessionState.ChargeAmount = lookedUpAmount
         Else
             Dim districtAmount As Long = 0
             Dim surchargeAmount As Long = 0
@@ -145,9 +145,9 @@ Partial Module AddressFormatter
             End If
 
             If districtAmount > 0 Then
-                SessionState.ChargeAmount = districtAmount + extra + nResultCode
+                SessionState.ChargeAmount = districtAmount + extra + lookedUpAmount
             Else
-                SessionState.ChargeAmount = SessionState.BaseCharge + m + extra + nResultCode
+                SessionState.ChargeAmount = SessionState.BaseCharge + bandFee + extra + lookedUpAmount
             End If
         End If
     End Sub
