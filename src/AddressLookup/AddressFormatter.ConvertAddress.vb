@@ -2,22 +2,22 @@ Namespace AddressLookup
 Partial Module AddressFormatter
 	
 	Public Sub ConvertAddress(ByVal mode As Integer, ByVal district As String, ByVal detail As String, ByVal address As String)
-		Dim dj As String
+		Dim dongName As String
 		Dim tdj_old As String
 		Dim tdj_new As String
 		Dim 변경후_주소 As String
 		Dim 변경전_동 As String
-		Dim va() As String
+		Dim categoryParts() As String
 		Dim ii As Integer
 		
 		Dim s_시도 As String
 		Dim s_시군구 As String
 		Dim s_동 As String
-		Dim ss2 As String
-		Dim ss4 As String
+		Dim categoryName As String
+		Dim swap As String
 		Dim ss5 As String
-		Dim ss6 As String
-		Dim ss7 As String
+		Dim cleanDetail As String
+		Dim cleanInput As String
 		Dim ss8 As String
 		
 		s_시도 = ""
@@ -45,8 +45,8 @@ Partial Module AddressFormatter
 		변경후_주소 = Trim(Monitoring.SessionState.Category)
 		' Each comma-separated element of Category is tried in turn. An empty Category still gives
 		' one empty element, so the loop runs once.
-		va = 변경후_주소.Split(",")
-		ii = va.Length
+		categoryParts = 변경후_주소.Split(",")
+		ii = categoryParts.Length
 		
 		
 		If detail = "" Then
@@ -58,22 +58,22 @@ Partial Module AddressFormatter
 		End If
 		
 		For i1 = 1 To ii
-			변경전_동 = va(i1 - 1)
+			변경전_동 = categoryParts(i1 - 1)
 			
-			dj = ""
+			dongName = ""
 			' The key is district, not the element, so a match gives the same value on every pass.
-			Call GeoService.TextHelpers.FindRowValue(LANVOLOR.frm_E상점주문지도포함_POS.GD_DBG_예외지역설정동, district, dj)
-			If dj = "" Then
+			Call GeoService.TextHelpers.FindRowValue(LANVOLOR.frm_E상점주문지도포함_POS.GD_DBG_예외지역설정동, district, dongName)
+			If dongName = "" Then
 			Else
-				변경전_동 = dj
+				변경전_동 = dongName
 			End If
 			
 			If mode = 1 Then
 				
 				If district = "하남시" Or district = "성남시" Then
-					ss2 = ""
-					Call AddressFormatter.ResolveCategory(ss2, address, district)
-					tdj_new = ss2 & " " & detail
+					categoryName = ""
+					Call AddressFormatter.ResolveCategory(categoryName, address, district)
+					tdj_new = categoryName & " " & detail
 				Else
 					tdj_new = district & " " & detail
 				End If
@@ -206,12 +206,12 @@ Partial Module AddressFormatter
 				' Unless the province begins with "강원특", the two values are swapped, so FirstPart
 				' holds the city.
 				If FirstPart.Substring(0, 3) <> "강원특" Then
-					ss4 = ExtraInfo
+					swap = ExtraInfo
 					ExtraInfo = FirstPart
-					FirstPart = ss4
+					FirstPart = swap
 				End If
 				
-				dj = ""
+				dongName = ""
 				
 				' Cleared here, so that only a value set during this pass is stripped below.
 				Monitoring.SessionState.ExcludedText = ""
@@ -219,10 +219,10 @@ Partial Module AddressFormatter
 					
 					Case "진천면", "연수3동", "오정면", "남한산성면"
 						
-						If AddressService.AddressBuilder.TryGetDong(변경후_주소, AddressService.AddressBuilder.LookupMode.Dong, dj, ss8) Then
+						If AddressService.AddressBuilder.TryGetDong(변경후_주소, AddressService.AddressBuilder.LookupMode.Dong, dongName, ss8) Then
 							
-							If dj = "소이" Then
-								dj = ""
+							If dongName = "소이" Then
+								dongName = ""
 							End If
 							
 						Else
@@ -234,12 +234,12 @@ Partial Module AddressFormatter
 						
 						
 						
-						If AddressService.AddressBuilder.TryGetDong(변경후_주소, AddressService.AddressBuilder.LookupMode.Dong, dj, ss8) Then
+						If AddressService.AddressBuilder.TryGetDong(변경후_주소, AddressService.AddressBuilder.LookupMode.Dong, dongName, ss8) Then
 							
 							
 							
-							If dj = "소이" Then
-								dj = ""
+							If dongName = "소이" Then
+								dongName = ""
 							End If
 							
 						Else
@@ -257,7 +257,7 @@ Partial Module AddressFormatter
 				End Select
 				
 				
-				Dim hb As Integer = 0
+				Dim matchIndex As Integer = 0
 				Dim strtdj_old_tmp As String = tdj_old & " 홍길동 샘플 "
 				
 				'변경전 동 자르기
@@ -265,10 +265,10 @@ Partial Module AddressFormatter
 					
 					Case 1
 						' This strips the text before BestMatch. For example, "AB CD 5" with
-						' BestMatch "CD" gives hb = 3, so "AB " is removed and "CD 5" remains. If
-						' hb is -1 or 0, Mid or Replace fails, and the sample default is kept.
-						hb = tdj_old.IndexOf(BestMatch)
-						strtdj_old_tmp = tdj_old.Replace(Mid(tdj_old, 1, hb), "")
+						' BestMatch "CD" gives matchIndex = 3, so "AB " is removed and "CD 5" remains. If
+						' matchIndex is -1 or 0, Mid or Replace fails, and the sample default is kept.
+						matchIndex = tdj_old.IndexOf(BestMatch)
+						strtdj_old_tmp = tdj_old.Replace(Mid(tdj_old, 1, matchIndex), "")
 					Case 2
 						If Monitoring.SessionState.PrimaryAddress <> "" Then
 							Call AddressFormatter.ParseDongSegment(DetailText, "", BestMatch, 0)
@@ -304,8 +304,8 @@ Partial Module AddressFormatter
 				Call AddressFormatter.BuildFormattedAddress(tdj_old, DetailText, LastSearch, strtdj_old_tmp, FormattedAddress)
 				
 				If mode = 1 And FormattedAddress = "" Then
-					ss7 = InputText.Replace("[신주소 제외]", "")
-					ss6 = DetailText.Replace("[신주소 제외]", "")
+					cleanInput = InputText.Replace("[신주소 제외]", "")
+					cleanDetail = DetailText.Replace("[신주소 제외]", "")
 					
 					
 					
@@ -313,10 +313,10 @@ Partial Module AddressFormatter
 					
 					' Only fall back when the cleaned detail sits past position 5 of the input. An
 					' empty detail gives IndexOf 0 and is skipped.
-					If ss7.IndexOf(ss6) > 5 Then
+					If cleanInput.IndexOf(cleanDetail) > 5 Then
 						
 						FormattedAddress = InputText.Replace(DetailText, "")
-						FormattedAddress = FormattedAddress.Replace(ss6, "")
+						FormattedAddress = FormattedAddress.Replace(cleanDetail, "")
 						FormattedAddress = FormattedAddress.Replace(LastSearch, "")
 						
 						
