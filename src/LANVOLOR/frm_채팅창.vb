@@ -5,10 +5,10 @@ Imports MqttClientService
 
 Namespace LANVOLOR
 Public Class frm_채팅창
-    Private OKX_결과갯수_개인 As System.Data.DataTable
-    Private XkiAdapter_5 As System.Data.SqlClient.SqlDataAdapter
-    Private OKX_결과갯수_대리점 As System.Data.DataTable
-    Private XkiAdapter_12 As System.Data.SqlClient.SqlDataAdapter
+    Private dt_결과갯수_개인 As System.Data.DataTable
+    Private adp_결과갯수_개인 As System.Data.SqlClient.SqlDataAdapter
+    Private dt_결과갯수_대리점 As System.Data.DataTable
+    Private adp_결과갯수_대리점 As System.Data.SqlClient.SqlDataAdapter
     Dim sCurr_read_Date_개인 As String
     Dim s_현재_선택된_기사_ID As String
     Dim ISZ_그리드_최초실행_First_Start_Delete As Boolean = False
@@ -17,20 +17,20 @@ Public Class frm_채팅창
     Dim s_선택된_기사_ID As String = ""
     Dim sCaller As String = ""
 
-    Dim OKX_MSG_결과창_채팅방 As System.Data.DataTable
-    Private XkiAdapter_2 As System.Data.SqlClient.SqlDataAdapter
+    Dim dt_MSG_결과창_채팅방 As System.Data.DataTable
+    Private adp_MSG_결과창_채팅방 As System.Data.SqlClient.SqlDataAdapter
 
-    Dim OKX_MSG_결과창 As System.Data.DataTable
-    Private XkiAdapter_1 As System.Data.SqlClient.SqlDataAdapter
+    Dim dt_MSG_결과창 As System.Data.DataTable
+    Private adp_MSG_결과창 As System.Data.SqlClient.SqlDataAdapter
 
-    Dim OKX_MSG_결과창_Push_메세지 As System.Data.DataTable
-    Private XkiAdapter_13 As System.Data.SqlClient.SqlDataAdapter
+    Dim dt_MSG_결과창_Push_메세지 As System.Data.DataTable
+    Private adp_MSG_결과창_Push_메세지 As System.Data.SqlClient.SqlDataAdapter
 
-    Dim OKX_MSG_읽기_개인메세지 As System.Data.DataTable
-    Private XkiAdapter_6 As System.Data.SqlClient.SqlDataAdapter
+    Dim dt_MSG_읽기_개인메세지 As System.Data.DataTable
+    Private adp_MSG_읽기_개인메세지 As System.Data.SqlClient.SqlDataAdapter
 
-    Dim OKX_MSG_읽기_단체메세지 As System.Data.DataTable
-    Private XkiAdapter_7 As System.Data.SqlClient.SqlDataAdapter
+    Dim dt_MSG_읽기_단체메세지 As System.Data.DataTable
+    Private adp_MSG_읽기_단체메세지 As System.Data.SqlClient.SqlDataAdapter
 
     Dim IL_Max_MSG_No As Long = 0
     Dim 보낸이_최초오픈 As String = ""
@@ -251,12 +251,12 @@ Public Class frm_채팅창
         ' that.
         SessionState.queryText = SessionState.queryText & " AND 읽은시간 < '1991-01-01 00:00:00' "
 
-        If SqlConnections.DbConnection1.GetDatatable(SessionState.queryText, XkiAdapter_7, OKX_MSG_읽기_단체메세지) = False Then
+        If SqlConnections.DbConnection1.GetDatatable(SessionState.queryText, adp_MSG_읽기_단체메세지, dt_MSG_읽기_단체메세지) = False Then
             MessageBox.Show("메세지 Master에서 갯수 확인 못 함")
         Else
-            DBG_읽지않은단체_메세지.DataSource = OKX_MSG_읽기_단체메세지
+            DBG_읽지않은단체_메세지.DataSource = dt_MSG_읽기_단체메세지
 
-            IL_PUSH_최초_Read = CLng(OKX_MSG_읽기_단체메세지.Rows(0)("갯수"))
+            IL_PUSH_최초_Read = CLng(dt_MSG_읽기_단체메세지.Rows(0)("갯수"))
         End If
     End Sub
     Public Sub MSG_읽지않은개인메세지_최종읽은_시간확인()
@@ -267,12 +267,12 @@ Public Class frm_채팅창
         SessionState.queryText = SessionState.queryText & " and Room_Idx =  " & CStr(Me.lRoom_Index_개인) & " "
         SessionState.queryText = SessionState.queryText & " AND 읽은시간 < '1991-01-01 00:00:00' "
 
-        If SqlConnections.DbConnection1.GetDatatable(SessionState.queryText, XkiAdapter_6, OKX_MSG_읽기_개인메세지) = False Then
+        If SqlConnections.DbConnection1.GetDatatable(SessionState.queryText, adp_MSG_읽기_개인메세지, dt_MSG_읽기_개인메세지) = False Then
             MessageBox.Show("메세지 건수 확인 못 함")
         Else
-            DBG_읽지않은개인_메세지.DataSource = OKX_MSG_읽기_개인메세지
+            DBG_읽지않은개인_메세지.DataSource = dt_MSG_읽기_개인메세지
 
-            IL_PUSH_최근_Read = CLng(OKX_MSG_읽기_개인메세지.Rows(0)("갯수"))
+            IL_PUSH_최근_Read = CLng(dt_MSG_읽기_개인메세지.Rows(0)("갯수"))
         End If
     End Sub
 
@@ -502,12 +502,12 @@ Public Class frm_채팅창
         SL_TextBox_MSG = SL_TextBox_MSG & " AND A.메시지순번 > " & CStr(SessionState.lLastPushMsgNo) & " "
         SL_TextBox_MSG = SL_TextBox_MSG & " ORDER BY A.메시지순번 ASC "
 
-        If SqlConnections.DbConnection1.GetDatatable(SL_TextBox_MSG, XkiAdapter_13, OKX_MSG_결과창_Push_메세지) = False Then
+        If SqlConnections.DbConnection1.GetDatatable(SL_TextBox_MSG, adp_MSG_결과창_Push_메세지, dt_MSG_결과창_Push_메세지) = False Then
             MessageBox.Show("PUSH들어온내용 확인하기:")
             Exit Sub
         End If
 
-        DB_Push들어온CHAT내용.DataSource = OKX_MSG_결과창_Push_메세지
+        DB_Push들어온CHAT내용.DataSource = dt_MSG_결과창_Push_메세지
 
         ILcount = DB_Push들어온CHAT내용.RowCount
 
@@ -701,12 +701,12 @@ Public Class frm_채팅창
         SL_TextBox_MSG = SL_TextBox_MSG & " and 보낸시간 >= '" & STRD_NOW & "' and 보낸시간 <= '" & STRD_Tomarrow & "' "
         SL_TextBox_MSG = SL_TextBox_MSG & " ORDER BY Room_Idx ASC, 보낸시간 ASC "
 
-        If SqlConnections.DbConnection1.GetDatatable(SL_TextBox_MSG, XkiAdapter_1, OKX_MSG_결과창) = False Then
+        If SqlConnections.DbConnection1.GetDatatable(SL_TextBox_MSG, adp_MSG_결과창, dt_MSG_결과창) = False Then
             MessageBox.Show("PUSH들어온내용 확인하기:")
             Exit Sub
         End If
 
-        Me.Dbg_채팅_선택_내용_원본.DataSource = OKX_MSG_결과창
+        Me.Dbg_채팅_선택_내용_원본.DataSource = dt_MSG_결과창
 
         ILcount = Me.Dbg_채팅_선택_내용_원본.RowCount
 
