@@ -233,7 +233,7 @@ Partial Module SettingsLoader
         Database.GetReader(cn, str, m)
         If m IsNot Nothing AndAlso m.Read Then
             SessionState.Description = "" & m(GetString(722782))
-            Dim ialuu As String = "" & m(GetString(722792))
+            Dim flagText As String = "" & m(GetString(722792))
             Dim sumDay As Integer = m(GetString(722804))
             SessionState.Rating = Val(m(GetString(722814)))
             ' Val reads the leading number of the joined text and yields 0 when there is none.
@@ -250,7 +250,7 @@ Partial Module SettingsLoader
                 End If
             End If
             ' The flag is set only on an exact match; any other value, including blank, clears it.
-            If ialuu = GetString(722984) Then
+            If flagText = GetString(722984) Then
                 SessionState.IsFlagged = True
             Else
                 SessionState.IsFlagged = False
@@ -283,8 +283,8 @@ Partial Module SettingsLoader
         s = s & GetString(723136) & Replace(SessionState.Title, "'", "''") & GetString(723170)
         Database.GetReader(cn, s, m)
         If m.Read Then
-            Dim AS1 As Integer = Val(m(GetString(723178)))
-            If AS1 = 1 Then
+            Dim visibleValue As Integer = Val(m(GetString(723178)))
+            If visibleValue = 1 Then
                 SessionState.IsHidden = False
             Else
                 SessionState.IsHidden = True
@@ -316,9 +316,9 @@ Partial Module SettingsLoader
         If MqttClientService.MqttSessionManager.IsClientConnected() Then
 
             ' The first argument embeds this workstation's DeviceId.
-            Dim i As String = GetString(723214) & SessionState.DeviceId & GetString(723236)
-            Dim ip As String = GetString(723248)
-            MqttClientService.MqttSessionManager.PublishMessage(i, ip)
+            Dim topic As String = GetString(723214) & SessionState.DeviceId & GetString(723236)
+            Dim payload As String = GetString(723248)
+            MqttClientService.MqttSessionManager.PublishMessage(topic, payload)
         End If
     End Sub
 End Module

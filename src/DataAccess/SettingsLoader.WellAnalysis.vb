@@ -13,7 +13,7 @@ Namespace DataAccess
             Dim TrnRs As System.Data.SqlClient.SqlDataReader = Nothing
             Dim MyConn As New SqlClient.SqlConnection
             Dim i As Integer
-            Dim Msg, ot, It, Ftt As String
+            Dim serverClock, serverNow, sql, serverDate As String
 
             For i = 0 To 25
                 x(i) = ""
@@ -22,11 +22,11 @@ Namespace DataAccess
             ' Any failing step is skipped, so a setting stored as NULL leaves its x slot as ""
             ' instead of stopping the load.
             On Error Resume Next
-            It = ""
+            sql = ""
 
             ' Turns the name/value rows of tblOFmgt into one column per setting name. MAX picks
             ' the value for each name within the wellname/fc group.
-            It = "select wellname, fc, " & _
+            sql = "select wellname, fc, " & _
                 "max(case when name='SDP1' then value end) as SDP1," & _
                 "max(case when name='RX' then value end) as Rx," & _
                 "max(case when name='ADMA' then value end)  as ADMA," & _
@@ -34,13 +34,13 @@ Namespace DataAccess
                 "max(case when name='FFDFlag' then value end) as FFDFlag," & _
                 "max(case when name='GasInfluxFlag' then value end) as GasInfluxFlag," & _
                 "max(case when name='GasInfluxAdjust' then value end) as GasInfluxAdjust,"
-            It += "max(case when name='PVT' then value end) as PVT," & _
+            sql += "max(case when name='PVT' then value end) as PVT," & _
                 "max(case when name='dpID' then value end) as dpID," & _
                 "max(case when name='WaterSGParameter' then value end) as WaterSGParameter," & _
                 "max(case when name='WaterSGPower' then value end) as WaterSGPower "
-            It = It & "from tblOFmgt where fc = " & CStr(SessionState.Size2) & " "
-            It += "group by wellname,fc"
-            SqlConnections.Database.GetReader(MyConn, It, TrnRs)
+            sql = sql & "from tblOFmgt where fc = " & CStr(SessionState.Size2) & " "
+            sql += "group by wellname,fc"
+            SqlConnections.Database.GetReader(MyConn, sql, TrnRs)
 
             ' analysisavailable is only ever set to False here. On success it keeps the caller's
             ' value.
@@ -79,15 +79,15 @@ Namespace DataAccess
 
             SessionState.ServerTime = SqlConnections.Database.GetSqlDateTime()
 
-            ot = ""
-            ot = SqlConnections.Database.GetSqlDateTime()
+            serverNow = ""
+            serverNow = SqlConnections.Database.GetSqlDateTime()
 
             ' Assigning Today and TimeOfDay sets the PC's system date and time from the server
             ' time. If that is refused, the error is skipped.
-            Today = ot
-            TimeOfDay = ot
-            Ftt = Mid(SessionState.ServerTime, 1, 10)
-            Msg = Mid(SessionState.ServerTime, 12, 5)
+            Today = serverNow
+            TimeOfDay = serverNow
+            serverDate = Mid(SessionState.ServerTime, 1, 10)
+            serverClock = Mid(SessionState.ServerTime, 12, 5)
 
             PayCalculator.WellName = x(1)
             PayCalculator.GasInjWellName = x(4)
