@@ -63,14 +63,14 @@ Namespace LANVOLOR
             Dim s_대리점ID As String = "0000"
             Dim s_직원ID As String = "0000"
 
-            Dim s1 As String
+            Dim token As String
             Dim s_전문_1 As String = ""
 
             If s상점ID = "" Or l금액 <= 0 Then Return "파라메타 오류"
 
-            Dim ss2 As String
-            ss2 = "N"
-            If b기본카드로저장 Then ss2 = "Y"
+            Dim defaultCardFlag As String
+            defaultCardFlag = "N"
+            If b기본카드로저장 Then defaultCardFlag = "Y"
 
 
             s_전문_1 = ""
@@ -79,7 +79,7 @@ Namespace LANVOLOR
             s_전문_1 = s_전문_1 & ",거래금액='" & l금액 & "'"
             s_전문_1 = s_전문_1 & ",결제카드번호='" & s카드번호 & "'"
             s_전문_1 = s_전문_1 & ",결제카드만료='" & s카드만료YYMM & "'"
-            s_전문_1 = s_전문_1 & ",기본카드로저장='" & ss2 & "'"
+            s_전문_1 = s_전문_1 & ",기본카드로저장='" & defaultCardFlag & "'"
             s_전문_1 = s_전문_1 & ",결제카드사='" & S_카드종류 & "'"
             s_전문_1 = s_전문_1 & ",결제할부='" & I_할부개월 & "'"
             s_전문_1 = s_전문_1 & ",kind='" & SessionState.KindId & "'"
@@ -107,72 +107,72 @@ Namespace LANVOLOR
                 s_전문_1 = s_전문_1 & ",s_6_법인수수료='" & _cardName & "'"
             End If
 
-            Dim sQuery5 As String
-            sQuery5 = ""
-            sQuery5 = sQuery5 & " UPDATE tbl_Token_Key "
-            sQuery5 = sQuery5 & vbCrLf
-            sQuery5 = sQuery5 & " SET 거래구분='카드', 발생건수 = 1, "
-            sQuery5 = sQuery5 & vbCrLf
-            sQuery5 = sQuery5 & " laon_1_수수료=" & laon_점수수료 & ", laon_5_수수료=" & laon_보류 & ","
-            sQuery5 = sQuery5 & " laon_3_수수료=" & laon_할부수수료 & ", s_할부수수료='" & SqlText(_cardNumberText) & "',"
-            sQuery5 = sQuery5 & " laon_6_수수료=" & laon_잠금 & ", s_6_법인수수료='" & SqlText(_cardName) & "',"
-            sQuery5 = sQuery5 & " laon_2_수수료=" & laon_할인수수료 & ","
-            sQuery5 = sQuery5 & " 요청금액=" & l금액 & ", current_user='" & SqlText(SessionState.Title) & "', device_id='" & SqlText(SessionState.DeviceId) & "', 대리점ID='" & SqlText(s_대리점ID) & "', 직원ID='" & SqlText(s_직원ID) & "', 요청상점ID='" & SqlText(s상점ID) & "', 요청전문='" & SqlText(s_전문_1) & "'"
-            sQuery5 = sQuery5 & " WHERE "
-            sQuery5 = sQuery5 & vbCrLf
-            sQuery5 = sQuery5 & " TOKEN_KEY = (SELECT MAX(TOKEN_KEY) FROM tbl_Token_Key "
-            sQuery5 = sQuery5 & " WHERE 대리점ID='" & SqlText(s_대리점ID) & "'"
-            sQuery5 = sQuery5 & " AND 요청상점ID='" & SqlText(s상점ID) & "'"
-            sQuery5 = sQuery5 & " AND 직원ID='" & SqlText(s_직원ID) & "'"
-            sQuery5 = sQuery5 & " AND 발생건수 = 0) "
-            sQuery5 = sQuery5 & vbCrLf
+            Dim sQuery As String
+            sQuery = ""
+            sQuery = sQuery & " UPDATE tbl_Token_Key "
+            sQuery = sQuery & vbCrLf
+            sQuery = sQuery & " SET 거래구분='카드', 발생건수 = 1, "
+            sQuery = sQuery & vbCrLf
+            sQuery = sQuery & " laon_1_수수료=" & laon_점수수료 & ", laon_5_수수료=" & laon_보류 & ","
+            sQuery = sQuery & " laon_3_수수료=" & laon_할부수수료 & ", s_할부수수료='" & SqlText(_cardNumberText) & "',"
+            sQuery = sQuery & " laon_6_수수료=" & laon_잠금 & ", s_6_법인수수료='" & SqlText(_cardName) & "',"
+            sQuery = sQuery & " laon_2_수수료=" & laon_할인수수료 & ","
+            sQuery = sQuery & " 요청금액=" & l금액 & ", current_user='" & SqlText(SessionState.Title) & "', device_id='" & SqlText(SessionState.DeviceId) & "', 대리점ID='" & SqlText(s_대리점ID) & "', 직원ID='" & SqlText(s_직원ID) & "', 요청상점ID='" & SqlText(s상점ID) & "', 요청전문='" & SqlText(s_전문_1) & "'"
+            sQuery = sQuery & " WHERE "
+            sQuery = sQuery & vbCrLf
+            sQuery = sQuery & " TOKEN_KEY = (SELECT MAX(TOKEN_KEY) FROM tbl_Token_Key "
+            sQuery = sQuery & " WHERE 대리점ID='" & SqlText(s_대리점ID) & "'"
+            sQuery = sQuery & " AND 요청상점ID='" & SqlText(s상점ID) & "'"
+            sQuery = sQuery & " AND 직원ID='" & SqlText(s_직원ID) & "'"
+            sQuery = sQuery & " AND 발생건수 = 0) "
+            sQuery = sQuery & vbCrLf
 
-            Dim nn1 As Long
-            nn1 = SqlConnections.Database.ExecuteSQL(sQuery5)
+            Dim updatedRows As Long
+            updatedRows = SqlConnections.Database.ExecuteSQL(sQuery)
 
-            If nn1 <= 0 Then Return "실패"
+            If updatedRows <= 0 Then Return "실패"
 
-            sQuery5 = " INSERT tbl_처리중내역 (ID,  상점ID, 처리종류) VALUES "
-            sQuery5 = sQuery5 & " ('" & SqlText(s_대리점ID) & "',"
-            sQuery5 = sQuery5 & "'" & SqlText(s상점ID) & "',"
-            sQuery5 = sQuery5 & "'카드') "
-            sQuery5 = sQuery5 & " SELECT SCOPE_IDENTITY() "
+            sQuery = " INSERT tbl_처리중내역 (ID,  상점ID, 처리종류) VALUES "
+            sQuery = sQuery & " ('" & SqlText(s_대리점ID) & "',"
+            sQuery = sQuery & "'" & SqlText(s상점ID) & "',"
+            sQuery = sQuery & "'카드') "
+            sQuery = sQuery & " SELECT SCOPE_IDENTITY() "
 
 
-            s1 = ""
-            s1 = SqlConnections.Database.GetOneValue(sQuery5)
+            token = ""
+            token = SqlConnections.Database.GetOneValue(sQuery)
 
-            If s1.Equals("") Then Return "실패.."
+            If token.Equals("") Then Return "실패.."
 
             Dim s_response As String = ""
             Dim s_RSLT_CD As String = ""
 
-            Dim nn2 As Integer = 0
+            Dim pollCount As Integer = 0
 
             Do
                 System.Threading.Thread.Sleep(1000)
                 Application.DoEvents()
 
-                sQuery5 = " SELECT 응답메세지 FROM 동기_결제응답 WHERE "
-                sQuery5 = sQuery5 & " 토큰=" & s1 & " "
+                sQuery = " SELECT 응답메세지 FROM 동기_결제응답 WHERE "
+                sQuery = sQuery & " 토큰=" & token & " "
 
-                s_response = SqlConnections.Database.GetOneValue(sQuery5)
+                s_response = SqlConnections.Database.GetOneValue(sQuery)
 
                 If s_response.Equals("취소") Then Return ""
 
                 If s_response.Equals("실패") Then
-                    sQuery5 = " SELECT 간단응답 FROM 동기_결제응답 WHERE "
-                    sQuery5 = sQuery5 & " 토큰=" & s1 & " "
+                    sQuery = " SELECT 간단응답 FROM 동기_결제응답 WHERE "
+                    sQuery = sQuery & " 토큰=" & token & " "
 
-                    s_response = SqlConnections.Database.GetOneValue(sQuery5)
+                    s_response = SqlConnections.Database.GetOneValue(sQuery)
 
                     s_RSLT_CD = ApplicationExit.ValueConverter.X1_GET_STRING(s_response, """RSLT_CD"":""")
 
                     Return """RSLT_CD"":""" & s_RSLT_CD
                 End If
 
-                nn2 = nn2 + 1
-            Loop While nn2 <= 30
+                pollCount = pollCount + 1
+            Loop While pollCount <= 30
 
             Return "Timeout 입니다"
         End Function

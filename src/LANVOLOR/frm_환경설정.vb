@@ -161,18 +161,18 @@ Public Class frm_환경설정
 
         Dim DBtime As String = SqlConnections.DbConnection1.GetSqlDateTime
         SessionState.queryText = ""
-        Dim Dbname = "Insert Into O2O_Mobil_Call_Config (Km1, KmHH, KmWW, Km_TO_HH, Km_To_WW, "
-        Dbname = Dbname & "업체명, HHAN2)"
+        Dim insertClause = "Insert Into O2O_Mobil_Call_Config (Km1, KmHH, KmWW, Km_TO_HH, Km_To_WW, "
+        insertClause = insertClause & "업체명, HHAN2)"
 
-        Dim asdf As String = " values ('" & Km1 & "',"
-        asdf = asdf & "'" & KmHH & "',"
-        asdf = asdf & "'" & KmWW & "',"
-        asdf = asdf & "'" & Km_TO_HH & "',"
-        asdf = asdf & "'" & Km_To_WW & "',"
-        asdf = asdf & "'" & Replace(SessionState.Title, "'", "''") & "',"
-        asdf = asdf & "'" & Replace(SessionState.Title, "'", "''") & "')"
+        Dim valuesClause As String = " values ('" & Km1 & "',"
+        valuesClause = valuesClause & "'" & KmHH & "',"
+        valuesClause = valuesClause & "'" & KmWW & "',"
+        valuesClause = valuesClause & "'" & Km_TO_HH & "',"
+        valuesClause = valuesClause & "'" & Km_To_WW & "',"
+        valuesClause = valuesClause & "'" & Replace(SessionState.Title, "'", "''") & "',"
+        valuesClause = valuesClause & "'" & Replace(SessionState.Title, "'", "''") & "')"
 
-        SessionState.queryText = Dbname & asdf
+        SessionState.queryText = insertClause & valuesClause
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("Ri글", MsgBoxStyle.Critical)
     End Sub
 
