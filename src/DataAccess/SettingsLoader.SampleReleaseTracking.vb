@@ -9,7 +9,7 @@ Partial Module SettingsLoader
         Dim db As SqlConnection
         Dim code As Integer
         Dim dr As SqlDataReader
-        Dim s2 As String, testCode As String
+        Dim sql As String, testCode As String
         Dim ts As String = DataAccess.Connections.SqlConnections.Database.GetSqlDateTime()
 
         dr = Nothing
@@ -25,18 +25,18 @@ Partial Module SettingsLoader
         Monitoring.SessionState.OptionCode = 0
         Monitoring.SessionState.TimeValue = 0
         Monitoring.SessionState.LastMessage = ""
-        s2 = ""
+        sql = ""
 
-        s2 = StringTable.StringTable.GetString(729534)
-        s2 = s2 & StringTable.StringTable.GetString(729676)
-        s2 = s2 & StringTable.StringTable.GetString(729718)
-        s2 = s2 & StringTable.StringTable.GetString(729770)
-        s2 = s2 & StringTable.StringTable.GetString(729844)
-        s2 = s2 & StringTable.StringTable.GetString(729920)
-        s2 = s2 & StringTable.StringTable.GetString(729940)
-        s2 = s2 & StringTable.StringTable.GetString(729978) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(730014) & Replace(irdno, "'", "''") & StringTable.StringTable.GetString(730040)
+        sql = StringTable.StringTable.GetString(729534)
+        sql = sql & StringTable.StringTable.GetString(729676)
+        sql = sql & StringTable.StringTable.GetString(729718)
+        sql = sql & StringTable.StringTable.GetString(729770)
+        sql = sql & StringTable.StringTable.GetString(729844)
+        sql = sql & StringTable.StringTable.GetString(729920)
+        sql = sql & StringTable.StringTable.GetString(729940)
+        sql = sql & StringTable.StringTable.GetString(729978) & Replace(sampno, "'", "''") & StringTable.StringTable.GetString(730014) & Replace(irdno, "'", "''") & StringTable.StringTable.GetString(730040)
 
-        DataAccess.Connections.SqlConnections.Database.GetReader(db, s2, dr)
+        DataAccess.Connections.SqlConnections.Database.GetReader(db, sql, dr)
 
         test = dr.Read
         If test Then

@@ -335,11 +335,11 @@ Public Class Frm_0_암호입력_상점
         nCnt2 = 0
 
         Dim g As Graphics = Me.CreateGraphics()
-        Dim px As Single
-        Dim hpx As Single
+        Dim dpiX As Single
+        Dim dpiY As Single
         Try
-            px = g.DpiX
-            hpx = g.DpiY
+            dpiX = g.DpiX
+            dpiY = g.DpiY
 
         Finally
             g.Dispose()

@@ -238,7 +238,7 @@ Public Class Frm_KOvan통합관리
         Dim v1_직접금액 As Long = 0
         Dim sDate As Date
         Dim eDate As Date
-        Dim Dr8 As SqlDataReader = Nothing
+        Dim reader As SqlDataReader = Nothing
         Dim Cn As New SqlConnection
         v_직접입력액 = 0
         v_직접입력건수 = 0
@@ -269,16 +269,16 @@ Public Class Frm_KOvan통합관리
 "convert(datetime,[사용일자]) between '" & sDate & "' And '" & eDate & "'"
 
         Try
-            SqlConnections.DbConnection1.GetReader(Cn, strSQL, Dr8)
+            SqlConnections.DbConnection1.GetReader(Cn, strSQL, reader)
 
             ' A SUM with no GROUP BY always returns exactly one row. When no row matches, each SUM
             ' is NULL, and prefixing "" turns that DBNull into an empty string, so Val gives 0.
-            Do Until Dr8.Read = False
-                v1_카드금액 = Val("" & Dr8.Item("카드총금액"))   '21.카드사용금액
-                v1_카드건수 = Val("" & Dr8.Item("카드총건수"))   '20.카드사용건수
+            Do Until reader.Read = False
+                v1_카드금액 = Val("" & reader.Item("카드총금액"))   '21.카드사용금액
+                v1_카드건수 = Val("" & reader.Item("카드총건수"))   '20.카드사용건수
             Loop
 
-            SqlConnections.DbConnection1.CloseReader(Cn, Dr8)
+            SqlConnections.DbConnection1.CloseReader(Cn, reader)
 
         Catch ex As Exception
             ' A failed query leaves a zero count and amount for that quarter instead of raising an
@@ -301,12 +301,12 @@ Public Class Frm_KOvan통합관리
 " And convert(datetime,[사용일자]) between '" & sDate & "' And '" & eDate & "'"
 
         Try
-            SqlConnections.DbConnection1.GetReader(Cn, strSQLa, Dr8)
-            Do Until Dr8.Read = False
-                v1_직접금액 = Val("" & Dr8.Item("직접총금액"))
-                v1_직접건수 = Val("" & Dr8.Item("직접총건수"))
+            SqlConnections.DbConnection1.GetReader(Cn, strSQLa, reader)
+            Do Until reader.Read = False
+                v1_직접금액 = Val("" & reader.Item("직접총금액"))
+                v1_직접건수 = Val("" & reader.Item("직접총건수"))
             Loop
-            SqlConnections.DbConnection1.CloseReader(Cn, Dr8)
+            SqlConnections.DbConnection1.CloseReader(Cn, reader)
         Catch ex As Exception
             v1_직접금액 = 0
             v1_직접건수 = 0
