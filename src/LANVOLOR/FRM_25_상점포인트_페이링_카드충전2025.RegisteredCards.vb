@@ -138,7 +138,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     End Sub
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These are cleared before the read, which sets them again when the shop has cards.
         ' SixthCount and FourteenthText are not cleared here because both branches of the read
@@ -239,7 +239,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         카드내역표시하기(4)
     End Sub
 
-    Private Sub OnResetClick(sender As Object, e As EventArgs) Handles Btn_카드직접입.Click
+    Private Sub OnEnterCardNumberClick(sender As Object, e As EventArgs) Handles Btn_카드직접입.Click
         ' Only the selected card's iSequence is cleared. The other shared card values stay until
         ' another card is picked or the form loads again.
         Initializer.SixteenthText = ""

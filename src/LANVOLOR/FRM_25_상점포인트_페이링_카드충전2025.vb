@@ -59,7 +59,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         End If
     End Sub
 
-    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs) Handles Btn_카드_자동충전_설정.Click
+    Private Sub OnSaveAutoChargeClick(sender As System.Object, e As System.EventArgs) Handles Btn_카드_자동충전_설정.Click
         ' The result code is set before saving, so it holds even if the save fails.
         SessionState.g충전선택구분 = 3
 
@@ -115,7 +115,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     End Sub
 
-    Private Sub OnShowPanelClick(sender As System.Object, e As System.EventArgs) Handles Btn_확인.Click
+    Private Sub OnConfirmClick(sender As System.Object, e As System.EventArgs) Handles Btn_확인.Click
         lab결제여부.Visible = True
     End Sub
 
@@ -291,12 +291,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     End Sub
 
-    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles Btn_카드추가등록2.Click
+    Private Sub OnAddCard2Click(sender As Object, e As EventArgs) Handles Btn_카드추가등록2.Click
         SessionState.g충전선택구분 = 3
         Me.Close()
     End Sub
 
-    Private Sub OnResetClick2(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub OnResetClick(sender As Object, e As EventArgs) Handles Button2.Click
         ' The shared card number is cleared too, not just the boxes on this form.
         Initializer.SixteenthText = ""
         PicCircle2.Visible = False
@@ -331,7 +331,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Me.Close()
     End Sub
 
-    Private Sub OnQuitClick(sender As Object, e As EventArgs) Handles Btn_카드추가등록3.Click
+    Private Sub OnAddCard3Click(sender As Object, e As EventArgs) Handles Btn_카드추가등록3.Click
         SessionState.g충전선택구분 = 3
         Me.Close()
     End Sub
