@@ -2,7 +2,7 @@ Namespace LANVOLOR
 Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     Inherits System.Windows.Forms.Form
 
-    Private Sub ConfirmButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+    Private Sub OnDeleteClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
 
         ' Only a Yes answer goes on to the delete; any other answer leaves the row untouched.
         If MsgBox("페이링 신청 내역을 삭제하시겠습니까?", vbYesNo) = vbYes Then

@@ -303,13 +303,13 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         End If
     End Sub
 
-    Private Sub OnCvcKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CardPassword2TextBox.KeyDown
+    Private Sub OnCardPasswordKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CardPassword2TextBox.KeyDown
         If e.KeyCode = Keys.Enter Or GetCardPassword2TextBox().Text.Length = 2 Then
             GetSubmitButton().Focus()
         End If
     End Sub
 
-    Private Sub OnLoadClearCardItems(sender As System.Object, e As System.EventArgs) Handles AddNewButton.Click
+    Private Sub OnAddNewClick(sender As System.Object, e As System.EventArgs) Handles AddNewButton.Click
         SelectedRowIndex = 0
         카드항목지우기()
     End Sub
@@ -326,7 +326,7 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         GetCvcBox().Text = ""
     End Sub
 
-    Private Sub OnCardPanelLoad(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
     End Sub
@@ -335,14 +335,14 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
     ''' Each radio handler acts only for the radio that became checked, so the handler of the
     ''' unchecked one does nothing.
     ''' </summary>
-    Private Sub OnCardModeChecked(sender As Object, e As EventArgs) Handles BusinessRadio.CheckedChanged
+    Private Sub OnBusinessChecked(sender As Object, e As EventArgs) Handles BusinessRadio.CheckedChanged
         If GetBusinessRadio().Checked = True Then
             GetPersonalCardPanel().Visible = False
             GetBusinessNumberPanel().Visible = True
         End If
     End Sub
 
-    Private Sub OnAccountModeChecked(sender As Object, e As EventArgs) Handles PersonalCardRadio.CheckedChanged
+    Private Sub OnPersonalCardChecked(sender As Object, e As EventArgs) Handles PersonalCardRadio.CheckedChanged
         If GetPersonalCardRadio().Checked = True Then
             GetPersonalCardPanel().Visible = True
             GetBusinessNumberPanel().Visible = False
