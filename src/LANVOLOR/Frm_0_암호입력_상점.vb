@@ -76,7 +76,7 @@ Public Class Frm_0_암호입력_상점
         shellLink.Save()
     End Sub
 
-    Private Sub Form5_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub Frm_0_암호입력_상점_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
 
     End Sub
