@@ -44,8 +44,8 @@ Partial Public Class SerialMonitorSupportInternal
             End If
         End If
 
-        ' These two checks run after the branches above, so they override them; a match at 47 sets
-        ' both type and status last.
+        ' These two checks run after the branches above, so they override them; a match in the
+        ' second sets both type and status last.
         If s_data.IndexOf(StringTable.HvPHXslaSw0(216230)) >= 0 Then mt_tp = StringTable.HvPHXslaSw0(216242)
 
         If s_data.IndexOf(StringTable.HvPHXslaSw0(216248)) >= 0 Then

@@ -3,8 +3,8 @@ Partial Public Class SerialMonitorSupportInternal
 
     ''' <summary>
     ''' Builds the report line for the first position. Voltage and current sums are read from the
-    ''' full reply before the text is cut down at 41. If either required marker is missing, a fixed
-    ''' string is returned and the session result is left unchanged.
+    ''' full reply before the text is cut down at the first required marker. If either required
+    ''' marker is missing, a fixed string is returned and the session result is left unchanged.
     ''' </summary>
     Private Function BuildFirstLine(index As Integer, text As String) As String
         Dim ln_position As Integer
@@ -50,7 +50,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         text = text.Substring(ln_position + 1)
         ' The prefix goes onto the working text itself. It is therefore also present in the
-        ' whole-text fallback at 54 and in the frequency search below.
+        ' whole-text fallback and in the frequency search below.
         text = StringTable.GetString(168182) + text
         TryExtractBetween(text, StringTable.GetString(168190), StringTable.GetString(168198), out1)
         If out1.Equals("") Then
@@ -74,7 +74,7 @@ Partial Public Class SerialMonitorSupportInternal
 
 
         ' The frequency is only looked for when this marker is present. Otherwise fre_str stays
-        ' empty, but the separator at 80 is still appended.
+        ' empty, but the separator below is still appended.
         ln_position = text.IndexOf(StringTable.GetString(168244))
         If 0 <= ln_position Then
             TryExtractBetween(text, StringTable.GetString(168256), StringTable.GetString(168272), fre_str)
@@ -133,8 +133,8 @@ Partial Public Class SerialMonitorSupportInternal
         ClassifyMessage(text, vol, cur)
 
         TryExtractBetween(text, StringTable.GetString(168638), StringTable.GetString(168654), phase1str)
-        ' These checks run in order and later matches win. A match at 126 overrides 117, and a
-        ' match at 123 overrides 120.
+        ' These checks run in order and later matches win. The fourth check overrides the first
+        ' (both set the current), and the third overrides the second (both set the voltage).
         If phase1str.IndexOf(StringTable.GetString(168660)) >= 0 Then
             cur = StringTable.GetString(168668)
         End If
@@ -178,7 +178,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         If ln_position >= 0 Then
             ' This skips exactly four characters from the start of the match. The offset must stay
-            ' in step with the length of the marker searched at 156.
+            ' in step with the length of the marker searched just above.
             fre_str = fre_str.Substring(ln_position + 4)
         End If
         fre_str = fre_str.Replace(StringTable.GetString(168864), "")
@@ -222,7 +222,8 @@ Partial Public Class SerialMonitorSupportInternal
         ClassifyMessage(text, vol, cur)
 
 
-        ' A match at 202 overrides one at 199, because the later assignment wins.
+        ' A match in the second check overrides one in the first, because the later assignment
+        ' wins.
         TryExtractBetween(text, StringTable.GetString(169178), StringTable.GetString(169194), phase1str)
         If phase1str.IndexOf(StringTable.GetString(169200)) >= 0 Then
             vol = StringTable.GetString(169208)
@@ -258,7 +259,7 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         text = text.Substring(ln_position + 1)
         ' The prefix is added only to the argument here, so the text itself stays unprefixed for
-        ' the frequency search at 246.
+        ' the frequency search below.
         TryExtractBetween(StringTable.GetString(169406) + text, StringTable.GetString(169426), StringTable.GetString(169446), out1)
         If out1.Equals("") Then
             TryExtractBetween(StringTable.GetString(169462) + text, StringTable.GetString(169482), StringTable.GetString(169502), out1)
@@ -279,7 +280,7 @@ Partial Public Class SerialMonitorSupportInternal
         ln_position = fre_str.IndexOf(StringTable.GetString(169558))
         If ln_position >= 0 Then
             ' The same fixed four-character skip applies here. Keep it in step with the marker
-            ' searched at 247.
+            ' searched just above.
             fre_str = fre_str.Substring(ln_position + 4)
         End If
         fre_str = fre_str.Replace(StringTable.GetString(169570), "")
