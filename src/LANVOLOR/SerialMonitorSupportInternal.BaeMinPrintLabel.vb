@@ -41,8 +41,7 @@ Partial Public Class SerialMonitorSupportInternal
     Private Function EncodeBase64(ByVal plainText As String) As String
         Try
             Dim plainTextBytes As Byte() = Encoding.UTF8.GetBytes(plainText)
-            Dim szBase64 As String = Convert.ToBase64String(plainTextBytes)
-            Return szBase64
+            Return Convert.ToBase64String(plainTextBytes)
         Catch e As Exception
             Return ""
         End Try
@@ -54,8 +53,7 @@ Partial Public Class SerialMonitorSupportInternal
     Private Function DecodeBase64(ByVal szBase64 As String) As String
         Try
             Dim base64EncodedBytes As Byte() = Convert.FromBase64String(szBase64)
-            Dim plainText As String = Encoding.UTF8.GetString(base64EncodedBytes)
-            Return plainText
+            Return Encoding.UTF8.GetString(base64EncodedBytes)
         Catch e As Exception
             Return ""
         End Try
