@@ -16,7 +16,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim sStringCurData = "#" & CurrentTime & "#"
         ' There are 10,000,000 ticks per second, so 5 seconds gives a cutoff 50,000,000 ticks
         ' before now.
-        Dim TimeMax As Long = CurrentTime - (10000000L * nTimeMaxSec)
+        Dim TimeMax As Long = CurrentTime - (TimeSpan.TicksPerSecond * nTimeMaxSec)
         Dim sStringTimeMax As String = "#" & TimeMax & "#"
 
         For Each strLi As String In _recentEntries
