@@ -8,11 +8,11 @@ Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
     ''' <summary>
-    ''' Builds a five-field parameter record from listing text g, with e placed before and after
-    ''' each field. The fields are rt, rc, rK, rtm and rck. LastResult is always set to the same
-    ''' fixed record.
+    ''' Builds a five-field parameter record from listing text reply, with entryNo placed before and
+    ''' after each field. The fields are rt, rc, rK, rtm and rck. LastResult is always set to the
+    ''' same fixed record.
     ''' </summary>
-    Private Function BuildDeviceInfo(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDeviceInfo(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim rx As Integer
         Dim rt As String
@@ -38,59 +38,59 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' The later marker checks override rck, so the last matching marker wins. Keep that order
         ' when adding markers.
-        If g.IndexOf("AUTO_CELAN_K") >= 0 Then
+        If reply.IndexOf("AUTO_CELAN_K") >= 0 Then
             rck = "21"
-        ElseIf g.IndexOf("CELAN_K") >= 0 Then
+        ElseIf reply.IndexOf("CELAN_K") >= 0 Then
             rck = "5"
         Else
             rck = "1"
         End If
 
 
-        If g.IndexOf("MANUAL") >= 0 Then
+        If reply.IndexOf("MANUAL") >= 0 Then
             rt = "C"
         End If
 
         ' The later checks below can override rt, and the last match wins.
-        If g.IndexOf("F2_GEN_PRO_CONST") >= 0 Or g.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
+        If reply.IndexOf("F2_GEN_PRO_CONST") >= 0 Or reply.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
             rt = "C"
         Else
             rt = "0"
         End If
 
-        If g.IndexOf("rcyVar_Calan_k") >= 0 Then
+        If reply.IndexOf("rcyVar_Calan_k") >= 0 Then
             rck = "5"
         End If
 
-        If g.IndexOf("rcyVar_Consum_k") >= 0 Then
+        If reply.IndexOf("rcyVar_Consum_k") >= 0 Then
             rt = "21"
         End If
 
-        If g.IndexOf("bRCYCON_UserCicle123") >= 0 Then
+        If reply.IndexOf("bRCYCON_UserCicle123") >= 0 Then
             rt = "20"
         End If
 
-        If g.IndexOf("rcyC80h_CICLU_CLATIRE_MANUAL") >= 0 Then
+        If reply.IndexOf("rcyC80h_CICLU_CLATIRE_MANUAL") >= 0 Then
             rck = "22"
         End If
 
-        If g.IndexOf("CY80W_RCYCO_MANUAL_ESTIVAL") >= 0 Then
+        If reply.IndexOf("CY80W_RCYCO_MANUAL_ESTIVAL") >= 0 Then
             rck = "23"
         End If
 
-        If g.IndexOf("CY80H48_RCYCO_MANUAL_100") >= 0 Then
+        If reply.IndexOf("CY80H48_RCYCO_MANUAL_100") >= 0 Then
             rck = "25"
         End If
 
-        If g.IndexOf("CY80W49_RCYCO_MANUAL_ESTIVAL_100") >= 0 Then
+        If reply.IndexOf("CY80W49_RCYCO_MANUAL_ESTIVAL_100") >= 0 Then
             rck = "26"
         End If
 
-        If g.IndexOf("CY80H10_ClatireSprijin123_Manual") >= 0 Then
+        If reply.IndexOf("CY80H10_ClatireSprijin123_Manual") >= 0 Then
             rt = "27"
         End If
 
-        TryExtractBetween(g, "int RCSCR_RCYCO_TYPE", ";", rtm)
+        TryExtractBetween(reply, "int RCSCR_RCYCO_TYPE", ";", rtm)
         rtm = SanitizeResponse(rtm)
 
         rtm = TrimUnwantedEdges(rtm).Replace("/", "")
@@ -98,9 +98,9 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' A fallback search runs only when the extracted type is empty after removing that string.
         If rtm.Replace(StringTable.GetString(159396), "").Equals("") Then
-            rx = g.IndexOf(StringTable.GetString(159402))
+            rx = reply.IndexOf(StringTable.GetString(159402))
             If rx >= 0 Then
-                rstmp = g.Substring(rx)
+                rstmp = reply.Substring(rx)
                 rx = rstmp.IndexOf(StringTable.GetString(159424))
                 ' The terminator must sit past index 1, and the cut also drops the character just
                 ' before it.
@@ -122,19 +122,19 @@ Partial Public Class SerialMonitorSupportInternal
             End If
         End If
 
-        TryExtractBetween(g, "int rcyC_rcyK_k", ";", rK)
+        TryExtractBetween(reply, "int rcyC_rcyK_k", ";", rK)
         rK = SanitizeResponse(rK)
         rK = CollapseRepeats(rK).Trim
         rK = TrimResponsePrefix(rK).Trim
 
 
-        TryExtractBetween(g, "rcyC_o80h_CyclePartDuration[0]", ";", rc)
+        TryExtractBetween(reply, "rcyC_o80h_CyclePartDuration[0]", ";", rc)
         rc = SanitizeResponse(rc)
         rc = CollapseRepeats(rc)
         rc = TrimUnwantedEdges(rc)
 
 
-        TryExtractBetween(g, "rcyCON_CpdI_CyclesSupervised", ";", rts)
+        TryExtractBetween(reply, "rcyCON_CpdI_CyclesSupervised", ";", rts)
 
         ' Only the text before '=' is kept.
         rx = rts.IndexOf("=")
@@ -152,11 +152,11 @@ Partial Public Class SerialMonitorSupportInternal
 
         s = ""
 
-        s = s & StringTable.GetString(159528) & e & StringTable.GetString(159546) & rt & StringTable.GetString(159552) & e & StringTable.GetString(159572)
-        s = s & StringTable.GetString(159578) & e & StringTable.GetString(159590) & rc & StringTable.GetString(159596) & e & StringTable.GetString(159610)
-        s = s & StringTable.GetString(159616) & e & StringTable.GetString(159630) & rK & StringTable.GetString(159636) & e & StringTable.GetString(159652)
-        s = s & StringTable.GetString(159658) & e & StringTable.GetString(159674) & rtm & StringTable.GetString(159680) & e & StringTable.GetString(159698)
-        s = s & StringTable.GetString(159704) & e & StringTable.GetString(159718) & rck & StringTable.GetString(159724) & e & StringTable.GetString(159740)
+        s = s & StringTable.GetString(159528) & entryNo & StringTable.GetString(159546) & rt & StringTable.GetString(159552) & entryNo & StringTable.GetString(159572)
+        s = s & StringTable.GetString(159578) & entryNo & StringTable.GetString(159590) & rc & StringTable.GetString(159596) & entryNo & StringTable.GetString(159610)
+        s = s & StringTable.GetString(159616) & entryNo & StringTable.GetString(159630) & rK & StringTable.GetString(159636) & entryNo & StringTable.GetString(159652)
+        s = s & StringTable.GetString(159658) & entryNo & StringTable.GetString(159674) & rtm & StringTable.GetString(159680) & entryNo & StringTable.GetString(159698)
+        s = s & StringTable.GetString(159704) & entryNo & StringTable.GetString(159718) & rck & StringTable.GetString(159724) & entryNo & StringTable.GetString(159740)
         s = s & StringTable.GetString(159746)
         Monitoring.SessionState.LastResult = "$DNA1311600,00000,00000,00000,00000,00000,00000,00000,00000,00000,00000;"
 
@@ -167,7 +167,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Like BuildDeviceInfo, but temperature and duration come from the text after a fixed chain of
     ''' markers. A missing marker yields "".
     ''' </summary>
-    Private Function BuildDeviceInfoAfterMarker(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDeviceInfoAfterMarker(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim rx As Integer
         Dim rt As String
@@ -187,54 +187,54 @@ Partial Public Class SerialMonitorSupportInternal
 
         rx = 0
 
-        If g.IndexOf("AUTO_CELAN_K") >= 0 Then
+        If reply.IndexOf("AUTO_CELAN_K") >= 0 Then
             rck = "21"
-        ElseIf g.IndexOf("CELAN_K") >= 0 Then
+        ElseIf reply.IndexOf("CELAN_K") >= 0 Then
             rck = "5"
         Else
             rck = "1"
         End If
 
 
-        If g.IndexOf("MANUAL") >= 0 Then
+        If reply.IndexOf("MANUAL") >= 0 Then
             rt = "C"
         End If
 
-        If g.IndexOf("F2_GEN_PRO_CONST") >= 0 Or g.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
+        If reply.IndexOf("F2_GEN_PRO_CONST") >= 0 Or reply.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
             rt = "C"
         Else
             rt = "0"
         End If
 
-        If g.IndexOf("rcyVar_Calan_k") >= 0 Then
+        If reply.IndexOf("rcyVar_Calan_k") >= 0 Then
             rck = "5"
         End If
 
-        If g.IndexOf("rcyVar_Consum_k") >= 0 Then
+        If reply.IndexOf("rcyVar_Consum_k") >= 0 Then
             rt = "21"
         End If
 
-        If g.IndexOf("bRCYCON_UserCicle123") >= 0 Then
+        If reply.IndexOf("bRCYCON_UserCicle123") >= 0 Then
             rt = "20"
         End If
 
-        If g.IndexOf("rcyC80h_CICLU_CLATIRE_MANUAL") >= 0 Then
+        If reply.IndexOf("rcyC80h_CICLU_CLATIRE_MANUAL") >= 0 Then
             rck = "22"
         End If
 
-        If g.IndexOf("CY80W_RCYCO_MANUAL_ESTIVAL") >= 0 Then
+        If reply.IndexOf("CY80W_RCYCO_MANUAL_ESTIVAL") >= 0 Then
             rck = "23"
         End If
 
-        If g.IndexOf("CY80H48_RCYCO_MANUAL_100") >= 0 Then
+        If reply.IndexOf("CY80H48_RCYCO_MANUAL_100") >= 0 Then
             rck = "25"
         End If
 
-        If g.IndexOf("CY80W49_RCYCO_MANUAL_ESTIVAL_100") >= 0 Then
+        If reply.IndexOf("CY80W49_RCYCO_MANUAL_ESTIVAL_100") >= 0 Then
             rck = "26"
         End If
 
-        TryExtractBetween(g, "int RCSCR_RCYCO_TYPE", ";", rtm)
+        TryExtractBetween(reply, "int RCSCR_RCYCO_TYPE", ";", rtm)
         rtm = SanitizeResponse(rtm)
 
         rtm = TrimUnwantedEdges(rtm).Replace("/", "")
@@ -242,55 +242,55 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Index > 0 means a write_param match at position 0 does not trigger this early return. An
         ' rtm made only of '=' counts as empty.
-        If g.IndexOf("write_param.int cFLR_F2_Cel_Clatire.RCSCR_RCYCO_TYPE") > 0 And rtm.Replace("=", "").Trim.Equals("") Then
+        If reply.IndexOf("write_param.int cFLR_F2_Cel_Clatire.RCSCR_RCYCO_TYPE") > 0 And rtm.Replace("=", "").Trim.Equals("") Then
             Return ""
         End If
 
-        rx = g.IndexOf("cFLR_F2_Cel_Clatire.RCSCR_RCYCO_TYPE")
+        rx = reply.IndexOf("cFLR_F2_Cel_Clatire.RCSCR_RCYCO_TYPE")
         If rx < 0 Then
             Return ""
         Else
             ' Cutting at rx + 1 moves each later search past the start of this marker. The next
             ' markers must then follow in this order: RCYCOKL_TYPE, CyclePartTemper[1],
             ' CyclePartDuration[0].
-            g = g.Substring(rx + 1)
+            reply = reply.Substring(rx + 1)
         End If
 
-        rx = g.IndexOf("cFLR_F2_Cel_Clatire.RCSCR_RCYCOKL_TYPE")
+        rx = reply.IndexOf("cFLR_F2_Cel_Clatire.RCSCR_RCYCOKL_TYPE")
         If rx < 0 Then
             Return ""
         Else
-            g = g.Substring(rx + 1)
+            reply = reply.Substring(rx + 1)
         End If
 
 
         ' The temperature is read only from the text after RCYCOKL_TYPE, so earlier occurrences
         ' are ignored.
-        TryExtractBetween(g, "bRCYCON_KL_o80h_CyclePartTemper[0]", ";", rK)
+        TryExtractBetween(reply, "bRCYCON_KL_o80h_CyclePartTemper[0]", ";", rK)
         rK = SanitizeResponse(rK)
         rK = CollapseRepeats(rK).Trim
         rK = TrimResponsePrefix(rK).Trim
 
         ' The duration is searched only after CyclePartTemper[1].
-        rx = g.IndexOf("bRCYCON_KL_o80h_CyclePartTemper[1]")
+        rx = reply.IndexOf("bRCYCON_KL_o80h_CyclePartTemper[1]")
         If rx < 0 Then
             Return ""
         Else
-            g = g.Substring(rx + 1)
+            reply = reply.Substring(rx + 1)
         End If
 
-        TryExtractBetween("a" & g, "bRCYCON_KL_o80h_CyclePartDuration[0]", ";", rc)
+        TryExtractBetween("a" & reply, "bRCYCON_KL_o80h_CyclePartDuration[0]", ";", rc)
         rc = SanitizeResponse(rc)
         rc = CollapseRepeats(rc)
         rc = TrimUnwantedEdges(rc)
 
         s = ""
 
-        s = s & StringTable.GetString(160320) & e & StringTable.GetString(160338) & rt & StringTable.GetString(160344) & e & StringTable.GetString(160364)
-        s = s & StringTable.GetString(160370) & e & StringTable.GetString(160382) & rc & StringTable.GetString(160388) & e & StringTable.GetString(160402)
-        s = s & StringTable.GetString(160408) & e & StringTable.GetString(160422) & rK & StringTable.GetString(160428) & e & StringTable.GetString(160444)
-        s = s & StringTable.GetString(160450) & e & StringTable.GetString(160466) & rtm & StringTable.GetString(160472) & e & StringTable.GetString(160490)
-        s = s & StringTable.GetString(160496) & e & StringTable.GetString(160510) & rck & StringTable.GetString(160516) & e & StringTable.GetString(160532)
+        s = s & StringTable.GetString(160320) & entryNo & StringTable.GetString(160338) & rt & StringTable.GetString(160344) & entryNo & StringTable.GetString(160364)
+        s = s & StringTable.GetString(160370) & entryNo & StringTable.GetString(160382) & rc & StringTable.GetString(160388) & entryNo & StringTable.GetString(160402)
+        s = s & StringTable.GetString(160408) & entryNo & StringTable.GetString(160422) & rK & StringTable.GetString(160428) & entryNo & StringTable.GetString(160444)
+        s = s & StringTable.GetString(160450) & entryNo & StringTable.GetString(160466) & rtm & StringTable.GetString(160472) & entryNo & StringTable.GetString(160490)
+        s = s & StringTable.GetString(160496) & entryNo & StringTable.GetString(160510) & rck & StringTable.GetString(160516) & entryNo & StringTable.GetString(160532)
         s = s & StringTable.GetString(160538)
         Monitoring.SessionState.LastResult = "$DNA1311600,00000,00000,00000,00000,00000,00000,00000,00000,00000,00000;"
 

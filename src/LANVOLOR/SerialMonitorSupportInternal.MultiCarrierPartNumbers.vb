@@ -4,12 +4,12 @@ Partial Public Class SerialMonitorSupportInternal
 #Region "MultiCarrier bin"
 
     ''' <summary>
-    ''' Builds the multi-line reply from the monitor text g, tagging every output line with e.
-    ''' Returns a short error text when no jump-code marker can be found, or when the finished part
-    ''' number still holds a rejected marker. Because g is passed ByVal, the cuts made to it below
-    ''' stay local.
+    ''' Builds the multi-line output from the monitor text reply, tagging every output line with
+    ''' entryNo. Returns a short error text when no jump-code marker can be found, or when the
+    ''' finished part number still holds a rejected marker. Because reply is passed ByVal, the cuts
+    ''' made to it below stay local.
     ''' </summary>
-    Private Function ParseMonitorReply(ByVal e As Integer, ByVal g As String) As String
+    Private Function ParseMonitorReply(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim GotoHex As String = ""
         Dim ParcaAntenRefPN As String = ""
@@ -29,22 +29,22 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' ClassifyMessage sets base and last first. The two marker checks below may overwrite
         ' them, and the second check runs last, so it wins when both markers are present.
-        Call ClassifyMessage(g, last, base)
+        Call ClassifyMessage(reply, last, base)
 
-        If g.IndexOf(StringTable.GetString(163412)) >= 0 Then
+        If reply.IndexOf(StringTable.GetString(163412)) >= 0 Then
 
             base = StringTable.GetString(163424)
 
         End If
 
-        If g.IndexOf(StringTable.GetString(163430)) >= 0 Then
+        If reply.IndexOf(StringTable.GetString(163430)) >= 0 Then
 
             base = StringTable.GetString(163458)
             last = StringTable.GetString(163464)
 
         End If
 
-        Call TryExtractBetween(g, StringTable.GetString(163470), StringTable.GetString(163478), ParcaAntenRefPN)
+        Call TryExtractBetween(reply, StringTable.GetString(163470), StringTable.GetString(163478), ParcaAntenRefPN)
 
         If ParcaAntenRefPN.IndexOf(StringTable.GetString(163484)) >= 0 Then
 
@@ -74,21 +74,21 @@ Partial Public Class SerialMonitorSupportInternal
         ParcaAntenRefPN = CollapseRepeats(ParcaAntenRefPN)
         ParcaAntenRefPN = ParcaAntenRefPN.Trim
 
-        Position = g.IndexOf(StringTable.GetString(163532))
+        Position = reply.IndexOf(StringTable.GetString(163532))
 
         If Position >= 0 Then
 
-            Call TryExtractBetween(g, StringTable.GetString(163552), StringTable.GetString(163572), GotoHex)
+            Call TryExtractBetween(reply, StringTable.GetString(163552), StringTable.GetString(163572), GotoHex)
 
             If GotoHex.Equals("") Then
 
-                Call TryExtractBetween(g, StringTable.GetString(163578), StringTable.GetString(163598), GotoHex)
+                Call TryExtractBetween(reply, StringTable.GetString(163578), StringTable.GetString(163598), GotoHex)
             End If
         End If
 
         If GotoHex.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(163614), StringTable.GetString(163624), GotoHex)
+            Call TryExtractBetween(reply, StringTable.GetString(163614), StringTable.GetString(163624), GotoHex)
 
             Position = GotoHex.IndexOf(StringTable.GetString(163632))
 
@@ -109,18 +109,18 @@ Partial Public Class SerialMonitorSupportInternal
 
         If GotoHex.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(163650), StringTable.GetString(163664), GotoHex)
+            Call TryExtractBetween(reply, StringTable.GetString(163650), StringTable.GetString(163664), GotoHex)
 
         End If
 
         If GotoHex.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(163670), StringTable.GetString(163682), GotoHex)
+            Call TryExtractBetween(reply, StringTable.GetString(163670), StringTable.GetString(163682), GotoHex)
         End If
 
         If GotoHex.Equals("") Then
 
-            Position = g.IndexOf(StringTable.GetString(163688))
+            Position = reply.IndexOf(StringTable.GetString(163688))
 
             If Position < 0 Then
 
@@ -130,7 +130,7 @@ Partial Public Class SerialMonitorSupportInternal
 
             End If
 
-            StringTemp = g.Substring(Position)
+            StringTemp = reply.Substring(Position)
 
             Position = StringTemp.IndexOf(StringTable.GetString(163742))
 
@@ -141,7 +141,7 @@ Partial Public Class SerialMonitorSupportInternal
             End If
 
             ' Skips exactly one character from where the second marker starts. The rest is
-            ' searched with a fixed prefix in front, not in g.
+            ' searched with a fixed prefix in front, not in reply.
             StringTemp = StringTemp.Substring(Position + 1)
 
             Call TryExtractBetween(StringTable.GetString(163792) & StringTemp, StringTable.GetString(163800), StringTable.GetString(163808), GotoHex)
@@ -151,14 +151,14 @@ Partial Public Class SerialMonitorSupportInternal
         GotoHex = SanitizeResponse(GotoHex)
         GotoHex = TrimUnwantedEdges(GotoHex)
 
-        Position = g.IndexOf(StringTable.GetString(163814))
+        Position = reply.IndexOf(StringTable.GetString(163814))
 
         If Position >= 0 Then
 
-            StringTemp4 = g.Substring(Position)
+            StringTemp4 = reply.Substring(Position)
 
-            Call TryExtractBetween(g, StringTable.GetString(163830), StringTable.GetString(163844), StringTemp3)
-            Call TryExtractBetween(g, StringTable.GetString(163852), StringTable.GetString(163864), StringTemp2)
+            Call TryExtractBetween(reply, StringTable.GetString(163830), StringTable.GetString(163844), StringTemp3)
+            Call TryExtractBetween(reply, StringTable.GetString(163852), StringTable.GetString(163864), StringTemp2)
             StringTemp3 = StringTemp3.Replace(StringTable.GetString(163872), "")
             StringTemp2 = StringTemp2.Replace(StringTable.GetString(163880), "")
 
@@ -168,33 +168,33 @@ Partial Public Class SerialMonitorSupportInternal
 
         If PN.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(163888), StringTable.GetString(163900), PN)
+            Call TryExtractBetween(reply, StringTable.GetString(163888), StringTable.GetString(163900), PN)
         End If
 
         PN = PN.Replace(StringTable.GetString(163910), "")
 
-        ' From here on g itself is cut forward past each marker found, so every later search in g,
-        ' including the variant lookup further down, sees only the tail. StringTemp keeps the last
-        ' candidate so PN can fall back to it when an extraction comes back empty.
+        ' From here on reply itself is cut forward past each marker found, so every later search in
+        ' reply, including the variant lookup further down, sees only the tail. StringTemp keeps the
+        ' last candidate so PN can fall back to it when an extraction comes back empty.
         If PN.IndexOf(StringTable.GetString(163918)) >= 0 Then
 
             StringTemp = PN
 
-            Position = g.IndexOf(StringTable.GetString(163926))
+            Position = reply.IndexOf(StringTable.GetString(163926))
 
-            If Position >= 0 Then g = g.Substring(Position + 1)
+            If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-            Call TryExtractBetween(g, StringTable.GetString(163938), StringTable.GetString(163950), PN)
+            Call TryExtractBetween(reply, StringTable.GetString(163938), StringTable.GetString(163950), PN)
 
             If PN.IndexOf(StringTable.GetString(163960)) >= 0 Then
 
                 StringTemp = PN
 
-                Position = g.IndexOf(StringTable.GetString(163968))
+                Position = reply.IndexOf(StringTable.GetString(163968))
 
-                If Position >= 0 Then g = g.Substring(Position + 1)
+                If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-                Call TryExtractBetween(g, StringTable.GetString(163980), StringTable.GetString(163992), PN)
+                Call TryExtractBetween(reply, StringTable.GetString(163980), StringTable.GetString(163992), PN)
 
             End If
 
@@ -202,11 +202,11 @@ Partial Public Class SerialMonitorSupportInternal
 
                 StringTemp = PN
 
-                Position = g.IndexOf(StringTable.GetString(164014))
+                Position = reply.IndexOf(StringTable.GetString(164014))
 
-                If Position >= 0 Then g = g.Substring(Position + 1)
+                If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-                Call TryExtractBetween(g, StringTable.GetString(164026), StringTable.GetString(164038), PN)
+                Call TryExtractBetween(reply, StringTable.GetString(164026), StringTable.GetString(164038), PN)
 
             End If
 
@@ -227,21 +227,21 @@ Partial Public Class SerialMonitorSupportInternal
 
             StringTemp = PN
 
-            Position = g.IndexOf(StringTable.GetString(164074))
+            Position = reply.IndexOf(StringTable.GetString(164074))
 
-            If Position >= 0 Then g = g.Substring(Position + 1)
+            If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-            Call TryExtractBetween(g, StringTable.GetString(164086), StringTable.GetString(164098), PN)
+            Call TryExtractBetween(reply, StringTable.GetString(164086), StringTable.GetString(164098), PN)
 
             If PN.IndexOf(StringTable.GetString(164108)) >= 0 Then
 
                 StringTemp = PN
 
-                Position = g.IndexOf(StringTable.GetString(164116))
+                Position = reply.IndexOf(StringTable.GetString(164116))
 
-                If Position >= 0 Then g = g.Substring(Position + 1)
+                If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-                Call TryExtractBetween(g, StringTable.GetString(164128), StringTable.GetString(164140), PN)
+                Call TryExtractBetween(reply, StringTable.GetString(164128), StringTable.GetString(164140), PN)
 
             End If
 
@@ -255,11 +255,11 @@ Partial Public Class SerialMonitorSupportInternal
 
                 StringTemp = PN
 
-                Position = g.IndexOf(StringTable.GetString(164162))
+                Position = reply.IndexOf(StringTable.GetString(164162))
 
-                If Position >= 0 Then g = g.Substring(Position + 1)
+                If Position >= 0 Then reply = reply.Substring(Position + 1)
 
-                Call TryExtractBetween(g, StringTable.GetString(164174), StringTable.GetString(164186), PN)
+                Call TryExtractBetween(reply, StringTable.GetString(164174), StringTable.GetString(164186), PN)
 
             End If
 
@@ -385,19 +385,19 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
 
-        ' g may already be shortened by the part-number steps above, so the variant is only looked
-        ' for in what is left of the reply.
-        Call TryExtractBetween(g, StringTable.GetString(164424), StringTable.GetString(164440), PN_V03)
+        ' reply may already be shortened by the part-number steps above, so the variant is only
+        ' looked for in what is left of the reply.
+        Call TryExtractBetween(reply, StringTable.GetString(164424), StringTable.GetString(164440), PN_V03)
 
         If PN_V03.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(164456), StringTable.GetString(164470), PN_V03)
+            Call TryExtractBetween(reply, StringTable.GetString(164456), StringTable.GetString(164470), PN_V03)
 
         End If
 
         If PN_V03.Equals("") Then
 
-            Call TryExtractBetween(g, StringTable.GetString(164486), StringTable.GetString(164498), PN_V03)
+            Call TryExtractBetween(reply, StringTable.GetString(164486), StringTable.GetString(164498), PN_V03)
 
         End If
 
@@ -435,12 +435,12 @@ Partial Public Class SerialMonitorSupportInternal
             outb = ""
 
             ' The lines come out in a fixed order: base, jump code, part number, reference part
-            ' number, last. Each one carries e.
-            outb = outb & StringTable.GetString(164804) & e & StringTable.GetString(164822) & base & StringTable.GetString(164828) & e & StringTable.GetString(164848) &
-            StringTable.GetString(164854) & e & StringTable.GetString(164866) & GotoHex & StringTable.GetString(164872) & e & StringTable.GetString(164886) &
-            StringTable.GetString(164892) & e & StringTable.GetString(164906) & PN & StringTable.GetString(164912) & e & StringTable.GetString(164928) &
-            StringTable.GetString(164934) & e & StringTable.GetString(164950) & ParcaAntenRefPN & StringTable.GetString(164956) & e & StringTable.GetString(164974) &
-            StringTable.GetString(164980) & e & StringTable.GetString(164994) & last & StringTable.GetString(165000) & e & StringTable.GetString(165016)
+            ' number, last. Each one carries entryNo.
+            outb = outb & StringTable.GetString(164804) & entryNo & StringTable.GetString(164822) & base & StringTable.GetString(164828) & entryNo & StringTable.GetString(164848) &
+            StringTable.GetString(164854) & entryNo & StringTable.GetString(164866) & GotoHex & StringTable.GetString(164872) & entryNo & StringTable.GetString(164886) &
+            StringTable.GetString(164892) & entryNo & StringTable.GetString(164906) & PN & StringTable.GetString(164912) & entryNo & StringTable.GetString(164928) &
+            StringTable.GetString(164934) & entryNo & StringTable.GetString(164950) & ParcaAntenRefPN & StringTable.GetString(164956) & entryNo & StringTable.GetString(164974) &
+            StringTable.GetString(164980) & entryNo & StringTable.GetString(164994) & last & StringTable.GetString(165000) & entryNo & StringTable.GetString(165016)
 
             outb = outb & StringTable.GetString(165022)
 

@@ -2,10 +2,10 @@ Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
     ''' <summary>
-    ''' Builds one numbered report entry from message g. It returns a fixed text instead when a
+    ''' Builds one numbered report entry from message reply. It returns a fixed text instead when a
     ''' required marker is missing.
     ''' </summary>
-    Private Function ParseDeviceEntry(ByVal e As Integer, ByVal g As String) As String
+    Private Function ParseDeviceEntry(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim k As String = ""
         Dim m As String = ""
         Dim r As String = ""
@@ -15,17 +15,17 @@ Partial Public Class SerialMonitorSupportInternal
         Dim i As Integer = 0
         ' Only q from this call reaches the output, because x is always reassigned by the
         ' comparison below.
-        ClassifyMessage(g, q, x)
-        TryExtractBetween(g, StringTable.StringTable.GetString(223926), StringTable.StringTable.GetString(223940), r)
+        ClassifyMessage(reply, q, x)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(223926), StringTable.StringTable.GetString(223940), r)
         r = SanitizeResponse(r)
         r = CollapseRepeats(r).Trim
         If r.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(223946), StringTable.StringTable.GetString(223964), r)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(223946), StringTable.StringTable.GetString(223964), r)
             r = SanitizeResponse(r)
             r = CollapseRepeats(r).Trim
         End If
         Dim j As String = ""
-        TryExtractBetween(g, StringTable.StringTable.GetString(223970), StringTable.StringTable.GetString(223984), j)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(223970), StringTable.StringTable.GetString(223984), j)
         j = SanitizeResponse(j)
         j = CollapseRepeats(j).Trim
         ' r and j went through the same cleanup, so formatting alone does not change the result.
@@ -35,58 +35,58 @@ Partial Public Class SerialMonitorSupportInternal
         Else
             x = StringTable.StringTable.GetString(223996)
         End If
-        i = g.IndexOf(StringTable.StringTable.GetString(224002))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224002))
         If i < 0 Then
-            i = g.IndexOf(StringTable.StringTable.GetString(224022))
+            i = reply.IndexOf(StringTable.StringTable.GetString(224022))
             ' Each early return hands back a fixed text and leaves
             ' Monitoring.SessionState.LastResult as it was. Only a fully parsed entry updates it.
             If i < 0 Then Return StringTable.StringTable.GetString(224034)
-            g = g.Substring(i)
-            i = g.IndexOf(StringTable.StringTable.GetString(224078))
+            reply = reply.Substring(i)
+            i = reply.IndexOf(StringTable.StringTable.GetString(224078))
             If i < 0 Then Return StringTable.StringTable.GetString(224092)
         End If
-        g = g.Substring(i)
+        reply = reply.Substring(i)
         ' Cuts the text at the first end marker, trying the second only when the first is absent.
         ' With neither present, everything to the end is kept.
-        i = g.IndexOf(StringTable.StringTable.GetString(224136))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224136))
         If i < 0 Then
-            i = g.IndexOf(StringTable.StringTable.GetString(224148))
+            i = reply.IndexOf(StringTable.StringTable.GetString(224148))
             If i >= 0 Then
-                g = g.Substring(0, i)
+                reply = reply.Substring(0, i)
             End If
         Else
-            g = g.Substring(0, i)
+            reply = reply.Substring(0, i)
         End If
         ' The four marker pairs are tried in order and the first non-empty match wins. They only
         ' search the text narrowed above, not the whole message.
-        TryExtractBetween(g, StringTable.StringTable.GetString(224166), StringTable.StringTable.GetString(224186), m)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(224166), StringTable.StringTable.GetString(224186), m)
         If m.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(224200), StringTable.StringTable.GetString(224210), m)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(224200), StringTable.StringTable.GetString(224210), m)
             If m.Equals("") Then
-                TryExtractBetween(g, StringTable.StringTable.GetString(224224), StringTable.StringTable.GetString(224232), m)
+                TryExtractBetween(reply, StringTable.StringTable.GetString(224224), StringTable.StringTable.GetString(224232), m)
                 If m.Equals("") Then
-                    TryExtractBetween(g, StringTable.StringTable.GetString(224246), StringTable.StringTable.GetString(224254), m)
+                    TryExtractBetween(reply, StringTable.StringTable.GetString(224246), StringTable.StringTable.GetString(224254), m)
                 End If
             End If
         End If
         m = m.Replace(StringTable.StringTable.GetString(224268), "").Replace(StringTable.StringTable.GetString(224274), "").Trim
         m = SanitizeResponse(m)
         m = CollapseRepeats(m).Trim
-        i = g.IndexOf(StringTable.StringTable.GetString(224280))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224280))
         If i < 0 Then
-            i = g.IndexOf(StringTable.StringTable.GetString(224294))
+            i = reply.IndexOf(StringTable.StringTable.GetString(224294))
             If i < 0 Then Return StringTable.StringTable.GetString(224308)
         End If
         ' Skips a fixed five characters past whichever marker matched, so both markers need to be
         ' at least that long. If fewer than five characters follow the match, Substring throws.
-        g = g.Substring(i + 5)
-        TryExtractBetween(g, StringTable.StringTable.GetString(224352), StringTable.StringTable.GetString(224372), k)
+        reply = reply.Substring(i + 5)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(224352), StringTable.StringTable.GetString(224372), k)
         If k.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(224378), StringTable.StringTable.GetString(224388), k)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(224378), StringTable.StringTable.GetString(224388), k)
             If k.Equals("") Then
-                TryExtractBetween(g, StringTable.StringTable.GetString(224394), StringTable.StringTable.GetString(224402), k)
+                TryExtractBetween(reply, StringTable.StringTable.GetString(224394), StringTable.StringTable.GetString(224402), k)
                 If k.Equals("") Then
-                    TryExtractBetween(g, StringTable.StringTable.GetString(224416), StringTable.StringTable.GetString(224424), k)
+                    TryExtractBetween(reply, StringTable.StringTable.GetString(224416), StringTable.StringTable.GetString(224424), k)
                 End If
             End If
         End If
@@ -95,13 +95,13 @@ Partial Public Class SerialMonitorSupportInternal
         k = CollapseRepeats(k).Trim
 
         Dim str As String = ""
-        ' Every field is tagged with the entry number e on both sides, so all fields of one entry
-        ' share the same e. The fields come out in the order x, k, m, r, q.
-        str += StringTable.StringTable.GetString(224456) + e.ToString + StringTable.StringTable.GetString(224474) + x + StringTable.StringTable.GetString(224480) + e.ToString + StringTable.StringTable.GetString(224500)
-        str += StringTable.StringTable.GetString(224506) + e.ToString + StringTable.StringTable.GetString(224518) + k + StringTable.StringTable.GetString(224524) + e.ToString + StringTable.StringTable.GetString(224538)
-        str += StringTable.StringTable.GetString(224544) + e.ToString + StringTable.StringTable.GetString(224558) + m + StringTable.StringTable.GetString(224564) + e.ToString + StringTable.StringTable.GetString(224580)
-        str += StringTable.StringTable.GetString(224586) + e.ToString + StringTable.StringTable.GetString(224602) + r + StringTable.StringTable.GetString(224608) + e.ToString + StringTable.StringTable.GetString(224626)
-        str += StringTable.StringTable.GetString(224632) + e.ToString + StringTable.StringTable.GetString(224646) + q + StringTable.StringTable.GetString(224652) + e.ToString + StringTable.StringTable.GetString(224668)
+        ' Every field is tagged with the entry number entryNo on both sides, so all fields of one
+        ' entry share the same entryNo. The fields come out in the order x, k, m, r, q.
+        str += StringTable.StringTable.GetString(224456) + entryNo.ToString + StringTable.StringTable.GetString(224474) + x + StringTable.StringTable.GetString(224480) + entryNo.ToString + StringTable.StringTable.GetString(224500)
+        str += StringTable.StringTable.GetString(224506) + entryNo.ToString + StringTable.StringTable.GetString(224518) + k + StringTable.StringTable.GetString(224524) + entryNo.ToString + StringTable.StringTable.GetString(224538)
+        str += StringTable.StringTable.GetString(224544) + entryNo.ToString + StringTable.StringTable.GetString(224558) + m + StringTable.StringTable.GetString(224564) + entryNo.ToString + StringTable.StringTable.GetString(224580)
+        str += StringTable.StringTable.GetString(224586) + entryNo.ToString + StringTable.StringTable.GetString(224602) + r + StringTable.StringTable.GetString(224608) + entryNo.ToString + StringTable.StringTable.GetString(224626)
+        str += StringTable.StringTable.GetString(224632) + entryNo.ToString + StringTable.StringTable.GetString(224646) + q + StringTable.StringTable.GetString(224652) + entryNo.ToString + StringTable.StringTable.GetString(224668)
         str += StringTable.StringTable.GetString(224674)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(224738)
         Return str
@@ -110,7 +110,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds a three-field entry (k, m, r) and returns a fixed text as soon as one of its section
     ''' markers is missing.
     ''' </summary>
-    Private Function ParseAlternateEntry(ByVal e As Integer, ByVal g As String) As String
+    Private Function ParseAlternateEntry(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim k As String = ""
         Dim m As String = ""
         Dim r As String = ""
@@ -118,33 +118,33 @@ Partial Public Class SerialMonitorSupportInternal
         Dim x As String = ""
         Dim z As String = ""
         Dim i As Integer = 0
-        i = g.IndexOf(StringTable.StringTable.GetString(224748))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224748))
         If i < 0 Then Return StringTable.StringTable.GetString(224772)
         ' Each later search runs on the text from the previous marker onward, so the markers must
         ' appear in the message in this order.
-        g = g.Substring(i)
+        reply = reply.Substring(i)
 
-        TryExtractBetween(g, StringTable.StringTable.GetString(224816), StringTable.StringTable.GetString(224832), m)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(224816), StringTable.StringTable.GetString(224832), m)
         If m.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(224848), StringTable.StringTable.GetString(224864), m)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(224848), StringTable.StringTable.GetString(224864), m)
         End If
         m = m.Replace(StringTable.StringTable.GetString(224870), "").Replace(StringTable.StringTable.GetString(224876), "").Trim
         m = SanitizeResponse(m)
         m = CollapseRepeats(m).Trim
 
         'jetzt fuer Titel und Text
-        i = g.IndexOf(StringTable.StringTable.GetString(224882))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224882))
         If i < 0 Then Return StringTable.StringTable.GetString(224898)
-        g = g.Substring(i)
-        TryExtractBetween(g, StringTable.StringTable.GetString(224942), StringTable.StringTable.GetString(224958), k)
+        reply = reply.Substring(i)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(224942), StringTable.StringTable.GetString(224958), k)
         k = k.Replace(StringTable.StringTable.GetString(224964), "").Replace(StringTable.StringTable.GetString(224970), StringTable.StringTable.GetString(224976)).Trim
         k = SanitizeResponse(k)
         k = CollapseRepeats(k).Trim
 
-        i = g.IndexOf(StringTable.StringTable.GetString(224982))
+        i = reply.IndexOf(StringTable.StringTable.GetString(224982))
         If i < 0 Then Return StringTable.StringTable.GetString(224996)
-        g = g.Substring(i)
-        TryExtractBetween(g, StringTable.StringTable.GetString(225040), StringTable.StringTable.GetString(225050), r)
+        reply = reply.Substring(i)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(225040), StringTable.StringTable.GetString(225050), r)
         r = SanitizeResponse(r)
         ' Here the replacements run after SanitizeResponse, while for m and k they run before it.
         ' Swapping the order can change what gets matched.
@@ -152,9 +152,9 @@ Partial Public Class SerialMonitorSupportInternal
         r = CollapseRepeats(r).Trim
 
         Dim str As String = ""
-        str += StringTable.StringTable.GetString(225068) + e.ToString + StringTable.StringTable.GetString(225080) + k + StringTable.StringTable.GetString(225086) + e.ToString + StringTable.StringTable.GetString(225100)
-        str += StringTable.StringTable.GetString(225106) + e.ToString + StringTable.StringTable.GetString(225120) + m + StringTable.StringTable.GetString(225126) + e.ToString + StringTable.StringTable.GetString(225142)
-        str += StringTable.StringTable.GetString(225148) + e.ToString + StringTable.StringTable.GetString(225164) + r + StringTable.StringTable.GetString(225170) + e.ToString + StringTable.StringTable.GetString(225188)
+        str += StringTable.StringTable.GetString(225068) + entryNo.ToString + StringTable.StringTable.GetString(225080) + k + StringTable.StringTable.GetString(225086) + entryNo.ToString + StringTable.StringTable.GetString(225100)
+        str += StringTable.StringTable.GetString(225106) + entryNo.ToString + StringTable.StringTable.GetString(225120) + m + StringTable.StringTable.GetString(225126) + entryNo.ToString + StringTable.StringTable.GetString(225142)
+        str += StringTable.StringTable.GetString(225148) + entryNo.ToString + StringTable.StringTable.GetString(225164) + r + StringTable.StringTable.GetString(225170) + entryNo.ToString + StringTable.StringTable.GetString(225188)
         str += StringTable.StringTable.GetString(225194)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(225266)
         Return str
@@ -163,7 +163,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Unlike the other two parsers this one never returns early. Missing parts stay empty, the
     ''' entry is always built and LastResult is always set.
     ''' </summary>
-    Private Function ParseSummaryEntry(ByVal e As Integer, ByVal g As String) As String
+    Private Function ParseSummaryEntry(ByVal entryNo As Integer, ByVal reply As String) As String
         Dim k As String = ""
         Dim m As String = ""
         Dim r As String = ""
@@ -172,9 +172,9 @@ Partial Public Class SerialMonitorSupportInternal
         Dim z As String = ""
         Dim i As Integer = 0
         'k ist der Titel
-        TryExtractBetween(g, StringTable.StringTable.GetString(225276), StringTable.StringTable.GetString(225292), k)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(225276), StringTable.StringTable.GetString(225292), k)
         If k.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(225302), StringTable.StringTable.GetString(225318), k)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(225302), StringTable.StringTable.GetString(225318), k)
         End If
         ' Cuts the title at the first occurrence of this marker. Without it the whole extract is
         ' kept.
@@ -188,16 +188,16 @@ Partial Public Class SerialMonitorSupportInternal
         k = CollapseRepeats(k).Trim
 
         'm ist das Panelmodell bei mnet bzw. Device bei spsv3
-        TryExtractBetween(g, StringTable.StringTable.GetString(225352), StringTable.StringTable.GetString(225364), m)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(225352), StringTable.StringTable.GetString(225364), m)
         If m.Equals("") Then
-            TryExtractBetween(g, StringTable.StringTable.GetString(225372), StringTable.StringTable.GetString(225384), m)
+            TryExtractBetween(reply, StringTable.StringTable.GetString(225372), StringTable.StringTable.GetString(225384), m)
         End If
         m = m.Replace(StringTable.StringTable.GetString(225390), "").Replace(StringTable.StringTable.GetString(225396), "").Trim
         m = SanitizeResponse(m)
         m = CollapseRepeats(m).Trim
 
         'r ist der Device2
-        TryExtractBetween(g, StringTable.StringTable.GetString(225402), StringTable.StringTable.GetString(225418), r)
+        TryExtractBetween(reply, StringTable.StringTable.GetString(225402), StringTable.StringTable.GetString(225418), r)
         r = SanitizeResponse(r)
         r = r.Replace(StringTable.StringTable.GetString(225424), "").Replace(StringTable.StringTable.GetString(225430), "").Trim
         r = CollapseRepeats(r).Trim
@@ -211,16 +211,16 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' Later checks overwrite earlier ones, so when several markers occur the last matching
         ' check wins. If none occur, q stays empty.
-        If g.IndexOf(StringTable.StringTable.GetString(225448)) >= 0 Then q = StringTable.StringTable.GetString(225456)
-        If g.IndexOf(StringTable.StringTable.GetString(225462)) >= 0 Then q = StringTable.StringTable.GetString(225470)
-        If g.IndexOf(StringTable.StringTable.GetString(225476)) >= 0 Then q = StringTable.StringTable.GetString(225492)
+        If reply.IndexOf(StringTable.StringTable.GetString(225448)) >= 0 Then q = StringTable.StringTable.GetString(225456)
+        If reply.IndexOf(StringTable.StringTable.GetString(225462)) >= 0 Then q = StringTable.StringTable.GetString(225470)
+        If reply.IndexOf(StringTable.StringTable.GetString(225476)) >= 0 Then q = StringTable.StringTable.GetString(225492)
 
         Dim str As String = ""
-        str += StringTable.StringTable.GetString(225498) + e.ToString + StringTable.StringTable.GetString(225516) + x + StringTable.StringTable.GetString(225522) + e.ToString + StringTable.StringTable.GetString(225542)
-        str += StringTable.StringTable.GetString(225548) + e.ToString + StringTable.StringTable.GetString(225560) + k + StringTable.StringTable.GetString(225566) + e.ToString + StringTable.StringTable.GetString(225580)
-        str += StringTable.StringTable.GetString(225586) + e.ToString + StringTable.StringTable.GetString(225600) + m + StringTable.StringTable.GetString(225606) + e.ToString + StringTable.StringTable.GetString(225622)
-        str += StringTable.StringTable.GetString(225628) + e.ToString + StringTable.StringTable.GetString(225644) + r + StringTable.StringTable.GetString(225650) + e.ToString + StringTable.StringTable.GetString(225668)
-        str += StringTable.StringTable.GetString(225674) + e.ToString + StringTable.StringTable.GetString(225688) + q + StringTable.StringTable.GetString(225694) + e.ToString + StringTable.StringTable.GetString(225710)
+        str += StringTable.StringTable.GetString(225498) + entryNo.ToString + StringTable.StringTable.GetString(225516) + x + StringTable.StringTable.GetString(225522) + entryNo.ToString + StringTable.StringTable.GetString(225542)
+        str += StringTable.StringTable.GetString(225548) + entryNo.ToString + StringTable.StringTable.GetString(225560) + k + StringTable.StringTable.GetString(225566) + entryNo.ToString + StringTable.StringTable.GetString(225580)
+        str += StringTable.StringTable.GetString(225586) + entryNo.ToString + StringTable.StringTable.GetString(225600) + m + StringTable.StringTable.GetString(225606) + entryNo.ToString + StringTable.StringTable.GetString(225622)
+        str += StringTable.StringTable.GetString(225628) + entryNo.ToString + StringTable.StringTable.GetString(225644) + r + StringTable.StringTable.GetString(225650) + entryNo.ToString + StringTable.StringTable.GetString(225668)
+        str += StringTable.StringTable.GetString(225674) + entryNo.ToString + StringTable.StringTable.GetString(225688) + q + StringTable.StringTable.GetString(225694) + entryNo.ToString + StringTable.StringTable.GetString(225710)
         str += StringTable.StringTable.GetString(225716)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(225788)
         Return str

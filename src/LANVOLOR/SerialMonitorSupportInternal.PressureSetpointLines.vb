@@ -1,8 +1,8 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function ParseRecordFull(ByVal e As Integer,
-                                    ByVal g As String) As String
+    Private Function ParseRecordFull(ByVal entryNo As Integer,
+                                    ByVal reply As String) As String
 
 
         Dim s = ""
@@ -19,28 +19,28 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim pos As Integer = 0
 
-        pos = g.IndexOf("#({(")
+        pos = reply.IndexOf("#({(")
 
 
         If pos < 0 Then
             Return "0:Struct_ind_1 Serialnummer == -1"
         End If
-        ' Each Substring cuts g to start at the marker just found, so every later IndexOf only
+        ' Each Substring cuts reply to start at the marker just found, so every later IndexOf only
         ' sees text after it. Reordering these searches changes what they match.
-        g = g.Substring(pos)
+        reply = reply.Substring(pos)
 
-        pos = g.IndexOf("76y3V!('}z{v{uz)")
+        pos = reply.IndexOf("76y3V!('}z{v{uz)")
         If pos < 0 Then
             Return "Err 6"
         End If
 
-        g = g.Substring(pos)
+        reply = reply.Substring(pos)
 
         ' The second label is tried only when the first yields an empty value.
-        TryExtractBetween(g, "b0_mm:", "b0_fehler:", erchalt)
+        TryExtractBetween(reply, "b0_mm:", "b0_fehler:", erchalt)
 
         If erchalt.Equals("") Then
-            TryExtractBetween(g, "b0_bar:", "b0_fehler:", erchalt)
+            TryExtractBetween(reply, "b0_bar:", "b0_fehler:", erchalt)
         End If
 
         erchalt = SanitizeResponse(erchalt)
@@ -57,47 +57,47 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' p_soll is set here from whether this marker occurs after the header, whatever was
         ' assigned to it above.
-        pos = g.IndexOf("<w{zz{(0)")
+        pos = reply.IndexOf("<w{zz{(0)")
         If pos >= 0 Then
             p_soll = ">!3({&"
         Else
             p_soll = "z!(0(z("
         End If
 
-        ' Both markers are optional. When one is absent, g is left as it is and the next search
+        ' Both markers are optional. When one is absent, reply is left as it is and the next search
         ' starts from the same place.
-        pos = g.IndexOf("{!}z|zw+")
+        pos = reply.IndexOf("{!}z|zw+")
         If pos >= 0 Then
-            g = g.Substring(pos)
+            reply = reply.Substring(pos)
         End If
 
-        pos = g.IndexOf("z|{03")
+        pos = reply.IndexOf("z|{03")
         If pos >= 0 Then
-            g = g.Substring(pos)
+            reply = reply.Substring(pos)
         End If
 
 
-        pos = g.IndexOf("(0(%")
+        pos = reply.IndexOf("(0(%")
         If pos < 0 Then
             Return "Err 1"
         End If
 
         ' The offset of 3 is shorter than the four-character marker, so its last character stays
-        ' at the front of g and therefore of x0 before cleanup.
-        g = g.Substring(pos + 3)
+        ' at the front of reply and therefore of x0 before cleanup.
+        reply = reply.Substring(pos + 3)
 
         ' The first end marker wins. The second is tried only when the first is absent, and pos
         ' then counts from whichever one was found.
-        pos = g.IndexOf("({}zz{+")
+        pos = reply.IndexOf("({}zz{+")
 
         If pos < 0 Then
-            pos = g.IndexOf("z{03")
+            pos = reply.IndexOf("z{03")
             If pos < 0 Then
                 Return "Err 2"
             End If
         End If
 
-        x0 = g.Substring(0, pos)
+        x0 = reply.Substring(0, pos)
 
         x0 = x0.Replace("()", "").Replace("*+", ")").Trim
         x0 = x0.Replace(")+", "")
@@ -105,13 +105,13 @@ Partial Public Class SerialMonitorSupportInternal
         x0 = SanitizeResponse(x0)
         x0 = CollapseRepeats(x0).Trim
 
-        g = g.Substring(pos)
+        reply = reply.Substring(pos)
 
 
-        TryExtractBetween(g, "b0_bar:", "b0_fehler:", erchalt_bar)
+        TryExtractBetween(reply, "b0_bar:", "b0_fehler:", erchalt_bar)
 
         If erchalt_bar.Equals("") Then
-            TryExtractBetween(g, "b0_mmws:", "b0_fehler:", erchalt_bar)
+            TryExtractBetween(reply, "b0_mmws:", "b0_fehler:", erchalt_bar)
         End If
         erchalt_bar = SanitizeResponse(erchalt_bar)
         erchalt_bar = TrimUnwantedEdges(erchalt_bar)
@@ -126,40 +126,40 @@ Partial Public Class SerialMonitorSupportInternal
 
         fehlerzeile = ""
 
-        ' Each field is framed as tag, e, tag, value, tag, e, tag, using consecutive tag
-        ' characters. For e = 7 and p_soll "v" this gives "071v273". e is written without padding,
-        ' so e = 12 adds one character on each side. The fields here are p_soll, erchalt_bar, x0
-        ' and erchalt, and "<" closes the line.
+        ' Each field is framed as tag, entryNo, tag, value, tag, entryNo, tag, using consecutive tag
+        ' characters. For entryNo = 7 and p_soll "v" this gives "071v273". entryNo is written
+        ' without padding, so entryNo = 12 adds one character on each side. The fields here are
+        ' p_soll, erchalt_bar, x0 and erchalt, and "<" closes the line.
         fehlerzeile = fehlerzeile & "0"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "1"
         fehlerzeile = fehlerzeile & p_soll
         fehlerzeile = fehlerzeile & "2"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "3"
 
         fehlerzeile = fehlerzeile & "4"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "5"
         fehlerzeile = fehlerzeile & erchalt_bar
         fehlerzeile = fehlerzeile & "6"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "7"
 
         fehlerzeile = fehlerzeile & "8"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "9"
         fehlerzeile = fehlerzeile & x0
         fehlerzeile = fehlerzeile & ":"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & ";"
 
         fehlerzeile = fehlerzeile & "="
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & ">"
         fehlerzeile = fehlerzeile & erchalt
         fehlerzeile = fehlerzeile & "?"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "@"
 
         fehlerzeile = fehlerzeile & "<"
@@ -172,8 +172,8 @@ Partial Public Class SerialMonitorSupportInternal
         Return fehlerzeile
     End Function
 
-    Private Function ParseRecordExtended(ByVal e As Integer,
-                            ByVal g As String) As String
+    Private Function ParseRecordExtended(ByVal entryNo As Integer,
+                            ByVal reply As String) As String
 
 
         Dim s = ""
@@ -193,10 +193,10 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim pos As Integer = 0
 
-        ClassifyMessage(g, erchalt, Typ)
+        ClassifyMessage(reply, erchalt, Typ)
 
 
-        TryExtractBetween(g, "12f0_0_60:", ")09-", p_soll)
+        TryExtractBetween(reply, "12f0_0_60:", ")09-", p_soll)
 
         p_soll = p_soll.Replace("{=(", "")
 
@@ -210,51 +210,51 @@ Partial Public Class SerialMonitorSupportInternal
             Typ = "z!(0(z("
         End If
 
-        pos = g.IndexOf("{z?w+&{w{zz+")
+        pos = reply.IndexOf("{z?w+&{w{zz+")
         If pos >= 0 Then
             erchalt = ">!3({&"
         End If
 
-        pos = g.IndexOf("?z{3+{")
+        pos = reply.IndexOf("?z{3+{")
         If pos >= 0 Then
             erchalt = "7z0{"
             Typ = "03({"
         End If
 
-        pos = g.IndexOf("{(|+{")
+        pos = reply.IndexOf("{(|+{")
         If pos >= 0 Then
             Typ = "03({"
         End If
 
 
-        pos = g.IndexOf("z{03+")
+        pos = reply.IndexOf("z{03+")
         If pos < 0 Then
             Return "Err 1"
         End If
 
-        g = g.Substring(pos)
+        reply = reply.Substring(pos)
 
 
-        TryExtractBetween(g, "(p_ist:", "(p_soll:", x0)
+        TryExtractBetween(reply, "(p_ist:", "(p_soll:", x0)
 
         x0 = SanitizeResponse(x0)
         x0 = TrimUnwantedEdges(x0)
         x0 = CollapseRepeats(x0).Trim
 
 
-        pos = g.IndexOf("z{03+")
+        pos = reply.IndexOf("z{03+")
         If pos < 0 Then
             Return "Err 2"
         End If
 
 
-        g = g.Substring(pos)
-        TryExtractBetween(g, ":zz+%:", "1>:ww+", p_ist)
+        reply = reply.Substring(pos)
+        TryExtractBetween(reply, ":zz+%:", "1>:ww+", p_ist)
         ' Both extractions start at the same label and differ only in their end marker.
-        TryExtractBetween(g, ":zz+%:", "1>:{{,", stufeII)
+        TryExtractBetween(reply, ":zz+%:", "1>:{{,", stufeII)
 
         Drehzahl = ""
-        TryExtractBetween(g, "n:+{", "tor:", Drehzahl)
+        TryExtractBetween(reply, "n:+{", "tor:", Drehzahl)
 
         p_ist = SanitizeResponse(p_ist)
         stufeII = SanitizeResponse(stufeII)
@@ -271,11 +271,11 @@ Partial Public Class SerialMonitorSupportInternal
         p_ist = CollapseRepeats(p_ist)
 
 
-        pos = g.IndexOf("1>:ww+")
+        pos = reply.IndexOf("1>:ww+")
         erchalt_bar = ""
 
         ' The end delimiter includes the leading space.
-        TryExtractBetween(g, "co?0:", " %", erchalt_bar)
+        TryExtractBetween(reply, "co?0:", " %", erchalt_bar)
 
         If Not erchalt_bar.Equals("") Then
             erchalt_bar = SanitizeResponse(erchalt_bar)
@@ -288,43 +288,43 @@ Partial Public Class SerialMonitorSupportInternal
         ' This uses the same framing as ParseRecordFull, with tags "0" to "C" and "D" as the
         ' closer. The fields are Typ, x0, p_ist, p_soll and erchalt.
         fehlerzeile = fehlerzeile & "0"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "1"
         fehlerzeile = fehlerzeile & Typ
         fehlerzeile = fehlerzeile & "2"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "3"
 
         fehlerzeile = fehlerzeile & "4"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "5"
         fehlerzeile = fehlerzeile & x0
         fehlerzeile = fehlerzeile & "6"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "7"
 
         fehlerzeile = fehlerzeile & "8"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "9"
         fehlerzeile = fehlerzeile & p_ist
         fehlerzeile = fehlerzeile & ":"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & ";"
 
         fehlerzeile = fehlerzeile & "<"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "="
         fehlerzeile = fehlerzeile & p_soll
         fehlerzeile = fehlerzeile & ">"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "?"
 
         fehlerzeile = fehlerzeile & "@"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "A"
         fehlerzeile = fehlerzeile & erchalt
         fehlerzeile = fehlerzeile & "B"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "C"
 
         fehlerzeile = fehlerzeile & "D"
@@ -337,8 +337,8 @@ Partial Public Class SerialMonitorSupportInternal
 
     End Function
 
-    Private Function ParseRecordBasic(ByVal e As Integer,
-                          ByVal g As String) As String
+    Private Function ParseRecordBasic(ByVal entryNo As Integer,
+                          ByVal reply As String) As String
 
         Dim s = ""
         Dim Serial_ACT As String = ""
@@ -355,7 +355,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' No marker is required here, so this method never returns an error code. Missing fields
         ' enter the line with whatever the extraction leaves in them.
-        TryExtractBetween(g, "p_ist:", "WNO:", p_ist)
+        TryExtractBetween(reply, "p_ist:", "WNO:", p_ist)
         p_ist = SanitizeResponse(p_ist)
         p_ist = p_ist.Replace("+,", "").Replace(",-", "").Trim
         p_ist = CollapseRepeats(p_ist).Trim
@@ -367,13 +367,13 @@ Partial Public Class SerialMonitorSupportInternal
             Typ = "03({"
         End If
 
-        TryExtractBetween(g, "(p_ist:", "(p_soll:", Serial_ACT)
+        TryExtractBetween(reply, "(p_ist:", "(p_soll:", Serial_ACT)
 
         Serial_ACT = SanitizeResponse(Serial_ACT)
         Serial_ACT = TrimUnwantedEdges(Serial_ACT)
         Serial_ACT = CollapseRepeats(Serial_ACT).Trim
 
-        TryExtractBetween(g, "P_soll:", "Drehzahl", p_soll)
+        TryExtractBetween(reply, "P_soll:", "Drehzahl", p_soll)
 
         p_soll = SanitizeResponse(p_soll)
         p_soll = CollapseRepeats(p_soll)
@@ -384,35 +384,35 @@ Partial Public Class SerialMonitorSupportInternal
         ' Tags run from "(" to "7", and "8" closes the line. The fields are Typ, Serial_ACT,
         ' p_soll and p_ist.
         fehlerzeile = fehlerzeile & "("
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & ")"
         fehlerzeile = fehlerzeile & Typ
         fehlerzeile = fehlerzeile & "*"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "+"
 
         fehlerzeile = fehlerzeile & ","
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "-"
         fehlerzeile = fehlerzeile & Serial_ACT
         fehlerzeile = fehlerzeile & "."
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "/"
 
         fehlerzeile = fehlerzeile & "0"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "1"
         fehlerzeile = fehlerzeile & p_soll
         fehlerzeile = fehlerzeile & "2"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "3"
 
         fehlerzeile = fehlerzeile & "4"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "5"
         fehlerzeile = fehlerzeile & p_ist
         fehlerzeile = fehlerzeile & "6"
-        fehlerzeile = fehlerzeile & e.ToString
+        fehlerzeile = fehlerzeile & entryNo.ToString
         fehlerzeile = fehlerzeile & "7"
 
         fehlerzeile = fehlerzeile & "8"

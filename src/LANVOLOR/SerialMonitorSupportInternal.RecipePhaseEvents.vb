@@ -1,10 +1,10 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
     ''' <summary>
-    ''' Builds the summary row of five dot divs for line g at row e. Returns an error marker string
-    ''' instead of HTML when g has no "ID=".
+    ''' Builds the summary row of five dot divs for line reply at row entryNo. Returns an error
+    ''' marker string instead of HTML when reply has no "ID=".
     ''' </summary>
-    Private Function BuildDeviceSummary(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDeviceSummary(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim lCHI As Integer ' working var
         Dim lEventDCSegNum As String        ' phase number in string
@@ -37,10 +37,10 @@ Partial Public Class SerialMonitorSupportInternal
         ' Code to deal with lack of 195 messages
         ' Assume 193 messages are sent only to events
         ' 193 wait for events to complete
-        If g.IndexOf("ID=193") >= 0 Then
+        If reply.IndexOf("ID=193") >= 0 Then
             lEventID = "193" ' Wait for phase to complete
         Else
-            If g.IndexOf("WaitEvent") >= 0 Then
+            If reply.IndexOf("WaitEvent") >= 0 Then
                 lEventID = "193"  ' Wait for phase to complete
             Else
                 lEventID = "195" ' start phase
@@ -48,13 +48,13 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
         ' assume status must be "wait" for 193
-        If g.IndexOf("ID=193") >= 0 Then
+        If reply.IndexOf("ID=193") >= 0 Then
             lEventType = "WaitEvent" ' Wait for phase to complete
         End If
 
         ' "StartEvent(" does not contain "Start(", so both are tested. This if/else always sets a
         ' status, so only the Cancel, RaS and Desc steps below can change it afterwards.
-        If (g.IndexOf("StartEvent(") >= 0 Or g.IndexOf("Start(") >= 0) Then
+        If (reply.IndexOf("StartEvent(") >= 0 Or reply.IndexOf("Start(") >= 0) Then
             lEventType = "Start"
         Else
             lEventType = "StartEvent" ' start phase
@@ -64,73 +64,73 @@ Partial Public Class SerialMonitorSupportInternal
         ' consider a stopped phase 193 Cancel Exe Seq=43 PV=3
         ' eg of stopped phase 5200 ICOS0H - Return 5208 ID=195 - Prev 4095 Cancel Exe Seq=43 PV=3
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lEventID = "5267"     'cancel
         End If
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lEventType = "Cancel"
         End If
 
         ' assume Return after stop
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lEventType = "RaS"
         End If
 
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lEventID = "195"    ' start event
         End If
 
-        If g.IndexOf("StartEvent(") >= 0 Then
+        If reply.IndexOf("StartEvent(") >= 0 Then
             lEventID = "195"  ' Force change to 195 to indicate a return from pause event
         End If
 
-        If g.IndexOf("Start(") >= 0 Then
+        If reply.IndexOf("Start(") >= 0 Then
             lEventID = "195"
         End If
 
         ' These checks run after the Start checks and the last match wins. A line with "Cancel
         ' Exe" ends with ID 193 and status Cancel even if it also holds "Start(", and "Return
         ' after stop" then sets the status to RaS.
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lEventID = "193"  ' Wait for phase to complete
         End If
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lEventType = "Cancel"
         End If
 
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lEventType = "RaS"
         End If
 
 
         ' The marker checks above scan the whole line. From here on only the text from the first
         ' "ID=" is parsed, so anything before it is ignored.
-        lCHI = g.IndexOf("ID=")
+        lCHI = reply.IndexOf("ID=")
 
         If lCHI < 0 Then
             Return "## No OSP ID in event message ##"
         End If
-        g = g.Substring(lCHI)
+        reply = reply.Substring(lCHI)
 
         ' Extract the event ID number
-        TryExtractBetween(g, "ID=", " - ", lEventCode)
+        TryExtractBetween(reply, "ID=", " - ", lEventCode)
         lEventCode = SanitizeResponse(lEventCode)
         lEventCode = lEventCode.Replace("ID=", "")
         lEventCode = CollapseRepeats(lEventCode).Trim()
         lEventCode = TrimResponsePrefix(lEventCode).Trim()
         ' Extract the event name
 
-        TryExtractBetween(g, "Event ", " ID=", lEventName)
+        TryExtractBetween(reply, "Event ", " ID=", lEventName)
         lEventName = SanitizeResponse(lEventName)
         lEventName = CollapseRepeats(lEventName)
         lEventName = TrimUnwantedEdges(lEventName)
         Dim lEventDscrptName1 As String = ""
         Dim lEventDscrptName3 As String = ""
-        TryExtractBetween(g, "Event ", " ID=", lEventDscrptName1)
-        TryExtractBetween(g, " ID=", " Desc", lEventDscrptName3)
-        TryExtractBetween(g, " ID=", " Cancel", lEventDscrptName)
+        TryExtractBetween(reply, "Event ", " ID=", lEventDscrptName1)
+        TryExtractBetween(reply, " ID=", " Desc", lEventDscrptName3)
+        TryExtractBetween(reply, " ID=", " Cancel", lEventDscrptName)
         lCHI = lEventDscrptName.IndexOf("Desc")
         If lCHI >= 0 Then lEventDscrptName = lEventDscrptName.Substring(lCHI)
         lEventDscrptName = SanitizeResponse(lEventDscrptName)
@@ -154,14 +154,14 @@ Partial Public Class SerialMonitorSupportInternal
 
         SerialMonitorOSPEvent = ""
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='SEvent_" + CStr(e) + "_" + lEventType + "'             >   <a href='#' data-toggle='tooltip' onclick='SerialMonitorOSPEventTextClick(" + CStr(e) + ")' ></a></div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='SEvent_" + CStr(entryNo) + "_" + lEventType + "'             >   <a href='#' data-toggle='tooltip' onclick='SerialMonitorOSPEventTextClick(" + CStr(entryNo) + ")' ></a></div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Event_" + CStr(e) + "_" + lEventName + "'   > " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Event_" + CStr(entryNo) + "_" + lEventName + "'   > " + CStr(entryNo) + "</div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ID_" + CStr(e) + "_" + lEventCode + "'      > " + CStr(e) + "</div>"
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Dscrpt_" + CStr(e) + "_" + lEventDscrptName + "'> " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ID_" + CStr(entryNo) + "_" + lEventCode + "'      > " + CStr(entryNo) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Dscrpt_" + CStr(entryNo) + "_" + lEventDscrptName + "'> " + CStr(entryNo) + "</div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ExecRec_" + CStr(e) + "_" + lEventID + "'> " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ExecRec_" + CStr(entryNo) + "_" + lEventID + "'> " + CStr(entryNo) + "</div>"
 
         SerialMonitorOSPEvent = SerialMonitorOSPEvent + "</div>"
 
@@ -173,10 +173,11 @@ Partial Public Class SerialMonitorSupportInternal
     End Function
 
     ''' <summary>
-    ''' Builds the detail row for line g at row e from the recipe number, names and description. A
-    ''' missing "ID=", space after it, or " - " returns an error marker string instead of HTML.
+    ''' Builds the detail row for line reply at row entryNo from the recipe number, names and
+    ''' description. A missing "ID=", space after it, or " - " returns an error marker string
+    ''' instead of HTML.
     ''' </summary>
-    Private Function BuildDeviceDetail(ByVal e As Integer, ByVal g As String) As String
+    Private Function BuildDeviceDetail(ByVal entryNo As Integer, ByVal reply As String) As String
 
         Dim lCHI As Integer ' working var
         Dim lOSPPhaseNum As String        ' phase number in string
@@ -208,10 +209,10 @@ Partial Public Class SerialMonitorSupportInternal
         ' Code to deal with lack of 195 messages
         ' Assume 193 messages are sent only to events
         ' 193 wait for events to complete
-        If g.IndexOf("ID=193") >= 0 Then
+        If reply.IndexOf("ID=193") >= 0 Then
             lOSPEventID = "193" ' Wait for phase to complete
         Else
-            If g.IndexOf("WaitEvent") >= 0 Then
+            If reply.IndexOf("WaitEvent") >= 0 Then
                 lOSPEventID = "193"  ' Wait for phase to complete
             Else
                 lOSPEventID = "195" ' start phase
@@ -219,13 +220,13 @@ Partial Public Class SerialMonitorSupportInternal
 
         End If
         ' assume status must be "wait" for 193
-        If g.IndexOf("ID=193") >= 0 Then
+        If reply.IndexOf("ID=193") >= 0 Then
             lOSPEventStatus = "WaitEvent" ' Wait for phase to complete
         End If
 
         ' "StartEvent(" does not contain "Start(", so both are tested. This if/else always sets a
         ' status, so only the Cancel and RaS steps below can change it afterwards.
-        If (g.IndexOf("StartEvent(") >= 0 Or g.IndexOf("Start(") >= 0) Then
+        If (reply.IndexOf("StartEvent(") >= 0 Or reply.IndexOf("Start(") >= 0) Then
             lOSPEventStatus = "Start"
         Else
             lOSPEventStatus = "StartEvent" ' start phase
@@ -235,80 +236,80 @@ Partial Public Class SerialMonitorSupportInternal
         ' consider a stopped phase 193 Cancel Exe Seq=43 PV=3
         ' eg of stopped phase 5200 ICOS0H - Return 5208 ID=195 - Prev 4095 Cancel Exe Seq=43 PV=3
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lOSPEventID = "5267"     'cancel
         End If
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lOSPEventStatus = "Cancel"
         End If
 
         ' assume Return after stop
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lOSPEventStatus = "RaS"
         End If
 
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lOSPEventID = "195"    ' start event
         End If
 
-        If g.IndexOf("StartEvent(") >= 0 Then
+        If reply.IndexOf("StartEvent(") >= 0 Then
             lOSPEventID = "195"  ' Force change to 195 to indicate a return from pause event
         End If
 
-        If g.IndexOf("Start(") >= 0 Then
+        If reply.IndexOf("Start(") >= 0 Then
             lOSPEventID = "195"
         End If
 
         ' Runs after the Start checks, so a line with "Cancel Exe" ends with ID 193 and status
         ' Cancel even if it also holds "Start(".
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lOSPEventID = "193"  ' Wait for phase to complete
         End If
 
-        If g.IndexOf("Cancel Exe") >= 0 Then
+        If reply.IndexOf("Cancel Exe") >= 0 Then
             lOSPEventStatus = "Cancel"
         End If
 
-        If g.IndexOf("Return after stop") >= 0 Then
+        If reply.IndexOf("Return after stop") >= 0 Then
             lOSPEventStatus = "RaS"
         End If
 
 
-        lCHI = g.IndexOf("ID=")
+        lCHI = reply.IndexOf("ID=")
 
         If lCHI < 0 Then
             Return "## No OSP ID in event message ##"
         End If
-        g = g.Substring(lCHI)
+        reply = reply.Substring(lCHI)
 
-        lCHI = g.IndexOf(" ")
+        lCHI = reply.IndexOf(" ")
         If lCHI < 0 Then
             Return "## Error No Space After Prev ##"
         End If
         ' Skipping past the first space drops the "ID=nnn" token, so the RecID and " - " searches
         ' below start after it.
-        g = g.Substring(lCHI + 1)
+        reply = reply.Substring(lCHI + 1)
 
         ' The recipe number lies between "RecID=" and "/", e.g. "RecID=4263/0" gives "4263".
-        TryExtractBetween(g, "RecID=", "/", lOSPEventName)   ' extract the Recipe number
+        TryExtractBetween(reply, "RecID=", "/", lOSPEventName)   ' extract the Recipe number
         lOSPEventName = SanitizeResponse(lOSPEventName)
         lOSPEventName = CollapseRepeats(lOSPEventName).Trim()
         lOSPEventName = TrimResponsePrefix(lOSPEventName).Trim()
 
 
-        lCHI = g.IndexOf(" - ")
+        lCHI = reply.IndexOf(" - ")
 
         If lCHI < 0 Then
             Return "## Error No -Recipe Name in Phase Msg ##"
         End If
-        ' Adding 1 skips only the space, so g keeps the leading "- " that the extraction below
+        ' Adding 1 skips only the space, so reply keeps the leading "- " that the extraction below
         ' uses as its start marker.
-        g = g.Substring(lCHI + 1)
+        reply = reply.Substring(lCHI + 1)
 
         ' Extract The Name of the recipe. It is combined with the description
         ' Seems to have a preceding space
-        TryExtractBetween("Test" + g, "- ", " Exe", lOSPPhaseShortDesc)  ' extract the record name
+        TryExtractBetween("Test" + reply, "- ", " Exe", lOSPPhaseShortDesc)  ' extract the record name
         lOSPPhaseShortDesc = SanitizeResponse(lOSPPhaseShortDesc)
         lOSPPhaseShortDesc = CollapseRepeats(lOSPPhaseShortDesc)
         lOSPPhaseShortDesc = TrimUnwantedEdges(lOSPPhaseShortDesc)
@@ -325,7 +326,7 @@ Partial Public Class SerialMonitorSupportInternal
                     lOSPPhaseShortDesc = ""
                 Else
 
-                    TryExtractBetween("Test" + g, "- ", " - ", lOSPPhaseShortDesc)
+                    TryExtractBetween("Test" + reply, "- ", " - ", lOSPPhaseShortDesc)
                     If lOSPPhaseShortDesc.IndexOf("Exe") >= 0 Then
                         lOSPPhaseShortDesc = lOSPPhaseShortDesc.Replace("Exe", "").Trim
 
@@ -350,19 +351,19 @@ Partial Public Class SerialMonitorSupportInternal
 
                     lOSPPhaseShortDesc = ""
 
-                    lCHI = g.IndexOf(" - ")
+                    lCHI = reply.IndexOf(" - ")
 
                     If lCHI < 0 Then
                         Return "## Error No -2nd Recipe Name in Phase Msg ##"
                     End If
                     ' A second " - " is required on this path. Without it the line yields an error
                     ' marker instead of a row.
-                    g = g.Substring(lCHI + 1)
+                    reply = reply.Substring(lCHI + 1)
 
 
                     ' Extract The Name of the recipe. It is combined with the description
                     ' Seems to have a preceding space
-                    TryExtractBetween("Text" + g, "- ", " Exe", lOSPPhaseShortDesc)  ' extract the record name
+                    TryExtractBetween("Text" + reply, "- ", " Exe", lOSPPhaseShortDesc)  ' extract the record name
                     lOSPPhaseShortDesc = SanitizeResponse(lOSPPhaseShortDesc)
                     lOSPPhaseShortDesc = CollapseRepeats(lOSPPhaseShortDesc)
                     lOSPPhaseShortDesc = TrimUnwantedEdges(lOSPPhaseShortDesc)
@@ -376,10 +377,10 @@ Partial Public Class SerialMonitorSupportInternal
         ' With "Desc=" the long description runs up to " Seq=". Otherwise it is taken between "
         ' Exe " and " Prev" and any " Seq=" tail is cut, e.g. "Fill Tank Seq=4" becomes "Fill
         ' Tank".
-        If g.IndexOf("Desc=") >= 0 Then
-            TryExtractBetween(g, "Desc=", " Seq=", lOSPPhaseLongDesc)  ' extract the record name
+        If reply.IndexOf("Desc=") >= 0 Then
+            TryExtractBetween(reply, "Desc=", " Seq=", lOSPPhaseLongDesc)  ' extract the record name
         Else
-            TryExtractBetween(g, " Exe ", " Prev", lOSPPhaseLongDesc)  ' extract the record name
+            TryExtractBetween(reply, " Exe ", " Prev", lOSPPhaseLongDesc)  ' extract the record name
             lCHI = lOSPPhaseLongDesc.IndexOf(" Seq=")
             If lCHI >= 0 Then lOSPPhaseLongDesc = lOSPPhaseLongDesc.Substring(0, lCHI)   ' remove the sequence number if it is on the string
         End If
@@ -403,10 +404,10 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         ' RecID is preferred. PV= is used only when nothing was found after " RecID=".
-        TryExtractBetween(g, " RecID=", " Exe ", lOSPPhaseDescOrigStr)
+        TryExtractBetween(reply, " RecID=", " Exe ", lOSPPhaseDescOrigStr)
 
         If lOSPPhaseDescOrigStr.Equals("") Then
-            TryExtractBetween(g, " PV=", " Exe ", lOSPPhaseDescOrigStr)
+            TryExtractBetween(reply, " PV=", " Exe ", lOSPPhaseDescOrigStr)
         End If
 
         lOSPPhaseDescOrigStr = SanitizeResponse(lOSPPhaseDescOrigStr)
@@ -417,17 +418,17 @@ Partial Public Class SerialMonitorSupportInternal
 
         SerialMonitorOSPEvent = ""
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent + "<div class='dot' id='SEvent_" + CStr(e) + "_" + lOSPEventStatus + "'             >   <a href='#' data-toggle='tooltip' onclick='SerialMonitorOSPEventTextClick(" + CStr(e) + ")' ></a></div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent + "<div class='dot' id='SEvent_" + CStr(entryNo) + "_" + lOSPEventStatus + "'             >   <a href='#' data-toggle='tooltip' onclick='SerialMonitorOSPEventTextClick(" + CStr(entryNo) + ")' ></a></div>"
 
         ' The element prefixes match BuildDeviceSummary but the contents differ: Event_ gets the
         ' short description, ID_ the recipe-based event name, Dscrpt_ the RecID or PV text.
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Event_" + CStr(e) + "_" + lOSPPhaseShortDesc + "'   > " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Event_" + CStr(entryNo) + "_" + lOSPPhaseShortDesc + "'   > " + CStr(entryNo) + "</div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ID_" + CStr(e) + "_" + lOSPEventName + "'      > " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ID_" + CStr(entryNo) + "_" + lOSPEventName + "'      > " + CStr(entryNo) + "</div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Dscrpt_" + CStr(e) + "_" + lOSPPhaseDescOrigStr + "'> " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='Dscrpt_" + CStr(entryNo) + "_" + lOSPPhaseDescOrigStr + "'> " + CStr(entryNo) + "</div>"
 
-        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ExecRec_" + CStr(e) + "_" + lOSPEventID + "'> " + CStr(e) + "</div>"
+        SerialMonitorOSPEvent = SerialMonitorOSPEvent & "<div class='dot' id='ExecRec_" + CStr(entryNo) + "_" + lOSPEventID + "'> " + CStr(entryNo) + "</div>"
 
         SerialMonitorOSPEvent = SerialMonitorOSPEvent + "</div>"
 

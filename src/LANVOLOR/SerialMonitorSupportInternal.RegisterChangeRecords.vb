@@ -1,7 +1,7 @@
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function ParseRegisterReport(e As Integer, g As String) As String
+    Private Function ParseRegisterReport(entryNo As Integer, reply As String) As String
         Dim temp As String
         Dim addr As String = ""
         Dim prev_val As String = ""
@@ -10,22 +10,22 @@ Partial Public Class SerialMonitorSupportInternal
         Dim count As String = ""
         Dim pointer As Integer = 0
 
-        Call TryExtractBetween(g, ",", "=", var)
+        Call TryExtractBetween(reply, ",", "=", var)
         var = SanitizeResponse(var).Trim
 
         ' Records whose text between the first comma and "=" is non-empty and contains neither
         ' "00000000" nor "XXXXXXXX" go to ParseTaggedRecord instead.
-        If var.Length > 0 And var.IndexOf("00000000") < 0 And var.IndexOf("XXXXXXXX") < 0 Then Return ParseTaggedRecord(e, g)
+        If var.Length > 0 And var.IndexOf("00000000") < 0 And var.IndexOf("XXXXXXXX") < 0 Then Return ParseTaggedRecord(entryNo, reply)
 
-        pointer = g.IndexOf(",")
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
         ' Keeps the leading comma so comma-prefixed markers can match the first field.
-        g = g.Substring(pointer)
+        reply = reply.Substring(pointer)
 
         'prev val
-        Call TryExtractBetween(g, ",Prev Val=", ",Status=", prev_val)
+        Call TryExtractBetween(reply, ",Prev Val=", ",Status=", prev_val)
         ' Falls back when "Prev status=" rather than "Status=" follows the previous value.
-        If prev_val.Equals("") Then Call TryExtractBetween(g, ",Prev Val=", ",Prev status=", prev_val)
+        If prev_val.Equals("") Then Call TryExtractBetween(reply, ",Prev Val=", ",Prev status=", prev_val)
         prev_val = SanitizeResponse(prev_val)
         prev_val = prev_val.Replace("x", "").Replace("X", "").Trim
         prev_val = CollapseRepeats(prev_val).Trim
@@ -36,39 +36,39 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         'status & connection
-        pointer = g.IndexOf(",Status=")
+        pointer = reply.IndexOf(",Status=")
         If pointer >= 0 Then
             status_valx = "NORM"
         Else
             status_valx = "ERROR"
         End If
-        pointer = g.IndexOf(",Connection=")
+        pointer = reply.IndexOf(",Connection=")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer)
+        reply = reply.Substring(pointer)
 
         'find addr
-        Call TryExtractBetween(g, ",Address=0x", ",", addr)
+        Call TryExtractBetween(reply, ",Address=0x", ",", addr)
         addr = SanitizeResponse(addr)
         addr = TrimUnwantedEdges(addr)
         addr = CollapseRepeats(addr).Trim
 
         'length
-        pointer = g.IndexOf(",")
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer + 1)
-        pointer = g.IndexOf(",")
+        reply = reply.Substring(pointer + 1)
+        pointer = reply.IndexOf(",")
         If pointer <= 0 Then Return "could not parse"
-        count = g.Substring(0, pointer)
+        count = reply.Substring(0, pointer)
         count = SanitizeResponse(count)
 
         'timestamp
-        pointer = g.IndexOf(",")
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer + 1)
+        reply = reply.Substring(pointer + 1)
 
-        pointer = g.IndexOf(",")
+        pointer = reply.IndexOf(",")
         If pointer <= 0 Then Return "could not parse"
-        var = g.Substring(0, pointer)
+        var = reply.Substring(0, pointer)
         ' A timestamp containing "?" or "*" is dropped and left empty.
         If var.IndexOf("?") >= 0 Or var.IndexOf("*") >= 0 Then var = ""
         ' Separators become ":" and spaces "_" so no comma or space splits the field, e.g.
@@ -82,17 +82,17 @@ Partial Public Class SerialMonitorSupportInternal
 
         temp = ""
 
-        ' Each field is framed as ",{e}_name_=value,{e}_name_end_"; for e=3 this gives
-        ' ",3_varP_=NORM,3_varP_end_". The trailing comma closes the last marker.
-        temp = temp & "," & e & "_varP_=" & status_valx & "," & e & "_varP_end_"
-        temp = temp & "," & e & "_desc_=Reg:" & addr & "," & e & "_desc_end_"
-        temp = temp & "," & e & "_addr_=" & count & "," & e & "_addr_end_"
-        temp = temp & "," & e & "_var_=" & prev_val & "," & e & "_var_end_"
+        ' Each field is framed as ",{entryNo}_name_=value,{entryNo}_name_end_"; for entryNo=3 this
+        ' gives ",3_varP_=NORM,3_varP_end_". The trailing comma closes the last marker.
+        temp = temp & "," & entryNo & "_varP_=" & status_valx & "," & entryNo & "_varP_end_"
+        temp = temp & "," & entryNo & "_desc_=Reg:" & addr & "," & entryNo & "_desc_end_"
+        temp = temp & "," & entryNo & "_addr_=" & count & "," & entryNo & "_addr_end_"
+        temp = temp & "," & entryNo & "_var_=" & prev_val & "," & entryNo & "_var_end_"
         temp = temp & ","
         ' LastResult is cleared only on success; every early failure return leaves it untouched.
         Monitoring.SessionState.LastResult = "" : Return temp
     End Function
-    Private Function ParseSimpleReport(e As Integer, g As String) As String
+    Private Function ParseSimpleReport(entryNo As Integer, reply As String) As String
         Dim temp As String
         Dim addr As String = ""
         Dim status_valx As String = ""
@@ -102,11 +102,11 @@ Partial Public Class SerialMonitorSupportInternal
         Dim pointer As Integer = 0
 
         'status
-        pointer = g.IndexOf("Connection=0x")
+        pointer = reply.IndexOf("Connection=0x")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer)
+        reply = reply.Substring(pointer)
 
-        Call TryExtractBetween(g, "Connection=0x", ",Address=0x", status_val)
+        Call TryExtractBetween(reply, "Connection=0x", ",Address=0x", status_val)
         status_val = SanitizeResponse(status_val)
         status_val = TrimUnwantedEdges(status_val)
         ' Removes every "x" or "X", not just the hex prefix.
@@ -122,25 +122,25 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         'find addr
-        pointer = g.IndexOf(",Address=0x")
+        pointer = reply.IndexOf(",Address=0x")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer)
-        pointer = g.IndexOf(",")
+        reply = reply.Substring(pointer)
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer + 1)
-        pointer = g.IndexOf(",")
+        reply = reply.Substring(pointer + 1)
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        g = g.Substring(pointer + 1)
-        pointer = g.IndexOf(",")
+        reply = reply.Substring(pointer + 1)
+        pointer = reply.IndexOf(",")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        addr = g.Substring(0, pointer)
+        addr = reply.Substring(0, pointer)
 
-        g = g.Substring(pointer + 1)
-        pointer = g.IndexOf(",Message Parameter 0=0x")
+        reply = reply.Substring(pointer + 1)
+        pointer = reply.IndexOf(",Message Parameter 0=0x")
         ' Falls back to the checksum marker when no parameter field follows.
-        If pointer < 0 Then pointer = g.IndexOf(",Message chksumcalc=0x")
+        If pointer < 0 Then pointer = reply.IndexOf(",Message chksumcalc=0x")
         If pointer < 0 Then Return "COULD NOT PARSE"
-        value = g.Substring(0, pointer)
+        value = reply.Substring(0, pointer)
 
         ' Strips the known exception annotations so only the value text remains.
         value = value.Replace("?(EXC_ILLEGAL_DATA_VALUE,REMOTEX,UNIT=FF)", "").Replace("Message Parameter 0=0x", "").Trim
@@ -154,10 +154,10 @@ Partial Public Class SerialMonitorSupportInternal
 
         temp = ""
 
-        temp = temp & "," & e & "_varP_=" & status_valx & "," & e & "_varP_end_"
-        temp = temp & "," & e & "_addr_=" & addr & "," & e & "_addr_end_"
-        temp = temp & "," & e & "_desc_=Value:" & value & "," & e & "_desc_end_"
-        temp = temp & "," & e & "_var_=" & status_val & "," & e & "_var_end_"
+        temp = temp & "," & entryNo & "_varP_=" & status_valx & "," & entryNo & "_varP_end_"
+        temp = temp & "," & entryNo & "_addr_=" & addr & "," & entryNo & "_addr_end_"
+        temp = temp & "," & entryNo & "_desc_=Value:" & value & "," & entryNo & "_desc_end_"
+        temp = temp & "," & entryNo & "_var_=" & status_val & "," & entryNo & "_var_end_"
         temp = temp & ","
         Monitoring.SessionState.LastResult = "" : Return temp
     End Function
