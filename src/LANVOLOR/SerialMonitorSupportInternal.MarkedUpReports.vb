@@ -80,32 +80,32 @@ Partial Public Class SerialMonitorSupportInternal
         hextextStr = ""
         ' Slot 0 carries the output built so far, so each String.Concat appends one block. With
         ' serial 12, each block reads prefix, "12", middle tag, value, closing tag, "12", end tag.
-        Dim macroDt(7) As String
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_BT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_BT2
-        macroDt(4) = hextextAst
-        macroDt(5) = CMA_BT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_BT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_AS1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_AS2
-        macroDt(4) = asciiBuf
-        macroDt(5) = CMA_AS3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_AS4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_HT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_HT2
-        macroDt(4) = hextext
-        macroDt(5) = CMA_HT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_HT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_AT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_AT2
-        macroDt(4) = hextextTmp
-        macroDt(5) = CMA_AT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_AT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_CT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_CT2
-        macroDt(4) = hextextAdr
-        macroDt(5) = CMA_CT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_CT4
-        hextextStr = String.Concat(macroDt)
+        Dim parts(7) As String
+        parts(0) = hextextStr
+        parts(1) = CMA_BT1 : parts(2) = CStr(serial) : parts(3) = CMA_BT2
+        parts(4) = hextextAst
+        parts(5) = CMA_BT3 : parts(6) = CStr(serial) : parts(7) = CMA_BT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_AS1 : parts(2) = CStr(serial) : parts(3) = CMA_AS2
+        parts(4) = asciiBuf
+        parts(5) = CMA_AS3 : parts(6) = CStr(serial) : parts(7) = CMA_AS4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_HT1 : parts(2) = CStr(serial) : parts(3) = CMA_HT2
+        parts(4) = hextext
+        parts(5) = CMA_HT3 : parts(6) = CStr(serial) : parts(7) = CMA_HT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_AT1 : parts(2) = CStr(serial) : parts(3) = CMA_AT2
+        parts(4) = hextextTmp
+        parts(5) = CMA_AT3 : parts(6) = CStr(serial) : parts(7) = CMA_AT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_CT1 : parts(2) = CStr(serial) : parts(3) = CMA_CT2
+        parts(4) = hextextAdr
+        parts(5) = CMA_CT3 : parts(6) = CStr(serial) : parts(7) = CMA_CT4
+        hextextStr = String.Concat(parts)
         ' CMA_BT5 is appended once, after all five blocks, to close the report.
         hextextStr = hextextStr & CMA_BT5
         Monitoring.SessionState.LastResult = macroStopper
@@ -174,32 +174,32 @@ Partial Public Class SerialMonitorSupportInternal
         hextext = hextext & vbCrLf & dispTextTmp
         hextext = CollapseRepeats(hextext)
         hextextStr = ""
-        Dim macroDt(7) As String
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_BT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_BT2
-        macroDt(4) = hextextAst
-        macroDt(5) = CMA_BT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_BT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_AS1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_AS2
-        macroDt(4) = asciiBuf
-        macroDt(5) = CMA_AS3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_AS4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_HT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_HT2
-        macroDt(4) = hextext
-        macroDt(5) = CMA_HT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_HT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_AT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_AT2
-        macroDt(4) = hextextTmp
-        macroDt(5) = CMA_AT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_AT4
-        hextextStr = String.Concat(macroDt)
-        macroDt(0) = hextextStr
-        macroDt(1) = CMA_CT1 : macroDt(2) = CStr(serial) : macroDt(3) = CMA_CT2
-        macroDt(4) = hextextAdr
-        macroDt(5) = CMA_CT3 : macroDt(6) = CStr(serial) : macroDt(7) = CMA_CT4
-        hextextStr = String.Concat(macroDt)
+        Dim parts(7) As String
+        parts(0) = hextextStr
+        parts(1) = CMA_BT1 : parts(2) = CStr(serial) : parts(3) = CMA_BT2
+        parts(4) = hextextAst
+        parts(5) = CMA_BT3 : parts(6) = CStr(serial) : parts(7) = CMA_BT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_AS1 : parts(2) = CStr(serial) : parts(3) = CMA_AS2
+        parts(4) = asciiBuf
+        parts(5) = CMA_AS3 : parts(6) = CStr(serial) : parts(7) = CMA_AS4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_HT1 : parts(2) = CStr(serial) : parts(3) = CMA_HT2
+        parts(4) = hextext
+        parts(5) = CMA_HT3 : parts(6) = CStr(serial) : parts(7) = CMA_HT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_AT1 : parts(2) = CStr(serial) : parts(3) = CMA_AT2
+        parts(4) = hextextTmp
+        parts(5) = CMA_AT3 : parts(6) = CStr(serial) : parts(7) = CMA_AT4
+        hextextStr = String.Concat(parts)
+        parts(0) = hextextStr
+        parts(1) = CMA_CT1 : parts(2) = CStr(serial) : parts(3) = CMA_CT2
+        parts(4) = hextextAdr
+        parts(5) = CMA_CT3 : parts(6) = CStr(serial) : parts(7) = CMA_CT4
+        hextextStr = String.Concat(parts)
         hextextStr = hextextStr & CMA_BT5
         ' Set only when a report is returned, never on the CMS_ERR path.
         Monitoring.SessionState.LastResult = macroStopper

@@ -20,7 +20,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim sRecord As String
         Dim shf As String
         Dim s As String
-        Dim s_toksplit As String()
+        Dim parts As String()
 
         shf = ""
         sipaddr = ""
@@ -215,56 +215,56 @@ Partial Public Class SerialMonitorSupportInternal
         ' Each block joins eight parts: the record so far, a label, the slot, a separator, the
         ' value, a closing part, the slot again, and a terminator. With g_devidx = 3, the text "3"
         ' appears twice in every field.
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(194416)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(194434)
-        s_toksplit(4) = ssListe
-        s_toksplit(5) = StringTable.StringTable.GetString(194440)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(194460)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(194466)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(194478)
-        s_toksplit(4) = shf
-        s_toksplit(5) = StringTable.StringTable.GetString(194484)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(194498)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(194504)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(194518)
-        s_toksplit(4) = sipaddr
-        s_toksplit(5) = StringTable.StringTable.GetString(194524)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(194540)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(194546)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(194562)
-        s_toksplit(4) = snm
-        s_toksplit(5) = StringTable.StringTable.GetString(194568)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(194586)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(194592)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(194606)
-        s_toksplit(4) = sSecurity
-        s_toksplit(5) = StringTable.StringTable.GetString(194612)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(194628)
-        sRecord = String.Concat(s_toksplit)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(194416)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(194434)
+        parts(4) = ssListe
+        parts(5) = StringTable.StringTable.GetString(194440)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(194460)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(194466)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(194478)
+        parts(4) = shf
+        parts(5) = StringTable.StringTable.GetString(194484)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(194498)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(194504)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(194518)
+        parts(4) = sipaddr
+        parts(5) = StringTable.StringTable.GetString(194524)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(194540)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(194546)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(194562)
+        parts(4) = snm
+        parts(5) = StringTable.StringTable.GetString(194568)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(194586)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(194592)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(194606)
+        parts(4) = sSecurity
+        parts(5) = StringTable.StringTable.GetString(194612)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(194628)
+        sRecord = String.Concat(parts)
         ' The closing text is added once, after all five fields.
         sRecord += StringTable.StringTable.GetString(194634)
 
@@ -291,7 +291,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim sRecord As String
         Dim sHostName As String
         Dim s As String
-        Dim s_toksplit As String()
+        Dim parts As String()
 
         sHostName = ""
         sipaddr = ""
@@ -372,46 +372,46 @@ Partial Public Class SerialMonitorSupportInternal
         End If
 
         sRecord = ""
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(195096)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(195114)
-        s_toksplit(4) = ssListe
-        s_toksplit(5) = StringTable.StringTable.GetString(195120)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(195140)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(195146)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(195158)
-        s_toksplit(4) = sHostName
-        s_toksplit(5) = StringTable.StringTable.GetString(195164)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(195178)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(195184)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(195198)
-        s_toksplit(4) = sipaddr
-        s_toksplit(5) = StringTable.StringTable.GetString(195204)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(195220)
-        sRecord = String.Concat(s_toksplit)
-        s_toksplit = New String(7) {}
-        s_toksplit(0) = sRecord
-        s_toksplit(1) = StringTable.StringTable.GetString(195226)
-        s_toksplit(2) = CStr(g_devidx)
-        s_toksplit(3) = StringTable.StringTable.GetString(195242)
-        s_toksplit(4) = snm
-        s_toksplit(5) = StringTable.StringTable.GetString(195248)
-        s_toksplit(6) = CStr(g_devidx)
-        s_toksplit(7) = StringTable.StringTable.GetString(195266)
-        sRecord = String.Concat(s_toksplit)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(195096)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(195114)
+        parts(4) = ssListe
+        parts(5) = StringTable.StringTable.GetString(195120)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(195140)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(195146)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(195158)
+        parts(4) = sHostName
+        parts(5) = StringTable.StringTable.GetString(195164)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(195178)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(195184)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(195198)
+        parts(4) = sipaddr
+        parts(5) = StringTable.StringTable.GetString(195204)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(195220)
+        sRecord = String.Concat(parts)
+        parts = New String(7) {}
+        parts(0) = sRecord
+        parts(1) = StringTable.StringTable.GetString(195226)
+        parts(2) = CStr(g_devidx)
+        parts(3) = StringTable.StringTable.GetString(195242)
+        parts(4) = snm
+        parts(5) = StringTable.StringTable.GetString(195248)
+        parts(6) = CStr(g_devidx)
+        parts(7) = StringTable.StringTable.GetString(195266)
+        sRecord = String.Concat(parts)
         sRecord += StringTable.StringTable.GetString(195272)
 
         ' This point is reached only when the address markers were all found.

@@ -15,7 +15,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim s_sms_phone As String = ""
         Dim s_timestamp As String = ""
         Dim sNewValue As String = ""
-        Dim as_sms_message() As String
+        Dim parts() As String
         Dim s_mdtm As String = ""
         sSmsFullMessage = ""
         sUser = ""
@@ -121,21 +121,21 @@ Partial Public Class SerialMonitorSupportInternal
         ' Fields are added in the order phone, body, full message, timestamp, line2. Each is
         ' wrapped by table strings with iDst on both sides, and the text built so far is the first
         ' element.
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(140758), iDst, StringTable.StringTable.GetString(140776), _
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(140758), iDst, StringTable.StringTable.GetString(140776), _
                                        s_caller_phone, StringTable.StringTable.GetString(140782), iDst, StringTable.StringTable.GetString(140802)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(140808), iDst, StringTable.StringTable.GetString(140820), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(140808), iDst, StringTable.StringTable.GetString(140820), _
                                        sMsg, StringTable.StringTable.GetString(140826), iDst, StringTable.StringTable.GetString(140840)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(140846), iDst, StringTable.StringTable.GetString(140860), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(140846), iDst, StringTable.StringTable.GetString(140860), _
                                        sSmsFullMessage, StringTable.StringTable.GetString(140866), iDst, StringTable.StringTable.GetString(140882)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(140888), iDst, StringTable.StringTable.GetString(140904), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(140888), iDst, StringTable.StringTable.GetString(140904), _
                                        s_timestamp, StringTable.StringTable.GetString(140910), iDst, StringTable.StringTable.GetString(140928)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(140934), iDst, StringTable.StringTable.GetString(140948), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(140934), iDst, StringTable.StringTable.GetString(140948), _
                                        s_line2, StringTable.StringTable.GetString(140954), iDst, StringTable.StringTable.GetString(140970)}
-        sNewValue = String.Concat(as_sms_message)
+        sNewValue = String.Concat(parts)
 
         sNewValue += vbCrLf
         ' Only the success path sets LastResult.
@@ -155,7 +155,7 @@ Partial Public Class SerialMonitorSupportInternal
         Dim s_caller_phone As String = ""
         Dim s_timestamp As String = ""
         Dim sNewValue As String = ""
-        Dim as_sms_message() As String
+        Dim parts() As String
         Dim s_source_phone, s_meat_of_msg As String
         Dim sSMS_Timestamp As String
         Dim s_postpart, s_prepart As String
@@ -263,24 +263,24 @@ Partial Public Class SerialMonitorSupportInternal
         sNewValue = ""
         ' There are six fields here; source phone is last. The record ends with a table string
         ' rather than vbCrLf.
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141480), iDst, StringTable.StringTable.GetString(141498), _
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141480), iDst, StringTable.StringTable.GetString(141498), _
                                        s_caller_phone, StringTable.StringTable.GetString(141504), iDst, StringTable.StringTable.GetString(141524)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141530), iDst, StringTable.StringTable.GetString(141542), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141530), iDst, StringTable.StringTable.GetString(141542), _
                                        s_meat_of_msg, StringTable.StringTable.GetString(141548), iDst, StringTable.StringTable.GetString(141562)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141568), iDst, StringTable.StringTable.GetString(141582), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141568), iDst, StringTable.StringTable.GetString(141582), _
                                        sTemp, StringTable.StringTable.GetString(141588), iDst, StringTable.StringTable.GetString(141604)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141610), iDst, StringTable.StringTable.GetString(141626), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141610), iDst, StringTable.StringTable.GetString(141626), _
                                        sSMS_Timestamp, StringTable.StringTable.GetString(141632), iDst, StringTable.StringTable.GetString(141650)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141656), iDst, StringTable.StringTable.GetString(141670), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141656), iDst, StringTable.StringTable.GetString(141670), _
                                        s_line2, StringTable.StringTable.GetString(141676), iDst, StringTable.StringTable.GetString(141692)}
-        sNewValue = String.Concat(as_sms_message)
-        as_sms_message = New String() {sNewValue, StringTable.StringTable.GetString(141698), iDst, StringTable.StringTable.GetString(141720), _
+        sNewValue = String.Concat(parts)
+        parts = New String() {sNewValue, StringTable.StringTable.GetString(141698), iDst, StringTable.StringTable.GetString(141720), _
                                        s_source_phone, StringTable.StringTable.GetString(141726), iDst, StringTable.StringTable.GetString(141750)}
-        sNewValue = String.Concat(as_sms_message)
+        sNewValue = String.Concat(parts)
         sNewValue += StringTable.StringTable.GetString(141756)
 
         Monitoring.SessionState.LastResult = "OK"
