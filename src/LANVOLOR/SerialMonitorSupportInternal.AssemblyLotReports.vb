@@ -7,7 +7,7 @@ Namespace LANVOLOR
         ''' that order. If any of them is missing, a fixed string is returned and
         ''' SessionState.LastResult is left unchanged.
         ''' </summary>
-        Private Function BuildDetailedReport2(ByVal iAssyNum As Integer, ByVal iMsg As String) As String
+        Private Function BuildDetailedAssemblyReport(ByVal iAssyNum As Integer, ByVal iMsg As String) As String
 
             Dim sLotResult As String = ""
             Dim sLotPortion As String = ""
@@ -110,8 +110,8 @@ Namespace LANVOLOR
         End Function
 
         ''' <summary>
-        ''' Builds the summary report. Unlike BuildDetailedReport2, it has no early return and
-        ''' always sets LastResult. Every marker is searched for across the whole message.
+        ''' Builds the summary report. Unlike BuildDetailedAssemblyReport, it has no early return
+        ''' and always sets LastResult. Every marker is searched for across the whole message.
         ''' </summary>
         Private Function BuildSummaryReport(ByVal iAssyNum As Integer, ByVal iMsg As String) As String
 

@@ -21,7 +21,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' matches, or the summing path cannot find its table. Only a full message updates
     ''' Monitoring.SessionState.LastResult.
     ''' </summary>
-    Private Function BuildStatusMessage3(ByVal BayNo As Integer, ByVal InputData As String) As String
+    Private Function BuildBayAnalyserMessage(ByVal BayNo As Integer, ByVal InputData As String) As String
 
         Dim NumPeaksStr As String = ""
 

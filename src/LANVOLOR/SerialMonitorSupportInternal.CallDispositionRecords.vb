@@ -145,7 +145,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Reads the alternate format. Unlike the primary one, it always sets the disposition to one of
     ''' two values.
     ''' </summary>
-    Private Function ParseAlternateReport2(ByVal userId As Integer, ByVal response As String) As String
+    Private Function ParseAlternateCallReport(ByVal userId As Integer, ByVal response As String) As String
 
         Dim v As Integer, uniqueid As String = "", ldatetime As String = ""
         Dim vtype As String = "", vnumber As String = "", vdisposition As String = ""

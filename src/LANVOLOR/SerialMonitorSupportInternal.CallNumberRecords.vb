@@ -7,7 +7,7 @@ Imports LEAD_CALLS2
 Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
-    Private Function FormatFirstRecord2(ByVal slno As Integer, ByVal recdat As String) As String
+    Private Function FormatFirstCallRecord(ByVal slno As Integer, ByVal recdat As String) As String
         Dim sresult As String = ""
         Dim srtype As String = ""
         Dim sscid As String = ""

@@ -10,7 +10,7 @@ Partial Public Class SerialMonitorSupportInternal
   ''' Builds the designator, type and description rows for one line. It returns a fixed message when
   ''' the block marker or both type marker pairs are missing.
   ''' </summary>
-  Private Function ParseStatusBlock2(ByVal iLine As Integer, ByVal sLine As String) As String
+  Private Function ParseComponentBlock(ByVal iLine As Integer, ByVal sLine As String) As String
 
     Dim sDesignator As String = ""
     Dim sType As String = ""

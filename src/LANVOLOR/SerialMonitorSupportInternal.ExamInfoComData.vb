@@ -4,7 +4,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds the five COMDATA records for one port. The text must contain "_EXAM_INFO" followed by
     ''' a tab; without it the caller gets "No MAC data" and LastResult is left as it was.
     ''' </summary>
-    Private Function BuildReport5(ByVal ComPort As Integer, ByVal cmdRef As String) As String
+    Private Function BuildExamInfoReport(ByVal ComPort As Integer, ByVal cmdRef As String) As String
         Dim EID As String = ""
         Dim Procedure_ As String = ""
         Dim Description As String = ""
@@ -217,7 +217,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' The TOCS variant writes only three records, with no EQUIP_TYPE or PROGRAM, and always ends
     ''' in SAVED_COM_DATA.
     ''' </summary>
-    Private Function BuildAlternateReport3(ByVal ComPort As Integer, ByVal cmdRef As String) As String
+    Private Function BuildTocsExamInfoReport(ByVal ComPort As Integer, ByVal cmdRef As String) As String
         Dim EID As String = ""
         Dim Procedure_ As String = ""
         Dim Description As String = ""

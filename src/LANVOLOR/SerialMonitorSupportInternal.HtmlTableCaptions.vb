@@ -6,7 +6,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Reads one table of the first kind. Any missing marker returns "". Each search runs on the
     ''' text left by the one before, so the markers must appear in this order.
     ''' </summary>
-    Private Function ParseFirstFormat2(tableNo As Integer, html As String) As String
+    Private Function ParseFirstTableFormat(tableNo As Integer, html As String) As String
         Dim pos As Integer
         Dim title, temp1, temp2, temp3, infoText As String
         Dim caption As String = ""

@@ -6,7 +6,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' primary value, address. Each block is wrapped in tags that carry the serial twice. Returns
     ''' CMS_ERR when none of the three primary marker pairs yields text.
     ''' </summary>
-    Private Function BuildPrimaryReport4(ByVal serial As Integer, ByVal dispText As String) As String
+    Private Function BuildMarkedUpReport(ByVal serial As Integer, ByVal dispText As String) As String
         Dim hextextHTM As String = ""
         Dim hextextOfs As String = ""
         Dim hextext As String = ""
@@ -113,11 +113,11 @@ Partial Public Class SerialMonitorSupportInternal
     End Function
 
     ''' <summary>
-    ''' Same block layout as BuildPrimaryReport4, with three differences. HEX_NTM overrides both the
+    ''' Same block layout as BuildMarkedUpReport, with three differences. HEX_NTM overrides both the
     ''' marker and the address. The ascii section has no fallback marker pair. The text block takes
     ''' the first non-empty of three sections instead of merging two.
     ''' </summary>
-    Private Function BuildSecondaryReport5(ByVal serial As Integer, ByVal dispText As String) As String
+    Private Function BuildAlternateMarkedUpReport(ByVal serial As Integer, ByVal dispText As String) As String
         Dim hextextHTM As String = ""
         Dim hextextOfs As String = ""
         Dim hextext As String = ""

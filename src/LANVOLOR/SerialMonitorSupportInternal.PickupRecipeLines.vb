@@ -89,7 +89,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Starts at the vacuum sensor marker, then narrows to the text after "Min wait time /hopper
     ''' queue" and its "##ST". Returns "0" if any of these is missing.
     ''' </summary>
-    Private Function BuildSecondaryReport3(ByVal recipe As Integer, ByVal source As String) As String
+    Private Function BuildSecondaryRecipeReport(ByVal recipe As Integer, ByVal source As String) As String
         Dim eXZ, eX0, eX1, eX2, eX3, eX4, eX5, eX6, eX7, eXCurrent As String
         eXZ = "" : eX2 = "" : eX4 = "" : eX3 = "" : eXCurrent = "" : eX6 = "" : eX7 = "" : eX0 = "" : eX5 = "" : Dim pos = 0
         pos = source.IndexOf("detect vacuum sensor is using.##ST##")

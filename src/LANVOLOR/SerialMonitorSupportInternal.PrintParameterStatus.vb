@@ -6,7 +6,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds the numbered report lines for one reply. The lines come in this order: KIDO,
     ''' CYCLECAL, C, M, P, N. An unusable reply returns a notice string instead.
     ''' </summary>
-    Private Function BuildStatusReport6(ByVal index As Integer, ByVal response As String) As String
+    Private Function BuildPrintStatusReport(ByVal index As Integer, ByVal response As String) As String
         '32B STATUSにPRINT(SP432NM)パラメータが含まれている
 
         Dim i As Integer = 0
@@ -236,7 +236,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds the report for the alternate reply form. The lines come in this order: UNIT, P, C, N,
     ''' M. Here ClassifyMessage fills M and UNIT, not P and KIDO.
     ''' </summary>
-    Private Function BuildAlternateReport2(ByVal index As Integer, ByVal response As String) As String
+    Private Function BuildAlternatePrintStatusReport(ByVal index As Integer, ByVal response As String) As String
         '32B STATUSにPRINT(N3436M)パラメータが含まれている
 
         Dim i As Integer = 0

@@ -4,7 +4,7 @@ Partial Public Class SerialMonitorSupportInternal
 
 #Region "Support del Terminale"
 
-    Private Function ExtractDeviceInfo(ByVal protocolIndex As Integer, ByVal source As String) As String
+    Private Function ExtractReceiptLine(ByVal protocolIndex As Integer, ByVal source As String) As String
         Dim pos As Integer, description, vatValue, descriptionHead, baseDescription, amountInfo, lineAmount, paramName, quantity, result As String
         Dim productCode As String = ""
         description = ""

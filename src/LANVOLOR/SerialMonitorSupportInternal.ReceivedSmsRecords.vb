@@ -6,7 +6,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' is missing, it returns an "ERROR n.  SMS: Smstext" string instead of a record, and
     ''' LastResult stays as it was.
     ''' </summary>
-    Private Function ParseSerialResponse2(ByVal iDst As Integer, ByVal sResp As String) As String '' RESP OCS 
+    Private Function ParseReceivedSms(ByVal iDst As Integer, ByVal sResp As String) As String '' RESP OCS 
         Dim bIsOk As Boolean = False
         Dim iNameStartIndex As Integer = 0
         Dim sSmsFullMessage, sUser, sMsg, sTemp As String

@@ -7,7 +7,7 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Turns one raw status response into the channel's MECH, STATE, FREQ, POWER and SWEEPSTATUS
     ''' blocks.
     ''' </summary>
-    Private Function BuildReport6(ByVal channel As Integer, ByVal data As String) As String
+    Private Function BuildSweepStatusReport(ByVal channel As Integer, ByVal data As String) As String
 
         Dim dataName As String = ""
         Dim dataVal As String = ""
@@ -109,8 +109,8 @@ Partial Public Class SerialMonitorSupportInternal
     End Function
 
     ''' <summary>
-    ''' Builds the same five-section report as BuildReport6, but only from the text after the first
-    ''' "ATTEN:". Returns a fixed table string when "ATTEN:" is absent.
+    ''' Builds the same five-section report as BuildSweepStatusReport, but only from the text after
+    ''' the first "ATTEN:". Returns a fixed table string when "ATTEN:" is absent.
     ''' </summary>
     Private Function BuildReportFromMarker(ByVal channel As Integer, ByVal data As String) As String
 
@@ -204,8 +204,8 @@ Partial Public Class SerialMonitorSupportInternal
             dataValMax = "SweepFailed"
         End If
 
-        ' Unlike BuildReport6, a match here sets the sweep-status field rather than the mechanical
-        ' one.
+        ' Unlike BuildSweepStatusReport, a match here sets the sweep-status field rather than the
+        ' mechanical one.
         If data.IndexOf(StringTable.HvPHXslaSw0(172326)) >= 0 Then
             dataValMin = StringTable.HvPHXslaSw0(172336)
         End If
@@ -217,7 +217,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         header = header & vbCrLf & "MECH" & vbCrLf & CStr(channel) & vbCrLf & ",," & vbCrLf & dataValMax & vbCrLf & "STATE" & vbCrLf & CStr(channel) & vbCrLf
         header = header & StringTable.HvPHXslaSw0(172408) & CStr(channel) & StringTable.HvPHXslaSw0(172420) & work & StringTable.HvPHXslaSw0(172426) & CStr(channel) & vbCrLf
-        ' This variant labels the frequency in MHz, while BuildReport6 labels it in GHz.
+        ' This variant labels the frequency in MHz, while BuildSweepStatusReport labels it in GHz.
         header = header & vbCrLf & "FREQ" & vbCrLf & CStr(channel) & vbCrLf & ",," & dataVal & vbCrLf & "MHz" & vbCrLf & CStr(channel) & vbCrLf
         header = header & vbCrLf & "POWER" & vbCrLf & CStr(channel) & vbCrLf & ",," & strVal & vbCrLf & "dBm_Port1" & vbCrLf & CStr(channel) & vbCrLf
         header = header & vbCrLf & "SWEEPSTATUS" & vbCrLf & CStr(channel) & vbCrLf & ",," & vbCrLf & dataValMin & vbCrLf & "STATE" & vbCrLf & CStr(channel) & vbCrLf

@@ -8,8 +8,8 @@ Partial Public Class SerialMonitorSupportInternal
     ''' Builds five labelled sections for one unit from its settings page. A page that carries the
     ''' not-set-up marker returns a fixed answer before any extraction.
     ''' </summary>
-    Private Function BuildSerialReport2(ByVal unitNo As Integer, ByVal page As String) As String
-        BuildSerialReport2 = ""
+    Private Function BuildUnitSettingsReport(ByVal unitNo As Integer, ByVal page As String) As String
+        BuildUnitSettingsReport = ""
         Dim pos As Integer = 0
         Dim sAns As String = ""
         Dim sAns2 As String = ""

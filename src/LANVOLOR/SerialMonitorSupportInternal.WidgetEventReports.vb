@@ -246,7 +246,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     End Function
 
-    Private Function ParseDetailReport3(ByVal intWhichWidget As Integer, ByVal sArea As String) As String
+    Private Function ParseDetailEventReport(ByVal intWhichWidget As Integer, ByVal sArea As String) As String
 
         Dim sEvent As String = ""
         Dim sDate As String = ""
