@@ -62,18 +62,18 @@ Partial Public Class SerialMonitorSupportInternal
         sscid = SanitizeResponse(sscid)
         sscid = TrimUnwantedEdges(sscid)
 
-        Dim yresult As String = ""
+        Dim sRecord As String = ""
         ' The record number is written into both the opening and the closing piece of every field,
         ' so each field of one record carries the same number. The number is inserted as given,
         ' including zero or a negative value. This layout has no type row.
-        yresult += StringTable.StringTable.GetString(181568) & slno & StringTable.StringTable.GetString(181586) & stime & StringTable.StringTable.GetString(181592) & slno & StringTable.StringTable.GetString(181612)
-        yresult += StringTable.StringTable.GetString(181618) & slno & StringTable.StringTable.GetString(181630) & sscid & StringTable.StringTable.GetString(181636) & slno & StringTable.StringTable.GetString(181650)
-        yresult += StringTable.StringTable.GetString(181656) & slno & StringTable.StringTable.GetString(181670) & scallno & StringTable.StringTable.GetString(181676) & slno & StringTable.StringTable.GetString(181692)
-        yresult += StringTable.StringTable.GetString(181698) & slno & StringTable.StringTable.GetString(181714) & sdate & StringTable.StringTable.GetString(181720) & slno & StringTable.StringTable.GetString(181738)
-        yresult += StringTable.StringTable.GetString(181744)
+        sRecord += StringTable.StringTable.GetString(181568) & slno & StringTable.StringTable.GetString(181586) & stime & StringTable.StringTable.GetString(181592) & slno & StringTable.StringTable.GetString(181612)
+        sRecord += StringTable.StringTable.GetString(181618) & slno & StringTable.StringTable.GetString(181630) & sscid & StringTable.StringTable.GetString(181636) & slno & StringTable.StringTable.GetString(181650)
+        sRecord += StringTable.StringTable.GetString(181656) & slno & StringTable.StringTable.GetString(181670) & scallno & StringTable.StringTable.GetString(181676) & slno & StringTable.StringTable.GetString(181692)
+        sRecord += StringTable.StringTable.GetString(181698) & slno & StringTable.StringTable.GetString(181714) & sdate & StringTable.StringTable.GetString(181720) & slno & StringTable.StringTable.GetString(181738)
+        sRecord += StringTable.StringTable.GetString(181744)
         ' LastResult is set only when a full record has been built.
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(181816)
-        Return yresult
+        Return sRecord
     End Function
     Private Function FormatSecondRecord(ByVal slno As Integer, ByVal recdat As String) As String
         Dim sresult As String = ""
@@ -142,18 +142,18 @@ Partial Public Class SerialMonitorSupportInternal
         scallno = scallno & StringTable.StringTable.GetString(182198) & sec_name
         scallno = CollapseRepeats(scallno).Trim()
 
-        Dim yresult As String = ""
+        Dim sRecord As String = ""
         ' This layout is the only one with both a time row and a type row. Both values come from
         ' ClassifyMessage, or from the override above when its marker is present.
-        yresult += StringTable.StringTable.GetString(182204) & slno & StringTable.StringTable.GetString(182222) & stime & StringTable.StringTable.GetString(182228) & slno & StringTable.StringTable.GetString(182248)
-        yresult += StringTable.StringTable.GetString(182254) & slno & StringTable.StringTable.GetString(182266) & sscid & StringTable.StringTable.GetString(182272) & slno & StringTable.StringTable.GetString(182286)
-        yresult += StringTable.StringTable.GetString(182292) & slno & StringTable.StringTable.GetString(182306) & scallno & StringTable.StringTable.GetString(182312) & slno & StringTable.StringTable.GetString(182328)
-        yresult += StringTable.StringTable.GetString(182334) & slno & StringTable.StringTable.GetString(182350) & sdate & StringTable.StringTable.GetString(182356) & slno & StringTable.StringTable.GetString(182374)
-        yresult += StringTable.StringTable.GetString(182380) & slno & StringTable.StringTable.GetString(182394) & srtype & StringTable.StringTable.GetString(182400) & slno & StringTable.StringTable.GetString(182416)
-        yresult += StringTable.StringTable.GetString(182422)
+        sRecord += StringTable.StringTable.GetString(182204) & slno & StringTable.StringTable.GetString(182222) & stime & StringTable.StringTable.GetString(182228) & slno & StringTable.StringTable.GetString(182248)
+        sRecord += StringTable.StringTable.GetString(182254) & slno & StringTable.StringTable.GetString(182266) & sscid & StringTable.StringTable.GetString(182272) & slno & StringTable.StringTable.GetString(182286)
+        sRecord += StringTable.StringTable.GetString(182292) & slno & StringTable.StringTable.GetString(182306) & scallno & StringTable.StringTable.GetString(182312) & slno & StringTable.StringTable.GetString(182328)
+        sRecord += StringTable.StringTable.GetString(182334) & slno & StringTable.StringTable.GetString(182350) & sdate & StringTable.StringTable.GetString(182356) & slno & StringTable.StringTable.GetString(182374)
+        sRecord += StringTable.StringTable.GetString(182380) & slno & StringTable.StringTable.GetString(182394) & srtype & StringTable.StringTable.GetString(182400) & slno & StringTable.StringTable.GetString(182416)
+        sRecord += StringTable.StringTable.GetString(182422)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(182494)
 
-        Return yresult
+        Return sRecord
     End Function
     Private Function FormatThirdRecord(ByVal slno As Integer, ByVal recdat As String) As String
         Dim sresult As String = ""
@@ -211,15 +211,15 @@ Partial Public Class SerialMonitorSupportInternal
         scallno = scallno + StringTable.StringTable.GetString(182770) + name
         scallno = CollapseRepeats(scallno).Trim()
 
-        Dim yresult As String = ""
-        yresult += StringTable.StringTable.GetString(182776) & slno & StringTable.StringTable.GetString(182788) & sscid & StringTable.StringTable.GetString(182794) & slno & StringTable.StringTable.GetString(182808)
-        yresult += StringTable.StringTable.GetString(182814) & slno & StringTable.StringTable.GetString(182828) & scallno & StringTable.StringTable.GetString(182834) & slno & StringTable.StringTable.GetString(182850)
-        yresult += StringTable.StringTable.GetString(182856) & slno & StringTable.StringTable.GetString(182872) & sdate & StringTable.StringTable.GetString(182878) & slno & StringTable.StringTable.GetString(182896)
-        yresult += StringTable.StringTable.GetString(182902) & slno & StringTable.StringTable.GetString(182916) & srtype & StringTable.StringTable.GetString(182922) & slno & StringTable.StringTable.GetString(182938)
-        yresult += StringTable.StringTable.GetString(182944)
+        Dim sRecord As String = ""
+        sRecord += StringTable.StringTable.GetString(182776) & slno & StringTable.StringTable.GetString(182788) & sscid & StringTable.StringTable.GetString(182794) & slno & StringTable.StringTable.GetString(182808)
+        sRecord += StringTable.StringTable.GetString(182814) & slno & StringTable.StringTable.GetString(182828) & scallno & StringTable.StringTable.GetString(182834) & slno & StringTable.StringTable.GetString(182850)
+        sRecord += StringTable.StringTable.GetString(182856) & slno & StringTable.StringTable.GetString(182872) & sdate & StringTable.StringTable.GetString(182878) & slno & StringTable.StringTable.GetString(182896)
+        sRecord += StringTable.StringTable.GetString(182902) & slno & StringTable.StringTable.GetString(182916) & srtype & StringTable.StringTable.GetString(182922) & slno & StringTable.StringTable.GetString(182938)
+        sRecord += StringTable.StringTable.GetString(182944)
 
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(183016)
-        Return yresult
+        Return sRecord
     End Function
     Private Function FormatFourthRecord(ByVal slno As Integer, ByVal recdat As String) As String
         Dim sresult As String = ""
@@ -260,14 +260,14 @@ Partial Public Class SerialMonitorSupportInternal
         scallno = CollapseRepeats(scallno).Trim()
         scallno = TrimResponsePrefix(scallno).Trim()
 
-        Dim yresult As String = ""
+        Dim sRecord As String = ""
         ' This layout and the third one have no time row. This layout has no type row either.
-        yresult += StringTable.StringTable.GetString(183232) & slno & StringTable.StringTable.GetString(183244) & sscid & StringTable.StringTable.GetString(183250) & slno & StringTable.StringTable.GetString(183264)
-        yresult += StringTable.StringTable.GetString(183270) & slno & StringTable.StringTable.GetString(183284) & scallno & StringTable.StringTable.GetString(183290) & slno & StringTable.StringTable.GetString(183306)
-        yresult += StringTable.StringTable.GetString(183312) & slno & StringTable.StringTable.GetString(183328) & sdate & StringTable.StringTable.GetString(183334) & slno & StringTable.StringTable.GetString(183352)
-        yresult += StringTable.StringTable.GetString(183358)
+        sRecord += StringTable.StringTable.GetString(183232) & slno & StringTable.StringTable.GetString(183244) & sscid & StringTable.StringTable.GetString(183250) & slno & StringTable.StringTable.GetString(183264)
+        sRecord += StringTable.StringTable.GetString(183270) & slno & StringTable.StringTable.GetString(183284) & scallno & StringTable.StringTable.GetString(183290) & slno & StringTable.StringTable.GetString(183306)
+        sRecord += StringTable.StringTable.GetString(183312) & slno & StringTable.StringTable.GetString(183328) & sdate & StringTable.StringTable.GetString(183334) & slno & StringTable.StringTable.GetString(183352)
+        sRecord += StringTable.StringTable.GetString(183358)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(183430)
-        Return yresult
+        Return sRecord
     End Function
 
 End Class

@@ -78,20 +78,20 @@ Partial Public Class SerialMonitorSupportInternal
 
         functionCode = TrimResponsePrefix(functionCode).Trim()
 
-        Dim value123 = ""
+        Dim valueCell = ""
 
         ' With no current counter, the value cell holds only the last counter, without the
         ' separators added in the other branch.
         If (currentHourCounter_.Equals("")) Then
-            value123 = lastHourCounter_
+            valueCell = lastHourCounter_
         Else
-            value123 = currentHourCounter_ + StringTable.StringTable.GetString(139146) + lastHourCounter_ + StringTable.StringTable.GetString(139152)
+            valueCell = currentHourCounter_ + StringTable.StringTable.GetString(139146) + lastHourCounter_ + StringTable.StringTable.GetString(139152)
         End If
 
-        value123 = value123.Replace(StringTable.StringTable.GetString(139158), "").Trim()
-        value123 = value123.Replace(StringTable.StringTable.GetString(139166), "").Replace(StringTable.StringTable.GetString(139172), "").Trim()
-        value123 = value123.Replace(StringTable.StringTable.GetString(139178), "")
-        value123 = SanitizeResponse(value123)
+        valueCell = valueCell.Replace(StringTable.StringTable.GetString(139158), "").Trim()
+        valueCell = valueCell.Replace(StringTable.StringTable.GetString(139166), "").Replace(StringTable.StringTable.GetString(139172), "").Trim()
+        valueCell = valueCell.Replace(StringTable.StringTable.GetString(139178), "")
+        valueCell = SanitizeResponse(valueCell)
 
         'get the telegram string
         TryExtractBetween(jammsg, "Telegramm:", "Sendetelegramm", telegramString)
@@ -119,7 +119,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         CellValue = CellValue & StringTable.StringTable.GetString(139414) & id & StringTable.StringTable.GetString(139428) & functionCode & StringTable.StringTable.GetString(139434) & id & StringTable.StringTable.GetString(139450)
 
-        CellValue = CellValue & StringTable.StringTable.GetString(139456) & id & StringTable.StringTable.GetString(139478) & value123 & StringTable.StringTable.GetString(139484) & id & StringTable.StringTable.GetString(139508)
+        CellValue = CellValue & StringTable.StringTable.GetString(139456) & id & StringTable.StringTable.GetString(139478) & valueCell & StringTable.StringTable.GetString(139484) & id & StringTable.StringTable.GetString(139508)
 
         CellValue = CellValue & StringTable.StringTable.GetString(139514) & id & StringTable.StringTable.GetString(139530) & channel & StringTable.StringTable.GetString(139536) & id & StringTable.StringTable.GetString(139554)
 

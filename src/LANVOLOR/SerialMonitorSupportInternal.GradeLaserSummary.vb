@@ -20,7 +20,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' s_data is cut down step by step below, so this keeps the full message for the fallbacks
         ' that search it again.
-        Dim ms_o As String = s_data
+        Dim originalMessage As String = s_data
 
         ClassifyMessage(s_data, mt_tp, mt_ts)
 
@@ -84,9 +84,9 @@ Partial Public Class SerialMonitorSupportInternal
         ' The section was not found after the narrowing, so search the full original message
         ' instead.
         If mt_cv.Equals("") Then
-            TryExtractBetween(ms_o, StringTable.HvPHXslaSw0(216446), StringTable.HvPHXslaSw0(216466), mt_cv)
+            TryExtractBetween(originalMessage, StringTable.HvPHXslaSw0(216446), StringTable.HvPHXslaSw0(216466), mt_cv)
             If mt_cv.Equals("") Then
-                TryExtractBetween(ms_o.Replace(StringTable.HvPHXslaSw0(216472), ""), StringTable.HvPHXslaSw0(216478), StringTable.HvPHXslaSw0(216486), mt_cv)
+                TryExtractBetween(originalMessage.Replace(StringTable.HvPHXslaSw0(216472), ""), StringTable.HvPHXslaSw0(216478), StringTable.HvPHXslaSw0(216486), mt_cv)
             End If
             mt_cv = SanitizeResponse(mt_cv)
             mt_cv = mt_cv.Replace(StringTable.HvPHXslaSw0(216492), "").Replace(StringTable.HvPHXslaSw0(216498), "").Trim()
@@ -102,7 +102,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' Both markers must be present at different positions. Otherwise the message is rebuilt
         ' from the original and given to the general parser.
         If st < 0 Or en < 0 Or st = en Then
-            s_data = ms_o
+            s_data = originalMessage
             st = s_data.IndexOf(StringTable.HvPHXslaSw0(216556))
             If st >= 0 Then
                 en = s_data.IndexOf(StringTable.HvPHXslaSw0(216574))
@@ -186,7 +186,7 @@ Partial Public Class SerialMonitorSupportInternal
 
                 ' An empty data section sends the whole original message to the general parser.
                 If mt_rd.Equals("") Then   '### May not be in file
-                    s_data = ms_o
+                    s_data = originalMessage
                     Return ParseSerialReply(packet_num, s_data)
                 Else
                     Dim res As String = ""

@@ -2,9 +2,9 @@ Namespace LANVOLOR
 Partial Public Class SerialMonitorSupportInternal
 
     Private Function BuildPlainRecord(ByVal n As Integer, ByVal sd_cont As String) As String
-        Dim strh4 As String = ""
+        Dim record As String = ""
         Dim past As String = ""
-        Dim xnam As String = ""
+        Dim name As String = ""
         Dim str11 As String = ""
         Dim tel2 As String = ""
         Dim sale As String = ""
@@ -14,11 +14,11 @@ Partial Public Class SerialMonitorSupportInternal
         Dim kk As Integer = 0
         ' An empty name gets a fixed fallback before cleaning, so the fallback goes through the
         ' same cleanup steps as a real value.
-        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(206334), StringTable.StringTable.GetString(206346), xnam)
-        If xnam.Equals("") Then xnam = StringTable.StringTable.GetString(206352)
-        xnam = SanitizeResponse(xnam)
-        xnam = xnam.Replace(StringTable.StringTable.GetString(206358), "").Replace(StringTable.StringTable.GetString(206364), "").Trim
-        xnam = CollapseRepeats(xnam).Trim
+        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(206334), StringTable.StringTable.GetString(206346), name)
+        If name.Equals("") Then name = StringTable.StringTable.GetString(206352)
+        name = SanitizeResponse(name)
+        name = name.Replace(StringTable.StringTable.GetString(206358), "").Replace(StringTable.StringTable.GetString(206364), "").Trim
+        name = CollapseRepeats(name).Trim
 
         TryExtractBetween(sd_cont, StringTable.StringTable.GetString(206370), StringTable.StringTable.GetString(206386), past)
 
@@ -48,23 +48,23 @@ Partial Public Class SerialMonitorSupportInternal
         str11 = CollapseRepeats(str11)
         str11 = TrimResponsePrefix(str11)
 
-        strh4 = ""
+        record = ""
 
-        strh4 += StringTable.StringTable.GetString(206500) & CStr(n) & StringTable.StringTable.GetString(206512) & past & StringTable.StringTable.GetString(206518) & CStr(n) & StringTable.StringTable.GetString(206532)
-        strh4 += StringTable.StringTable.GetString(206538) & CStr(n) & StringTable.StringTable.GetString(206552) & str11 & StringTable.StringTable.GetString(206558) & CStr(n) & StringTable.StringTable.GetString(206574)
-        strh4 += StringTable.StringTable.GetString(206580) & CStr(n) & StringTable.StringTable.GetString(206596) & xnam & StringTable.StringTable.GetString(206602) & CStr(n) & StringTable.StringTable.GetString(206620)
+        record += StringTable.StringTable.GetString(206500) & CStr(n) & StringTable.StringTable.GetString(206512) & past & StringTable.StringTable.GetString(206518) & CStr(n) & StringTable.StringTable.GetString(206532)
+        record += StringTable.StringTable.GetString(206538) & CStr(n) & StringTable.StringTable.GetString(206552) & str11 & StringTable.StringTable.GetString(206558) & CStr(n) & StringTable.StringTable.GetString(206574)
+        record += StringTable.StringTable.GetString(206580) & CStr(n) & StringTable.StringTable.GetString(206596) & name & StringTable.StringTable.GetString(206602) & CStr(n) & StringTable.StringTable.GetString(206620)
 
-        strh4 += StringTable.StringTable.GetString(206626)
+        record += StringTable.StringTable.GetString(206626)
         ' Always set on return, because this builder has no failure path.
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(206676)
 
-        Return strh4
+        Return record
     End Function
 
     Private Function ParseTaggedRecord(ByVal n As Integer, ByVal sd_cont As String) As String
-        Dim strh4 As String = ""
+        Dim record As String = ""
         Dim past As String = ""
-        Dim xnam As String = ""
+        Dim name As String = ""
         Dim str11 As String = ""
         Dim tel2 As String = ""
         Dim sale As String = ""
@@ -167,30 +167,30 @@ Partial Public Class SerialMonitorSupportInternal
         ' Unlike the earlier cuts, this one keeps the marker itself at the head of the remaining
         ' text.
         sd_cont = sd_cont.Substring(index)
-        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(207276), StringTable.StringTable.GetString(207290), xnam)
+        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(207276), StringTable.StringTable.GetString(207290), name)
 
-        xnam = SanitizeResponse(xnam)
-        xnam = TrimUnwantedEdges(xnam)
-        xnam = CollapseRepeats(xnam).Trim
+        name = SanitizeResponse(name)
+        name = TrimUnwantedEdges(name)
+        name = CollapseRepeats(name).Trim
 
-        strh4 = ""
+        record = ""
         ' Fields are written in a fixed order, each wrapped in an opening and closing tag that
         ' both carry n. The caller can then tell records apart when several blocks sit in one
         ' output.
-        strh4 += StringTable.StringTable.GetString(207296) & CStr(n) & StringTable.StringTable.GetString(207314) & strh2 & StringTable.StringTable.GetString(207320) & CStr(n) & StringTable.StringTable.GetString(207340)
-        strh4 += StringTable.StringTable.GetString(207346) & CStr(n) & StringTable.StringTable.GetString(207358) & xnam & StringTable.StringTable.GetString(207364) & CStr(n) & StringTable.StringTable.GetString(207378)
-        strh4 += StringTable.StringTable.GetString(207384) & CStr(n) & StringTable.StringTable.GetString(207398) & str11 & StringTable.StringTable.GetString(207404) & CStr(n) & StringTable.StringTable.GetString(207420)
-        strh4 += StringTable.StringTable.GetString(207426) & CStr(n) & StringTable.StringTable.GetString(207442) & past & StringTable.StringTable.GetString(207448) & CStr(n) & StringTable.StringTable.GetString(207466)
-        strh4 += StringTable.StringTable.GetString(207472)
+        record += StringTable.StringTable.GetString(207296) & CStr(n) & StringTable.StringTable.GetString(207314) & strh2 & StringTable.StringTable.GetString(207320) & CStr(n) & StringTable.StringTable.GetString(207340)
+        record += StringTable.StringTable.GetString(207346) & CStr(n) & StringTable.StringTable.GetString(207358) & name & StringTable.StringTable.GetString(207364) & CStr(n) & StringTable.StringTable.GetString(207378)
+        record += StringTable.StringTable.GetString(207384) & CStr(n) & StringTable.StringTable.GetString(207398) & str11 & StringTable.StringTable.GetString(207404) & CStr(n) & StringTable.StringTable.GetString(207420)
+        record += StringTable.StringTable.GetString(207426) & CStr(n) & StringTable.StringTable.GetString(207442) & past & StringTable.StringTable.GetString(207448) & CStr(n) & StringTable.StringTable.GetString(207466)
+        record += StringTable.StringTable.GetString(207472)
 
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(207520)
-        Return strh4
+        Return record
     End Function
 
     Private Function ParseSimpleRecord(ByVal n As Integer, ByVal sd_cont As String) As String
-        Dim strh4 As String = ""
+        Dim record As String = ""
         Dim past As String = ""
-        Dim xnam As String = ""
+        Dim name As String = ""
         Dim str11 As String = ""
         Dim tel2 As String = ""
         Dim sale As String = ""
@@ -204,10 +204,10 @@ Partial Public Class SerialMonitorSupportInternal
         End If
         ' The cut keeps the marker, so the extraction below can begin at it.
         sd_cont = sd_cont.Substring(index)
-        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(207584), StringTable.StringTable.GetString(207596), xnam)
-        xnam = SanitizeResponse(xnam)
-        xnam = CollapseRepeats(xnam).Trim
-        If xnam.Equals(StringTable.StringTable.GetString(207602)) Then
+        TryExtractBetween(sd_cont, StringTable.StringTable.GetString(207584), StringTable.StringTable.GetString(207596), name)
+        name = SanitizeResponse(name)
+        name = CollapseRepeats(name).Trim
+        If name.Equals(StringTable.StringTable.GetString(207602)) Then
             strh2 = StringTable.StringTable.GetString(207608)
 
         Else
@@ -241,14 +241,14 @@ Partial Public Class SerialMonitorSupportInternal
 
         past = SanitizeResponse(past)
         past = CollapseRepeats(past).Trim
-        strh4 = ""
-        strh4 += StringTable.StringTable.GetString(207732) & CStr(n) & StringTable.StringTable.GetString(207750) & strh2 & StringTable.StringTable.GetString(207756) & CStr(n) & StringTable.StringTable.GetString(207776)
-        strh4 += StringTable.StringTable.GetString(207782) & CStr(n) & StringTable.StringTable.GetString(207794) & past & StringTable.StringTable.GetString(207800) & CStr(n) & StringTable.StringTable.GetString(207814)
-        strh4 += StringTable.StringTable.GetString(207820) & CStr(n) & StringTable.StringTable.GetString(207834) & str11 & StringTable.StringTable.GetString(207840) & CStr(n) & StringTable.StringTable.GetString(207856)
-        strh4 += StringTable.StringTable.GetString(207862) & CStr(n) & StringTable.StringTable.GetString(207878) & xnam & StringTable.StringTable.GetString(207884) & CStr(n) & StringTable.StringTable.GetString(207902)
-        strh4 += StringTable.StringTable.GetString(207908)
+        record = ""
+        record += StringTable.StringTable.GetString(207732) & CStr(n) & StringTable.StringTable.GetString(207750) & strh2 & StringTable.StringTable.GetString(207756) & CStr(n) & StringTable.StringTable.GetString(207776)
+        record += StringTable.StringTable.GetString(207782) & CStr(n) & StringTable.StringTable.GetString(207794) & past & StringTable.StringTable.GetString(207800) & CStr(n) & StringTable.StringTable.GetString(207814)
+        record += StringTable.StringTable.GetString(207820) & CStr(n) & StringTable.StringTable.GetString(207834) & str11 & StringTable.StringTable.GetString(207840) & CStr(n) & StringTable.StringTable.GetString(207856)
+        record += StringTable.StringTable.GetString(207862) & CStr(n) & StringTable.StringTable.GetString(207878) & name & StringTable.StringTable.GetString(207884) & CStr(n) & StringTable.StringTable.GetString(207902)
+        record += StringTable.StringTable.GetString(207908)
         Monitoring.SessionState.LastResult = StringTable.StringTable.GetString(207956)
-        Return strh4
+        Return record
     End Function
 
 End Class

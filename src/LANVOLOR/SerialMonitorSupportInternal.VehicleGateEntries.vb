@@ -3,7 +3,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function ParseLeadingSection(ByVal iIndex As Integer, ByVal sData As String) As String
 
-        Dim sRes As String = ""
+        Dim sPlate As String = ""
         Dim sDirector As String = ""
         Dim sTimeEnter As String = ""
         Dim sTimeExit As String = ""
@@ -17,10 +17,10 @@ Partial Public Class SerialMonitorSupportInternal
         If iPos < 0 Then Return "QQQ"
         sData = sData.Substring(iPos)
 
-        TryExtractBetween(sData, "Enter_Plate : ", vbNewLine, sRes)
-        sRes = sRes.Replace(vbNewLine, "").Replace(vbCr, "").Trim
-        sRes = SanitizeResponse(sRes)
-        sRes = CollapseRepeats(sRes).Trim
+        TryExtractBetween(sData, "Enter_Plate : ", vbNewLine, sPlate)
+        sPlate = sPlate.Replace(vbNewLine, "").Replace(vbCr, "").Trim
+        sPlate = SanitizeResponse(sPlate)
+        sPlate = CollapseRepeats(sPlate).Trim
 
         TryExtractBetween(sData, "Exit_Plate : ", vbNewLine, sDirector)
         ' When nothing was read for Exit_Plate, the text after Enter_Time is used instead.
@@ -37,7 +37,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim strresult As String = ""
         ' Fields are plate, director and entry time, each wrapped in iIndex on both sides.
-        strresult = strresult & "" & iIndex & "" & sRes & "" & iIndex & ""
+        strresult = strresult & "" & iIndex & "" & sPlate & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sDirector & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sTimeEnter & "" & iIndex & ""
         strresult &= ""
@@ -49,7 +49,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function ParseAlternateSection(ByVal iIndex As Integer, ByVal sData As String) As String
 
-        Dim sRes As String = ""
+        Dim sPlate As String = ""
         Dim sDirector As String = ""
         Dim sTimeEnter As String = ""
         Dim sTimeExit As String = ""
@@ -82,11 +82,11 @@ Partial Public Class SerialMonitorSupportInternal
         sTimeEnter = sTimeEnter.Replace(vbNewLine, "").Replace(vbCr, "").Trim
         sTimeEnter = CollapseRepeats(sTimeEnter).Trim
 
-        TryExtractBetween(sData, "Entry_main plate : ", vbNewLine, sRes)
-        sRes = sRes.Replace(vbNewLine, "").Replace(vbCr, "").Trim
-        sRes = SanitizeResponse(sRes)
-        sRes = TrimUnwantedEdges(sRes)
-        sRes = CollapseRepeats(sRes).Trim
+        TryExtractBetween(sData, "Entry_main plate : ", vbNewLine, sPlate)
+        sPlate = sPlate.Replace(vbNewLine, "").Replace(vbCr, "").Trim
+        sPlate = SanitizeResponse(sPlate)
+        sPlate = TrimUnwantedEdges(sPlate)
+        sPlate = CollapseRepeats(sPlate).Trim
 
         ' Same label as the main plate but with no trailing space, so this starts from the main
         ' plate line again and is then cut down below.
@@ -135,7 +135,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' "3AB123".
         Dim strresult As String = ""
         strresult = strresult & "" & iIndex & "" & sOwner & "" & iIndex & ""
-        strresult = strresult & "" & iIndex & "" & sRes & "" & iIndex & ""
+        strresult = strresult & "" & iIndex & "" & sPlate & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sDirector & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sTimeEnter & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sTimeExit & "" & iIndex & ""
@@ -147,7 +147,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function ParseShortSection(ByVal iIndex As Integer, ByVal sData As String) As String
 
-        Dim sRes As String = ""
+        Dim sPlate As String = ""
         Dim sDirector As String = ""
         Dim sTimeEnter As String = ""
         Dim sTimeExit As String = ""
@@ -160,11 +160,11 @@ Partial Public Class SerialMonitorSupportInternal
         If iPos < 0 Then Return "QQQ"
         sData = sData.Substring(iPos)
 
-        TryExtractBetween(sData, "Plate_No_1 =", vbCr, sRes)
-        sRes = sRes.Replace(vbNewLine, "").Replace(vbCr, "").Trim
-        sRes = SanitizeResponse(sRes)
-        sRes = TrimUnwantedEdges(sRes)
-        sRes = CollapseRepeats(sRes).Trim
+        TryExtractBetween(sData, "Plate_No_1 =", vbCr, sPlate)
+        sPlate = sPlate.Replace(vbNewLine, "").Replace(vbCr, "").Trim
+        sPlate = SanitizeResponse(sPlate)
+        sPlate = TrimUnwantedEdges(sPlate)
+        sPlate = CollapseRepeats(sPlate).Trim
 
         TryExtractBetween(sData, "Plate_No_1 =", vbNewLine, sDirector)
         If sDirector.Equals("") Then TryExtractBetween(sData, "X_exit", vbNewLine, sDirector)
@@ -184,7 +184,7 @@ Partial Public Class SerialMonitorSupportInternal
 
 
         Dim strresult As String = ""
-        strresult = strresult & "" & iIndex & "" & sRes & "" & iIndex & ""
+        strresult = strresult & "" & iIndex & "" & sPlate & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sDirector & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sTimeEnter & "" & iIndex & ""
         strresult &= ""
@@ -195,7 +195,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function ParseExtendedSection(ByVal iIndex As Integer, ByVal sData As String) As String
 
-        Dim sRes As String = ""
+        Dim sPlate As String = ""
         Dim sDirector As String = ""
         Dim sTimeEnter As String = ""
         Dim sTimeExit As String = ""
@@ -210,11 +210,11 @@ Partial Public Class SerialMonitorSupportInternal
 
         ' This label has two trailing spaces and reads up to CR. The director read below uses no
         ' trailing space and reads up to vbNewLine.
-        TryExtractBetween(sData, "Plate_No_1 =  ", vbCr, sRes)
-        sRes = sRes.Replace(vbNewLine, "").Replace(vbCr, "").Trim
-        sRes = SanitizeResponse(sRes)
-        sRes = TrimUnwantedEdges(sRes)
-        sRes = CollapseRepeats(sRes).Trim
+        TryExtractBetween(sData, "Plate_No_1 =  ", vbCr, sPlate)
+        sPlate = sPlate.Replace(vbNewLine, "").Replace(vbCr, "").Trim
+        sPlate = SanitizeResponse(sPlate)
+        sPlate = TrimUnwantedEdges(sPlate)
+        sPlate = CollapseRepeats(sPlate).Trim
 
         TryExtractBetween(sData, "Plate_No_1 =", vbNewLine, sDirector)
         ' Fallbacks are tried in order: X_entry first, then X_exit, each only if the value is
@@ -236,7 +236,7 @@ Partial Public Class SerialMonitorSupportInternal
 
 
         Dim strresult As String = ""
-        strresult = strresult & "" & iIndex & "" & sRes & "" & iIndex & ""
+        strresult = strresult & "" & iIndex & "" & sPlate & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sDirector & "" & iIndex & ""
         strresult = strresult & "" & iIndex & "" & sTimeEnter & "" & iIndex & ""
         strresult &= ""
