@@ -18,7 +18,6 @@ Partial Public Class SerialMonitorSupportInternal
         ' Pumps pending window messages before the channel counts are read.
         Application.DoEvents()
         Dim LCount As Integer = 0
-        Dim localCounter As Integer
         ' A non-empty text buffer counts as one item, and each buffered chunk counts as one more.
         If Not _buffer.Equals("") Then LCount += 1
 
@@ -29,23 +28,20 @@ Partial Public Class SerialMonitorSupportInternal
             If _activeChannel = 1 Then
 
                 For Each item In _eltimaChannels
-                    localCounter = item.CheckDataCount
-                    LCount += localCounter
+                    LCount += item.CheckDataCount
                 Next
 
             ElseIf _activeChannel = 2 Then
 
                 For Each item In _channelsTwo
-                    localCounter = item.CheckDataCount
-                    LCount += localCounter
+                    LCount += item.CheckDataCount
                 Next
 
 
             ElseIf _activeChannel = 3 Then
 
                 For Each item In _channelsThree
-                    localCounter = item.CheckDataCount
-                    LCount += localCounter
+                    LCount += item.CheckDataCount
                 Next
 
 
@@ -164,8 +160,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     Private Function GetFileSafeTimestampAfterDays(ByVal days As Integer) As String
         ' Negative days move back from the local time.
-        Dim nowm As Date = DateAdd(DateInterval.Day, days, Now)
-        Return (FormatTimestamp(nowm)).Replace("-", "").Replace("/", "").Replace(" ", "")
+        Return FormatTimestamp(DateAdd(DateInterval.Day, days, Now)).Replace("-", "").Replace("/", "").Replace(" ", "")
 
 
     End Function
