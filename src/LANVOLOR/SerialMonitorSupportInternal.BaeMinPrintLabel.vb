@@ -90,9 +90,8 @@ Partial Public Class SerialMonitorSupportInternal
         ' Substring throws if GetTimestamp returns fewer than 16 characters.
         sDate = GetTimestamp().Substring(0, 16)
         sDayOfWeek = ""
-        Dim dtNow As DateTime = Now
         ' The weekday is read from Now separately from the GetTimestamp call.
-        Select Case dtNow.DayOfWeek
+        Select Case Now.DayOfWeek
             Case DayOfWeek.Sunday
                 sDayOfWeek = "일"
             Case DayOfWeek.Monday

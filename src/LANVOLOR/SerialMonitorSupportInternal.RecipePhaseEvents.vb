@@ -146,8 +146,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' A description that parses to a positive number sets the status to Desc. Otherwise the
         ' two other extracted values are summed in its place, e.g. "12" and "3" give "15".
         If ParseIntegerOrZero(lEventDscrptName) <= 0 Then
-            Dim lRec As Integer = ParseIntegerOrZero(lEventDscrptName1) + ParseIntegerOrZero(lEventDscrptName3)
-            lEventDscrptName = lRec.ToString
+            lEventDscrptName = (ParseIntegerOrZero(lEventDscrptName1) + ParseIntegerOrZero(lEventDscrptName3)).ToString
         Else
             lEventType = "Desc"
         End If
