@@ -7,7 +7,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Inherits System.Windows.Forms.Form
 
     '///묶음콜 관련////////////
-    Private Const DelayLevel21 As Integer = 21
+    Private Const FEATURE_DISABLE_NAVIGATION_SOUNDS As Integer = 21
     Private Const DefaultColumnWidth As Integer = 50
     Dim BundleCallIds() As Long
     Dim OrderNumbers() As Long
@@ -34,7 +34,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If BrowserInitialized = False Then
             BrowserInitialized = True
 
-            CoInternetSetFeatureEnabled(21, 2, True)
+            CoInternetSetFeatureEnabled(FEATURE_DISABLE_NAVIGATION_SOUNDS, 2, True)
 
             MapBrowser.ObjectForScripting = New ScriptInterface
             MapBrowser.Navigate("http://maps.example:8080/tmap25/tmap2.html?stx=" & MAPNormalizeCoordinates(CustomerToken.Trim) & "&sty=" & MAPNormalizeCoordinates(_storeCode.Trim) & "&width=" & (MapBrowser.Width - 10) & "&height=" & (MapBrowser.Height - 15))

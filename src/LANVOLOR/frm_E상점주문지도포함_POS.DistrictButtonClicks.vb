@@ -460,7 +460,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Else
                     BrowserInitialized = True
 
-                    CoInternetSetFeatureEnabled(DelayLevel21, 2, True)
+                    CoInternetSetFeatureEnabled(FEATURE_DISABLE_NAVIGATION_SOUNDS, 2, True)
                     MapBrowser().ObjectForScripting = New ScriptInterface
                     ' The map is sized 10 px narrower and 15 px shorter than the browser.
                     MapBrowser().Navigate("javascript: INITMAP_R2(" & MAPNormalizeCoordinates(CustomerToken) & "," & MAPNormalizeCoordinates(_storeCode) & "," & (MapBrowser().Width - 10) & "," & (MapBrowser().Height - 15) & ")")

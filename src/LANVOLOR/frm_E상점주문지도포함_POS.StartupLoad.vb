@@ -368,7 +368,7 @@ Partial Class frm_E상점주문지도포함_POS
 
         ' This is set once for the process, before any browser below is given its scripting
         ' object.
-        CoInternetSetFeatureEnabled(21, 2, True)
+        CoInternetSetFeatureEnabled(FEATURE_DISABLE_NAVIGATION_SOUNDS, 2, True)
 
         ' WebBrowser.ObjectForScripting requires a COM-visible object, otherwise the setter throws
         ' ArgumentException. Each browser gets its own ScriptInterface instance.
