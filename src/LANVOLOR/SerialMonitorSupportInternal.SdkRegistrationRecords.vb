@@ -84,9 +84,6 @@ Partial Public Class SerialMonitorSupportInternal
 
     End Function
 
-' Kept out of the build. A different method from BuildDetailedReport, which is in
-' SerialMonitorSupportInternal.ProductCommandReports.vb.
-#If False Then
     ''' <summary>
     ''' PCB
     ''' 2017/11/07
@@ -189,7 +186,6 @@ Partial Public Class SerialMonitorSupportInternal
         Return record
 
     End Function
-#End If
 
 
     ''' <summary>
