@@ -15,7 +15,7 @@ Public Class AddressFeeTests
         LANVOLOR.frm_E상점주문지도포함_POS.dbg_동이름비교BF_2020 = f.GetProductGrid()
         f.GetCustomerComboBox().Items.Clear()
         f.GetCustomerComboBox().Items.AddRange(names)
-        ' The loader's RowCount = n takes n area rows, so the grid adds no new-row (its designer lacks this; requested).
+        ' The loader's RowCount = n takes n area rows, so the grid adds no new-row (its designer lacks this).
         f.GetProductGrid().AllowUserToAddRows = False
         f.GetProductGrid().RowCount = names.Length
         For i = 0 To names.Length - 1

@@ -15,7 +15,7 @@ Public Class CallCustomerAddressTests
         SessionState.사용자코드 = "B01"
         Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
-        ' A fault of the start-up itself is the start-up's tests' to catch; these jobs need its end state.
+        ' A fault of the start-up itself is the start-up's tests' to catch; these tests need its end state.
         Try
             LoginSteps.Answered(Sub() f.Show())
         Catch ex As Exception

@@ -4,7 +4,7 @@ Imports System.Threading
 Imports LANVOLOR
 
 ''' <summary>
-''' Order capture (jobs C1-C4): the capture the screens share (SessionState.ConnectionManager),
+''' Order capture: the capture the screens share (SessionState.ConnectionManager),
 ''' started as the main screen starts it. The printer port is fed through the sniffer stand-in's
 ''' watched file (SNIFFER_DIR), Baemin reports through BAEMIN_REPORT_PATH, both folders of these
 ''' tests.

@@ -3,7 +3,7 @@ Imports DataAccess.Connections
 Imports Monitoring
 
 ''' <summary>
-''' D1-D3: the program's database connection (DBClass as SqlConnections holds it after the login's
+''' The program's database connection (DBClass as SqlConnections holds it after the login's
 ''' connection setup), its change log and its settings file and token parsing.
 ''' </summary>
 <Collection("program")>

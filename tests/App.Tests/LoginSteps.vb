@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports LANVOLOR
 
 ''' <summary>
-''' Logs in the way a user does, so a job test can start from the main order screen as the login
+''' Logs in the way a user does, so a test can start from the main order screen as the login
 ''' creates and shows it (its default instance), with SessionState filled by the login's own code.
 '''
 '''     Dim main = LoginSteps.LogIn("300", "3001", "3001pw")

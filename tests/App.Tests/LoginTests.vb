@@ -2,7 +2,7 @@ Imports LANVOLOR
 Imports Monitoring
 
 ''' <summary>
-''' Login (S2), the MDI menu by access level (S3) and the settings screen (S4), through the forms'
+''' Login, the MDI menu by access level and the settings screen, through the forms'
 ''' own code against the SQL Server stand-in, with the rules they rest on.
 ''' </summary>
 <Collection("program")>
