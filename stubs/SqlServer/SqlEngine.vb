@@ -962,7 +962,6 @@ Namespace SqlServerStandIn
             Try
                 If _depth > 32 Then Throw New TSqlException(217, "Maximum stored procedure nesting level exceeded (limit 32).")
                 If procName.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
-                    Dim all As New List(Of KeyValuePair(Of String, Object))
                     Dim stmt As Object = Nothing
                     If positional.Count > 0 Then stmt = positional(0)
                     If stmt Is Nothing AndAlso named.ContainsKey("@stmt") Then stmt = named("@stmt")

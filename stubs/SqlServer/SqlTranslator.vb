@@ -363,7 +363,6 @@ Namespace SqlServerStandIn
                 result.Add(t)
                 i += 1
                 If Not t.IsWord("SELECT") Then Continue While
-                Dim start = i
                 If i < outp.Count AndAlso outp(i).IsWord("DISTINCT", "ALL") Then
                     result.Add(outp(i))
                     i += 1
@@ -481,7 +480,6 @@ Namespace SqlServerStandIn
         End Function
 
         Private Function ParseTerm(items As List(Of Tok), ByRef i As Integer) As List(Of Tok)
-            Dim start = i
             Dim res = ParseUnary(items, i)
             If res Is Nothing Then Return Nothing
             While i < items.Count AndAlso (items(i).IsOp("*") OrElse items(i).IsOp("/") OrElse items(i).IsOp("%") OrElse items(i).IsOp("&") OrElse items(i).IsOp("|") OrElse items(i).IsOp("^"))

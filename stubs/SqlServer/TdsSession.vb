@@ -112,7 +112,6 @@ Namespace SqlServerStandIn
             Dim userName = Field(d, 40)
             Dim pwd = DecodePassword(d, 44)
             Dim appName = Field(d, 48)
-            Dim language = Field(d, 64)
             Dim database = Field(d, 68)
             If Verbose Then Console.WriteLine("login spid " & _spid & " user='" & userName & "' db='" & database & "' app='" & appName & "' tds=0x" & tdsVersion.ToString("X8"))
 
@@ -205,7 +204,6 @@ Namespace SqlServerStandIn
             Dim doneTok As Byte = If(inProc, CByte(&HFF), CByte(&HFD))
             Dim doneCount = items.Where(Function(x) TypeOf x Is ResultSetItem OrElse TypeOf x Is RowCountItem OrElse (TypeOf x Is MessageItem AndAlso CType(x, MessageItem).IsError)).Count()
             Dim written = 0
-            Dim pendingError = False
             For Each it In items
                 Dim isLast = Function() (written = doneCount) AndAlso Not inProc
                 If TypeOf it Is ResultSetItem Then
