@@ -189,8 +189,7 @@ Namespace SqlServerStandIn
         ''' <summary>Nests parentheses and CASE ... END into group tokens.</summary>
         Public Function Nest(flat As List(Of Tok)) As List(Of Tok)
             Dim pos = 0
-            Dim result = NestUntil(flat, pos, Nothing)
-            Return result
+            Return NestUntil(flat, pos, Nothing)
         End Function
 
         Private Function NestUntil(flat As List(Of Tok), ByRef pos As Integer, closer As String) As List(Of Tok)
