@@ -280,9 +280,9 @@ Namespace SqlServerStandIn
                 Case "month" : Return CLng((y.Year - x.Year) * 12 + y.Month - x.Month)
                 Case "day", "dayofyear", "weekday" : Return CLng((y.Date - x.Date).TotalDays)
                 Case "week" : Return CLng(Math.Floor((y.Date.AddDays(-CInt(y.DayOfWeek)) - x.Date.AddDays(-CInt(x.DayOfWeek))).TotalDays / 7))
-                Case "hour" : Return CLng((Trunc(y, TimeSpan.TicksPerHour) - Trunc(x, TimeSpan.TicksPerHour)) \ TimeSpan.TicksPerHour)
-                Case "minute" : Return CLng((Trunc(y, TimeSpan.TicksPerMinute) - Trunc(x, TimeSpan.TicksPerMinute)) \ TimeSpan.TicksPerMinute)
-                Case "second" : Return CLng((Trunc(y, TimeSpan.TicksPerSecond) - Trunc(x, TimeSpan.TicksPerSecond)) \ TimeSpan.TicksPerSecond)
+                Case "hour" : Return (Trunc(y, TimeSpan.TicksPerHour) - Trunc(x, TimeSpan.TicksPerHour)) \ TimeSpan.TicksPerHour
+                Case "minute" : Return (Trunc(y, TimeSpan.TicksPerMinute) - Trunc(x, TimeSpan.TicksPerMinute)) \ TimeSpan.TicksPerMinute
+                Case "second" : Return (Trunc(y, TimeSpan.TicksPerSecond) - Trunc(x, TimeSpan.TicksPerSecond)) \ TimeSpan.TicksPerSecond
                 Case Else : Return CLng((y - x).TotalMilliseconds)
             End Select
         End Function
