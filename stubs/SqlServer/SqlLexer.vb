@@ -42,7 +42,7 @@ Namespace SqlServerStandIn
             End Get
         End Property
 
-        ''' <summary>Upper-case name of a Word or Quoted token, else "".</summary>
+        ''' <summary>The name of a Word or Quoted token as written, else "".</summary>
         Public ReadOnly Property Name As String
             Get
                 If Kind = TokKind.Word OrElse Kind = TokKind.Quoted Then Return Text
