@@ -124,7 +124,7 @@ Namespace SqlServerStandIn
                     For Each it In probe.ExecuteBatch(b, Nothing)
                         Dim m = TryCast(it, MessageItem)
                         If m IsNot Nothing AndAlso m.IsError Then
-                            Console.Error.WriteLine("schema: " & m.Text & " in: " & b.Trim().Split(ChrW(10))(0))
+                            Console.Error.WriteLine("schema: " & m.Text & " in: " & b.Trim().Split(ControlChars.Lf)(0))
                             ok = False
                         End If
                     Next

@@ -75,7 +75,7 @@ Namespace SqlServerStandIn
             Dim n = sql.Length
             While i < n
                 Dim c = sql(i)
-                If Char.IsWhiteSpace(c) OrElse c = ChrW(0) Then
+                If Char.IsWhiteSpace(c) OrElse c = ControlChars.NullChar Then
                     i += 1
                 ElseIf c = "-"c AndAlso i + 1 < n AndAlso sql(i + 1) = "-"c Then
                     While i < n AndAlso sql(i) <> vbLf
