@@ -98,7 +98,7 @@ Public Class CallCustomerAddressTests
             f.MainTabs.SelectedIndex = 0
             f.SubTabs.SelectedIndex = 0
             f.PhoneInput.Text = "010-5000-6001"
-            LoginSteps.Answered(Sub() Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
+            LoginSteps.Answered(Sub() Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr)))
 
             Assert.Equal("010-5000-6001", SessionState.PhoneNumber)
             Assert.Equal("", f.PhoneInput.Text)

@@ -25,7 +25,7 @@ Public Class CallerLookupAndCaptureTests
                 f.MainTabs.SelectedIndex = 0
                 f.SubTabs.SelectedIndex = 0
                 f.PhoneInput.Text = "010-4000-5001"
-                Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                Raise(f.PhoneInput, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
 
                 Assert.Equal(1, f.DiscountGrid.RowCount)
                 Assert.Equal("라온상회", f.DiscountGrid.Rows(0).Cells("CUST_CO").Value)

@@ -102,7 +102,7 @@ Public Class CaptureChatPrefsTests
     <Fact>
     Public Sub WmCopyDataTextReachesTheCapture()
         UiThread.Run(Sub()
-            Dim bytes = Text.Encoding.Default.GetBytes("배달 010-9876-5432 서울시 중구 세종대로 110" & ChrW(0))
+            Dim bytes = Text.Encoding.Default.GetBytes("배달 010-9876-5432 서울시 중구 세종대로 110" & ControlChars.NullChar)
             Dim data = Marshal.AllocHGlobal(bytes.Length)
             Marshal.Copy(bytes, 0, data, bytes.Length)
             Dim cds = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(SerialMonitorSupport.COPYDATASTRUCT)))

@@ -65,7 +65,7 @@ Public Class OrderPageGridsKeypadTests
 
             Assert.Same(f.PhoneInput, ClickedAt(f, f.PhoneInput))
             f.PhoneInput.Text = "010-9999-0000"
-            LoginSteps.Answered(Sub() f.PhoneInput.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PhoneInput, {New KeyPressEventArgs(ChrW(13))}))
+            LoginSteps.Answered(Sub() f.PhoneInput.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PhoneInput, {New KeyPressEventArgs(ControlChars.Cr)}))
             ' The new-customer screen's colour (the saved customer's is grey).
             Assert.Equal(Color.FromArgb(252, 213, 181), f.BorderPanel.BackColor)
 
