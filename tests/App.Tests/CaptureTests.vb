@@ -17,7 +17,7 @@ Public Class CaptureTests
     Private Shared ReadOnly Capture As SerialMonitorSupport = Monitoring.SessionState.ConnectionManager
 
     <Fact>
-    Public Sub C1_BytesPrintedOnThePortComeBackFromGetDataXml()
+    Public Sub BytesPrintedOnThePortComeBackFromGetDataXml()
         OnCaptureThread(Sub()
             Assert.True(Start())
             Print(Receipt("배달 주문서" & vbLf & "서울시 중구 세종대로 110" & vbLf & "전화 010-1234-5678" & vbLf & "짜장면 2 / 탕수육 1" & vbLf & "요청: 문 앞에 두고 벨 눌러주세요"))
@@ -31,7 +31,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C2_EscPosReceiptBecomesTaggedPhonesAndLines()
+    Public Sub EscPosReceiptBecomesTaggedPhonesAndLines()
         OnCaptureThread(Sub()
             Start()
             Dim esc = ChrW(27), gs = ChrW(29)
@@ -46,7 +46,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C3_StatusCountAndClose()
+    Public Sub StatusCountAndClose()
         OnCaptureThread(Sub()
             Start()
             Assert.True(Capture.CheckStatusOnly())
@@ -62,7 +62,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub C4_BaeminLinkFollowsItsUseFlag()
+    Public Sub BaeminLinkFollowsItsUseFlag()
         OnCaptureThread(Sub()
             Capture.ConfigBaeMinConnectUseFlag(True)
             Assert.True(Capture.InitBaeminOnly())

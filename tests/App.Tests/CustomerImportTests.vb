@@ -15,8 +15,8 @@ Public Class CustomerImportTests
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
                 Dim f = screen.Form
-                SessionState.사용자코드 = "I24"
-                Dim csv = Path.Combine(Path.GetTempPath(), "i24-customers.csv")
+                SessionState.사용자코드 = "U24"
+                Dim csv = Path.Combine(Path.GetTempPath(), "import-customers.csv")
                 File.WriteAllText(csv, "전화,주소,메모" & vbCrLf & "010-2400-0001,서울 중구 세종대로 110,문 앞" & vbCrLf &
                                   "010-2400-0002,부산 해운대구 우동 1,", Text.Encoding.GetEncoding(949))
                 ' The import window is modal: while it is open, read the file, save and close it.

@@ -17,11 +17,11 @@ Public Class DataLayerTests
     <Fact>
     Public Sub RowsWrittenThroughDBClassAreReadBack()
         Dim db = Database()
-        Assert.Equal(2L, db.ExecuteSQL("insert into BMSVersion (iValue, iName) values ('7', 'td-d1'), ('8', 'td-d1')"))
-        Assert.Equal("15", db.GetOneValue("select sum(cast(iValue as int)) from BMSVersion where iName = 'td-d1'"))
+        Assert.Equal(2L, db.ExecuteSQL("insert into BMSVersion (iValue, iName) values ('7', 'data-layer-1'), ('8', 'data-layer-1')"))
+        Assert.Equal("15", db.GetOneValue("select sum(cast(iValue as int)) from BMSVersion where iName = 'data-layer-1'"))
 
         Dim con As New SqlClient.SqlConnection, reader As SqlClient.SqlDataReader = Nothing, seen As New List(Of String)
-        Assert.True(db.GetReader(con, "select iValue from BMSVersion where iName = 'td-d1' order by iValue", reader))
+        Assert.True(db.GetReader(con, "select iValue from BMSVersion where iName = 'data-layer-1' order by iValue", reader))
         While reader.Read()
             seen.Add(reader("iValue"))
         End While
@@ -30,7 +30,7 @@ Public Class DataLayerTests
         Assert.Equal(System.Data.ConnectionState.Closed, con.State)
 
         Dim adapter As SqlClient.SqlDataAdapter = Nothing, table As DataTable = Nothing
-        Assert.True(db.GetDatatable("select iValue from BMSVersion where iName = 'td-d1'", adapter, table))
+        Assert.True(db.GetDatatable("select iValue from BMSVersion where iName = 'data-layer-1'", adapter, table))
         Assert.Equal(2, table.Rows.Count)
         Assert.InRange(CDate(db.GetSqlDateTime()), Now.AddMinutes(-2), Now.AddMinutes(2))
     End Sub
@@ -67,8 +67,8 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub ChangeLogEntryLandsInItsTable()
-        SettingsLoader.WriteLogEntry("td-d2", "key 1", "Campo", "first\nit's")
-        Assert.Equal("first" & vbLf & "it's", Database().GetOneValue("select Valore from CLOG_UT where Tabella = 'td-d2' and Chiave = 'key 1' and Campo = 'Campo'"))
+        SettingsLoader.WriteLogEntry("data-layer-2", "key 1", "Campo", "first\nit's")
+        Assert.Equal("first" & vbLf & "it's", Database().GetOneValue("select Valore from CLOG_UT where Tabella = 'data-layer-2' and Chiave = 'key 1' and Campo = 'Campo'"))
     End Sub
 
     ' Empties the 21 slots through the program's own write/read pair (an empty file read back gives "").

@@ -86,8 +86,8 @@ Public Class OrderPageGridsKeypadTests
         UiThread.Run(Sub()
             Using screen As New OrderScreen()
                 Dim f = screen.Form
-                SessionState.사용자코드 = "I11"
-                LoginSteps.Execute("INSERT INTO tCustomerComm (CM_Title, CM_사용자코드, CM_전화번호, CM_MainTitle) VALUES (@p0, 'I11', '010-1100-0001', '고객A')", SessionState.Title)
+                SessionState.사용자코드 = "U11"
+                LoginSteps.Execute("INSERT INTO tCustomerComm (CM_Title, CM_사용자코드, CM_전화번호, CM_MainTitle) VALUES (@p0, 'U11', '010-1100-0001', '고객A')", SessionState.Title)
                 LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1100-0002', '0', '0', @p1, @p2, '1')",
                                    Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
                 Dim click = Sub(c As Control) LoginSteps.Answered(Sub() c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty}))

@@ -128,8 +128,8 @@ Public Class OrderSlipPrintTests
         UiThread.Run(Sub()
             Using d As New Dialogs
                 Dim f = Screen()
-                SessionState.Title = "jobsC-지사"
-                SessionState.ContractType = "jobsC-상점"
+                SessionState.Title = "test-지사"
+                SessionState.ContractType = "test-상점"
                 SessionState.IsVoucherEnabled = True
                 Bootstrap.Initializer.SecondCount = 1
                 Sql("insert into 상점정보 (지사, 상호, 결제방식_선불후불) values (@p0, @p1, '후불')", SessionState.Title, SessionState.ContractType)
@@ -274,7 +274,7 @@ Public Class OrderSlipPrintTests
         UiThread.Run(Sub()
             Using d As New Dialogs
                 Dim f = Screen()
-                f.GetProductComboBox2().Text = "/dev/jobsC-no-port"
+                f.GetProductComboBox2().Text = "/dev/test-no-port"
                 f.GetPaymentComboBox().Text = "9600"
                 Raise(f.PrintButton, "OnClick", EventArgs.Empty)
                 Assert.Single(d.Messages)
@@ -291,7 +291,7 @@ Public Class OrderSlipPrintTests
         UiThread.Run(Sub()
             Using d As New Dialogs
                 Dim f = Screen()
-                SessionState.Title = "jobsC-프린트"
+                SessionState.Title = "test-프린트"
                 SessionState.strCallType = "영수증"
                 Sql("insert into Table_main (P_Data, p_subumu, p_main, p_name) values ('', @p0, 'something', @p1)", SessionState.Title, SessionState.strCallType)
                 f.나머지_세팅_자료읽어오기()
