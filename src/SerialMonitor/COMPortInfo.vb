@@ -175,7 +175,7 @@ Public Class COMPortInfo
         Public Shared Function CreateScope(ByVal machineName As String, ByVal options As ConnectionOptions, ByVal namespacePath As String) As ManagementScope
             Dim connectScope As ManagementScope = New ManagementScope()
             ' Builds a path such as \\MACHINE\root\CIMV2.
-            connectScope.Path = New ManagementPath(Convert.ToString(Convert.ToString("\\") & machineName) & namespacePath)
+            connectScope.Path = New ManagementPath("\\" & machineName & namespacePath)
             connectScope.Options = options
             ' A failed connection throws here and propagates out of GetCOMPortsInfo.
             connectScope.Connect()
