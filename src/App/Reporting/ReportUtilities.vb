@@ -251,7 +251,7 @@ Module ReportUtilities
         Monitoring.SessionState.queryText &= GetString(678124) & Replace(Monitoring.SessionState.Title, "'", "''") & GetString(678130)
         Monitoring.SessionState.queryText &= GetString(678138) & Replace(message, "'", "''") & GetString(678144)
         Monitoring.SessionState.queryText &= GetString(678152) & errorCode & GetString(678158)
-        Monitoring.SessionState.queryText &= GetString(678166) & CStr(Monitoring.SessionState.SessionId) & GetString(678172)
+        Monitoring.SessionState.queryText &= GetString(678166) & Monitoring.SessionState.SessionId & GetString(678172)
         Monitoring.SessionState.queryText &= GetString(678180)
 
         DataAccess.Connections.SqlConnections.Database.ExecuteSQL(Monitoring.SessionState.queryText)
