@@ -148,8 +148,8 @@ Partial Module AddressFormatter
             DataAccess.SettingsLoader.ParseLookupResult(first, second, address, 0)
         End If
         If Not (first = "") And Not (second = "") Then
-            FirstPart = CStr(ApplicationExit.ValueConverter.Normalize(first))
-            ExtraInfo = CStr(ApplicationExit.ValueConverter.Normalize(second))
+            FirstPart = ApplicationExit.ValueConverter.Normalize(first)
+            ExtraInfo = ApplicationExit.ValueConverter.Normalize(second)
             If FirstPart.Substring(0, 3) <> StringTable.StringTable.GetText(704200) Then
                 swap = ExtraInfo
                 ExtraInfo = FirstPart
