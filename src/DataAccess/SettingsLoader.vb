@@ -39,17 +39,17 @@ Partial Module SettingsLoader
                     ' still running. At 03:00 on 05/10 with 05/10 as both dates, it runs from
                     ' 05/09 06:00 to 05/10 06:00.
                     funcResults = CStr(DateAdd("d", -1, StartDate)) + " 06:00:00.000"
-                    funcResults2 = CStr(StartDate) + " 06:00:00.000"
+                    funcResults2 = StartDate + " 06:00:00.000"
                 Else
-                    funcResults = CStr(StartDate) + " 06:00:00.000"
+                    funcResults = StartDate + " 06:00:00.000"
                     funcResults2 = CStr(DateAdd("d", +1, EndDate)) + " 06:00:00.000"
                 End If
             Else
-                funcResults = CStr(StartDate) + " 06:00:00.000"
+                funcResults = StartDate + " 06:00:00.000"
                 funcResults2 = CStr(DateAdd("d", +1, EndDate)) + " 06:00:00.00"
             End If
         Else
-            funcResults = CStr(StartDate) + " 06:00:00.000"
+            funcResults = StartDate + " 06:00:00.000"
             ' The range always ends at 06:00 on the day after EndDate. For 05/10 to 05/12 it runs
             ' from 05/10 06:00 to 05/13 06:00.
             funcResults2 = CStr(DateAdd("d", +1, EndDate)) + " 06:00:00.000"
