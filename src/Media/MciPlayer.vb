@@ -114,7 +114,7 @@ Namespace Media
                 deviceName = StringTable.StringTable.GetString(787228)
                 deviceId = mciGetDeviceID(deviceName)
                 params.Callback = 0
-                mciSendCommand(deviceId, 13, 8388608, params)
+                mciSendCommand(deviceId, CommandId, CommandFlags, params)
 
             Catch ex As Exception
                 ''Continue...
