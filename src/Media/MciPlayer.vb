@@ -205,7 +205,7 @@ Namespace Media
                     Dim mciVolume As Long = volume * 10
                     Dim deviceAlias As String = StringTable.StringTable.GetString(787406)
                     'Volume is set between 0 to 1000 default 1000
-                    mciSendString(StringTable.StringTable.GetString(787428) & deviceAlias & StringTable.StringTable.GetString(787450) & mciVolume, Nothing, vbFalse, 0)
+                    mciSendString(StringTable.StringTable.GetString(787428) & deviceAlias & StringTable.StringTable.GetString(787450) & mciVolume, Nothing, 0, IntPtr.Zero)
                 End If
                 PlayDevice(False)
             Catch ex As Exception
