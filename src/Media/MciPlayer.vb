@@ -140,10 +140,9 @@ Namespace Media
         Function HasActiveDevice() As Boolean
 
             Dim bufferSize As Integer = 256
-            Dim result As Long
             Dim buffer As System.Text.StringBuilder = New System.Text.StringBuilder(bufferSize)
 
-            result = mciSendString(StringTable.StringTable.GetString(787300), buffer, bufferSize, IntPtr.Zero)
+            mciSendString(StringTable.StringTable.GetString(787300), buffer, bufferSize, IntPtr.Zero)
 
             Dim info As String = buffer.ToString
             If (info.IndexOf(StringTable.StringTable.GetString(787346)) >= 0) Or (info.IndexOf(StringTable.StringTable.GetString(787364)) >= 0) Then
