@@ -135,13 +135,9 @@ Module PayCalculator
     Public Sub UpdateSurcharge(ByVal timeOfDay As String, ByVal callType As Integer, ByRef changed As Boolean, ByVal count As Integer, ByVal units As Integer)
         Dim applied As Boolean
         Dim previousActive As Integer
-        Dim nightRateValue As Integer = 0
-        Dim fixedRateValue As Integer = 0
         Dim previousAmount As Long = 0
         previousActive = 0
         previousActive = SurchargeActive
-        nightRateValue = NightRate
-        fixedRateValue = FixedRate
         previousAmount = SurchargeAmount
         applied = False
         Dim factor As Integer = 1
