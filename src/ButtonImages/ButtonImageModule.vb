@@ -982,8 +982,6 @@ Module ButtonImageModule
         ' reaction, and the method carries on.
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("DB Error", MsgBoxStyle.Critical)
 
-        Dim timestamp As String = Format(Now, "yyyy-MM-dd HH:mm:ss.fff")
-
         ResetButtonState()
 
     End Sub
@@ -1012,7 +1010,7 @@ Module ButtonImageModule
 
         ' The request time comes from the database server, so req_date_time follows the server's
         ' clock rather than this station's.
-        Dim requestTime As String = SqlConnections.DbConnection1.GetSqlDateTime2() : Dim rowCount As Int32 = 0
+        Dim requestTime As String = SqlConnections.DbConnection1.GetSqlDateTime2()
 
         SessionState.queryText = ""
         Dim query As String = "UPDATE `tb_command_list" & SessionState.Size2 & "`"
@@ -1034,10 +1032,7 @@ Module ButtonImageModule
     ''' </summary>
     Public Sub InsertDailySummary()
 
-        Dim datePart As String
         Dim requestTime As String = SqlConnections.DbConnection1.GetSqlDateTime2()
-
-        datePart = Mid(requestTime, 1, 10)
 
         Dim prefix As String = ""
 
