@@ -95,9 +95,7 @@ Partial Module SettingsLoader
             SqlConnections.DbConnection1.CloseReader(cn, rs)
         Catch ex As Exception
             SqlConnections.DbConnection1.CloseReader(cn, rs)
-            Dim eMsg As String = "GetRecentAlarms"
-            Dim eDescription As String = "Fetches recent tags from database."
-            WriteErrorLog(eMsg, eDescription, SessionState.Title, SessionState.Revision, 0, "Error")
+            WriteErrorLog("GetRecentAlarms", "Fetches recent tags from database.", SessionState.Title, SessionState.Revision, 0, "Error")
             Exit Sub
         End Try
     End Sub
@@ -162,9 +160,7 @@ Partial Module SettingsLoader
             SqlConnections.DbConnection1.CloseReader(cn, rs)
         Catch ex As Exception
             SqlConnections.DbConnection1.CloseReader(cn, rs)
-            Dim eMsg As String = "GetCleaningStatus"
-            Dim eDescription As String = "Get Cleaning Status"
-            WriteErrorLog(eMsg, eDescription, SessionState.Title, SessionState.Revision, 0, "Error")
+            WriteErrorLog("GetCleaningStatus", "Get Cleaning Status", SessionState.Title, SessionState.Revision, 0, "Error")
             Exit Sub
         End Try
     End Sub
