@@ -230,10 +230,8 @@ Partial Module SettingsLoader
 
     Public Sub FillComboBox(ByRef ComboBox As ComboBox, ByVal RunType As String)
         Dim cn As New SqlConnection
-        Dim idx As Integer = 0
         Dim rs As SqlDataReader = Nothing
         Dim csql As String = ""
-        Dim SSring As String
 
         csql = "SELECT DISTINCT Steptext FROM tblEBRModule"
         ' In ALL mode an empty RunType lists every distinct step. Other modes list only
@@ -254,8 +252,7 @@ Partial Module SettingsLoader
         Try
             SqlConnections.DbConnection1.GetReader(cn, csql, rs)
             Do While rs.Read
-                SSring = "" & rs("Steptext")
-                ComboBox.Items.Add(SSring)
+                ComboBox.Items.Add("" & rs("Steptext"))
             Loop
 
             SqlConnections.DbConnection1.CloseReader(cn, rs)
