@@ -12,10 +12,10 @@ Module ConnectionSetup
     ''' values. LoginName copies UserName in every case.
     ''' </summary>
     Public Sub ApplyDefaultHost()
-        Dim talblink As String = Monitoring.SessionState.LinkType
-        If (talblink = StringTable.StringTable.GetString(671214) _
+        Dim linkType As String = Monitoring.SessionState.LinkType
+        If (linkType = StringTable.StringTable.GetString(671214) _
             OrElse
-            talblink = StringTable.StringTable.GetString(671224) _
+            linkType = StringTable.StringTable.GetString(671224) _
             ) Then
             Monitoring.SessionState.ServerName = StringTable.StringTable.GetString(671236)
             Monitoring.SessionState.UserName = StringTable.StringTable.GetString(671258)
