@@ -26,16 +26,9 @@ Module ConnectionSetup
         ' Port is reset on each call, so 5606 applies only while the marker file exists.
         Monitoring.SessionState.Port = 1433
         Monitoring.SessionState.ConnectionOptions = ""
-        Dim t As Object = StringTable.StringTable.GetString(671292)
-        Dim u As Object = StringTable.StringTable.GetString(671300)
-        Dim v As Object = StringTable.StringTable.GetString(671308)
-        Monitoring.SessionState.ConnectionOptions = t & u & v
+        Monitoring.SessionState.ConnectionOptions = StringTable.StringTable.GetString(671292) & StringTable.StringTable.GetString(671300) & StringTable.StringTable.GetString(671308)
         '-------------------------------------------------------------------------------------------
-        Dim w As Object = StringTable.StringTable.GetString(671318)
-        Dim x As Object = StringTable.StringTable.GetString(671330)
-        Dim y As Object = StringTable.StringTable.GetString(671346)
-        Dim z As Object = StringTable.StringTable.GetString(671360)
-        Monitoring.SessionState.ConnectionString = w & x & y & z
+        Monitoring.SessionState.ConnectionString = StringTable.StringTable.GetString(671318) & StringTable.StringTable.GetString(671330) & StringTable.StringTable.GetString(671346) & StringTable.StringTable.GetString(671360)
         '-----------------------------------------------------------
         If Monitoring.SessionState.UserName = StringTable.StringTable.GetString(671370) Then
             Monitoring.SessionState.ServerName = StringTable.StringTable.GetString(671392)
