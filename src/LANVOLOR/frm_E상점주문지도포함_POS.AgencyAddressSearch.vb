@@ -253,10 +253,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         지도검색결과_동번지내_요금_표시하기20170413(Monitoring.SessionState.DongName)
 
 
-        MapHelper.OrderSubmitter.DrawStoreMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+        MapHelper.OrderSubmitter.DrawStoreMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
 
         If _hasSecondaryMap = True Then
-            MapHelper.OrderSubmitter.DrawStoreMap(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+            MapHelper.OrderSubmitter.DrawStoreMap(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
         End If
         ' A pending restart is used once here and skips the phone, focus and split handling below.
         If IsRestartPending Then

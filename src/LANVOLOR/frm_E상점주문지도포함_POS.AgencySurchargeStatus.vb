@@ -326,13 +326,13 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
 
-            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _selectedCustomerId, SessionState.CalculatedFee)
-            GetMapLabel().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
+            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _orderFare, SessionState.CalculatedFee)
+            GetMapLabel().Text = Format(_orderFare + ExtraFee, "#,##0")
 
             ' A zero fee falls back to the first grid row whose trimmed columns 8 and 9 equal MapX
             ' and MapY. That row supplies the amount from column 5 and the phone key from column
             ' 0.
-            If _selectedCustomerId = 0 Then
+            If _orderFare = 0 Then
                 If (MapY <> "") And (MapX <> "") Then
 
                     For 행 = 0 To GetSummaryGrid().RowCount - 1
@@ -342,8 +342,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                             비교금액 = GetSummaryGrid().Rows(행).Cells(5).Value
 
-                            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _selectedCustomerId, 비교금액)
-                            GetMapLabel().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
+                            PayCalculator.ApplySurcharge(PayCalculator.RoundingMode, _orderFare, 비교금액)
+                            GetMapLabel().Text = Format(_orderFare + ExtraFee, "#,##0")
 
                             _selectedPhoneKey = GetSummaryGrid().Rows(행).Cells(0).Value.ToString()
 

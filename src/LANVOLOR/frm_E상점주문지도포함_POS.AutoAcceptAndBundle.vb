@@ -197,7 +197,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 StringTable.StringTable.GetString(524550) & UsesTotalAmount &
                 StringTable.StringTable.GetString(524568) & _orderTime &
                 StringTable.StringTable.GetString(524590) & _dispatchTime
-            sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524606) & _selectedCustomerId &
+            sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524606) & _orderFare &
                 StringTable.StringTable.GetString(524620) & PayCalculator.LastBaseAmount &
                 StringTable.StringTable.GetString(524640) & SessionState.OrderState &
                 StringTable.StringTable.GetString(524656) & PayCalculator.ExtraFee &
@@ -226,7 +226,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 StringTable.StringTable.GetString(524930) & UsesTotalAmount &
                 StringTable.StringTable.GetString(524948) & _orderTime &
                 StringTable.StringTable.GetString(524970) & _dispatchTime
-            sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524986) & _selectedCustomerId &
+            sCallList_2 = sCallList_2 & StringTable.StringTable.GetString(524986) & _orderFare &
                 StringTable.StringTable.GetString(525000) & PayCalculator.LastBaseAmount &
                 StringTable.StringTable.GetString(525020) & SessionState.OrderState &
                 StringTable.StringTable.GetString(525036) & PayCalculator.ExtraFee &
@@ -271,11 +271,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         OrderIds(0) = SessionState.OrderNumber
         _menuNames(0) = SessionState.MenuText.Replace(StringTable.StringTable.GetString(525300), "").Trim()
         ReceiverAddresses(0) = _currentPhoneNumber.Replace(StringTable.StringTable.GetString(525306), "")
-        _customerIds(0) = _selectedCustomerId
+        _customerIds(0) = _orderFare
         DeliveryTypes(0) = _deliveryType
         _callFlags(0) = SessionState.CallFlag
         _storeNames(0) = SessionState.StoreName
-        _customerIds(0) = _selectedCustomerId
+        _customerIds(0) = _orderFare
         _addresses(0) = SessionState.Address
         ReceiverNames(0) = MapX
         ReceiverPhones(0) = MapY

@@ -142,7 +142,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Return
         Else
             If Monitoring.SessionState.Index = 1 Then
-                If _selectedCustomerId <= 0 Then
+                If _orderFare <= 0 Then
                     MsgBox("금액을 입력하셔야 됩니다-추가입력", MsgBoxStyle.Critical)
                     Return
                 End If
@@ -151,18 +151,18 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         m = _expectedAmounts(0)
         If 전표번호겹침 = True Then
-            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, m)
+            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _orderFare, m)
         Else
-            _selectedCustomerId = _expectedAmounts(0)
+            _orderFare = _expectedAmounts(0)
         End If
 
-        _expectedAmounts(0) = _selectedCustomerId
-        _receivedAmounts(0) = _selectedCustomerId
+        _expectedAmounts(0) = _orderFare
+        _receivedAmounts(0) = _orderFare
 
         '20201110
         DiscountAmount = 0
         If Bootstrap.Initializer.DiscountPercent > 0 Then
-            DiscountAmount = Int(_selectedCustomerId * Bootstrap.Initializer.DiscountPercent / 100)
+            DiscountAmount = Int(_orderFare * Bootstrap.Initializer.DiscountPercent / 100)
         Else
             DiscountAmount = 0
         End If
@@ -400,14 +400,14 @@ Partial Public Class frm_E상점주문지도포함_POS
         ''취소금액 초기화
         Monitoring.SessionState.CancelAmount = 0
 
-        _selectedCustomerId = _expectedAmounts(0)
+        _orderFare = _expectedAmounts(0)
         _roundTripAmount = _receivedAmounts(0)
 
 
         If UsesTotalAmount = True Then
-            상점접수금액출금하기(_selectedCustomerId, _roundTripAmount, DiscountAmount)
+            상점접수금액출금하기(_orderFare, _roundTripAmount, DiscountAmount)
         Else
-            상점접수금액출금하기(_selectedCustomerId, _roundTripAmount, DiscountAmount)
+            상점접수금액출금하기(_orderFare, _roundTripAmount, DiscountAmount)
         End If
 
 
@@ -434,7 +434,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
 
-        _selectedCustomerId = 0
+        _orderFare = 0
         HasPendingRefresh = False
         GetOrderDateLabel().Text = Format(_depositInput, "00000000")
 
@@ -454,7 +454,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         InputTextBox.Text = ""
         GetSearchTextBox().Text = ""
 
-        _selectedCustomerId = 0
+        _orderFare = 0
         '관리비율 스텝설정 - step0 처음 step2 값을 입력후  step1은 5자리수이상이 입력된순간
         Monitoring.SessionState.FeeStep = 0
         '2018 09월 04일

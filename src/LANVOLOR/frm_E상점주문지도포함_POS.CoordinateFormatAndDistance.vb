@@ -485,23 +485,23 @@ Partial Public Class frm_E상점주문지도포함_POS
         strCOL3 = "(충전)"
 
         sitem = 0
-        ' The amount passed is _selectedCustomerId unless UsesTotalAmount is off and ChargeAmount
+        ' The amount passed is _orderFare unless UsesTotalAmount is off and ChargeAmount
         ' is non-zero.
         If (UsesTotalAmount = True) Then
 
-            SessionState.queryText = SessionState.queryText & "  " & CStr(_selectedCustomerId) & " 원 처리 "
+            SessionState.queryText = SessionState.queryText & "  " & CStr(_orderFare) & " 원 처리 "
 
-            DatabaseLogger.TraceDebugPrimary(_selectedCustomerId, MapY, sitem, strCOL3, SessionState.CustomerId, SessionState.Title, MapX)
+            DatabaseLogger.TraceDebugPrimary(_orderFare, MapY, sitem, strCOL3, SessionState.CustomerId, SessionState.Title, MapX)
 
         Else
             If (SessionState.ChargeAmount <> 0) Then
                 DatabaseLogger.TraceDebugPrimary(SessionState.ChargeAmount, MapX, sitem, strCOL3, SessionState.CustomerId, SessionState.Title, MapX)
 
             Else
-                SessionState.queryText = SessionState.queryText & "  " & CStr(_selectedCustomerId) & " 원 처리 "
+                SessionState.queryText = SessionState.queryText & "  " & CStr(_orderFare) & " 원 처리 "
 
                 '출금자를 지사 계좌번호로 처리하도록 한다.
-                DatabaseLogger.TraceDebugPrimary(_selectedCustomerId, MapY, sitem, strCOL3, SessionState.CustomerId, SessionState.Title, MapX)
+                DatabaseLogger.TraceDebugPrimary(_orderFare, MapY, sitem, strCOL3, SessionState.CustomerId, SessionState.Title, MapX)
 
             End If
         End If

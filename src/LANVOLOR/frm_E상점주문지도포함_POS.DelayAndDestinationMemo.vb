@@ -271,7 +271,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim ws_temp As String
         Dim ls_destination_add As String
 
-        _selectedCustomerId = 0
+        _orderFare = 0
         SessionState.DestinationDecisionRate = 1
 
 
@@ -354,7 +354,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             _destinationConfirmed = True
         End If
 
-        _selectedCustomerId = SessionState.DbDateValue
+        _orderFare = SessionState.DbDateValue
         ConnectionConfig.ActiveCount = 1
 
         대리점상태읽기_2021()
@@ -366,7 +366,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetAnimationTimer().Start()
         GetAnimationTimer().Enabled = i_tryed_sec
 
-        PayCalculator.ApplySurcharge(PayCalculator.DateTimeKind, _selectedCustomerId, SessionState.DbDateValue)
+        PayCalculator.ApplySurcharge(PayCalculator.DateTimeKind, _orderFare, SessionState.DbDateValue)
 
     End Sub
 End Class

@@ -127,12 +127,12 @@ Partial Public Class frm_E상점주문지도포함_POS
         해당상점예외지역_전체그리기()
 
         지도검색결과_동번지내_요금_표시하기20170413(Monitoring.SessionState.PhoneNumber)
-        ' Only this map receives the sum with ExtraFee; the second map gets _selectedCustomerId
+        ' Only this map receives the sum with ExtraFee; the second map gets _orderFare
         ' alone.
-        MapHelper.OrderSubmitter.RenderOrderMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+        MapHelper.OrderSubmitter.RenderOrderMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
 
         If _hasSecondaryMap Then
-            MapHelper.OrderSubmitter.RenderOrderMap(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+            MapHelper.OrderSubmitter.RenderOrderMap(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
         End If
 
         If IsRestartPending Then

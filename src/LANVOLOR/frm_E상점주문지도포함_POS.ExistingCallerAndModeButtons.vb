@@ -232,10 +232,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                         GetSearchBox2().Text = GetLinesGrid().Rows(i).Cells(0).Value.ToString
                         mskTXT등록전화_실시간취소.Text = GetLinesGrid().Rows(i).Cells(0).Value.ToString
                         mskTXT등록전화_실시간취소.Enabled = False
-                        _selectedCustomerId = (GetLinesGrid().Rows(i).Cells(1).Value)
+                        _orderFare = (GetLinesGrid().Rows(i).Cells(1).Value)
                         SessionState.n고객번호_직접입력 = GetLinesGrid().Rows(i).Cells(2).Value
                         ' Copies of the two values read from columns 1 and 2 of the matched row.
-                        SavedFee = _selectedCustomerId
+                        SavedFee = _orderFare
                         SavedPriority = SessionState.n고객번호_직접입력
                         PendingAddressName = GetLinesGrid().Rows(i).Cells(3).Value.ToString
                         PendingAddressDetail = GetLinesGrid().Rows(i).Cells(4).Value.ToString

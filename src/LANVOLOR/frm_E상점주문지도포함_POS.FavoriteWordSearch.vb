@@ -175,11 +175,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             Else
                 GetMapLabel().ForeColor = System.Drawing.Color.Black
             End If
-            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.FeeMode, _selectedCustomerId, Monitoring.SessionState.CalculatedFee) ''최종 요금 취득하는 것이다.
+            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.FeeMode, _orderFare, Monitoring.SessionState.CalculatedFee) ''최종 요금 취득하는 것이다.
 
-            ' Shows _selectedCustomerId plus ExtraFee with group separators, for example 12000 +
+            ' Shows _orderFare plus ExtraFee with group separators, for example 12000 +
             ' 3000 as "15,000".
-            GetMapLabel().Text = Format$(_selectedCustomerId + ExtraFee, "#,###,##0")
+            GetMapLabel().Text = Format$(_orderFare + ExtraFee, "#,###,##0")
         End If
 
 

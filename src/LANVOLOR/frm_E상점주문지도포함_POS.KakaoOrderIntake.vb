@@ -30,7 +30,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 		Select Case SubTabs.SelectedIndex
 
 			Case 0
-				_selectedCustomerId = 0
+				_orderFare = 0
 				IsAddressFixed = False
 				SearchByPhoneRequested = False
 

@@ -211,7 +211,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Call 지도검색결과_동번지내_요금_표시하기20170413(Monitoring.SessionState.n_현재목적지)
 
-        Call MapHelper.OrderSubmitter.f_콜정보_접수내역(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+        Call MapHelper.OrderSubmitter.f_콜정보_접수내역(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
 
         ' The button stays unusable after this, so a second press cannot record the call twice.
         btn_목적지없이이동.Enabled = False

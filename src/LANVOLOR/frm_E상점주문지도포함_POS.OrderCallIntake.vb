@@ -135,7 +135,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         If UsesTotalAmount Then
-            SQL = SQL & StringTable.StringTable.GetString(502744) & _selectedCustomerId & StringTable.StringTable.GetString(502750)
+            SQL = SQL & StringTable.StringTable.GetString(502744) & _orderFare & StringTable.StringTable.GetString(502750)
         Else
             SQL = SQL & StringTable.StringTable.GetString(502756) & Monitoring.SessionState.DefaultCustomerId & StringTable.StringTable.GetString(502762)
         End If

@@ -96,7 +96,7 @@ Namespace LANVOLOR
             ' The amount is then reset to 0, and the box text becomes the session memo.
             If Trim(mymemo) = "" Then
                 If GetMemoTextBox().Text.Trim <> "" And Monitoring.SessionState.CallHistoryMode = 1 Then
-                    _selectedCustomerId = 0
+                    _orderFare = 0
                     Monitoring.SessionState.RequestMemo = GetMemoTextBox().Text.Trim
                 Else
                     MsgBox("메모 확인시 문제가 있습니다. 점검바람.", vbCritical)
@@ -188,7 +188,7 @@ Namespace LANVOLOR
             End If
 
             If Monitoring.SessionState.Index = 1 Then
-                If _selectedCustomerId <= 0 Then
+                If _orderFare <= 0 Then
                     MsgBox("접수금액이 없습니다.", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
@@ -196,8 +196,8 @@ Namespace LANVOLOR
 
             ' This upper bound applies whatever Index is. The zero check above applies only when
             ' Index is 1.
-            If _selectedCustomerId > 99000 Then
-                MsgBox("최대 접수금액은 " + Format(_selectedCustomerId, "##,###") + "원 입니다. 다시 입력하십시요.", MsgBoxStyle.Critical)
+            If _orderFare > 99000 Then
+                MsgBox("최대 접수금액은 " + Format(_orderFare, "##,###") + "원 입니다. 다시 입력하십시요.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
 
@@ -217,24 +217,24 @@ Namespace LANVOLOR
                     End If
                 End If
                 ' The first row whose column 0 matches the selected key is used, with column 1 as
-                ' its balance. The zero checks after the call read _selectedCustomerId as it
+                ' its balance. The zero checks after the call read _orderFare as it
                 ' stands after the deduction calculation.
                 If GetSummaryGrid().RowCount > 0 Then
                     For op As Integer = 0 To GetSummaryGrid().RowCount - 1
                         If _selectedPhoneKey = GetSummaryGrid().Rows(op).Cells(0).Value.ToString Then
                             Dim temp_tell_money_value As Int64 = GetSummaryGrid().Rows(op).Cells(1).Value
-                            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _selectedCustomerId, temp_tell_money_value)
+                            Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.DefaultRate, _orderFare, temp_tell_money_value)
                             found = True
                             If _lastSelectedCustomerId = 0 Then
                             Else
-                                If _selectedCustomerId = 0 Then
+                                If _orderFare = 0 Then
                                     MsgBox("상점이 선택한 관리자 번호의 선불금이 0입니다.", vbCritical)
                                     IsDeferred = False
                                     Exit Sub
                                 End If
                             End If
                             If UsesTotalAmount = True Then
-                                If _selectedCustomerId = 0 Then
+                                If _orderFare = 0 Then
                                     If _lastSelectedCustomerId = 0 Then
                                     Else
                                         MsgBox("*****선불인 상점의 매출는 0이 될수 없습니다. 점검바랍니다. *****", vbCritical)
@@ -269,8 +269,8 @@ Namespace LANVOLOR
             End If
 
             ' In call-history mode a zero amount falls back to StatusCodes(0).
-            If _selectedCustomerId = 0 And Monitoring.SessionState.CallHistoryMode = 1 Then
-                _selectedCustomerId = DeliveryConfig.ConnectionConfig.StatusCodes(0)
+            If _orderFare = 0 And Monitoring.SessionState.CallHistoryMode = 1 Then
+                _orderFare = DeliveryConfig.ConnectionConfig.StatusCodes(0)
             End If
 
             IsDeliveryBlocked = False
@@ -293,7 +293,7 @@ Namespace LANVOLOR
             If Bootstrap.Initializer.DiscountPercent > 0 Then
                 ' The discount is truncated to whole won. Example: 9990 at 3% gives 299.7, stored
                 ' as 299.
-                DiscountAmount = Int(_selectedCustomerId * Bootstrap.Initializer.DiscountPercent / 100)
+                DiscountAmount = Int(_orderFare * Bootstrap.Initializer.DiscountPercent / 100)
             Else
                 DiscountAmount = 0L
             End If
@@ -316,7 +316,7 @@ Namespace LANVOLOR
                 If Monitoring.SessionState.IsDeductionExempt = 1 Then
                 Else
                     If UsesTotalAmount = True Then
-                        _deductedAmount = _selectedCustomerId
+                        _deductedAmount = _orderFare
                         If _storeBalance < 20000 Then
                             If _storeBalance < _deductedAmount Then
                                 MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
@@ -347,7 +347,7 @@ Namespace LANVOLOR
                 End If
             Else
                 If UsesTotalAmount = True Then
-                    _deductedAmount = _selectedCustomerId
+                    _deductedAmount = _orderFare
                     If _storeBalance < 20000 Then
                         If _storeBalance < _deductedAmount Then
                             MsgBox("거리콜 선택시 차감금액 상관없이 출력하시겠습니까?", vbCritical)
@@ -560,9 +560,9 @@ Namespace LANVOLOR
             If isBundleCallOrder Then
             Else
                 If UsesTotalAmount Then
-                    상점접수금액출금하기(_selectedCustomerId, _deductedAmount, DiscountAmount)
+                    상점접수금액출금하기(_orderFare, _deductedAmount, DiscountAmount)
                 Else
-                    상점접수금액출금하기(_selectedCustomerId, _deductedAmount, DiscountAmount)
+                    상점접수금액출금하기(_orderFare, _deductedAmount, DiscountAmount)
                 End If
 
                 선불콜당차감출금하기()
@@ -585,7 +585,7 @@ Namespace LANVOLOR
                 Call 가나다_주소즐겨찾기_읽어오기(CurrentGroup)
             End If
 
-            _selectedCustomerId = 0
+            _orderFare = 0
             HasPendingRefresh = False
             ' Shows the balance with separators. Example: 15000 becomes "15,000원".
             GetOrderDateLabel().Text = Format$(_storeBalance, "#,##0원")
@@ -603,7 +603,7 @@ Namespace LANVOLOR
 
             InputTextBox.Text = ""
             GetMemoTextBox().Text = ""
-            _selectedCustomerId = 0
+            _orderFare = 0
             Monitoring.SessionState.PendingAmount = 0
             Call 지연시간표시하기_20161014()
 

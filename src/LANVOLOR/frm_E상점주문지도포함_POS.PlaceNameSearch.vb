@@ -297,10 +297,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         해당상점예외지역_전체그리기()
         지도검색결과_동번지내_요금_표시하기20170413(_feeLookupAddress)
 
-        MapHelper.OrderSubmitter.클래스_모듈_지도_화면이동(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+        MapHelper.OrderSubmitter.클래스_모듈_지도_화면이동(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
         ' The second map browser is moved only when it exists.
         If _hasSecondaryMap = True Then
-            MapHelper.OrderSubmitter.클래스_모듈_지도_화면이동(GetPreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+            MapHelper.OrderSubmitter.클래스_모듈_지도_화면이동(GetPreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
         End If
 
         If IsRestartPending = True Then

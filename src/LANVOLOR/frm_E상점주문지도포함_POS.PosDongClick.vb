@@ -226,11 +226,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetButton23().Visible = False
 
         If ConnectionConfig.RetryCount = 1 Then
-            If SessionState.PaymentAmount > 15000 Or _selectedCustomerId > 30000 Then
-                If Val(DistanceText) > 20000 Or _selectedCustomerId > 49000 Then
+            If SessionState.PaymentAmount > 15000 Or _orderFare > 30000 Then
+                If Val(DistanceText) > 20000 Or _orderFare > 49000 Then
                     ' Yes stops so the amount can be re-entered. No goes on with the amount as
                     ' entered.
-                    If MsgBox("금액이 실수로 " & DistanceText & "원이 입력되신건가요?" & vbCrLf & "금액은" & Format(_selectedCustomerId, "#,##0원") _
+                    If MsgBox("금액이 실수로 " & DistanceText & "원이 입력되신건가요?" & vbCrLf & "금액은" & Format(_orderFare, "#,##0원") _
                                      & vbCrLf & vbCrLf & "다시입력하실려면<Yes>  " & vbCrLf & "배차완료후 입금확인후" _
                                      & vbCrLf & "이금액으로 요금제 50% 이내로 알아서 조정완료하시려면<No>을 선택해 주세요", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 

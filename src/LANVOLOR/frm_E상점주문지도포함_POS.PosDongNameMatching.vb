@@ -348,9 +348,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         지도검색결과_요금_표시하기_20170413()
 
         If (Monitoring.SessionState.UseBrowserMap And Monitoring.SessionState.MapType = 0) Or (Monitoring.SessionState.MapType = 2) And IsMapMode Then
-            MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+            MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
         Else
-            MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+            MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
         End If
 
         ' LinkedOrderNumber was zeroed above, so this branch depends on IsInitialScreen unless a

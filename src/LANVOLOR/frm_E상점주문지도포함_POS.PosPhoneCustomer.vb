@@ -180,13 +180,13 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                         GetSearchPopupBox().Enabled = False
 
-                        _selectedCustomerId = CLng(Me.GetLinesGrid().Rows(i).Cells(1).Value)
+                        _orderFare = CLng(Me.GetLinesGrid().Rows(i).Cells(1).Value)
                         Monitoring.SessionState.SelectedRateValue = CLng(Me.GetLinesGrid().Rows(i).Cells(2).Value)
 
                         ' The values from the matched row are also kept in SavedFee and
-                        ' SavedPriority, so they outlive later changes to _selectedCustomerId and
+                        ' SavedPriority, so they outlive later changes to _orderFare and
                         ' SelectedRateValue.
-                        SavedFee = _selectedCustomerId
+                        SavedFee = _orderFare
                         SavedPriority = Monitoring.SessionState.SelectedRateValue
 
 

@@ -385,13 +385,13 @@ Namespace LANVOLOR
 
                                 Me.GetInvoicePhoneBox().Text = Me.GetLinesGrid().Rows(i).Cells(0).Value.ToString
                                 '실제 넘겨주는 부분
-                                _selectedCustomerId = CLng(Me.GetLinesGrid().Rows(i).Cells(1).Value)
+                                _orderFare = CLng(Me.GetLinesGrid().Rows(i).Cells(1).Value)
                                 ' CLng throws InvalidCastException on non-numeric cells. Cell 1
-                                ' went into _selectedCustomerId, the value 배달요금_추가하기 hands to the
+                                ' went into _orderFare, the value 배달요금_추가하기 hands to the
                                 ' fee dialog and 추가금액_전표에반영하기 writes into the slip.
                                 SessionState.g_Customer_Number = CLng(Me.GetLinesGrid().Rows(i).Cells(2).Value)
 
-                                SavedFee = _selectedCustomerId
+                                SavedFee = _orderFare
                                 SavedPriority = SessionState.g_Customer_Number
 
                                 ' Cleared only on a bookmark hit; without a match both keep their
@@ -460,16 +460,16 @@ Namespace LANVOLOR
             llcode = 0
             ' The current fee goes in through g_Jaro_Basic_Cost. The dialog is modal, so the
             ' result is read only after it closes.
-            SessionState.g_Jaro_Basic_Cost = _selectedCustomerId
+            SessionState.g_Jaro_Basic_Cost = _orderFare
             Frm_배달요금_추가.ShowDialog()
 
             ' The dialog's result comes back through g_Jaro_Basic_Cost3. It replaces
-            ' _selectedCustomerId even when unchanged, while g_Jaro_Basic_Cost keeps the old fee
+            ' _orderFare even when unchanged, while g_Jaro_Basic_Cost keeps the old fee
             ' for the comparison and the later log entry. Example: 3000 before and 4500 after
             ' gives _feeDifference = 1500, and a drop to 2500 gives -500. CInt throws
             ' OverflowException if the difference leaves the Integer range.
-            _selectedCustomerId = SessionState.g_Jaro_Basic_Cost3
-            SessionState.g_Jaro_Basic_Cost2 = _selectedCustomerId
+            _orderFare = SessionState.g_Jaro_Basic_Cost3
+            SessionState.g_Jaro_Basic_Cost2 = _orderFare
             If SessionState.g_Jaro_Basic_Cost = SessionState.g_Jaro_Basic_Cost2 Then
             Else
                 '변경
@@ -487,7 +487,7 @@ Namespace LANVOLOR
                 ' Int rounds down, so a fee of 4500 at CommissionRate 3 gives 135. This runs
                 ' before the _recordId check, so DiscountAmount changes even when nothing is
                 ' written.
-                DiscountAmount = CLng(Int(_selectedCustomerId * Initializer.DiscountPercent / 100))
+                DiscountAmount = CLng(Int(_orderFare * Initializer.DiscountPercent / 100))
             Else
 
                 DiscountAmount = 0
@@ -504,8 +504,8 @@ Namespace LANVOLOR
                 '전표발행
                 sql_kborig_ = ""
                 sql_kborig_ = "UPDATE TERMINAL_TIME_"
-                sql_kborig_ = sql_kborig_ & " SET DanCode = '" & CStr(_selectedCustomerId) & "',"
-                sql_kborig_ = sql_kborig_ & " Bank_code = " & CStr(_selectedCustomerId) & ","
+                sql_kborig_ = sql_kborig_ & " SET DanCode = '" & CStr(_orderFare) & "',"
+                sql_kborig_ = sql_kborig_ & " Bank_code = " & CStr(_orderFare) & ","
                 sql_kborig_ = sql_kborig_ & " DK_report_total = " & CStr(DiscountAmount) & ","
                 ' Adds the signed difference rather than setting a total, so running this twice
                 ' for one change counts it twice.

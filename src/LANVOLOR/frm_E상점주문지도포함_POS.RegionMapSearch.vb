@@ -332,7 +332,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 지도검색결과_동번지내_요금_표시하기20170413(Monitoring.SessionState.BaseLatitude)
 
-                MapHelper.OrderSubmitter.UpdateMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+                MapHelper.OrderSubmitter.UpdateMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
 
                 ' A pending restart resets the screen and leaves before Flag_Pass is set. The
                 ' phone fill and payment steps below are then skipped.
@@ -367,7 +367,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         ' Customer ids above 99000 always take the failure path, even after a successful lookup.
-        If _selectedCustomerId > 99000 Then
+        If _orderFare > 99000 Then
             Flag_Pass = False
         End If
 
@@ -395,7 +395,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' Ids above 50000 hide the item panel and ask a yes/no question. Either answer
             ' continues the same way.
-            If _selectedCustomerId > 50000 Then
+            If _orderFare > 50000 Then
                 GetItemPanel().Visible = False
                 If MsgBox(StringTable.StringTable.GetString(549882), MsgBoxStyle.YesNo, Monitoring.SessionState.Title + StringTable.StringTable.GetString(550092) + Monitoring.SessionState.CustomerPhone + StringTable.StringTable.GetString(550098)) = MsgBoxResult.Yes Then
                 Else

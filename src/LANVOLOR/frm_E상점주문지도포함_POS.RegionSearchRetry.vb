@@ -242,7 +242,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Call 해당상점예외지역_전체그리기()
                 Call 지도검색결과_동번지내_요금_표시하기20170413(Monitoring.SessionState.CurrentArea)
 
-                MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId)
+                MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare)
 
                 ' The flag is cleared before the reset call, and Exit Sub skips the phone fill and
                 ' save steps after the loop.
@@ -265,7 +265,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' A customer id above 50000 takes the not-found branch below only when no coordinates
         ' were found: the message shows and the lot box is cleared.
-        If _selectedCustomerId > 50000 And (sGPSx = "" Or sGPSy = "") Then
+        If _orderFare > 50000 And (sGPSx = "" Or sGPSy = "") Then
             b주소찾기 = False
         End If
 
@@ -287,7 +287,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             n화면 = 5
             Call 화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(5, False)
 
-            If _selectedCustomerId > 50000 Then
+            If _orderFare > 50000 Then
                 GetItemPanel().Visible = False
                 If MsgBox(StringTable.StringTable.Get(453878), vbYesNo) = vbYes Then
                     Exit Sub

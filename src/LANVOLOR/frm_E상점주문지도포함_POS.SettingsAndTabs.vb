@@ -109,7 +109,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                     접수창_열고_닫기_확인()
 
-                    _selectedCustomerId = 0
+                    _orderFare = 0
 
                     If Not GetBorderPanel().Visible Then
                         GetBorderPanel().BackColor = Color.Transparent

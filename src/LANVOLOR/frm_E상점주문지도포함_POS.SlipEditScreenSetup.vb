@@ -6,7 +6,7 @@ Namespace LANVOLOR
         Dim MapX As String
         Dim MapY As String
         Dim ConsonantTable() As String
-        Dim _selectedCustomerId As Long
+        Dim _orderFare As Long
         Dim BookmarkMatched As Integer
         Dim HasPendingInput As Boolean
         Dim SavedFee As Long
@@ -371,9 +371,9 @@ Namespace LANVOLOR
                                 GetSearchBox2().Text = GetLinesGrid().Rows(nRow).Cells(0).Value.ToString()
                                 GetAddressInputBox().Text = GetLinesGrid().Rows(nRow).Cells(0).Value.ToString()
 
-                                _selectedCustomerId = CLng(GetLinesGrid().Rows(nRow).Cells(1).Value)
+                                _orderFare = CLng(GetLinesGrid().Rows(nRow).Cells(1).Value)
                                 Monitoring.SessionState.SelectedAddressValue = CLng(GetLinesGrid().Rows(nRow).Cells(2).Value)
-                                SavedFee = _selectedCustomerId
+                                SavedFee = _orderFare
                                 SavedPriority = Monitoring.SessionState.SelectedAddressValue
                                 PendingAddressName = ""
                                 PendingAddressDetail = ""

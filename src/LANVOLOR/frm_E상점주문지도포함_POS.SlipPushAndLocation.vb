@@ -251,7 +251,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         MapY = GetInputGrid().CurrentRow.Cells.Item("가맹점명").Value
 
-        _selectedCustomerId = GetInputGrid().CurrentRow.Cells.Item("전표번호").Value
+        _orderFare = GetInputGrid().CurrentRow.Cells.Item("전표번호").Value
 
 
         If CustomerToken = "" Then
@@ -397,7 +397,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             b_대리화물비탭여부 = SessionState.IsLiquorOrder
             SessionState.OriginalDiscount = CLng(Val(DistanceText))
 
-            SessionState.OriginalFee = _selectedCustomerId
+            SessionState.OriginalFee = _orderFare
 
             IsDestinationMode = False
 
@@ -489,10 +489,10 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetTitleLabel7().Text = _originName
 
             GetStatusLabel4().Text = Format(SessionState.OriginalDiscount, "#,##0")
-            GetTotalLabel10().Text = Format(_selectedCustomerId + ExtraFee, "#,##0")
+            GetTotalLabel10().Text = Format(_orderFare + ExtraFee, "#,##0")
 
 
-            Call OrderSubmitter.ShowOrderOnMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+            Call OrderSubmitter.ShowOrderOnMap(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
 
 
             IsInputDone = True

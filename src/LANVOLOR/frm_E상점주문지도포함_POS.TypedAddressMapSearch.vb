@@ -113,10 +113,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                 DetailAddress2 = AddressResult.Trim().Replace(StringTable.StringTable.GetString(396844), "")
                 해당상점예외지역_전체그리기()
                 지도검색결과_요금_표시하기_20170413()
-                MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+                MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
                 ' The second browser gets the same route arguments as the first.
                 If _hasSecondaryMap Then
-                    MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+                    MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
                 End If
             Else
                 ' The single-region path has no distance limit; only the region loop below rejects
@@ -180,9 +180,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                     DetailAddress2 = AddressResult.Trim().Replace(StringTable.StringTable.GetString(396960), "")
                     해당상점예외지역_전체그리기()
                     지도검색결과_요금_표시하기_20170413()
-                    MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+                    MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
                     If _hasSecondaryMap Then
-                        MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+                        MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
                     End If
                     found = True
                     Exit Do
@@ -233,8 +233,8 @@ Partial Public Class frm_E상점주문지도포함_POS
             PendingAddressName = MapX
         End If
         지도검색결과_요금_표시하기_20170413()
-        MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
-        If _hasSecondaryMap Then MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _selectedCustomerId + ExtraFee)
+        MapHelper.OrderSubmitter.ShowRoute(PreviewBrowser, CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
+        If _hasSecondaryMap Then MapHelper.OrderSubmitter.ShowRoute(GetPreviewBrowser(), CustomerToken, _storeCode, MapX, MapY, DistanceText, True, _orderFare + ExtraFee)
         ' A zero fee with AutoReturnToStart set returns to the start screen, and the extra input
         ' and detail cleanup below are skipped.
         If Monitoring.SessionState.DeliveryFee = 0 And Monitoring.SessionState.AutoReturnToStart Then

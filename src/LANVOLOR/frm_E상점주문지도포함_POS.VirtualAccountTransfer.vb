@@ -56,7 +56,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
         End If
 
-        _selectedCustomerId = CLng(GridView1.CurrentRow.Cells("상점_번호").Value)
+        _orderFare = CLng(GridView1.CurrentRow.Cells("상점_번호").Value)
         SessionState.DeliveryReserved = CInt(GridView1.CurrentRow.Cells("배송완료예약").Value)
         SessionState.DeliveryType = CInt(GridView1.CurrentRow.Cells("배송타입").Value)
         DiscountAmount = CLng(GridView1.CurrentRow.Cells("주문자_번호").Value)

@@ -293,7 +293,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ' Column 0 is the phone key, column 1 the customer code and column 2 the lot row
                 ' id. Cells(...).Value.ToString throws if the cell is empty.
                 Monitoring.SessionState.SelectedLotRowId = CLng(GetLinesGrid().CurrentRow.Cells(2).Value)
-                _selectedCustomerId = CLng(GetLinesGrid().CurrentRow.Cells(1).Value)
+                _orderFare = CLng(GetLinesGrid().CurrentRow.Cells(1).Value)
                 SavedFee = CLng(GetLinesGrid().CurrentRow.Cells(1).Value)
                 SavedPriority = CLng(GetLinesGrid().CurrentRow.Cells(2).Value)
                 PendingAddressName = GetLinesGrid().CurrentRow.Cells(3).Value.ToString
@@ -395,22 +395,22 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Monitoring.SessionState.AutoMatchDistance = 0L
         ' Errors from here on are skipped. If a CLng fails, its target keeps the value reset just
-        ' below, so _selectedCustomerId stays 0.
+        ' below, so _orderFare stays 0.
         On Error Resume Next
         MapX = ""
         MapY = ""
         PendingAddressName = ""
         PendingAddressDetail = ""
-        _selectedCustomerId = 0
+        _orderFare = 0
         _lastSelectedCustomerId = 0   '마지막 고객코드
 
         BookmarkMatched = 1
         GetSearchBox2().Text = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
         GetRegionInput().Text = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
         GetRegionInput().Enabled = False
-        _selectedCustomerId = CLng(GetLinesGrid().Rows(lv_index).Cells(1).Value) '고객코드
+        _orderFare = CLng(GetLinesGrid().Rows(lv_index).Cells(1).Value) '고객코드
         Monitoring.SessionState.SelectedLotRowId = CLng(GetLinesGrid().Rows(lv_index).Cells(2).Value) '번지행번호
-        _lastSelectedCustomerId = _selectedCustomerId   '마지막 고객코드
+        _lastSelectedCustomerId = _orderFare   '마지막 고객코드
         _isCustomerSelected = True
         _selectedPhoneKey = GetLinesGrid().Rows(lv_index).Cells(0).Value.ToString
 
