@@ -392,7 +392,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' read and the menu opens.
         GetItemsGrid().CurrentCell = GetItemsGrid().Rows(tmp_holdRowIndex).Cells(tmp_holdcolumnIndex)
         ' The grid must contain a column named 고객순번.
-        _selectedCustomerId2 = CLng(GetItemsGrid().CurrentRow.Cells("고객순번").Value)
+        _rightClickedCallId = CLng(GetItemsGrid().CurrentRow.Cells("고객순번").Value)
 
         '컨텍스트 메뉴 보여 주기
         Tools.GridHelper.ShowCellContextMenu(sender, e, GetItemsGrid(), GetRowMenu())

@@ -11,7 +11,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _isPhoneOrderMode As Boolean
     Dim _internetPhoneEnabled As Boolean
     Dim m_KT인터넷전화_설정완료 As Boolean
-    Dim _selectedCustomerId2 As Long
+    Dim _rightClickedCallId As Long
     Dim _ktLoginSaved As Boolean
     Dim _selectedRow As Integer
     Dim _parsedRowNumber As Integer
@@ -29,7 +29,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Monitoring.SessionState.queryText = StringTable.StringTable.GetString(370868)
         Monitoring.SessionState.queryText &= StringTable.StringTable.GetString(370928)
         ' The id is zero until a row has been clicked.
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(370956) & CStr(_selectedCustomerId2) & StringTable.StringTable.GetString(370990)
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & StringTable.StringTable.GetString(370956) & CStr(_rightClickedCallId) & StringTable.StringTable.GetString(370990)
         ' A result of -1 is treated as failure.
         If DataAccess.Connections.SqlConnections.DbConnection1.ExecuteSQL(Monitoring.SessionState.queryText) = -1 Then
             MsgBox(StringTable.StringTable.GetString(370998), MsgBoxStyle.Critical)
@@ -42,7 +42,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' Setting CurrentCell first makes CurrentRow the clicked row, since a right-click does
             ' not move the current cell by itself.
             ItemGrid.CurrentCell = ItemGrid.Rows(e.RowIndex).Cells(e.ColumnIndex)
-            _selectedCustomerId2 = CLng(ItemGrid.CurrentRow.Cells(StringTable.StringTable.GetString(371038)).Value)
+            _rightClickedCallId = CLng(ItemGrid.CurrentRow.Cells(StringTable.StringTable.GetString(371038)).Value)
             Tools.GridHelper.ShowCellContextMenu(sender, e, ItemGrid, RowMenu)
         End If
     End Sub

@@ -117,7 +117,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _flag9 = False
         _lastInputText = ""
         _isFocusLocked = False
-        _selectedCustomerId2 = 0
+        _rightClickedCallId = 0
         _ktLoginSaved = False
         _searchStage = 0
         Mode = 0
