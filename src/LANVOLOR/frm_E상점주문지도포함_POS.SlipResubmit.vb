@@ -8,7 +8,7 @@ Namespace LANVOLOR
         Inherits System.Windows.Forms.Form
 
         Dim IsMaximized As Boolean
-        Dim SelectedAmount As Long
+        Dim _selectedSlipNumber As Long
         Dim IsProcessing As Boolean
 
         Private Sub OnFormResize2(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
@@ -115,7 +115,7 @@ Namespace LANVOLOR
             pInt_i = 0
             If pInt_원본전표길이 < 5 Then Exit Sub
             _recordId = Val(GetMainGrid().CurrentRow.Cells("Header2").Value.ToString)
-            SelectedAmount = _recordId
+            _selectedSlipNumber = _recordId
 
             If _recordId = 0 Then
                 MsgBox("선택 전표번호가 없습니다", MsgBoxStyle.Critical)
@@ -206,7 +206,7 @@ Namespace LANVOLOR
 
             상점잔액보기(_storeBalance, _storeBalance)
 
-            해당전표위치찾기(SelectedAmount)
+            해당전표위치찾기(_selectedSlipNumber)
 
         End Sub
 

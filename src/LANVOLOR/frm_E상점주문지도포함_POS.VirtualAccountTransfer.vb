@@ -45,7 +45,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             MsgBox("입력할 전표 선택 오류!", vbCritical)
             Exit Sub
         End If
-        SelectedAmount = _recordId
+        _selectedSlipNumber = _recordId
 
         Dim sdate As String = SqlConnections.DbConnection1.GetSqlDateTime2()
         If (sdate = "") Then

@@ -371,7 +371,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _currentRowIndex = -1
         WasMinimized = False
         IsMaximized = False
-        SelectedAmount = 0
+        _selectedSlipNumber = 0
         ' BundleCallIds and OrderNumbers each hold 51 Long values, indexes 0 to 50.
         BundleCallIds = New Long(50) {}
         OrderNumbers = New Long(50) {}
