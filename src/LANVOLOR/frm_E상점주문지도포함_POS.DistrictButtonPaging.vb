@@ -8,7 +8,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _firstIndex As Integer '상점주문지도포함에 있는 동을 23줄로 순서대로 표시하는데, 1페이지에는 0부터 22개, 2페이지에는 3부터 최대 22개 , 3페이지는 6부터 최대 22개 ...
     Dim _lastIndex As Integer '상점주문지도포함에 있는 동을 23줄로 순서대로 표시하는데, 1페이지에는 0부터 22개, 2페이지에는 3부터 최대 22개 , 3페이지는 6부터 최대 22개 ...
 
-    Dim _lastScanned As String
+    Dim _pressedPagingButtonName As String
     Dim _elapsedTicks As Integer
 
     Private Sub PageDistrictButtons(sender As Object, e As EventArgs) Handles TenthButton.Click
@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private Sub HandleItemPress(sender As Object, e As MouseEventArgs) Handles SixthButton2.MouseDown, SeventhButton.MouseDown
 
-        _lastScanned = sender.AccessibleName
+        _pressedPagingButtonName = sender.AccessibleName
 
         _elapsedTicks = 0
 
@@ -180,7 +180,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetRefreshTimer3().Stop()
 
 
-            If _lastScanned = "btndong20_두줄용_POS" Then
+            If _pressedPagingButtonName = "btndong20_두줄용_POS" Then
                 GetSeventhButton().BackColor = Color.FromArgb(255, 192, 192)
             Else
                 GetSixthButton2().BackColor = Color.FromArgb(255, 192, 192)

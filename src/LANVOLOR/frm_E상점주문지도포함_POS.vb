@@ -411,7 +411,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _lastTickTime = 2000000
         _firstIndex = 0
         _lastIndex = 20
-        _lastScanned = ""
+        _pressedPagingButtonName = ""
         _elapsedTicks = 0
         IsDeferred = False
         HasPendingRefresh = False
