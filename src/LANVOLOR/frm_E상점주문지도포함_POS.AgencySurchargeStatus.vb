@@ -58,8 +58,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 sql &= ""
                 SessionState.SurchargeAmount = CInt(CLng("" & Database.GetOneValue(sql)))
                 PayCalculator.LoadRates(SessionState.Title, SessionState.StoreCode)
-                ReceiptStartIndex = PayCalculator.NightStartDay
-                EndPage = PayCalculator.NightSurchargeNo
+                StoreNightStartDay = PayCalculator.NightStartDay
+                StoreNightSurchargeNo = PayCalculator.NightSurchargeNo
 
         End Select
 
@@ -85,7 +85,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Case 0, 2
                 할증변경여부 = False
 
-                PayCalculator.UpdateSurcharge(임시시간, 1, 할증변경여부, ReceiptStartIndex, EndPage)
+                PayCalculator.UpdateSurcharge(임시시간, 1, 할증변경여부, StoreNightStartDay, StoreNightSurchargeNo)
                 If SessionState.ForceReload Or 할증변경여부 Then
                     가나다_주소즐겨찾기_읽어오기(CurrentGroup)
                 End If
@@ -103,10 +103,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 ' An announcement plays only when the value differs from the last check. The
                 ' stored value starts at 0, so a first value of 0 plays nothing.
-                If Not _previousSurchargeA = ReceiptStartIndex Then
+                If Not _previousSurchargeA = StoreNightStartDay Then
 
                     ' A value of 1 selects message 11. Any other value selects message 10.
-                    If ReceiptStartIndex = 1 Then
+                    If StoreNightStartDay = 1 Then
                         내용번호 = 11
                     Else
                         내용번호 = 10
@@ -119,10 +119,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
 
-                If Not _previousSurchargeB = EndPage Then
+                If Not _previousSurchargeB = StoreNightSurchargeNo Then
 
                     ' A value of 1 selects message 21. Any other value selects message 20.
-                    If EndPage = 1 Then
+                    If StoreNightSurchargeNo = 1 Then
                         내용번호 = 21
                     Else
                         내용번호 = 20
@@ -137,13 +137,13 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 ' These are stored after announcing so the next call speaks only on a further
                 ' change. The 0 and 2 branch never updates them.
-                _previousSurchargeA = ReceiptStartIndex
-                _previousSurchargeB = EndPage
+                _previousSurchargeA = StoreNightStartDay
+                _previousSurchargeB = StoreNightSurchargeNo
 
 
             Case Else
                 Dim 할증변경여부DB As Boolean = False
-                PayCalculator.CalculateTimeSurcharge(할증변경여부DB, ReceiptStartIndex, EndPage)
+                PayCalculator.CalculateTimeSurcharge(할증변경여부DB, StoreNightStartDay, StoreNightSurchargeNo)
                 If SessionState.ForceReload Or 할증변경여부DB Then
                     가나다_주소즐겨찾기_읽어오기(CurrentGroup)
                 End If
@@ -152,9 +152,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 내용번호 = 10
 
-                If Not _previousSurchargeA = ReceiptStartIndex Then
+                If Not _previousSurchargeA = StoreNightStartDay Then
 
-                    If ReceiptStartIndex = 1 Then
+                    If StoreNightStartDay = 1 Then
                         내용번호 = 11
                     Else
                         내용번호 = 10
@@ -167,9 +167,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
 
-                If Not _previousSurchargeB = EndPage Then
+                If Not _previousSurchargeB = StoreNightSurchargeNo Then
 
-                    If EndPage = 1 Then
+                    If StoreNightSurchargeNo = 1 Then
                         내용번호 = 21
                     Else
                         내용번호 = 20
@@ -182,8 +182,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
 
 
-                _previousSurchargeA = ReceiptStartIndex
-                _previousSurchargeB = EndPage
+                _previousSurchargeA = StoreNightStartDay
+                _previousSurchargeB = StoreNightSurchargeNo
 
         End Select
 
@@ -361,8 +361,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     ''' <summary>
-    ''' The store row must be read first, because it sets PayCalculator.Total, ReceiptStartIndex and
-    ''' EndPage, which the status read below depends on.
+    ''' The store row must be read first, because it sets PayCalculator.Total, StoreNightStartDay and
+    ''' StoreNightSurchargeNo, which the status read below depends on.
     ''' </summary>
     Public Sub 현재할증상태_다시읽기_20210707()
 
@@ -449,8 +449,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             PayCalculator.Total = Val("" & rs.Item("P_Time_Method"))
 
-            ReceiptStartIndex = Val("" & rs.Item("일자_야간시작"))
-            EndPage = Val("" & rs.Item("할증번호_야간시작"))
+            StoreNightStartDay = Val("" & rs.Item("일자_야간시작"))
+            StoreNightSurchargeNo = Val("" & rs.Item("할증번호_야간시작"))
 
             ' P_State 1 disables the store. Every other value, including a missing one read as 0,
             ' enables it.

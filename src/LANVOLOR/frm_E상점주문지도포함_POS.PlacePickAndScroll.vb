@@ -434,16 +434,16 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim str_작업상태 As String = ""
 
-        ' Both flags at 1 show searching. ReceiptStartIndex 1 alone shows done. EndPage 1 alone
+        ' Both flags at 1 show searching. StoreNightStartDay 1 alone shows done. StoreNightSurchargeNo 1 alone
         ' shows printing. Otherwise the text stays "".
-        If ReceiptStartIndex = 1 Then
-            If EndPage = 1 Then
+        If StoreNightStartDay = 1 Then
+            If StoreNightSurchargeNo = 1 Then
                 str_작업상태 = "지역검색중..."
             Else
                 str_작업상태 = "지역검색완료"
             End If
         Else
-            If EndPage = 1 Then
+            If StoreNightSurchargeNo = 1 Then
                 str_작업상태 = "지역목록 출력중"
             End If
         End If

@@ -11,8 +11,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _currentTimeText As String
     Private CurrentGroup As Integer
     Private _hasPendingDelay As Boolean
-    Private ReceiptStartIndex As Integer
-    Private EndPage As Integer
+    Private StoreNightStartDay As Integer
+    Private StoreNightSurchargeNo As Integer
     Private CustomerPhoneMode As Boolean
     Private CurrentTimestamp As String
     Private _refreshTickCount As Integer
@@ -65,7 +65,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     실행 = False
                     ' The "T" is copied literally, so the time passes as, for example,
                     ' "T14:05:00".
-                    PayCalculator.UpdateSurcharge(Format(Now, "THH:mm:ss"), 1, 실행, ReceiptStartIndex, EndPage)
+                    PayCalculator.UpdateSurcharge(Format(Now, "THH:mm:ss"), 1, 실행, StoreNightStartDay, StoreNightSurchargeNo)
                     ' The favourites reload when the lookup has completed or when the call above
                     ' left 실행 True.
                     If SessionState.SangtapInfo_조회완료 Or 실행 = True Then
@@ -81,7 +81,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Case Else
                     Dim 실행 As Boolean
                     실행 = False
-                    PayCalculator.CalculateTimeSurcharge(실행, ReceiptStartIndex, EndPage)
+                    PayCalculator.CalculateTimeSurcharge(실행, StoreNightStartDay, StoreNightSurchargeNo)
                     If SessionState.SangtapInfo_조회완료 Or 실행 = True Then
                         가나다_주소즐겨찾기_읽어오기(CurrentGroup)
                     End If

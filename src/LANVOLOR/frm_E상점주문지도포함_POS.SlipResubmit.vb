@@ -202,7 +202,7 @@ Namespace LANVOLOR
 
             ' The list is reloaded before the balance and the row search, because the search scans
             ' the reloaded grid.
-            SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.StoreKey, CustomerToken, _storeCode, ReceiptStartIndex, EndPage)
+            SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.StoreKey, CustomerToken, _storeCode, StoreNightStartDay, StoreNightSurchargeNo)
 
             상점잔액보기(_storeBalance, _storeBalance)
 

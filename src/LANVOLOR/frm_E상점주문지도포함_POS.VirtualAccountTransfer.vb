@@ -163,7 +163,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         SqlConnections.DbConnection1.CloseReader(connection, reader)
         If status <> 5 Then
             전표_접수내역다시보기_20170720()
-            SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.EmployeeNo, CustomerToken, _storeCode, ReceiptStartIndex, EndPage)
+            SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.EmployeeNo, CustomerToken, _storeCode, StoreNightStartDay, StoreNightSurchargeNo)
             상점잔액보기(_shopNumber, _shopNumber)
             MsgBox("", vbCritical)
             Exit Sub
@@ -172,7 +172,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             상점_콜제한설정4일경우_초과콜금액정산하기(-1)
         End If
         전표_접수내역다시보기_20170720()
-        SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.EmployeeNo, CustomerToken, _storeCode, ReceiptStartIndex, EndPage)
+        SettingsLoader.LoadConfiguration(SessionState.Title, SessionState.EmployeeNo, CustomerToken, _storeCode, StoreNightStartDay, StoreNightSurchargeNo)
         상점잔액보기(_shopNumber, _shopNumber)
 
         Exit Sub

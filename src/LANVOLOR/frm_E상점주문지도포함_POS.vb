@@ -44,8 +44,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         _count2 = 0
         _storeStatus = 0
         _count3 = 0
-        ReceiptStartIndex = 0
-        EndPage = 0
+        StoreNightStartDay = 0
+        StoreNightSurchargeNo = 0
         ViewMode = 0
         BookmarkMatched = 0
         _isCardCall = False
