@@ -110,9 +110,9 @@ Partial Module AddressFormatter
         SessionState.ChargeAmount = 0
 
         Dim bandFee As Long = 0
-        For i As Integer = 0 To ConnectionConfig.StatusCodes.Length - 1
-            If CurrentTotal >= ConnectionConfig.ResponseTimes(i) And CurrentTotal < ConnectionConfig.RequestCounts(i) Then
-                bandFee = ConnectionConfig.StatusCodes(i)
+        For i As Integer = 0 To ConnectionConfig.DistanceBandFees.Length - 1
+            If CurrentTotal >= ConnectionConfig.DistanceBandStarts(i) And CurrentTotal < ConnectionConfig.DistanceBandEnds(i) Then
+                bandFee = ConnectionConfig.DistanceBandFees(i)
                 Exit For
             End If
         Next

@@ -33,9 +33,9 @@ Module ConnectionConfig
     ''' <summary>
     ''' An upper bound of 99 gives 100 slots per array, indices 0 through 99.
     ''' </summary>
-    Public ResponseTimes(99) As Integer
-    Public RequestCounts(99) As Integer
-    Public StatusCodes(99) As Integer
+    Public DistanceBandStarts(99) As Integer
+    Public DistanceBandEnds(99) As Integer
+    Public DistanceBandFees(99) As Integer
     Public CurrentIndex As Integer = 0
 End Module
 End Namespace

@@ -287,9 +287,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         For cnt = 0 To 99
             ' All 100 bands are cleared first, so an empty or short setting leaves nothing from an
             ' earlier load.
-            ConnectionConfig.ResponseTimes(cnt) = 0
-            ConnectionConfig.RequestCounts(cnt) = 0
-            ConnectionConfig.StatusCodes(cnt) = 0
+            ConnectionConfig.DistanceBandStarts(cnt) = 0
+            ConnectionConfig.DistanceBandEnds(cnt) = 0
+            ConnectionConfig.DistanceBandFees(cnt) = 0
 
         Next
 
@@ -316,9 +316,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             val3 = Val(line設定(cnt + 2))       '추가요금
 
             '값을 변수에 할당
-            ConnectionConfig.ResponseTimes(tok) = val1
-            ConnectionConfig.RequestCounts(tok) = val2
-            ConnectionConfig.StatusCodes(tok) = val3
+            ConnectionConfig.DistanceBandStarts(tok) = val1
+            ConnectionConfig.DistanceBandEnds(tok) = val2
+            ConnectionConfig.DistanceBandFees(tok) = val3
 
             tok += 1
 

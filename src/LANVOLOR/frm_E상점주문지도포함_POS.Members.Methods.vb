@@ -196,9 +196,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Dim L_구간추가요금 As Long = 0
         For i As Integer = 0 To 99
-            If ConnectionConfig.RequestCounts(i) > ConnectionConfig.ResponseTimes(i) Then
-                If SessionState.CurrentDistance >= ConnectionConfig.ResponseTimes(i) And SessionState.CurrentDistance < ConnectionConfig.RequestCounts(i) Then
-                    L_구간추가요금 = ConnectionConfig.StatusCodes(i)
+            If ConnectionConfig.DistanceBandEnds(i) > ConnectionConfig.DistanceBandStarts(i) Then
+                If SessionState.CurrentDistance >= ConnectionConfig.DistanceBandStarts(i) And SessionState.CurrentDistance < ConnectionConfig.DistanceBandEnds(i) Then
+                    L_구간추가요금 = ConnectionConfig.DistanceBandFees(i)
                     Exit For
                 End If
             End If

@@ -268,9 +268,9 @@ Namespace LANVOLOR
                 End If
             End If
 
-            ' In call-history mode a zero amount falls back to StatusCodes(0).
+            ' In call-history mode a zero amount falls back to DistanceBandFees(0).
             If _orderFare = 0 And Monitoring.SessionState.CallHistoryMode = 1 Then
-                _orderFare = DeliveryConfig.ConnectionConfig.StatusCodes(0)
+                _orderFare = DeliveryConfig.ConnectionConfig.DistanceBandFees(0)
             End If
 
             IsDeliveryBlocked = False

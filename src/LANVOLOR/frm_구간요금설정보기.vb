@@ -17,8 +17,8 @@ Public Class frm_구간요금설정보기
 
         ' A band with an end distance above its start is in use; cleared bands are all 0.
         For i As Integer = 0 To 99
-            If ConnectionConfig.RequestCounts(i) > ConnectionConfig.ResponseTimes(i) Then
-                dgv구간요금.Rows.Add(ConnectionConfig.ResponseTimes(i), ConnectionConfig.RequestCounts(i), ConnectionConfig.StatusCodes(i))
+            If ConnectionConfig.DistanceBandEnds(i) > ConnectionConfig.DistanceBandStarts(i) Then
+                dgv구간요금.Rows.Add(ConnectionConfig.DistanceBandStarts(i), ConnectionConfig.DistanceBandEnds(i), ConnectionConfig.DistanceBandFees(i))
             End If
         Next
         dgv구간요금.ClearSelection()
