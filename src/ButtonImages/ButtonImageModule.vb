@@ -996,9 +996,9 @@ Module ButtonImageModule
     ''' </summary>
     Public Sub InsertDailyRecord()
 
-        ' The lookup reads the table whose name is tb_command_list with Size2 appended. A result
+        ' The lookup reads the table whose name is tb_command_list with AgencyId appended. A result
         ' above "0" takes the update path; anything else inserts a new row.
-        If SqlConnections.DbConnection1.GetOneValue("select tb_command_list.intCommandKey from tb_command_list" & SessionState.Size2 & " where MappingKey = '1100'") > "0" Then UpdateDailyRecord() Else InsertDailySummary()
+        If SqlConnections.DbConnection1.GetOneValue("select tb_command_list.intCommandKey from tb_command_list" & SessionState.AgencyId & " where MappingKey = '1100'") > "0" Then UpdateDailyRecord() Else InsertDailySummary()
         Dim requestTime As String = ""
         ' Taken from the database server rather than the local clock, and only after the row has
         ' been written.
@@ -1013,12 +1013,12 @@ Module ButtonImageModule
         Dim requestTime As String = SqlConnections.DbConnection1.GetSqlDateTime2()
 
         SessionState.queryText = ""
-        Dim query As String = "UPDATE `tb_command_list" & SessionState.Size2 & "`"
+        Dim query As String = "UPDATE `tb_command_list" & SessionState.AgencyId & "`"
         ' DoseLevel goes in unquoted as a number. CycleValue is quoted and escaped.
         query = query & " set val2 = " & SessionState.DoseLevel
         query = query & ",val1 = '" & EscapeSql(SessionState.CycleValue) & "'"
         query = query & ",req_date_time = '" & requestTime & "'"
-        ' Only rows with MappingKey 1100 in the table named by Size2 are changed. If none match,
+        ' Only rows with MappingKey 1100 in the table named by AgencyId are changed. If none match,
         ' the UPDATE changes no rows.
         SessionState.queryText = query & " Where MappingKey = '1100'"
 
@@ -1027,7 +1027,7 @@ Module ButtonImageModule
     End Sub
 
     ''' <summary>
-    ''' Inserts a new MappingKey 1100 row into the table named by Size2, with the server time as
+    ''' Inserts a new MappingKey 1100 row into the table named by AgencyId, with the server time as
     ''' req_date_time.
     ''' </summary>
     Public Sub InsertDailySummary()
@@ -1036,8 +1036,8 @@ Module ButtonImageModule
 
         Dim prefix As String = ""
 
-        ' Backticks quote the table name for MySQL, since Size2 is appended to it.
-        Dim query As String = "insert into `tb_command_list" & SessionState.Size2 & "` "
+        ' Backticks quote the table name for MySQL, since AgencyId is appended to it.
+        Dim query As String = "insert into `tb_command_list" & SessionState.AgencyId & "` "
         query += " (MappingKey,Val2,val1,req_date_time) "
         query += " values "
         ' The key '1100' is written as quoted text, while DoseLevel is written as a bare number.

@@ -68,7 +68,7 @@ Partial Module SettingsLoader
             ' with no leading digits gives 0.
             SessionState.Rating = CInt(Val(StringTable.StringTable.GetString(735188) & dataReader(StringTable.StringTable.GetString(735194))))
             SessionState.Link = CStr(dataReader(StringTable.StringTable.GetString(735206)))
-            SessionState.Size2 = CLng(Val(dataReader(StringTable.StringTable.GetString(735218))))
+            SessionState.AgencyId = CLng(Val(dataReader(StringTable.StringTable.GetString(735218))))
             intActiveCount = CInt(Val(StringTable.StringTable.GetString(735228) & dataReader(StringTable.StringTable.GetString(735234))))
             SessionState.Revision = CInt(Val(StringTable.StringTable.GetString(735246) & dataReader(StringTable.StringTable.GetString(735252))))
             SessionState.Priority = CInt(Val(dataReader(StringTable.StringTable.GetString(735270))))
@@ -220,7 +220,7 @@ Partial Module SettingsLoader
             SessionState.Name = CStr(dataReader(StringTable.StringTable.GetString(736432)))
             SessionState.Path2 = CStr(dataReader(StringTable.StringTable.GetString(736450)))
             SessionState.Offset = CInt(Val(StringTable.StringTable.GetString(736468) & dataReader(StringTable.StringTable.GetString(736474))))
-            SessionState.Size2 = CLng(Val(dataReader(StringTable.StringTable.GetString(736498))))
+            SessionState.AgencyId = CLng(Val(dataReader(StringTable.StringTable.GetString(736498))))
             pResult = SessionState.Title
         End If
 

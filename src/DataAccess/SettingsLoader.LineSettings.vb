@@ -144,7 +144,7 @@ Partial Module SettingsLoader
 
             SessionState.Link = pDataReader(StringTable.StringTable.GetString(726638))
 
-            SessionState.Size2 = Val(pDataReader(StringTable.StringTable.GetString(726650)))
+            SessionState.AgencyId = Val(pDataReader(StringTable.StringTable.GetString(726650)))
 
             isShiftNum = Val(pDataReader(StringTable.StringTable.GetString(726660)))
 

@@ -91,7 +91,7 @@ Namespace DataAccess
                 Monitoring.SessionState.NetKilos = Val("" & rd("KilosNeto"))
                 Monitoring.SessionState.PokeCode = "" & rd("Poke")
                 Monitoring.SessionState.PlantId = Val(" " & rd("PlantaId"))
-                Monitoring.SessionState.Size2 = Val(" " & rd("ImportacionId"))
+                Monitoring.SessionState.AgencyId = Val(" " & rd("ImportacionId"))
                 Monitoring.SessionState.Weight = Val(rd("LoteCntPorBulto"))  'Cant de Bultos Prd
                 Monitoring.SessionState.AccessLevel = rd("Calificacion")    'calificacion
                 Monitoring.SessionState.Email = rd("Importacion")   'Importacion

@@ -25,10 +25,10 @@ Partial Module SettingsLoader
     End Sub
 
     ''' <summary>
-    ''' Announces a notice sent to all, stamped with its date, for this program's channel (Size2).
+    ''' Announces a notice sent to all, stamped with its date, for this program's channel (AgencyId).
     ''' </summary>
     Public Sub QueueNoticeAlt(ByVal noticeDate As String)
-        WaitAndWriteLog(noticeDate, SessionState.Size2)
+        WaitAndWriteLog(noticeDate, SessionState.AgencyId)
     End Sub
 
 End Module

@@ -115,7 +115,7 @@ Partial Module SettingsLoader
         On Error Resume Next
         ' Str puts a leading space before non-negative numbers, so Trim removes it before the
         ' value is used in the topic.
-        Dim sizeText As String = Str(Monitoring.SessionState.Size2).Trim
+        Dim sizeText As String = Str(Monitoring.SessionState.AgencyId).Trim
         Dim attempt As Integer
         For attempt = 0 To 5
             If MqttClientService.MqttSessionManager.IsClientConnected = True Then Exit For

@@ -6,7 +6,7 @@ Imports DataAccess.Connections
 Namespace DataAccess
     Partial Module SettingsLoader
         ''' <summary>
-        ''' Fills x and PayCalculator from the single row stored for fc = SessionState.Size2. x must
+        ''' Fills x and PayCalculator from the single row stored for fc = SessionState.AgencyId. x must
         ''' hold at least 26 entries. Slots 0, 10-13, 15 and 19-25 are only cleared here.
         ''' </summary>
         Public Sub LoadSettingsRecord(ByRef x() As String, ByRef analysisavailable As Boolean)
@@ -38,7 +38,7 @@ Namespace DataAccess
                 "max(case when name='dpID' then value end) as dpID," & _
                 "max(case when name='WaterSGParameter' then value end) as WaterSGParameter," & _
                 "max(case when name='WaterSGPower' then value end) as WaterSGPower "
-            sql = sql & "from tblOFmgt where fc = " & CStr(SessionState.Size2) & " "
+            sql = sql & "from tblOFmgt where fc = " & CStr(SessionState.AgencyId) & " "
             sql += "group by wellname,fc"
             SqlConnections.Database.GetReader(MyConn, sql, TrnRs)
 

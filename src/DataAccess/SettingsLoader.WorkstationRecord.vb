@@ -62,7 +62,7 @@ Partial Module SettingsLoader
             SessionState.Height = CInt(MyReader(StringTable.StringTable.GetString(733706)))
             SessionState.Rating = CInt(Val(MyReader(StringTable.StringTable.GetString(733724))))
             SessionState.Link = CStr(MyReader(StringTable.StringTable.GetString(733736)))
-            SessionState.Size2 = CLng(Val(MyReader(StringTable.StringTable.GetString(733748))))
+            SessionState.AgencyId = CLng(Val(MyReader(StringTable.StringTable.GetString(733748))))
             MyVal = CInt(Val(MyReader(StringTable.StringTable.GetString(733758))))
             SessionState.Revision = CInt(Val(MyReader(StringTable.StringTable.GetString(733770))))
             SessionState.Priority = CInt(Val(MyReader(StringTable.StringTable.GetString(733788))))

@@ -54,7 +54,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Case Else
 
                 sql = ""
-                sql = sql & "" & CStr(SessionState.Size2) & ""
+                sql = sql & "" & CStr(SessionState.AgencyId) & ""
                 sql &= ""
                 SessionState.SurchargeAmount = CInt(CLng("" & Database.GetOneValue(sql)))
                 PayCalculator.LoadRates(SessionState.Title, SessionState.StoreCode)

@@ -157,7 +157,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             temp_all_addinfo = "도착시간변경 " & temp_pen & " → " & row_loc & " " & new_msg
             Call 대리점으로메세지전송_2017(temp_all_addinfo)
 
-            Call SettingsLoader.WaitAndWriteLog(ctime, SessionState.Size2)
+            Call SettingsLoader.WaitAndWriteLog(ctime, SessionState.AgencyId)
         End If
 
     End Sub

@@ -146,10 +146,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' A blank or whitespace-only Description picks the second WHERE form.
         If Monitoring.SessionState.Description.Trim <> "" Then
-            sql = sql & StringTable.GetString(460792) & Monitoring.SessionState.Size2 & StringTable.GetString(460822) & Replace(Monitoring.SessionState.Description, "'", "''") & StringTable.GetString(460852)
+            sql = sql & StringTable.GetString(460792) & Monitoring.SessionState.AgencyId & StringTable.GetString(460822) & Replace(Monitoring.SessionState.Description, "'", "''") & StringTable.GetString(460852)
         Else
 
-            sql = sql & StringTable.GetString(460888) & Monitoring.SessionState.Size2 & StringTable.GetString(460918)
+            sql = sql & StringTable.GetString(460888) & Monitoring.SessionState.AgencyId & StringTable.GetString(460918)
 
         End If
 
@@ -164,7 +164,7 @@ Partial Public Class frm_E상점주문지도포함_POS
               StringTable.GetString(461202) &
               StringTable.GetString(461222) &
               StringTable.GetString(461250) &
-                   StringTable.GetString(461278) & Monitoring.SessionState.Size2 & StringTable.GetString(461386) &
+                   StringTable.GetString(461278) & Monitoring.SessionState.AgencyId & StringTable.GetString(461386) &
                       StringTable.GetString(461394) &
                       StringTable.GetString(461420)
 

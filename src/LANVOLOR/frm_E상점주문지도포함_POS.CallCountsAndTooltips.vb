@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         sqlString += ""
         sqlString += ""
         sqlString += ""
-        sqlString = sqlString & "" & SessionState.Size2 & ""
+        sqlString = sqlString & "" & SessionState.AgencyId & ""
 
         Try
             SqlConnections.Database.GetReader(conn, sqlString, reader)

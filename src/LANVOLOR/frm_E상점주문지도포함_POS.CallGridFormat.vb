@@ -123,9 +123,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         sKEY = ""
         sKEY_2 = ""
-        ' The topic is "@" plus Size2, and the payload is "$<Size2>$<timestamp>".
-        sKEY = "@" & Monitoring.SessionState.Size2
-        sKEY_2 = "$" & Monitoring.SessionState.Size2 & "$" & jte_date & ""
+        ' The topic is "@" plus AgencyId, and the payload is "$<AgencyId>$<timestamp>".
+        sKEY = "@" & Monitoring.SessionState.AgencyId
+        sKEY_2 = "$" & Monitoring.SessionState.AgencyId & "$" & jte_date & ""
 
         Call MqttClientService.MqttSessionManager.PublishMessage(sKEY, sKEY_2)
 

@@ -338,9 +338,9 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         SqlConnections.Database.GetReader(Conn, strSelectCMD, rs)
 
-        ' With no matching row, Size2 keeps its earlier value.
+        ' With no matching row, AgencyId keeps its earlier value.
         If rs.Read Then
-            SessionState.Size2 = Val(rs.Item("c_대리점ID"))
+            SessionState.AgencyId = Val(rs.Item("c_대리점ID"))
         End If
 
         SqlConnections.Database.CloseReader(Conn, rs)

@@ -162,9 +162,9 @@ Partial  Public Class frm_E상점주문지도포함_POS
 
             Else
 
-                ' When Title equals the phone number, no second update is run and Size2 is logged
+                ' When Title equals the phone number, no second update is run and AgencyId is logged
                 ' instead.
-                SettingsLoader.WaitAndWriteLog(전표푸시일자, SessionState.Size2)
+                SettingsLoader.WaitAndWriteLog(전표푸시일자, SessionState.AgencyId)
 
             End If
 

@@ -228,7 +228,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private Sub OpenStoreMessageForm(sender As System.Object, e As System.EventArgs) Handles ShopMenuItem.Click
         Dim s_dm_등록번호 As Long = 0
         ' A phone number other than the session title is looked up in dm고객관리 with quotes doubled;
-        ' the title itself uses SessionState.Size2 directly.
+        ' the title itself uses SessionState.AgencyId directly.
         If _memoText <> SessionState.Title Then
             Dim cnx As SqlClient.SqlConnection
             Dim dtr As SqlClient.SqlDataReader = Nothing
@@ -238,7 +238,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             sSql2 = sSql2 & " where dm_폰번호 = '" & Replace(_memoText, "'", "''") & "'"
             s_dm_등록번호 = CLng(SqlConnections.Database.GetOneValue(sSql2))
         Else
-            s_dm_등록번호 = SessionState.Size2
+            s_dm_등록번호 = SessionState.AgencyId
         End If
 
         frm_상점메세지작성.시작(SessionState.UserId, ShopType, _memoText, s_dm_등록번호, 1)

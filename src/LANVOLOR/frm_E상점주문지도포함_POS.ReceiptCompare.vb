@@ -345,7 +345,7 @@ LABEL_PASS_NEXT:
             Call DataAccess.Connections.SqlConnections.Database.CloseReader(dbConnection, dbReader)
 
             ' Default value; it stays in place if a lookup below finds no row.
-            _dailyCallCount2 = SessionState.Size2
+            _dailyCallCount2 = SessionState.AgencyId
 
             ' In the first branch the shop's own title is the branch only when iCenter_Jijum is 1;
             ' otherwise the branch comes from the agency lookup.
@@ -353,7 +353,7 @@ LABEL_PASS_NEXT:
 
                 If iCenter_Jijum = 1 Then
                     SessionState.BranchCode = SessionState.Title
-                    _dailyCallCount2 = SessionState.Size2
+                    _dailyCallCount2 = SessionState.AgencyId
                 Else
 
                     sTmp_Sql = ""
@@ -385,7 +385,7 @@ LABEL_PASS_NEXT:
 
                     If iSaup_Center = 1 Then
                         SessionState.BranchCode = SessionState.Title
-                        _dailyCallCount2 = SessionState.Size2
+                        _dailyCallCount2 = SessionState.AgencyId
                     Else
 
                         sTmp_Sql = ""
@@ -411,7 +411,7 @@ LABEL_PASS_NEXT:
                 Else
                     ' Without either setting, the shop is its own branch.
                     SessionState.BranchCode = SessionState.Title
-                    _dailyCallCount2 = SessionState.Size2
+                    _dailyCallCount2 = SessionState.AgencyId
                 End If
 
             End If

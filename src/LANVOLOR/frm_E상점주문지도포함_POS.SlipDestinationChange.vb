@@ -517,22 +517,22 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
 
             ' When the title differs from the item code, the count of discount rows for that item
-            ' is logged. Otherwise Size2 is logged.
+            ' is logged. Otherwise AgencyId is logged.
             If SessionState.Title.Trim <> SessionState.ItemCode.Trim Then
                 W_sqlstr2 = "select count(*) from get_order_list where state_type = '할인발생'"
                 W_sqlstr2 = W_sqlstr2 & " and user_dept_code='" & SqlText(SessionState.ItemCode) & "'"
                 iCountOrder = CLng(SqlConnections.DbConnection1.GetOneValue(W_sqlstr2))
                 SettingsLoader.WaitAndWriteLog(전표일시, iCountOrder)
             Else
-                SettingsLoader.WaitAndWriteLog(전표일시, SessionState.Size2)
+                SettingsLoader.WaitAndWriteLog(전표일시, SessionState.AgencyId)
             End If
         End If
 
         StrMemo = ""
         StrMemo = SessionState.DestName & " - " & SessionState.DeptName
         SettingsLoader.SaveRecord(SessionState.ItemCode, StrMemo, SessionState.StoreId, 전표일시)
-        ' Size2 is logged again here for every order, grouped or not.
-        SettingsLoader.WaitAndWriteLog(전표일시, SessionState.Size2)
+        ' AgencyId is logged again here for every order, grouped or not.
+        SettingsLoader.WaitAndWriteLog(전표일시, SessionState.AgencyId)
 
         If GetContentPanel3().Visible = True Then
             화면_가장기본적으로_초기화_20170620()

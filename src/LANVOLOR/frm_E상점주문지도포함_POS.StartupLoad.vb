@@ -182,7 +182,7 @@ Partial Class frm_E상점주문지도포함_POS
         GetDateTextBox().Text = Format(Now, StringTable.GetString(445618))
         ZipCodeBox.Text = Format(Now, StringTable.GetString(445642))
         _displayOption = Monitoring.SessionState.DisplayOption
-        ReceiptNumber = Monitoring.SessionState.Size2
+        ReceiptNumber = Monitoring.SessionState.AgencyId
         _storeCode = Monitoring.SessionState.StoreCode
         CustomerToken = Monitoring.SessionState.CustomerToken
 

@@ -352,7 +352,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim s_chanel As String
         Dim s_message As String
 
-        Dim s지점ID As String = Trim(Str(SessionState.Size2))
+        Dim s지점ID As String = Trim(Str(SessionState.AgencyId))
         Dim i As Integer = 0
 
         Do

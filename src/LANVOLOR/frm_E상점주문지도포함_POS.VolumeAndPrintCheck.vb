@@ -220,9 +220,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim 긴급메시지 As String = ""
         Dim payload As String = ""
 
-        긴급메시지 = StringTable.StringTable.GetString(479212) & CStr(SessionState.Size2)
+        긴급메시지 = StringTable.StringTable.GetString(479212) & CStr(SessionState.AgencyId)
 
-        payload = StringTable.StringTable.GetString(479234) & CStr(SessionState.Size2) & StringTable.StringTable.GetString(479260) & nowText & StringTable.StringTable.GetString(479274)
+        payload = StringTable.StringTable.GetString(479234) & CStr(SessionState.AgencyId) & StringTable.StringTable.GetString(479260) & nowText & StringTable.StringTable.GetString(479274)
 
         MqttClientService.MqttSessionManager.PublishMessage(긴급메시지, payload)
 
@@ -253,7 +253,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Exit Sub
             End If
 
-            긴급메시지 = StringTable.StringTable.GetString(479756) & CStr(SessionState.Size2)
+            긴급메시지 = StringTable.StringTable.GetString(479756) & CStr(SessionState.AgencyId)
             payload = StringTable.StringTable.GetString(479778) & CStr(storeIndex) & StringTable.StringTable.GetString(479804) & CStr(index22) & StringTable.StringTable.GetString(479816) & nowText & StringTable.StringTable.GetString(479830)
             MqttClientService.MqttSessionManager.PublishMessage(긴급메시지, payload)
         End If

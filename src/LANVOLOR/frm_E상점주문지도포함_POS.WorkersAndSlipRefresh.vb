@@ -85,7 +85,7 @@ Namespace LANVOLOR
 
             ' Str puts a leading space before a positive number (42 gives " 42"), and Trim removes
             ' it.
-            LKID = Trim(Str(Size2))
+            LKID = Trim(Str(AgencyId))
             ' This waits at most six times for one second for the MQTT client, then publishes
             ' whether it is connected or not.
             For i = 0 To 5

@@ -497,7 +497,7 @@ Public Class frm_메세지전송_2015
         Dim m_Conn As New SqlConnection
         On Error Resume Next
 
-        Dim partcode As String = Trim(Str(SessionState.Size2))
+        Dim partcode As String = Trim(Str(SessionState.AgencyId))
         Dim i As Integer
 
         For i = 0 To 5

@@ -350,7 +350,7 @@ Public Class frm_채팅창
         ' cleared regardless.
         On Error Resume Next
 
-        strTopic = "CHAT/" & CStr(SessionState.Size2)
+        strTopic = "CHAT/" & CStr(SessionState.AgencyId)
         ' The group payload is "GROUP;<own phone>;<last read time>;". The read time is whatever
         ' sCurr_read_Date_개인 last held.
         dataString = "GROUP;" & SessionState.vTmpPhone & ";" & sCurr_read_Date_개인 & ";"
@@ -430,11 +430,11 @@ Public Class frm_채팅창
         ' message boxes, but a failed publish is ignored and the text is still cleared.
         On Error Resume Next
 
-        ' A nonzero vPushChannelNo takes priority over Size2 as the topic suffix.
+        ' A nonzero vPushChannelNo takes priority over AgencyId as the topic suffix.
         If SessionState.vPushChannelNo <> 0 Then
             strTopic = "CHAT/" & CStr(SessionState.vPushChannelNo)
         Else
-            strTopic = "CHAT/" & CStr(SessionState.Size2)
+            strTopic = "CHAT/" & CStr(SessionState.AgencyId)
         End If
 
         ' The payload is semicolon-separated with a trailing semicolon: "PRIVATE;<own

@@ -435,10 +435,10 @@ Public Class frm_환경설정
         환경설정저장()
         Dim 현재시간 As String = SqlConnections.DbConnection1.GetSqlDateTime
         Dim 고유번호 As String
-        고유번호 = Trim(Str(SessionState.Size2))
-        ' Clients are notified only when Size2 is above zero. The payload carries the number and
+        고유번호 = Trim(Str(SessionState.AgencyId))
+        ' Clients are notified only when AgencyId is above zero. The payload carries the number and
         ' the current database time.
-        If SessionState.Size2 > 0 Then
+        If SessionState.AgencyId > 0 Then
             Dim 조건 As String = "ow눌러아앞" & 고유번호
             Dim 값 As String = "고유번호 = '" & 고유번호 & "' , 최근변경일 = ' " & 현재시간 & "'"
             MqttSessionManager.PublishMessage(조건, 값)
@@ -475,8 +475,8 @@ Public Class frm_환경설정
         환경설정저장()
         Dim 현재시간 As String = SqlConnections.DbConnection1.GetSqlDateTime
         Dim 고유번호 As String
-        고유번호 = Trim(Str(SessionState.Size2))
-        If SessionState.Size2 > 0 Then
+        고유번호 = Trim(Str(SessionState.AgencyId))
+        If SessionState.AgencyId > 0 Then
             Dim 조건 As String = "ow눌러아앞" & 고유번호
             Dim 값 As String = "고유번호 = '" & 고유번호 & "' , 최근변경일 = ' " & 현재시간 & "'"
             MqttSessionManager.PublishMessage(조건, 값)

@@ -162,7 +162,7 @@ Module SessionState
     Public Number30 As Integer
     Public Number31 As Integer
     Public Number32 As Integer
-    Public Size2 As Long
+    Public AgencyId As Long
     Public Number33 As Integer
     Public Number34 As Integer
     Public Text28 As String

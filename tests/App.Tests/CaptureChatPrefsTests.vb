@@ -147,8 +147,8 @@ Public Class CaptureChatPrefsTests
     <Fact>
     Public Sub OrderMemoIsSentToTheAgencyAndPublished()
         UiThread.Run(Sub()
-            Dim size2 = SessionState.Size2
-            SessionState.Size2 = 4711
+            Dim savedAgencyId = SessionState.AgencyId
+            SessionState.AgencyId = 4711
             Using broker As New MqttSubscriber("4711")
                 Ctl(Of TextBox)("NoteTextBox").Text = "memo-" & Guid.NewGuid().ToString("N")
                 Dim memo = Ctl(Of TextBox)("NoteTextBox").Text
@@ -159,15 +159,15 @@ Public Class CaptureChatPrefsTests
                 Assert.Equal("", Ctl(Of TextBox)("NoteTextBox").Text)
                 Assert.EndsWith("||b", broker.NextMessage(8000))
             End Using
-            SessionState.Size2 = size2
+            SessionState.AgencyId = savedAgencyId
         End Sub)
     End Sub
 
     <Fact>
     Public Sub ChatWithARiderWithoutARoomNumbersANewRoomAndSendsTheMessageInIt()
         UiThread.Run(Sub()
-            Dim size2 = SessionState.Size2
-            SessionState.Size2 = 4712
+            Dim savedAgencyId = SessionState.AgencyId
+            SessionState.AgencyId = 4712
             SessionState.vTmpPhone = "010" & Guid.NewGuid().ToString("N").Substring(0, 8)
             SessionState.lTmpNno = "rider-" & Guid.NewGuid().ToString("N").Substring(0, 8)
             Using broker As New MqttSubscriber("CHAT/4712")
@@ -183,7 +183,7 @@ Public Class CaptureChatPrefsTests
                 Assert.DoesNotContain("MessageBoxForm", _dialogs)
                 chat.Close()
             End Using
-            SessionState.Size2 = size2
+            SessionState.AgencyId = savedAgencyId
         End Sub)
     End Sub
 
