@@ -43,7 +43,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Each slot holds one fixed field. The array must already hold at least 19 elements, or
         ' index 18 throws.
-        _addressLines(1) = PhoneMaskBox.Text
+        _customerFieldValues(1) = PhoneMaskBox.Text
 
         Dim 연락처 As String
         Dim 고객전화 As String
@@ -55,20 +55,20 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' shown. Blank boxes are copied untrimmed.
             GetContactPhoneBox().Text = 연락처
         End If
-        _addressLines(2) = GetContactPhoneBox().Text
+        _customerFieldValues(2) = GetContactPhoneBox().Text
 
         If GetCustomerPhoneBox().Text.Trim() <> "" Then
             고객전화 = GetCustomerPhoneBox().Text.Trim()
             SettingsLoader.FormatCode(고객전화)
             GetCustomerPhoneBox().Text = 고객전화
         End If
-        _addressLines(5) = GetCustomerPhoneBox().Text
+        _customerFieldValues(5) = GetCustomerPhoneBox().Text
 
-        _addressLines(3) = GetTitleLabel5().Text
-        _addressLines(6) = MapCaptionLabel.Text
-        _addressLines(4) = AddressTextBox.Text
-        _addressLines(7) = EmailTextBox.Text
-        _addressLines(18) = CustomerNameBox.Text
+        _customerFieldValues(3) = GetTitleLabel5().Text
+        _customerFieldValues(6) = MapCaptionLabel.Text
+        _customerFieldValues(4) = AddressTextBox.Text
+        _customerFieldValues(7) = EmailTextBox.Text
+        _customerFieldValues(18) = CustomerNameBox.Text
 
     End Sub
 

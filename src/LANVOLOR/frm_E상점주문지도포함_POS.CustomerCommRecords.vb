@@ -9,10 +9,10 @@ Partial Public Class frm_E상점주문지도포함_POS
     Dim _customerTable As DataTable
     Dim _customerListAdapter As SqlDataAdapter
 
-    Dim _columnCaptions() As String
+    Dim _customerColumnNames() As String
     Dim _isItemsLoaded As Boolean
 
-    Dim _addressLines() As String
+    Dim _customerFieldValues() As String
     Dim _originalValues() As String
 
     Dim _lastRowIndex As Integer
@@ -110,10 +110,10 @@ Partial Public Class frm_E상점주문지도포함_POS
         ReferenceTextBox.Text = ""
 
         For 고객관리Index = 0 To FieldCount
-            _addressLines(고객관리Index) = ""
+            _customerFieldValues(고객관리Index) = ""
         Next
-        _addressLines(19) = SessionState.사용자코드
-        _addressLines(FieldCount) = SessionState.Title
+        _customerFieldValues(19) = SessionState.사용자코드
+        _customerFieldValues(FieldCount) = SessionState.Title
         _customerId = 0
     End Sub
 
@@ -250,8 +250,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim i As Integer
 
         For i = 0 To FieldCount
-            _addressLines(i) = OrderGrid.CurrentRow.Cells(i).Value.ToString()
-            _originalValues(i) = _addressLines(i)
+            _customerFieldValues(i) = OrderGrid.CurrentRow.Cells(i).Value.ToString()
+            _originalValues(i) = _customerFieldValues(i)
         Next
 
         _customerId = CLng(OrderGrid.CurrentRow.Cells("CM_고객SID").Value)
@@ -260,27 +260,27 @@ Partial Public Class frm_E상점주문지도포함_POS
     End Sub
 
     Public Sub 고객관리_읽은자료를_폼에다_넣기()
-        PhoneMaskBox.Text = _addressLines(1)
-        GetContactPhoneBox().Text = _addressLines(2)
-        GetCustomerPhoneBox().Text = _addressLines(5)
-        GetTitleLabel5().Text = _addressLines(3)
-        ReferenceHint.Text = _addressLines(8)
-        NameHint.Text = _addressLines(10)
-        AddressHint.Text = _addressLines(9)
-        PhoneHint.Text = _addressLines(11)
+        PhoneMaskBox.Text = _customerFieldValues(1)
+        GetContactPhoneBox().Text = _customerFieldValues(2)
+        GetCustomerPhoneBox().Text = _customerFieldValues(5)
+        GetTitleLabel5().Text = _customerFieldValues(3)
+        ReferenceHint.Text = _customerFieldValues(8)
+        NameHint.Text = _customerFieldValues(10)
+        AddressHint.Text = _customerFieldValues(9)
+        PhoneHint.Text = _customerFieldValues(11)
 
-        MapCaptionLabel.Text = _addressLines(6)
-        AddressTextBox.Text = _addressLines(4)
-        EmailTextBox.Text = _addressLines(7)
+        MapCaptionLabel.Text = _customerFieldValues(6)
+        AddressTextBox.Text = _customerFieldValues(4)
+        EmailTextBox.Text = _customerFieldValues(7)
 
-        CustomerNameBox.Text = _addressLines(18)
+        CustomerNameBox.Text = _customerFieldValues(18)
     End Sub
 
     Private Sub OnSaveCustomerClick(sender As Object, e As EventArgs) Handles ConfirmButton2.Click
         고객관리_폼의내용을_변수에넣기()
 
         If _customerId = 0 Then
-            If _addressLines(2) = "" Or _addressLines(3) = "" Then
+            If _customerFieldValues(2) = "" Or _customerFieldValues(3) = "" Then
                 MsgBox("주요 항목 중 빈칸이 존재합니다.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
@@ -297,17 +297,17 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim QueryBegin, QueryEnd As String
 
         SessionState.queryText = ""
-        _addressLines(1) = Format(Now(), "yyyy-MM-dd")
+        _customerFieldValues(1) = Format(Now(), "yyyy-MM-dd")
 
         QueryBegin = "insert into tCustomerComm ("
         For Index As Integer = 1 To 19
-            QueryBegin = QueryBegin + _columnCaptions(Index) + ", "
+            QueryBegin = QueryBegin + _customerColumnNames(Index) + ", "
         Next
         QueryBegin = QueryBegin + "CM_Title) values( "
 
         QueryEnd = ""
         For Index As Integer = 1 To 19
-            QueryEnd = QueryEnd + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "', "
+            QueryEnd = QueryEnd + "'" + Trim(_customerFieldValues(Index)).Replace("'", "''") + "', "
         Next
         QueryEnd = QueryEnd + "'" + SessionState.Title + "' )  "
 
@@ -324,16 +324,16 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         changedCount = 0
 
-        _addressLines(1) = Format(Now(), "yyyy-MM-dd")
+        _customerFieldValues(1) = Format(Now(), "yyyy-MM-dd")
 
         SessionState.queryText = ""
         QueryBegin = "update tCustomerComm set "
         For Index = 1 To 19
-            If _addressLines(Index) <> _originalValues(Index) Then
+            If _customerFieldValues(Index) <> _originalValues(Index) Then
                 If changedCount > 0 Then
-                    QueryBegin = QueryBegin + ", " + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
+                    QueryBegin = QueryBegin + ", " + _customerColumnNames(Index) + " = " + "'" + Trim(_customerFieldValues(Index)).Replace("'", "''") + "'"
                 Else
-                    QueryBegin = QueryBegin + _columnCaptions(Index) + " = " + "'" + Trim(_addressLines(Index)).Replace("'", "''") + "'"
+                    QueryBegin = QueryBegin + _customerColumnNames(Index) + " = " + "'" + Trim(_customerFieldValues(Index)).Replace("'", "''") + "'"
                 End If
                 changedCount = changedCount + 1
             End If

@@ -115,21 +115,21 @@ Partial Public Class frm_E상점주문지도포함_POS
             ' 6/9/11/13/16/17 with the map caption. Keep these pairs together when changing either
             ' one.
             If _mapSearchType = 1 Then
-                _addressLines(3) = Monitoring.SessionState.주소데이타구분별표 + StringTable.StringTable.GetString(371578) + Monitoring.SessionState.매칭된주소
-                _addressLines(8) = Monitoring.SessionState.주소데이타구분별표
-                _addressLines(10) = Monitoring.SessionState.매칭된주소
-                _addressLines(12) = Monitoring.SessionState.업종
-                _addressLines(14) = Monitoring.SessionState.X좌표
-                _addressLines(15) = Monitoring.SessionState.Y좌표
-                GetTitleLabel5().Text = _addressLines(3)
+                _customerFieldValues(3) = Monitoring.SessionState.주소데이타구분별표 + StringTable.StringTable.GetString(371578) + Monitoring.SessionState.매칭된주소
+                _customerFieldValues(8) = Monitoring.SessionState.주소데이타구분별표
+                _customerFieldValues(10) = Monitoring.SessionState.매칭된주소
+                _customerFieldValues(12) = Monitoring.SessionState.업종
+                _customerFieldValues(14) = Monitoring.SessionState.X좌표
+                _customerFieldValues(15) = Monitoring.SessionState.Y좌표
+                GetTitleLabel5().Text = _customerFieldValues(3)
             Else
-                _addressLines(6) = Monitoring.SessionState.주소데이타구분별표 + StringTable.StringTable.GetString(371584) + Monitoring.SessionState.매칭된주소
-                _addressLines(9) = Monitoring.SessionState.주소데이타구분별표
-                _addressLines(11) = Monitoring.SessionState.매칭된주소
-                _addressLines(13) = Monitoring.SessionState.업종
-                _addressLines(16) = Monitoring.SessionState.X좌표
-                _addressLines(17) = Monitoring.SessionState.Y좌표
-                MapCaptionLabel.Text = _addressLines(6)
+                _customerFieldValues(6) = Monitoring.SessionState.주소데이타구분별표 + StringTable.StringTable.GetString(371584) + Monitoring.SessionState.매칭된주소
+                _customerFieldValues(9) = Monitoring.SessionState.주소데이타구분별표
+                _customerFieldValues(11) = Monitoring.SessionState.매칭된주소
+                _customerFieldValues(13) = Monitoring.SessionState.업종
+                _customerFieldValues(16) = Monitoring.SessionState.X좌표
+                _customerFieldValues(17) = Monitoring.SessionState.Y좌표
+                MapCaptionLabel.Text = _customerFieldValues(6)
 
             End If
             ' This lets the label changes repaint before control returns. Pending input events can
@@ -161,15 +161,15 @@ Partial Public Class frm_E상점주문지도포함_POS
 
                 ' This branch always fills the first slot set, whatever _mapSearchType is. It does
                 ' not update the session X and Y coordinates.
-                _addressLines(3) = 매칭주소
-                _addressLines(8) = xpo_링크_인덱스
-                _addressLines(10) = 도로명주소
-                _addressLines(12) = 건물명
+                _customerFieldValues(3) = 매칭주소
+                _customerFieldValues(8) = xpo_링크_인덱스
+                _customerFieldValues(10) = 도로명주소
+                _customerFieldValues(12) = 건물명
 
-                _addressLines(14) = Y좌표값
-                _addressLines(15) = X좌표값
+                _customerFieldValues(14) = Y좌표값
+                _customerFieldValues(15) = X좌표값
 
-                GetTitleLabel5().Text = _addressLines(3)
+                GetTitleLabel5().Text = _customerFieldValues(3)
             Else
             End If
 

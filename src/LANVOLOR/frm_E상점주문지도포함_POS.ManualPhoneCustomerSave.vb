@@ -41,15 +41,15 @@ Partial Public Class frm_E상점주문지도포함_POS
     ''' </summary>
     Public Sub 고객관리항목초기화()
 
-        _columnCaptions(1) = "CM_생성일" : _columnCaptions(2) = "CM_MainTitle" : _columnCaptions(3) = "CM_전화번호"
-        _columnCaptions(4) = "CM_지점코드" : _columnCaptions(5) = "CM_차량번호"
-        _columnCaptions(6) = "CM_전화번호2" : _columnCaptions(7) = "CM_메모1"
-        _columnCaptions(8) = "CM_메모4" : _columnCaptions(9) = "CM_메모3"
-        _columnCaptions(10) = "CM_메모9" : _columnCaptions(11) = "CM_분류1"
-        _columnCaptions(12) = "CM_분류3" : _columnCaptions(13) = "CM_분류8"
-        _columnCaptions(14) = "CM_분류11" : _columnCaptions(15) = "CM_메모2"
-        _columnCaptions(16) = "CM_메모5" : _columnCaptions(17) = "CM_분류2"
-        _columnCaptions(18) = "CM_분류5" : _columnCaptions(19) = "CM_사용자코드" : _columnCaptions(FieldCount) = "CM_Title"
+        _customerColumnNames(1) = "CM_생성일" : _customerColumnNames(2) = "CM_MainTitle" : _customerColumnNames(3) = "CM_전화번호"
+        _customerColumnNames(4) = "CM_지점코드" : _customerColumnNames(5) = "CM_차량번호"
+        _customerColumnNames(6) = "CM_전화번호2" : _customerColumnNames(7) = "CM_메모1"
+        _customerColumnNames(8) = "CM_메모4" : _customerColumnNames(9) = "CM_메모3"
+        _customerColumnNames(10) = "CM_메모9" : _customerColumnNames(11) = "CM_분류1"
+        _customerColumnNames(12) = "CM_분류3" : _customerColumnNames(13) = "CM_분류8"
+        _customerColumnNames(14) = "CM_분류11" : _customerColumnNames(15) = "CM_메모2"
+        _customerColumnNames(16) = "CM_메모5" : _customerColumnNames(17) = "CM_분류2"
+        _customerColumnNames(18) = "CM_분류5" : _customerColumnNames(19) = "CM_사용자코드" : _customerColumnNames(FieldCount) = "CM_Title"
 
     End Sub
 #End Region
@@ -143,7 +143,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         ' Clears every slot so values from a previous save cannot leak into this one.
         For i As Integer = 0 To FieldCount
-            _addressLines(i) = ""
+            _customerFieldValues(i) = ""
         Next
 
         수동_입력된_전화번호_존재여부확인()
@@ -151,39 +151,39 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The lookup above reset _customerId before querying, so a positive value here always
         ' comes from this lookup.
         If _customerId > 0 Then
-            _addressLines(19) = Monitoring.SessionState.CurrentUserId
-            _addressLines(FieldCount) = Monitoring.SessionState.Title
-            _addressLines(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
+            _customerFieldValues(19) = Monitoring.SessionState.CurrentUserId
+            _customerFieldValues(FieldCount) = Monitoring.SessionState.Title
+            _customerFieldValues(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
             ' The update branch fills slots 6, 7, 9, 11, 13, 16 and 17, which are the slots
             ' 고객관리_내용변경하기_2번주소만 reads. The insert branch uses a different slot layout.
-            _addressLines(2) = TEXTBOX2 '업체
-            _addressLines(6) = tmp_Extension
-            _addressLines(7) = tmp_comp_chk_TEXTBOX4
-            _addressLines(9) = tmp_MAIN_TEL_NUMBER_text
-            _addressLines(11) = tmp_MAIN_TEL_NUMBER_t
-            _addressLines(13) = InfoLabel5.Text
-            _addressLines(16) = Me.MapX
-            _addressLines(17) = Me.MapY
+            _customerFieldValues(2) = TEXTBOX2 '업체
+            _customerFieldValues(6) = tmp_Extension
+            _customerFieldValues(7) = tmp_comp_chk_TEXTBOX4
+            _customerFieldValues(9) = tmp_MAIN_TEL_NUMBER_text
+            _customerFieldValues(11) = tmp_MAIN_TEL_NUMBER_t
+            _customerFieldValues(13) = InfoLabel5.Text
+            _customerFieldValues(16) = Me.MapX
+            _customerFieldValues(17) = Me.MapY
 
             고객관리_내용변경하기_2번주소만() '고객관리_업체
 
         Else
 
-            _addressLines(19) = Monitoring.SessionState.CurrentUserId
-            _addressLines(FieldCount) = Monitoring.SessionState.Title
+            _customerFieldValues(19) = Monitoring.SessionState.CurrentUserId
+            _customerFieldValues(FieldCount) = Monitoring.SessionState.Title
             _customerId = 0
-            _addressLines(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
+            _customerFieldValues(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
             ' The insert branch fills slots 3, 4, 8, 10, 12, 14 and 15 for 고객관리_신규입력하기.
-            _addressLines(2) = TEXTBOX2 '업체
-            _addressLines(3) = tmp_Extension
-            _addressLines(4) = tmp_comp_chk_TEXTBOX4
-            _addressLines(8) = tmp_MAIN_TEL_NUMBER_text
-            _addressLines(10) = tmp_MAIN_TEL_NUMBER_t
-            _addressLines(9) = ""
-            _addressLines(11) = ""
-            _addressLines(12) = InfoLabel5.Text
-            _addressLines(14) = Me.MapX
-            _addressLines(15) = Me.MapY
+            _customerFieldValues(2) = TEXTBOX2 '업체
+            _customerFieldValues(3) = tmp_Extension
+            _customerFieldValues(4) = tmp_comp_chk_TEXTBOX4
+            _customerFieldValues(8) = tmp_MAIN_TEL_NUMBER_text
+            _customerFieldValues(10) = tmp_MAIN_TEL_NUMBER_t
+            _customerFieldValues(9) = ""
+            _customerFieldValues(11) = ""
+            _customerFieldValues(12) = InfoLabel5.Text
+            _customerFieldValues(14) = Me.MapX
+            _customerFieldValues(15) = Me.MapY
 
 
             고객관리_신규입력하기()
@@ -277,42 +277,42 @@ Partial Public Class frm_E상점주문지도포함_POS
         End If
 
         For i As Integer = 0 To FieldCount
-            _addressLines(i) = ""
+            _customerFieldValues(i) = ""
         Next
 
         수동_입력된_전화번호_존재여부확인()
 
         If _customerId > 0 Then
-            _addressLines(19) = Monitoring.SessionState.CurrentUserId
-            _addressLines(FieldCount) = Monitoring.SessionState.Title
-            _addressLines(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
-            _addressLines(2) = TEXTBOX2 '업체
-            _addressLines(6) = tmp_Extension
-            _addressLines(7) = tmp_comp_chk_TEXTBOX4
-            _addressLines(9) = tmp_MAIN_TEL_NUMBER_text
-            _addressLines(11) = tmp_MAIN_TEL_NUMBER_t
-            _addressLines(13) = InfoLabel5.Text
-            _addressLines(16) = Me.MapX
-            _addressLines(17) = Me.MapY
+            _customerFieldValues(19) = Monitoring.SessionState.CurrentUserId
+            _customerFieldValues(FieldCount) = Monitoring.SessionState.Title
+            _customerFieldValues(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
+            _customerFieldValues(2) = TEXTBOX2 '업체
+            _customerFieldValues(6) = tmp_Extension
+            _customerFieldValues(7) = tmp_comp_chk_TEXTBOX4
+            _customerFieldValues(9) = tmp_MAIN_TEL_NUMBER_text
+            _customerFieldValues(11) = tmp_MAIN_TEL_NUMBER_t
+            _customerFieldValues(13) = InfoLabel5.Text
+            _customerFieldValues(16) = Me.MapX
+            _customerFieldValues(17) = Me.MapY
 
             고객관리_내용변경하기_2번주소만() '고객관리_업체
 
         Else
 
-            _addressLines(19) = Monitoring.SessionState.CurrentUserId
-            _addressLines(FieldCount) = Monitoring.SessionState.Title
+            _customerFieldValues(19) = Monitoring.SessionState.CurrentUserId
+            _customerFieldValues(FieldCount) = Monitoring.SessionState.Title
             _customerId = 0
-            _addressLines(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
-            _addressLines(2) = TEXTBOX2 '업체
-            _addressLines(3) = tmp_Extension
-            _addressLines(4) = tmp_comp_chk_TEXTBOX4
-            _addressLines(8) = tmp_MAIN_TEL_NUMBER_text
-            _addressLines(10) = tmp_MAIN_TEL_NUMBER_t
-            _addressLines(9) = ""
-            _addressLines(11) = ""
-            _addressLines(12) = InfoLabel5.Text
-            _addressLines(14) = Me.MapX
-            _addressLines(15) = Me.MapY
+            _customerFieldValues(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
+            _customerFieldValues(2) = TEXTBOX2 '업체
+            _customerFieldValues(3) = tmp_Extension
+            _customerFieldValues(4) = tmp_comp_chk_TEXTBOX4
+            _customerFieldValues(8) = tmp_MAIN_TEL_NUMBER_text
+            _customerFieldValues(10) = tmp_MAIN_TEL_NUMBER_t
+            _customerFieldValues(9) = ""
+            _customerFieldValues(11) = ""
+            _customerFieldValues(12) = InfoLabel5.Text
+            _customerFieldValues(14) = Me.MapX
+            _customerFieldValues(15) = Me.MapY
 
 
             고객관리_신규입력하기()
@@ -324,25 +324,25 @@ Partial Public Class frm_E상점주문지도포함_POS
     Public Sub 고객관리_내용변경하기_2번주소만()
 
         ' The timestamp is refreshed here as well, so direct callers also write the current time.
-        _addressLines(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
+        _customerFieldValues(1) = Format(Now, "yyyy-MM-dd HH:mm:ss")
         Monitoring.SessionState.queryText = ""
 
         Monitoring.SessionState.queryText = "Update  customer SET " & _
-            _columnCaptions(1) & " = '" & SqlText(Trim(_addressLines(1))) & "'," & _
-            _columnCaptions(6) & " = '" & SqlText(Trim(_addressLines(6))) & "'," & _
-            _columnCaptions(7) & " = '" & SqlText(Trim(_addressLines(7))) & "'," & _
-            _columnCaptions(9) & " = '" & SqlText(Trim(_addressLines(9))) & "'," & _
-            _columnCaptions(11) & " = '" & SqlText(Trim(_addressLines(11))) & "'," & _
-            _columnCaptions(13) & " = '" & SqlText(Trim(_addressLines(13))) & "'," & _
-            _columnCaptions(16) & " = '" & SqlText(Trim(_addressLines(16))) & "'," & _
-            _columnCaptions(17) & " = '" & SqlText(Trim(_addressLines(17))) & "'," & _
-            _columnCaptions(3) & " = '" & SqlText(Trim(_addressLines(6))) & "'," & _
-            _columnCaptions(4) & " = '" & SqlText(Trim(_addressLines(7))) & "'," & _
-            _columnCaptions(8) & " = '" & SqlText(Trim(_addressLines(9))) & "'," & _
-            _columnCaptions(10) & " = '" & SqlText(Trim(_addressLines(11))) & "'," & _
-            _columnCaptions(12) & " = '" & SqlText(Trim(_addressLines(13))) & "'," & _
-            _columnCaptions(14) & " = '" & SqlText(Trim(_addressLines(16))) & "'," & _
-            _columnCaptions(15) & " = '" & SqlText(Trim(_addressLines(17))) & "'" & _
+            _customerColumnNames(1) & " = '" & SqlText(Trim(_customerFieldValues(1))) & "'," & _
+            _customerColumnNames(6) & " = '" & SqlText(Trim(_customerFieldValues(6))) & "'," & _
+            _customerColumnNames(7) & " = '" & SqlText(Trim(_customerFieldValues(7))) & "'," & _
+            _customerColumnNames(9) & " = '" & SqlText(Trim(_customerFieldValues(9))) & "'," & _
+            _customerColumnNames(11) & " = '" & SqlText(Trim(_customerFieldValues(11))) & "'," & _
+            _customerColumnNames(13) & " = '" & SqlText(Trim(_customerFieldValues(13))) & "'," & _
+            _customerColumnNames(16) & " = '" & SqlText(Trim(_customerFieldValues(16))) & "'," & _
+            _customerColumnNames(17) & " = '" & SqlText(Trim(_customerFieldValues(17))) & "'," & _
+            _customerColumnNames(3) & " = '" & SqlText(Trim(_customerFieldValues(6))) & "'," & _
+            _customerColumnNames(4) & " = '" & SqlText(Trim(_customerFieldValues(7))) & "'," & _
+            _customerColumnNames(8) & " = '" & SqlText(Trim(_customerFieldValues(9))) & "'," & _
+            _customerColumnNames(10) & " = '" & SqlText(Trim(_customerFieldValues(11))) & "'," & _
+            _customerColumnNames(12) & " = '" & SqlText(Trim(_customerFieldValues(13))) & "'," & _
+            _customerColumnNames(14) & " = '" & SqlText(Trim(_customerFieldValues(16))) & "'," & _
+            _customerColumnNames(15) & " = '" & SqlText(Trim(_customerFieldValues(17))) & "'" & _
             " where RCV_KEY = " & _customerId
 
         ' Only -1 is reported; an update that matches no row shows no message.

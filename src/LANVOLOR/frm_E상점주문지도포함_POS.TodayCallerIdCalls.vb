@@ -124,27 +124,27 @@ Partial Public Class frm_E상점주문지도포함_POS
    Public Sub POS_전화번호_수신내역수정하기_20170612X()
 
       ' Millisecond precision matches the ACT_TIME literal format used in the query.
-      _addressLines(1) = Format(Now(), "yyyy-MM-dd HH:mm:ss.fff")
+      _customerFieldValues(1) = Format(Now(), "yyyy-MM-dd HH:mm:ss.fff")
       Monitoring.SessionState.queryText = ""
 
       ' Both arrays must have indices up to 17. The row is chosen by numeric ACT_SEQ, so
       ' _customerId must already identify the received call.
       Monitoring.SessionState.queryText = "update  TALMETRA_CID_INFO " & _
-                  "  set " & _columnCaptions(1) & " = '" & Replace(Trim(_addressLines(1)), "'", "''") & "', " & _
-                  _columnCaptions(6) & " = '" & Replace(Trim(_columnCaptions(3)), "'", "''") & "', " & _
-                  _columnCaptions(7) & " = '" & Replace(Trim(_columnCaptions(4)), "'", "''") & "', " & _
-                  _columnCaptions(9) & " = '" & Replace(Trim(_columnCaptions(8)), "'", "''") & "', " & _
-                  _columnCaptions(11) & " = '" & Replace(Trim(_columnCaptions(10)), "'", "''") & "', " & _
-                  _columnCaptions(13) & " = '" & Replace(Trim(_columnCaptions(12)), "'", "''") & "', " & _
-                  _columnCaptions(16) & " = '" & Replace(Trim(_columnCaptions(14)), "'", "''") & "', " & _
-                  _columnCaptions(17) & " = '" & Replace(Trim(_columnCaptions(15)), "'", "''") & "', " & _
-                  _columnCaptions(3) & " = '" & Replace(Trim(_addressLines(6)), "'", "''") & "', " & _
-                  _columnCaptions(4) & " = '" & Replace(Trim(_addressLines(7)), "'", "''") & "', " & _
-                  _columnCaptions(8) & " = '" & Replace(Trim(_addressLines(9)), "'", "''") & "', " & _
-                  _columnCaptions(10) & " = '" & Replace(Trim(_addressLines(11)), "'", "''") & "', " & _
-                  _columnCaptions(12) & " = '" & Replace(Trim(_addressLines(13)), "'", "''") & "', " & _
-                  _columnCaptions(14) & " = '" & Replace(Trim(_addressLines(16)), "'", "''") & "', " & _
-                  _columnCaptions(15) & " = '" & Replace(Trim(_addressLines(17)), "'", "''") & "'" & _
+                  "  set " & _customerColumnNames(1) & " = '" & Replace(Trim(_customerFieldValues(1)), "'", "''") & "', " & _
+                  _customerColumnNames(6) & " = '" & Replace(Trim(_customerColumnNames(3)), "'", "''") & "', " & _
+                  _customerColumnNames(7) & " = '" & Replace(Trim(_customerColumnNames(4)), "'", "''") & "', " & _
+                  _customerColumnNames(9) & " = '" & Replace(Trim(_customerColumnNames(8)), "'", "''") & "', " & _
+                  _customerColumnNames(11) & " = '" & Replace(Trim(_customerColumnNames(10)), "'", "''") & "', " & _
+                  _customerColumnNames(13) & " = '" & Replace(Trim(_customerColumnNames(12)), "'", "''") & "', " & _
+                  _customerColumnNames(16) & " = '" & Replace(Trim(_customerColumnNames(14)), "'", "''") & "', " & _
+                  _customerColumnNames(17) & " = '" & Replace(Trim(_customerColumnNames(15)), "'", "''") & "', " & _
+                  _customerColumnNames(3) & " = '" & Replace(Trim(_customerFieldValues(6)), "'", "''") & "', " & _
+                  _customerColumnNames(4) & " = '" & Replace(Trim(_customerFieldValues(7)), "'", "''") & "', " & _
+                  _customerColumnNames(8) & " = '" & Replace(Trim(_customerFieldValues(9)), "'", "''") & "', " & _
+                  _customerColumnNames(10) & " = '" & Replace(Trim(_customerFieldValues(11)), "'", "''") & "', " & _
+                  _customerColumnNames(12) & " = '" & Replace(Trim(_customerFieldValues(13)), "'", "''") & "', " & _
+                  _customerColumnNames(14) & " = '" & Replace(Trim(_customerFieldValues(16)), "'", "''") & "', " & _
+                  _customerColumnNames(15) & " = '" & Replace(Trim(_customerFieldValues(17)), "'", "''") & "'" & _
                   "  where ACT_SEQ = " & _customerId
 
       ' Only -1 is treated as failure. An update that matched no rows passes silently.

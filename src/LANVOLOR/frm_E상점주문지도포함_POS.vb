@@ -98,9 +98,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         IsMapSearchActive = False
         _phoneInputMode = 0
         _count4 = 0
-        _columnCaptions = New String(20) {}
+        _customerColumnNames = New String(20) {}
         _isItemsLoaded = False
-        _addressLines = New String(20) {}
+        _customerFieldValues = New String(20) {}
         _originalValues = New String(20) {}
         ' -1 marks that no row has been seen yet, which keeps it apart from row 0.
         _lastRowIndex = -1
