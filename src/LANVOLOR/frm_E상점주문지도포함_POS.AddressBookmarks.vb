@@ -20,9 +20,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             Exit Sub
         End If
 
-        ' With _searchMode at 0 the fare loop would add no rows, so the bookmark-address grid is
+        ' With _favoriteAddressCount at 0 the fare loop would add no rows, so the bookmark-address grid is
         ' rebuilt instead.
-        If _searchMode = 0 Then
+        If _favoriteAddressCount = 0 Then
             초기화시_도착지_금액_목적지_변수정리(I_가나다_코드변환)
             동선택후_아파트즐겨찾기_DATA배치를_가나다로_변경하기_201805(변환코드)
             ' Lets queued UI messages run before returning, so handlers may re-enter this form
@@ -97,7 +97,7 @@ NEXT_STEP:
         Else
             GridRowHeight = 27 '상점에서 배차된 콜을 그리드에 보여주기..
         End If
-        For hg = 0 To Math.Min(_searchMode, GetSummaryGrid().RowCount) - 1 '전체자료 불러오기.
+        For hg = 0 To Math.Min(_favoriteAddressCount, GetSummaryGrid().RowCount) - 1 '전체자료 불러오기.
             Mok_NAME = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509354)).Value) '00시-00분
             TEMP_SRARI = CLng(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509362)).Value) '콜금액
             If Accounting.PayCalculator.PriceMode = 2 Then

@@ -4,7 +4,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Private CustomerTable As DataTable
     Private CustomerAdapter As SqlClient.SqlDataAdapter
-    Private _searchMode As Integer
+    Private _favoriteAddressCount As Integer
     Private _callListCount As Integer
     Private Mode As Integer
     Private _isGridLoaded As Boolean
@@ -375,7 +375,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         Monitoring.SessionState.LoadTimeLog = Monitoring.SessionState.LoadTimeLog & StringTable.GetString(463620) & Format(Now(), StringTable.GetString(463642))
 
-        _searchMode = 0
+        _favoriteAddressCount = 0
 
         전체가나다_주소즐겨찾기_읽어오기()
 

@@ -328,8 +328,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 GetLinesGrid.Visible = False
                 cmb_동선택_text를_동선택_으로표시하기()
 
-                ' The tab caption depends on whether _searchMode is positive.
-                If (_searchMode > 0) Then
+                ' The tab caption depends on whether _favoriteAddressCount is positive.
+                If (_favoriteAddressCount > 0) Then
                     SubTabs.TabPages(0).Text = "키비용_거리요금제"
                 Else
                     SubTabs.TabPages(0).Text = "거리요금제"

@@ -218,8 +218,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         GetLinesGrid().Columns(0).Width = ContentPanel3.Width - 80 - 5
         GetLinesGrid().Columns(1).Width = 80
         i_cnt = 0
-        ' Only the first _searchMode rows of the summary grid are scanned.
-        For summaryRow = 0 To Math.Min(_searchMode, GetSummaryGrid().RowCount) - 1
+        ' Only the first _favoriteAddressCount rows of the summary grid are scanned.
+        For summaryRow = 0 To Math.Min(_favoriteAddressCount, GetSummaryGrid().RowCount) - 1
             wst_data = Convert.ToString(GetSummaryGrid().Rows(summaryRow).Cells("동").Value)
             If wst_data.Trim.Length > 0 Then
                 ' IndexOf of an empty string returns 0, so empty input matches every non-blank
@@ -249,7 +249,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     i_cnt = i_cnt + 1
                 End If
             End If
-            ' These formats are set inside the loop, so with _searchMode 0 they are not applied.
+            ' These formats are set inside the loop, so with _favoriteAddressCount 0 they are not applied.
             GetLinesGrid().Columns("사고금액").DefaultCellStyle.Format = "#,##0원"
             GetLinesGrid().Columns("계산").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             GetLinesGrid().Columns("주문시간").DefaultCellStyle.Format = "HH시mm분ss초"

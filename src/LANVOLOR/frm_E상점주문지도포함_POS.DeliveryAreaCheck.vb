@@ -91,7 +91,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Exit Sub
         End If
 
-        If _searchMode = 0 Then
+        If _favoriteAddressCount = 0 Then
             If GetPaymentPanel2().Visible = False Then
             Else
                 GetPaymentPanel2().Visible = True

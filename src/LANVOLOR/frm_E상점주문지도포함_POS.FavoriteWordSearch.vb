@@ -78,9 +78,9 @@ Partial Public Class frm_E상점주문지도포함_POS
         Dim i_검색시작 As Integer = 0
         Dim l_거리계산시간 As Integer
         Dim l_대표주소번호 As Long
-        ' Scans summary rows 0 to _searchMode - 1. If _searchMode is 0 or less, no rows are
+        ' Scans summary rows 0 to _favoriteAddressCount - 1. If _favoriteAddressCount is 0 or less, no rows are
         ' listed.
-        For i = i_검색시작 To _searchMode - 1
+        For i = i_검색시작 To _favoriteAddressCount - 1
             Err.Clear()
             l_거리계산시간 = 0
             If MatchHelpers.KeywordMatcher.ContainsKeyword(GetSummaryGrid().Rows(i).Cells(StringTable.GetString(392228)).Value.ToString(), S_검색단어, l_거리계산시간) = True Then

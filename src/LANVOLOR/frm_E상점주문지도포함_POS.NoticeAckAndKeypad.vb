@@ -165,7 +165,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             GetSummaryGrid().DataSource = _addressFavoritesTable
         End If
-        _searchMode = GetSummaryGrid().RowCount
+        _favoriteAddressCount = GetSummaryGrid().RowCount
     End Sub
 
 

@@ -113,9 +113,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetCustomerComboBox().Text = str_출발지위치
             b_해당동여부_찾음 = True
         Else
-            ' The name scan runs only when _searchMode is 0 and _searchStage is 1. In every other
+            ' The name scan runs only when _favoriteAddressCount is 0 and _searchStage is 1. In every other
             ' state the district is treated as found.
-            If _searchMode = 0 And _searchStage = 1 Then
+            If _favoriteAddressCount = 0 And _searchStage = 1 Then
                 Dim str_출발지위치원본 As String
                 str_출발지위치원본 = GetItemGrid3().CurrentRow.Cells("도로명주소읍면동").Value.ToString
                 Dim n_기호위치 As Integer = 0

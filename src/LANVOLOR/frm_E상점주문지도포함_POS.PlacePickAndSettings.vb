@@ -172,9 +172,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Dim Gijun_str_1 As String = ""
                 Dim Gijun_str_2 As String = ""
 
-                ' Registered-dong checks run only for _searchMode 0 with _searchStage 1. In every
+                ' Registered-dong checks run only for _favoriteAddressCount 0 with _searchStage 1. In every
                 ' other mode the destination is accepted without a check.
-                If (_searchMode = 0) And (_searchStage = 1) Then '편집에서 가야하는것 가져오기
+                If (_favoriteAddressCount = 0) And (_searchStage = 1) Then '편집에서 가야하는것 가져오기
 
                     Dim S_temp_ju_dong As String = GetItemGrid3().CurrentRow.Cells(16).Value.ToString()
                     Dim Temp_Str_2 As String = ""

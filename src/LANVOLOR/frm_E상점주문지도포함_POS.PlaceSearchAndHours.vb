@@ -86,7 +86,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Dim 동명임시끝글자 As String
 
             Dim key_i As Integer
-            If _searchMode = 0 Or GetItemGrid3().RowCount > 0 Then
+            If _favoriteAddressCount = 0 Or GetItemGrid3().RowCount > 0 Then
                 단어검색_동선택후_아파트즐겨찾기_DATA배치를_가나다로_변경하기(ddong)
                 동선택후_지명_TOP_LEFT_20170627(1)
 

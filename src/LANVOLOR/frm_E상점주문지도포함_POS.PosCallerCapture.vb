@@ -78,7 +78,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                     IsAddressEditing = True
                     ' Lets the text box repaint before the search runs.
                     System.Windows.Forms.Application.DoEvents()
-                    If _searchMode = 0 Then
+                    If _favoriteAddressCount = 0 Then
                         단어검색_동선택후_아파트즐겨찾기_DATA배치를_가나다로_변경하기(검색시작글자)
                         동선택후_지명_TOP_LEFT_20170627(1)
                     Else

@@ -106,7 +106,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 End If
             End If
 
-            If _searchMode = 0 And _searchStage = 1 Then
+            If _favoriteAddressCount = 0 And _searchStage = 1 Then
                 s_address_check = GetItemGrid3().CurrentRow.Cells("v_Address1").Value.ToString
                 i_대표동개수 = 0
                 i_len = 0

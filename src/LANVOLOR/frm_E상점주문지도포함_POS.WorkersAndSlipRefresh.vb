@@ -221,8 +221,8 @@ Namespace LANVOLOR
             Else
                 센터지사_대리점읽기_REC_20230515()
             End If
-            ' A positive _searchMode takes priority over the call-limit flag for the button text.
-            If Me._searchMode > 0 Then
+            ' A positive _favoriteAddressCount takes priority over the call-limit flag for the button text.
+            If Me._favoriteAddressCount > 0 Then
                 GetCancelButton5().Font = New Drawing.Font(GetCancelButton5().Font, FontStyle.Bold)
                 GetCancelButton5().Text = "=제한=중간"
             Else

@@ -13,7 +13,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         DistanceText = ""
         IsDestinationMode = False
         _flag1 = False
-        _searchMode = 0
+        _favoriteAddressCount = 0
         ' A VB array bound is the highest index, so each of these holds 21 entries, indexed 0
         ' to 20.
         ConsonantTable = New String(20) {}
