@@ -50,7 +50,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' This path fills the grid from the chosen dong instead and returns before the grid is
         ' cleared.
         If SearchMode = 1 And GetCustomerComboBox().Text.Trim <> StringTable.StringTable.GetString(509342) Then
-            동선택후지명을_검색된_해당동의_지명에넣기_2016(_lastSearchText2, SelectedIndex, 변환코드)
+            동선택후지명을_검색된_해당동의_지명에넣기_2016(_lastPlaceName, _placeNameSearchLength, 변환코드)
             Exit Sub
         End If
 

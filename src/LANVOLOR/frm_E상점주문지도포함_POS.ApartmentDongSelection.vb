@@ -77,12 +77,12 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
 
-            _lastSearchText2 = DONG_검색어
+            _lastPlaceName = DONG_검색어
 
             If i = 0 And Len(DONG_검색어) <> 0 Then
                 i = Len(DONG_검색어)
             End If
-            SelectedIndex = i
+            _placeNameSearchLength = i
 
             동선택후지명을_검색된_해당동의_지명에넣기_2016(DONG_검색어, i, 0)
             Dim 주소목록리스트_top As Integer = 0

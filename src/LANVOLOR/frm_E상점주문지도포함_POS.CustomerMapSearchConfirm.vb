@@ -5,8 +5,8 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _isCardCall As Boolean
     Private _hasAddress As Boolean
     Private _addressSearched As Boolean
-    Private _lastSearchText2 As String
-    Private SelectedIndex As Integer
+    Private _lastPlaceName As String
+    Private _placeNameSearchLength As Integer
     Private _currentPhoneNumber As String
 
     Public Sub 제일처음_기본화면설정하기_고객전화_20150515(ByVal B_신규인경우_인가 As Boolean)
@@ -324,11 +324,11 @@ Partial Public Class frm_E상점주문지도포함_POS
             End If
             화면표시_현금카드_호출_요금제_추가입력_전화번호입력창_열고닫기_20170726(0, False)
 
-            _lastSearchText2 = 지명
+            _lastPlaceName = 지명
             ' With no ending cut, 자를길이 is still 0 here and takes the full length. A name that ends
             ' in the marker but has no listed ending keeps the marker and its length.
             If 자를길이 = 0 And Len(지명) <> 0 Then 자를길이 = Len(지명)
-            SelectedIndex = 자를길이
+            _placeNameSearchLength = 자를길이
             동선택후지명을_검색된_해당동의_지명에넣기_2016(지명, 자를길이, 0)
             If _skipApartmentCheck = False Then
                 IsSearchActive = False

@@ -94,7 +94,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             GetKeywordTextBox().Enabled = True
 
-            _lastSearchText2 = s동명칭
+            _lastPlaceName = s동명칭
             IsLoaded = False
 
             ' With no suffix cut, I_길이 is still 0 from the start, so the whole name length is
@@ -103,7 +103,7 @@ Partial Public Class frm_E상점주문지도포함_POS
                 I_길이 = Len(s동명칭)
             End If
 
-            SelectedIndex = I_길이
+            _placeNameSearchLength = I_길이
 
             동선택후지명을_검색된_해당동의_지명에넣기_2016(s동명칭, I_길이, 0)
 

@@ -90,8 +90,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         _flag7 = False
         CustomerToken = ""
         _storeCode = ""
-        _lastSearchText2 = ""
-        SelectedIndex = 0
+        _lastPlaceName = ""
+        _placeNameSearchLength = 0
         _isSubmitted = False
         PhoneState = 0
         _firstCustomerNo = 0
