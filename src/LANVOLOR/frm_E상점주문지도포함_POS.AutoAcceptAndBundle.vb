@@ -270,7 +270,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         _phoneNumbers(0) = SessionState.PhoneNumber
         OrderIds(0) = SessionState.OrderNumber
         _menuNames(0) = SessionState.MenuText.Replace(StringTable.StringTable.GetString(525300), "").Trim()
-        ReceiverAddresses(0) = _currentPhoneNumber.Replace(StringTable.StringTable.GetString(525306), "")
+        ReceiverAddresses(0) = _destinationText.Replace(StringTable.StringTable.GetString(525306), "")
         _customerIds(0) = _orderFare
         DeliveryTypes(0) = _deliveryType
         _callFlags(0) = SessionState.CallFlag

@@ -7,7 +7,7 @@ Partial Public Class frm_E상점주문지도포함_POS
     Private _addressSearched As Boolean
     Private _lastPlaceName As String
     Private _placeNameSearchLength As Integer
-    Private _currentPhoneNumber As String
+    Private _destinationText As String
 
     Public Sub 제일처음_기본화면설정하기_고객전화_20150515(ByVal B_신규인경우_인가 As Boolean)
 
@@ -263,13 +263,13 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' In session index 1, this combo text forces the fixed fare even when map coordinates
         ' exist.
         If Monitoring.SessionState.Index = 1 And GetCustomerComboBox().Text.Trim = StringTable.StringTable.GetString(371804) Then BookmarkMatched = 1
-        _currentPhoneNumber = ""
-        _currentPhoneNumber = GetAddressInputBox().Text.Trim
-        If _currentPhoneNumber = "" Then _currentPhoneNumber = GetSearchBox2().Text.Trim
+        _destinationText = ""
+        _destinationText = GetAddressInputBox().Text.Trim
+        If _destinationText = "" Then _destinationText = GetSearchBox2().Text.Trim
         If BookmarkMatched = 1 Then
             ' The fixed fare uses the search box text and overrides the address box value picked
             ' above.
-            _currentPhoneNumber = GetSearchBox2().Text.Trim
+            _destinationText = GetSearchBox2().Text.Trim
             ' With both boxes empty, no fixed fare call is made. The distance fare path has no
             ' such check.
             If GetAddressInputBox().Text.Trim = "" And GetSearchBox2().Text.Trim = "" Then Exit Sub

@@ -130,7 +130,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         HeaderOffset = 28
         _internetPhoneDisabled = False
         _itemSelected = False
-        _currentPhoneNumber = StringTable.StringTable.GetString(288304)
+        _destinationText = StringTable.StringTable.GetString(288304)
         ' Upper bound 52 gives 53 column widths, the same size as ReceptionColumnWidths.
         _columnWidths2 = New Integer(52) {}
         _count6 = 30
