@@ -208,7 +208,7 @@ Partial Module SettingsLoader
 
     End Sub
 
-    Public Sub FormatCode(ByRef code As String)
+    Public Sub FormatPhoneNumber(ByRef code As String)
         code = Trim(Replace(code, StringTable.StringTable.GetString(738412), ""))
         code = Trim(Replace(code, StringTable.StringTable.GetString(738418), ""))
         Select Case Len(code)

@@ -58,7 +58,7 @@ Public Class Frm_고객관리_엑셀파일변환
             If line.Trim = "" Then Continue For
             Dim cols() As String = line.Split(If(line.IndexOf(vbTab) >= 0, CChar(vbTab), ","c))
             Dim s전화 As String = cols(0).Replace("""", "").Trim()
-            DataAccess.SettingsLoader.FormatCode(s전화)
+            DataAccess.SettingsLoader.FormatPhoneNumber(s전화)
             ' A line whose first field holds no digit (a header row) is not a customer.
             If Not s전화.Any(Function(c) Char.IsDigit(c)) Then Continue For
             Dim s주소 As String = If(cols.Length > 1, cols(1).Replace("""", "").Trim(), "")

@@ -50,8 +50,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If GetContactPhoneBox().Text.Trim() <> "" Then
             연락처 = GetContactPhoneBox().Text.Trim()
-            SettingsLoader.FormatCode(연락처)
-            ' The box gets the trimmed text back after FormatCode, so the slot matches what is
+            SettingsLoader.FormatPhoneNumber(연락처)
+            ' The box gets the trimmed text back after FormatPhoneNumber, so the slot matches what is
             ' shown. Blank boxes are copied untrimmed.
             GetContactPhoneBox().Text = 연락처
         End If
@@ -59,7 +59,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
         If GetCustomerPhoneBox().Text.Trim() <> "" Then
             고객전화 = GetCustomerPhoneBox().Text.Trim()
-            SettingsLoader.FormatCode(고객전화)
+            SettingsLoader.FormatPhoneNumber(고객전화)
             GetCustomerPhoneBox().Text = 고객전화
         End If
         _customerFieldValues(5) = GetCustomerPhoneBox().Text

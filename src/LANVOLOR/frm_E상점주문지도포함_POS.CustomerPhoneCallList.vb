@@ -405,7 +405,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         If Address2.Equals(String.Empty) Then Address2 = ApplicationExit.ValueConverter.ExtractValue(incomingText, "Br① ")
 
 
-        DataAccess.SettingsLoader.FormatCode(CallerPhoneNumber)
+        DataAccess.SettingsLoader.FormatPhoneNumber(CallerPhoneNumber)
 
         ' The same phone and address arriving while GetBorderPanel is visible is flagged as
         ' unchanged and stops before the number lookup runs again.

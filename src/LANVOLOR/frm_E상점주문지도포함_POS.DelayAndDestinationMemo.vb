@@ -302,7 +302,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ls_destination_add = ""
         If GetFaxPhoneBox().Text.Trim <> "" Then
             ws_temp = GetFaxPhoneBox().Text.Trim
-            SettingsLoader.FormatCode(ws_temp)
+            SettingsLoader.FormatPhoneNumber(ws_temp)
             GetFaxPhoneBox().Text = ws_temp
         End If
 

@@ -24,7 +24,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전화번호_Shared = StringTable.GetString(382580)
         Address2 = StringTable.GetString(382606)
 
-        DataAccess.SettingsLoader.FormatCode(전화번호_Shared)
+        DataAccess.SettingsLoader.FormatPhoneNumber(전화번호_Shared)
 
         Call POS_전화번호_존재여부_확인_20170704()
     End Sub
@@ -239,7 +239,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
     Public Sub POS_클립보드_주소_전화_가져오기_20170704_() '주소가져오기
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
-        DataAccess.SettingsLoader.FormatCode(전화번호_Shared)
+        DataAccess.SettingsLoader.FormatPhoneNumber(전화번호_Shared)
         If LastPhoneNumber = 전화번호_Shared And LastAddress = Address2 And Me.GetBorderPanel().Visible = True Then
             DataUnchanged = True
             Exit Sub
@@ -301,7 +301,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         전화번호_Shared = ValueConverter.지정문자오른쪽반환(POS연결연동전표, StringTable.GetString(382904))
         Address2 = ValueConverter.지정문자오른쪽반환(POS연결연동전표, StringTable.GetString(382914))
 
-        DataAccess.SettingsLoader.FormatCode(전화번호_Shared)
+        DataAccess.SettingsLoader.FormatPhoneNumber(전화번호_Shared)
         ' The same phone and address, with the border panel still shown, count as already handled,
         ' so nothing is reloaded.
         If LastPhoneNumber = 전화번호_Shared And LastAddress = Address2 And Me.GetBorderPanel().Visible = True Then

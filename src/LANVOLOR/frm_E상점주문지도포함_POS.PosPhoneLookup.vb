@@ -437,7 +437,7 @@ Namespace LANVOLOR
                 S_전화번호 = GetPhoneInput().Text
             End If
 
-            Call DataAccess.SettingsLoader.FormatCode(S_전화번호)
+            Call DataAccess.SettingsLoader.FormatPhoneNumber(S_전화번호)
 
             If SearchByPhoneRequested Then
                 GetPhoneInput2().Text = S_전화번호

@@ -488,8 +488,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         Else
             s_수신_문자열 = GetPhoneInput().Text
         End If
-        ' FormatCode works on s_수신_문자열, and the result is written back to GetPhoneInput.
-        DataAccess.SettingsLoader.FormatCode(s_수신_문자열)
+        ' FormatPhoneNumber works on s_수신_문자열, and the result is written back to GetPhoneInput.
+        DataAccess.SettingsLoader.FormatPhoneNumber(s_수신_문자열)
         GetPhoneInput().Text = s_수신_문자열
         If SearchByPhoneRequested = True Then
             s_수신_문자열 = GetPhoneInput().Text
