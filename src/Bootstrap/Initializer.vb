@@ -34,8 +34,8 @@ Module Initializer
 
     Public FifthCount As Integer = 0 'код_типового_решения
     Public SixthCount As Integer = 0 'количество в одном документе
-    Public ThirteenthText As String = "" 'ссылка для открытия в браузере
-    Public FourteenthText As String = "" 'куда подставлять какой-либо текст в браузере
+    Public SelectedCardNumber As String = "" 'ссылка для открытия в браузере
+    Public SelectedCardExpiryYear As String = "" 'куда подставлять какой-либо текст в браузере
     Public FifteenthText As String = "" 'что подставлять в браузере
 
     Public SeventhCount As Integer = 0 ' id классификатора инструкции

@@ -7,8 +7,8 @@ Partial Module SettingsLoader
         Dim reader As SqlDataReader = Nothing
         Dim connection As New SqlConnection
         Bootstrap.Initializer.SixthCount = 0
-        Bootstrap.Initializer.ThirteenthText = ""
-        Bootstrap.Initializer.FourteenthText = ""
+        Bootstrap.Initializer.SelectedCardNumber = ""
+        Bootstrap.Initializer.SelectedCardExpiryYear = ""
         Bootstrap.Initializer.FifteenthText = ""
         Bootstrap.Initializer.SeventhCount = 0
 
@@ -23,8 +23,8 @@ Partial Module SettingsLoader
             Connections.SqlConnections.Database.GetReader(connection, sql & StringTable.StringTable.GetString(760674) & Replace(Monitoring.SessionState.Title, "'", "''") & StringTable.StringTable.GetString(760706) & Replace(Monitoring.SessionState.StationName, "'", "''") & StringTable.StringTable.GetString(760736) & StringTable.StringTable.GetString(760746), reader)
             If reader.Read Then
                 Bootstrap.Initializer.SixthCount = Val(StringTable.StringTable.GetString(760812) & reader(StringTable.StringTable.GetString(760818)))
-                Bootstrap.Initializer.ThirteenthText = reader(StringTable.StringTable.GetString(760830))
-                Bootstrap.Initializer.FourteenthText = reader(StringTable.StringTable.GetString(760842))
+                Bootstrap.Initializer.SelectedCardNumber = reader(StringTable.StringTable.GetString(760830))
+                Bootstrap.Initializer.SelectedCardExpiryYear = reader(StringTable.StringTable.GetString(760842))
                 Bootstrap.Initializer.FifteenthText = reader(StringTable.StringTable.GetString(760858))
                 Bootstrap.Initializer.SeventhCount = Val(StringTable.StringTable.GetString(760874) & reader(StringTable.StringTable.GetString(760880)))
             End If

@@ -35,7 +35,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
         If I_종류1_카드번호2_카드ID = 1 Then
             If GetCardNumberBox2().Text.Trim = "미사용" Then
-                I_카드번호 = Bootstrap.Initializer.ThirteenthText
+                I_카드번호 = Bootstrap.Initializer.SelectedCardNumber
                 I_충전기록 += "꼬미카드_사용합니다#"
             Else
 
@@ -54,7 +54,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             If I_카드KEY.Trim = "" Then
                 I_충전기록 += "회원카드번호_NONE_"
                 If GetCardNumberBox2().Text.Trim = "미사용" Then
-                    I_카드번호 = Bootstrap.Initializer.ThirteenthText
+                    I_카드번호 = Bootstrap.Initializer.SelectedCardNumber
                     I_충전기록 += "꼬미_사용합니다_"
                 Else
 
@@ -68,7 +68,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
                 ' Replaces the card number built above, so only I_충전기록 still shows whether 15 or
                 ' 16 digits were entered.
-                I_카드번호 = Bootstrap.Initializer.ThirteenthText
+                I_카드번호 = Bootstrap.Initializer.SelectedCardNumber
             Else
                 I_충전기록 += "회원카드_KEY_입력_"
             End If

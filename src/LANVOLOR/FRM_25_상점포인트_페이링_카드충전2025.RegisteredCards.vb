@@ -64,8 +64,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             ' The first card is selected by default. SeventhCount holds its 1-based row position,
             ' the same number passed to 카드내역표시하기, and SixteenthText holds that row's iSequence.
             Initializer.SixthCount = 1
-            Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
-            Initializer.FourteenthText = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+            Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+            Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
             Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
             Initializer.SeventhCount = 1
             Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
@@ -75,8 +75,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             ' With no cards, the shared values are emptied so nothing from an earlier read stays
             ' selected.
             Initializer.SixthCount = 0
-            Initializer.ThirteenthText = ""
-            Initializer.FourteenthText = ""
+            Initializer.SelectedCardNumber = ""
+            Initializer.SelectedCardExpiryYear = ""
             Initializer.FifteenthText = ""
             Initializer.SeventhCount = 0
             Initializer.SixteenthText = ""
@@ -141,9 +141,9 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These are cleared before the read, which sets them again when the shop has cards.
-        ' SixthCount and FourteenthText are not cleared here because both branches of the read
+        ' SixthCount and SelectedCardExpiryYear are not cleared here because both branches of the read
         ' assign them.
-        Initializer.ThirteenthText = ""
+        Initializer.SelectedCardNumber = ""
         Initializer.FifteenthText = ""
         Initializer.SeventhCount = 0
         Initializer.SixteenthText = ""
@@ -166,16 +166,16 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         GetRegisteredCardLabel().Text = ""
         ' Only a card number longer than 14 characters is split into the four boxes, the same
         ' 15-character minimum the save routine requires.
-        If Initializer.SixthCount > 0 And Initializer.ThirteenthText.Trim.Length > 14 Then
+        If Initializer.SixthCount > 0 And Initializer.SelectedCardNumber.Trim.Length > 14 Then
             ' Twelve spaces are padded on so each 4-character Mid below always has text to read. A
             ' 16-digit "1234567812345678" splits into 1234 / 5678 / 1234 / 5678, and a 15-digit
             ' number leaves three digits and a space in the last box.
-            Initializer.ThirteenthText = Initializer.ThirteenthText + "            "
-            GetCardNumberBox1().Text = Mid(Initializer.ThirteenthText, 1, 4)
-            GetCardNumberBox2().Text = Mid(Initializer.ThirteenthText, 5, 4)
-            GetCardNumberBox3().Text = Mid(Initializer.ThirteenthText, 9, 4)
-            GetCardNumberBox4().Text = Mid(Initializer.ThirteenthText, 13, 4)
-            GetExpiryYearBox().Text = Initializer.FourteenthText
+            Initializer.SelectedCardNumber = Initializer.SelectedCardNumber + "            "
+            GetCardNumberBox1().Text = Mid(Initializer.SelectedCardNumber, 1, 4)
+            GetCardNumberBox2().Text = Mid(Initializer.SelectedCardNumber, 5, 4)
+            GetCardNumberBox3().Text = Mid(Initializer.SelectedCardNumber, 9, 4)
+            GetCardNumberBox4().Text = Mid(Initializer.SelectedCardNumber, 13, 4)
+            GetExpiryYearBox().Text = Initializer.SelectedCardExpiryYear
             GetExpiryMonthBox().Text = Initializer.FifteenthText
         End If
         상점포인트_카드_자동충전여부_읽어오기20250302()
@@ -189,8 +189,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 1
         Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
@@ -202,8 +202,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 2
         Initializer.SixteenthText = GetRegisteredCardGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
@@ -218,8 +218,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 3
         Initializer.SixteenthText = GetRegisteredCardGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
@@ -231,8 +231,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Exit Sub
         End If
         Initializer.SixthCount = 1
-        Initializer.ThirteenthText = GetRegisteredCardGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
-        Initializer.FourteenthText = GetRegisteredCardGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
+        Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
+        Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 4
         Initializer.SixteenthText = GetRegisteredCardGrid().Rows(3).Cells("iSequence").Value.ToString.Trim

@@ -157,17 +157,17 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         End If
 
         '카드번호가 있으면 채워주기
-        If Initializer.ThirteenthText.Trim.Length > 14 Then
+        If Initializer.SelectedCardNumber.Trim.Length > 14 Then
             ' The padding is written back into the shared value, not a local copy, so it grows by
             ' eleven characters on every call.
-            Initializer.ThirteenthText = Initializer.ThirteenthText & "|||||||||||"  '문자취소 길이가 0보다 크게 하여 에러를 방지
+            Initializer.SelectedCardNumber = Initializer.SelectedCardNumber & "|||||||||||"  '문자취소 길이가 0보다 크게 하여 에러를 방지
             ' Only the first and last four digits are shown: "1234567812345678" becomes
             ' "1234-●●●●-●●●●-5678".
-            Me.TXT_카드번호1.Text = Mid(Initializer.ThirteenthText, 1, 4)
+            Me.TXT_카드번호1.Text = Mid(Initializer.SelectedCardNumber, 1, 4)
             Me.TXT_카드번호2.Text = "●●●●"
             Me.TXT_카드번호3.Text = "●●●●"
-            Me.TXT_카드번호4.Text = Mid(Initializer.ThirteenthText, 13, 4)
-            Me.TXT_유효기간년.Text = Initializer.FourteenthText
+            Me.TXT_카드번호4.Text = Mid(Initializer.SelectedCardNumber, 13, 4)
+            Me.TXT_유효기간년.Text = Initializer.SelectedCardExpiryYear
             Me.TXT_유효기간월.Text = Initializer.FifteenthText
             Me.Label보호카드번호.Text = TXT_카드번호1.Text & "-" & TXT_카드번호2.Text & "-" & TXT_카드번호3.Text & "-" & TXT_카드번호4.Text
         End If

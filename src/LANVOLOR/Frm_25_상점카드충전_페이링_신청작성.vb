@@ -256,10 +256,10 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
 
 
         '//카드결제 신청된 신용카드번호 변수에 넣어주기
-        Initializer.ThirteenthText = CardNumber
+        Initializer.SelectedCardNumber = CardNumber
         ' Reached only after success or a duplicate reply; every failure returns before the card
         ' values are handed on.
-        Initializer.FourteenthText = ExpiryYear
+        Initializer.SelectedCardExpiryYear = ExpiryYear
         Initializer.FifteenthText = ExpiryMonth
     End Sub
 
