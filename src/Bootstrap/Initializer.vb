@@ -39,7 +39,7 @@ Module Initializer
     Public FifteenthText As String = "" 'что подставлять в браузере
 
     Public SeventhCount As Integer = 0 ' id классификатора инструкции
-    Public SixteenthText As String = "" ' наименование классификатора, в котором предусмотрена инструкция
+    Public SelectedCardSequence As String = "" ' наименование классификатора, в котором предусмотрена инструкция
 
     Public AccountNumber As String = ""
     Public StageId As Integer

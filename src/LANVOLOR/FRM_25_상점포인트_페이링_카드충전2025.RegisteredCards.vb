@@ -62,13 +62,13 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
                     GetCardButton4().Visible = False
             End Select
             ' The first card is selected by default. SeventhCount holds its 1-based row position,
-            ' the same number passed to 카드내역표시하기, and SixteenthText holds that row's iSequence.
+            ' the same number passed to 카드내역표시하기, and SelectedCardSequence holds that row's iSequence.
             Initializer.SixthCount = 1
             Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
             Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
             Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
             Initializer.SeventhCount = 1
-            Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+            Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
             카드내역표시하기(1)
 
         Else
@@ -79,7 +79,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
             Initializer.SelectedCardExpiryYear = ""
             Initializer.FifteenthText = ""
             Initializer.SeventhCount = 0
-            Initializer.SixteenthText = ""
+            Initializer.SelectedCardSequence = ""
             카드내역표시하기(1)
             GetCardButtonPanel().Visible = False
         End If
@@ -146,7 +146,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Initializer.SelectedCardNumber = ""
         Initializer.FifteenthText = ""
         Initializer.SeventhCount = 0
-        Initializer.SixteenthText = ""
+        Initializer.SelectedCardSequence = ""
         카드충전_상점자료_읽어오기_20250302()
         ' The boxes are emptied first, and the selected card is written into them afterwards, so
         ' this order must stay.
@@ -193,7 +193,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 1
-        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
+        Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(1)
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 2
-        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
+        Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(2)
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 3
-        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
+        Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(3)
     End Sub
 
@@ -235,14 +235,14 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
         Initializer.SeventhCount = 4
-        Initializer.SixteenthText = GetRegisteredCardGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
+        Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(4)
     End Sub
 
     Private Sub OnEnterCardNumberClick(sender As Object, e As EventArgs) Handles Btn_카드직접입.Click
         ' Only the selected card's iSequence is cleared. The other shared card values stay until
         ' another card is picked or the form loads again.
-        Initializer.SixteenthText = ""
+        Initializer.SelectedCardSequence = ""
         GetCardIdPanel().Visible = False
         GetExpiryYearBox().Text = ""
         GetExpiryMonthBox().Text = ""

@@ -145,12 +145,12 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         Me.Label결제카드번호.Text = "●●●●-●●●●-●●●●-●●●●"
 
         '카드번호 표시하기
-        If Not Initializer.SixteenthText.Trim = "" Then
+        If Not Initializer.SelectedCardSequence.Trim = "" Then
             Me.PicCircle2.Visible = True
             Me.Label카드번호_아이폰위.Visible = False
 
             Me.Label보호카드번호.Text = ""
-            Me.Label카드번호.Text = Initializer.SixteenthText
+            Me.Label카드번호.Text = Initializer.SelectedCardSequence
         Else
             Me.PicCircle2.Visible = False
             Me.Label카드번호_아이폰위.Visible = True
@@ -298,7 +298,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     Private Sub OnResetClick(sender As Object, e As EventArgs) Handles Button2.Click
         ' The shared card number is cleared too, not just the boxes on this form.
-        Initializer.SixteenthText = ""
+        Initializer.SelectedCardSequence = ""
         PicCircle2.Visible = False
         TXT_유효기간년.Text = ""
         TXT_유효기간월.Text = ""
