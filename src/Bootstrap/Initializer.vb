@@ -33,12 +33,12 @@ Module Initializer
     Public FourthCount As Integer = 0 'код_составной_техники (для пакетов состояния)
 
     Public FifthCount As Integer = 0 'код_типового_решения
-    Public SixthCount As Integer = 0 'количество в одном документе
+    Public HasSelectedCard As Integer = 0 'количество в одном документе
     Public SelectedCardNumber As String = "" 'ссылка для открытия в браузере
     Public SelectedCardExpiryYear As String = "" 'куда подставлять какой-либо текст в браузере
     Public FifteenthText As String = "" 'что подставлять в браузере
 
-    Public SeventhCount As Integer = 0 ' id классификатора инструкции
+    Public SelectedCardRow As Integer = 0 ' id классификатора инструкции
     Public SelectedCardSequence As String = "" ' наименование классификатора, в котором предусмотрена инструкция
 
     Public AccountNumber As String = ""

@@ -6,11 +6,11 @@ Partial Module SettingsLoader
         Dim sql As String = ""
         Dim reader As SqlDataReader = Nothing
         Dim connection As New SqlConnection
-        Bootstrap.Initializer.SixthCount = 0
+        Bootstrap.Initializer.HasSelectedCard = 0
         Bootstrap.Initializer.SelectedCardNumber = ""
         Bootstrap.Initializer.SelectedCardExpiryYear = ""
         Bootstrap.Initializer.FifteenthText = ""
-        Bootstrap.Initializer.SeventhCount = 0
+        Bootstrap.Initializer.SelectedCardRow = 0
 
         sql = StringTable.StringTable.GetString(760292)
         sql = sql & StringTable.StringTable.GetString(760372)
@@ -22,11 +22,11 @@ Partial Module SettingsLoader
         Try
             Connections.SqlConnections.Database.GetReader(connection, sql & StringTable.StringTable.GetString(760674) & Replace(Monitoring.SessionState.Title, "'", "''") & StringTable.StringTable.GetString(760706) & Replace(Monitoring.SessionState.StationName, "'", "''") & StringTable.StringTable.GetString(760736) & StringTable.StringTable.GetString(760746), reader)
             If reader.Read Then
-                Bootstrap.Initializer.SixthCount = Val(StringTable.StringTable.GetString(760812) & reader(StringTable.StringTable.GetString(760818)))
+                Bootstrap.Initializer.HasSelectedCard = Val(StringTable.StringTable.GetString(760812) & reader(StringTable.StringTable.GetString(760818)))
                 Bootstrap.Initializer.SelectedCardNumber = reader(StringTable.StringTable.GetString(760830))
                 Bootstrap.Initializer.SelectedCardExpiryYear = reader(StringTable.StringTable.GetString(760842))
                 Bootstrap.Initializer.FifteenthText = reader(StringTable.StringTable.GetString(760858))
-                Bootstrap.Initializer.SeventhCount = Val(StringTable.StringTable.GetString(760874) & reader(StringTable.StringTable.GetString(760880)))
+                Bootstrap.Initializer.SelectedCardRow = Val(StringTable.StringTable.GetString(760874) & reader(StringTable.StringTable.GetString(760880)))
             End If
             Connections.SqlConnections.Database.CloseReader(connection, reader)
         Catch ex As Exception

@@ -61,24 +61,24 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
                     GetCardButton3().Visible = False '이 그림에서 문제가 있음 : 실제 값이 3보다 크면 로딩을 안함 2024.12.10
                     GetCardButton4().Visible = False
             End Select
-            ' The first card is selected by default. SeventhCount holds its 1-based row position,
+            ' The first card is selected by default. SelectedCardRow holds its 1-based row position,
             ' the same number passed to 카드내역표시하기, and SelectedCardSequence holds that row's iSequence.
-            Initializer.SixthCount = 1
+            Initializer.HasSelectedCard = 1
             Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
             Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
             Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
-            Initializer.SeventhCount = 1
+            Initializer.SelectedCardRow = 1
             Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
             카드내역표시하기(1)
 
         Else
             ' With no cards, the shared values are emptied so nothing from an earlier read stays
             ' selected.
-            Initializer.SixthCount = 0
+            Initializer.HasSelectedCard = 0
             Initializer.SelectedCardNumber = ""
             Initializer.SelectedCardExpiryYear = ""
             Initializer.FifteenthText = ""
-            Initializer.SeventhCount = 0
+            Initializer.SelectedCardRow = 0
             Initializer.SelectedCardSequence = ""
             카드내역표시하기(1)
             GetCardButtonPanel().Visible = False
@@ -141,11 +141,11 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These are cleared before the read, which sets them again when the shop has cards.
-        ' SixthCount and SelectedCardExpiryYear are not cleared here because both branches of the read
+        ' HasSelectedCard and SelectedCardExpiryYear are not cleared here because both branches of the read
         ' assign them.
         Initializer.SelectedCardNumber = ""
         Initializer.FifteenthText = ""
-        Initializer.SeventhCount = 0
+        Initializer.SelectedCardRow = 0
         Initializer.SelectedCardSequence = ""
         카드충전_상점자료_읽어오기_20250302()
         ' The boxes are emptied first, and the selected card is written into them afterwards, so
@@ -166,7 +166,7 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         GetRegisteredCardLabel().Text = ""
         ' Only a card number longer than 14 characters is split into the four boxes, the same
         ' 15-character minimum the save routine requires.
-        If Initializer.SixthCount > 0 And Initializer.SelectedCardNumber.Trim.Length > 14 Then
+        If Initializer.HasSelectedCard > 0 And Initializer.SelectedCardNumber.Trim.Length > 14 Then
             ' Twelve spaces are padded on so each 4-character Mid below always has text to read. A
             ' 16-digit "1234567812345678" splits into 1234 / 5678 / 1234 / 5678, and a 15-digit
             ' number leaves three digits and a space in the last box.
@@ -184,15 +184,15 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
 
     Private Sub OnFirstRowSelected(sender As Object, e As EventArgs) Handles btn_카드선택1.Click
         ' This does nothing unless the list has at least one row. Each picture handler reads row
-        ' n-1 and stores n as SeventhCount.
+        ' n-1 and stores n as SelectedCardRow.
         If GetRegisteredCardGrid().RowCount < 1 Then
             Exit Sub
         End If
-        Initializer.SixthCount = 1
+        Initializer.HasSelectedCard = 1
         Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(0).Cells("sCardNumber").Value.ToString.Trim
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(0).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(0).Cells("sPassword").Value.ToString.Trim
-        Initializer.SeventhCount = 1
+        Initializer.SelectedCardRow = 1
         Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(0).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(1)
     End Sub
@@ -201,11 +201,11 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         If GetRegisteredCardGrid().RowCount < 2 Then
             Exit Sub
         End If
-        Initializer.SixthCount = 1
+        Initializer.HasSelectedCard = 1
         Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(1).Cells("sCardNumber").Value.ToString.Trim
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(1).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(1).Cells("sPassword").Value.ToString.Trim
-        Initializer.SeventhCount = 2
+        Initializer.SelectedCardRow = 2
         Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(1).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(2)
     End Sub
@@ -217,11 +217,11 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         If GetRegisteredCardGrid().RowCount < 3 Then
             Exit Sub
         End If
-        Initializer.SixthCount = 1
+        Initializer.HasSelectedCard = 1
         Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(2).Cells("sCardNumber").Value.ToString.Trim
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(2).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(2).Cells("sPassword").Value.ToString.Trim
-        Initializer.SeventhCount = 3
+        Initializer.SelectedCardRow = 3
         Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(2).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(3)
     End Sub
@@ -230,11 +230,11 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
         If GetRegisteredCardGrid().RowCount < 4 Then
             Exit Sub
         End If
-        Initializer.SixthCount = 1
+        Initializer.HasSelectedCard = 1
         Initializer.SelectedCardNumber = GetRegisteredCardGrid().Rows(3).Cells("sCardNumber").Value.ToString.Trim
         Initializer.SelectedCardExpiryYear = GetRegisteredCardGrid().Rows(3).Cells("sValidDateYY").Value.ToString.Trim
         Initializer.FifteenthText = GetRegisteredCardGrid().Rows(3).Cells("sPassword").Value.ToString.Trim
-        Initializer.SeventhCount = 4
+        Initializer.SelectedCardRow = 4
         Initializer.SelectedCardSequence = GetRegisteredCardGrid().Rows(3).Cells("iSequence").Value.ToString.Trim
         카드내역표시하기(4)
     End Sub
