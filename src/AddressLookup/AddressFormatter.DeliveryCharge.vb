@@ -280,7 +280,7 @@ Partial Module AddressFormatter
     End Sub
 
 
-    Public Sub TryBuildDisplayValue(ByRef e As Boolean)
+    Public Sub TryComputeDistance(ByRef hasDistance As Boolean)
 
         Dim startLat, startLng, endLat, endLng As String
         startLat = ConnectionConfig.DatabaseName
@@ -298,7 +298,7 @@ Partial Module AddressFormatter
                 distanceText = "" & Fix(DistanceCalculator.CalculateDistance(ApplicationExit.ValueConverter.ParseCoordinate(startLat), ApplicationExit.ValueConverter.ParseCoordinate(startLng), ApplicationExit.ValueConverter.ParseCoordinate(endLat), ApplicationExit.ValueConverter.ParseCoordinate(endLng), DistanceCalculator.DistanceUnit.Kilometers))
 
                 If Val(distanceText) = 0 Then
-                    e = False
+                    hasDistance = False
                     Exit Sub
                 End If
             End If
@@ -311,9 +311,9 @@ Partial Module AddressFormatter
         ' ServiceName is written only for a nonzero distance; otherwise it keeps its earlier
         ' value.
         If Val(distanceText) = 0 Then
-            e = False
+            hasDistance = False
         Else
-            e = True
+            hasDistance = True
             ConnectionConfig.ServiceName = distanceText
         End If
     End Sub

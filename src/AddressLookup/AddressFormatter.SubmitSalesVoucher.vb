@@ -131,7 +131,7 @@ Partial Module AddressFormatter
                 ConnectionConfig.LogPath = ExtraInfo
                 ConnectionConfig.ServiceName = ""
                 isBuilt = False
-                TryBuildDisplayValue(isBuilt)
+                TryComputeDistance(isBuilt)
                 If isBuilt Then
                     CurrentTotal = CLng(Val(ConnectionConfig.ServiceName))
                 Else
