@@ -190,7 +190,7 @@ Partial Module AddressFormatter
         Dim lookedUpAmount As Long = 0
         Dim resultFlag As Integer = 0
 
-        Call FetchRecord(lookedUpAmount, resultFlag)
+        Call LookUpPlanAmount(lookedUpAmount, resultFlag)
 
         ' A nonzero looked-up amount with flag 0 replaces the computed charge entirely.
         If resultFlag = 0 And lookedUpAmount <> 0 Then
@@ -326,7 +326,7 @@ Partial Module AddressFormatter
 
         Dim lookedUpAmount As Long = 0
 
-        Call FetchRecord(lookedUpAmount, resultFlag)
+        Call LookUpPlanAmount(lookedUpAmount, resultFlag)
         If resultFlag = 0 And Not (lookedUpAmount = 0) Then
             SessionState.ChargeAmount = lookedUpAmount
 
@@ -370,7 +370,7 @@ Partial Module AddressFormatter
 
     End Sub
 
-    Public Sub FetchRecord(ByRef e As Long, ByRef g As Integer)
+    Public Sub LookUpPlanAmount(ByRef planAmount As Long, ByRef feeMode As Integer)
 
         Dim matchedArea As String = BestMatch
 
@@ -388,15 +388,15 @@ Partial Module AddressFormatter
             resultValue = 0
             otherValue = 0
             handled = True
-            g = 0
+            feeMode = 0
 
-            ' When the lookup fails and nothing was found, g is 0 and e is left unchanged.
+            ' When the lookup fails and nothing was found, feeMode is 0 and planAmount is left unchanged.
             If Not found Then
 
                 resultValue = 0
                 otherValue = 0
                 handled = True
-                g = 0
+                feeMode = 0
 
                 Exit Sub
 
@@ -410,8 +410,8 @@ Partial Module AddressFormatter
         Else
             handled = True
         End If
-        g = resultCode
-        e = resultValue
+        feeMode = resultCode
+        planAmount = resultValue
     End Sub
 
 End Module

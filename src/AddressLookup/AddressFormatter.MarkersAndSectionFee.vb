@@ -128,7 +128,7 @@ Partial Module AddressFormatter
 
         Dim lookedUpAmount As Long = 0
         Dim resultFlag As Integer = 0
-        Call FetchRecord(lookedUpAmount, resultFlag)
+        Call LookUpPlanAmount(lookedUpAmount, resultFlag)
 
         If resultFlag = 0 And lookedUpAmount <> 0 Then
             SessionState.ChargeAmount = lookedUpAmount
