@@ -86,10 +86,10 @@ Partial Module AddressFormatter
         Return kept.ToString
     End Function
 
-    Public Sub Initialize(ByVal e As String)
-        InputText = e
+    Public Sub Initialize(ByVal addressText As String)
+        InputText = addressText
 
-        DefaultAddress = e
+        DefaultAddress = addressText
         ExtraInfo = ""
         Dim bl As Boolean = False
         '변수 클리어
