@@ -117,11 +117,11 @@ Partial Module AddressFormatter
         End If
     End Sub
 
-    Public Sub ApplyGridReplacement(ByRef e As String, ByRef g As Boolean)
+    Public Sub ApplyGridReplacement(ByRef addressText As String, ByRef replaced As Boolean)
 
         Dim h As String, storeCode As String, row As Integer, storeName As String
         h = ""
-        g = False
+        replaced = False
 
         If My.Forms.frm_E상점주문지도포함_POS.StoreGrid.RowCount > 0 Then
             storeName = ""
@@ -131,7 +131,7 @@ Partial Module AddressFormatter
             ' rows whose name equals their code are skipped and the scan goes on.
             For row = 0 To My.Forms.frm_E상점주문지도포함_POS.StoreGrid.RowCount - 1
                 storeName = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(row).Cells(StringTable.StringTable.GetString(710214)).Value.ToString.Trim
-                If storeName <> "" AndAlso e.IndexOf(storeName) >= 0 Then
+                If storeName <> "" AndAlso addressText.IndexOf(storeName) >= 0 Then
                     storeCode = My.Forms.frm_E상점주문지도포함_POS.StoreGrid.Rows(row).Cells(StringTable.StringTable.GetString(710224)).Value.ToString.Trim
                     If storeName.Trim = storeCode.Trim Then
 
@@ -142,13 +142,13 @@ Partial Module AddressFormatter
 
                             ' Existing copies of the code are removed first so the replacement
                             ' does not leave the code twice.
-                            If Not (e.IndexOf(storeCode) < 0) Then
-                                e = e.Replace(storeCode, "")
+                            If Not (addressText.IndexOf(storeCode) < 0) Then
+                                addressText = addressText.Replace(storeCode, "")
                             End If
 
-                            e = e.Replace(storeName, storeCode & StringTable.StringTable.GetString(710236))
-                            e = e.Replace(StringTable.StringTable.GetString(710242), StringTable.StringTable.GetString(710250))
-                            g = True
+                            addressText = addressText.Replace(storeName, storeCode & StringTable.StringTable.GetString(710236))
+                            addressText = addressText.Replace(StringTable.StringTable.GetString(710242), StringTable.StringTable.GetString(710250))
+                            replaced = True
                         End If
 
                         Exit Sub
