@@ -232,7 +232,7 @@ Partial Module AddressFormatter
     End Sub
 
 
-    Public Sub QueryAmounts(ByRef e As Long, ByRef g As Long)
+    Public Sub QueryAmounts(ByRef districtAmount As Long, ByRef surchargeAmount As Long)
         Dim h, k As String
         Dim sql As String = ""
         sql = StringTable.StringTable.GetString(710256)
@@ -251,7 +251,7 @@ Partial Module AddressFormatter
         End If
 
         ' Long.Parse throws unless the combined text is a whole number.
-        e = Long.Parse(StringTable.StringTable.GetString(710622) & DataAccess.Connections.SqlConnections.Database.GetOneValue(sql))
+        districtAmount = Long.Parse(StringTable.StringTable.GetString(710622) & DataAccess.Connections.SqlConnections.Database.GetOneValue(sql))
         sql = ""
         sql = StringTable.StringTable.GetString(710628)
         '호수에 값이 설정되어 있지 않으면. 호수 조건은 추가하지 않는다.
@@ -266,15 +266,15 @@ Partial Module AddressFormatter
             sql = sql & StringTable.StringTable.GetString(710894) & Replace(SessionState.Title, "'", "''") & StringTable.StringTable.GetString(710928) & Replace(SessionState.Category, "'", "''") & StringTable.StringTable.GetString(710956) & Replace(BestMatch.Trim, "'", "''") & StringTable.StringTable.GetString(710988)
         End If
 
-        g = Long.Parse(StringTable.StringTable.GetString(710996) & DataAccess.Connections.SqlConnections.Database.GetOneValue(sql))
+        surchargeAmount = Long.Parse(StringTable.StringTable.GetString(710996) & DataAccess.Connections.SqlConnections.Database.GetOneValue(sql))
 
         ' A zero second amount leaves HasSurcharge and Surcharge as they were, so an earlier
         ' surcharge stays unless the caller resets it.
-        If Not (g = 0) Then
+        If Not (surchargeAmount = 0) Then
 
             SessionState.HasSurcharge = True
 
-            SessionState.Surcharge = g
+            SessionState.Surcharge = surchargeAmount
         End If
 
     End Sub
