@@ -160,7 +160,7 @@ Partial Module AddressFormatter
 
     End Sub
 
-    Public Sub CalculateCharge(ByVal e As String)
+    Public Sub CalculateCharge(ByVal matchedArea As String)
         SessionState.ChargeAmount = 0
 
         Dim stepCharge As Long, excess As Long
@@ -318,7 +318,7 @@ Partial Module AddressFormatter
         End If
     End Sub
 
-    Public Sub CalculateTotal(ByVal e As String)
+    Public Sub CalculateTotal(ByVal matchedArea As String)
         SessionState.ChargeAmount = 0
         Dim resultFlag As Integer = 0
         BaseAmount = SessionState.DefaultCharge

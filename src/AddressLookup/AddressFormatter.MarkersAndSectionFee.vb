@@ -106,7 +106,7 @@ Partial Module AddressFormatter
     ''' ConnectionConfig, read from the company settings) that holds CurrentTotal, the start counted
     ''' in and the end not. A looked-up or district amount then takes over as in CalculateCharge.
     ''' </summary>
-    Private Sub ComputeTotal(ByVal e As String)
+    Private Sub ComputeTotal(ByVal matchedArea As String)
         SessionState.ChargeAmount = 0
 
         Dim bandFee As Long = 0
