@@ -6,7 +6,7 @@ Imports Monitoring
 Namespace AddressLookup
 Partial Module AddressFormatter
     <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
-    Public Sub ProcessReceiptXml(e As Boolean, g As String)
+    Public Sub ProcessReceiptXml(useGivenXml As Boolean, orderXml As String)
         ' Any runtime error below is skipped and execution continues with the next statement, so a
         ' failed query or conversion never stops the method. Every value that is tested after a
         ' risky call must already hold a safe default.
@@ -24,12 +24,12 @@ Partial Module AddressFormatter
         Dim strSQL_1, strTemp, strGusukAddress2, strGusukAddress1, strSQL_2 As String
         Dim strXmlData As String = ""
 
-        ' With e False the XML is fetched from the connection manager. With e True the caller's
-        ' text in g is used.
-        If e = False Then
+        ' With useGivenXml False the XML is fetched from the connection manager. With useGivenXml True the caller's
+        ' text in orderXml is used.
+        If useGivenXml = False Then
             strXmlData = SessionState.ConnectionManager.GetDataXml()
         Else
-            strXmlData = g
+            strXmlData = orderXml
         End If
 
         If strXmlData = StringTable.StringTable.GetString(715810) Then
@@ -39,16 +39,16 @@ Partial Module AddressFormatter
         If strXmlData = "" Then
             Exit Sub
         End If
-        g = ""
+        orderXml = ""
         MatchStage = 0
         If strXmlData = "" Then strXmlData = SessionState.NetXml
 
         ResetState()
-        ' g is passed ByVal, so overwriting it does not affect the caller. g and StreetName keep
+        ' orderXml is passed ByVal, so overwriting it does not affect the caller. orderXml and StreetName keep
         ' the raw text from before the replacement below, and later RunSqlStatement calls receive
         ' that raw copy.
-        g = strXmlData
-        StreetName = g
+        orderXml = strXmlData
+        StreetName = orderXml
 
         If strXmlData <> "" Then
             strXmlData = strXmlData.Replace(StringTable.StringTable.GetString(715870), StringTable.StringTable.GetString(715876))
@@ -202,7 +202,7 @@ Partial Module AddressFormatter
                 _buildingCode = ValueConverter.Parsing_Tag(strXmlData, StringTable.StringTable.GetString(716458))
                 ' The raw text goes to RunSqlStatement only when it is longer than 50 characters.
                 If strXmlData.Length > 50 Then
-                    RunSqlStatement(g)
+                    RunSqlStatement(orderXml)
                 End If
 
                 If _serialNumber.Trim <> "" Then
@@ -288,7 +288,7 @@ Partial Module AddressFormatter
         ' suffix before leaving.
         If MainAddress = "" Or DefaultAddress = "" Then
             If strXmlData.Length > 50 Then
-                RunSqlStatement(g + StringTable.StringTable.GetString(717958))
+                RunSqlStatement(orderXml + StringTable.StringTable.GetString(717958))
             End If
 
             Exit Sub
