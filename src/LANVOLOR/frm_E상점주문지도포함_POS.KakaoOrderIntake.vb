@@ -286,7 +286,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 	Public Sub 카카오_주문접수_20180726()
 
 
-		_kakaoOrderSource = App.Reporting.ReportUtilities.TargetFolder
+		_kakaoOrderSource = App.Reporting.ReportUtilities.KakaoOrderSource
 
 		If App.Reporting.ReportUtilities.ProductCode.Trim <> "" Then
 			_orderSlipNo = App.Reporting.ReportUtilities.ProductCode.Trim

@@ -32,7 +32,7 @@ Module ReportUtilities
     Public DatabaseName As String = ""
     Public ConnectionTag As String = ""
     Public SourceFolder As String = ""
-    Public TargetFolder As String = ""
+    Public KakaoOrderSource As String = ""
     Public FileNamePattern As String = ""
     Public ExportPath As String = ""
     Public ImportPath As String = ""
