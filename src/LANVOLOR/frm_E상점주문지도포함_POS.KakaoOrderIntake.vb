@@ -288,8 +288,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 		_kakaoOrderSource = App.Reporting.ReportUtilities.KakaoOrderSource
 
-		If App.Reporting.ReportUtilities.ProductCode.Trim <> "" Then
-			_orderSlipNo = App.Reporting.ReportUtilities.ProductCode.Trim
+		If App.Reporting.ReportUtilities.KakaoSlipNumber.Trim <> "" Then
+			_orderSlipNo = App.Reporting.ReportUtilities.KakaoSlipNumber.Trim
 		Else
 			_orderSlipNo = App.Reporting.ReportUtilities.CustomerName
 		End If

@@ -40,7 +40,7 @@ Module ReportUtilities
     Public ReportFooter As String = ""
     Public CustomerCode As String = ""
     Public CustomerName As String = ""
-    Public ProductCode As String = ""
+    Public KakaoSlipNumber As String = ""
     Public ProductName As String = ""
     Public CategoryName As String = ""
     Public TotalBytes As Long = 0
