@@ -294,10 +294,10 @@ Partial Public Class frm_E상점주문지도포함_POS
 			_orderSlipNo = App.Reporting.ReportUtilities.CustomerName
 		End If
 
-		If App.Reporting.ReportUtilities.FileNamePattern.Trim <> "" Then
-			ExtraNote = App.Reporting.ReportUtilities.FileNamePattern
+		If App.Reporting.ReportUtilities.KakaoRoadAddress.Trim <> "" Then
+			ExtraNote = App.Reporting.ReportUtilities.KakaoRoadAddress
 		Else
-			ExtraNote = App.Reporting.ReportUtilities.ExportPath
+			ExtraNote = App.Reporting.ReportUtilities.KakaoLotAddress
 		End If
 
 		RawPhoneNumber = App.Reporting.ReportUtilities.ProductName
@@ -335,8 +335,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 		Monitoring.SessionState.LastResult = ""
 
 		' Both address fields must be set before the tidy-up call, which reads and rewrites them.
-		RoadAddress = App.Reporting.ReportUtilities.FileNamePattern
-		BuildingAddress = App.Reporting.ReportUtilities.ExportPath
+		RoadAddress = App.Reporting.ReportUtilities.KakaoRoadAddress
+		BuildingAddress = App.Reporting.ReportUtilities.KakaoLotAddress
 
 		Call 카카오_주소정리_하기()
 		' Set after the tidy-up, so this value replaces anything the tidy-up left in
