@@ -327,8 +327,8 @@ Partial Public Class frm_E상점주문지도포함_POS
 		_kakaoBuildingName = ""
 		RemainderAddress = ""
 
-		MapXCache = App.Reporting.ReportUtilities.ReportTitle
-		EndCoordinate = App.Reporting.ReportUtilities.ReportFooter
+		MapXCache = App.Reporting.ReportUtilities.KakaoCoordinateX
+		EndCoordinate = App.Reporting.ReportUtilities.KakaoCoordinateY
 		DongName = ""
 		DetailAddress = ""
 
