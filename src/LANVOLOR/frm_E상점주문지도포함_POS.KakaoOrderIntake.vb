@@ -302,7 +302,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
 		RawPhoneNumber = App.Reporting.ReportUtilities.ProductName
 
-		_mapDetail = App.Reporting.ReportUtilities.RegionName
+		_mapDetail = App.Reporting.ReportUtilities.KakaoOrderKind
 
 		' The "(보정됨)" marker is stripped before the copy is saved, so any later restore from
 		' _savedExtraNote gets the cleaned text.
@@ -347,7 +347,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 		Monitoring.SessionState.LastResult = "【 매장 배달상점전화번호 : " & CType(App.Reporting.ReportUtilities.TotalBytes, String) & " 】"
 
 		' Any region name other than the three listed gets status "배달미정" and "상담팀".
-		Select Case App.Reporting.ReportUtilities.RegionName
+		Select Case App.Reporting.ReportUtilities.KakaoOrderKind
 			Case "주문"
 				_mapDetail = "주문완료"
 				_buildingNumber = "가구팀"

@@ -44,7 +44,7 @@ Module ReportUtilities
     Public ProductName As String = ""
     Public CategoryName As String = ""
     Public TotalBytes As Long = 0
-    Public RegionName As String = ""
+    Public KakaoOrderKind As String = ""
     Public ItemCount As Integer = 0
     Public MaxRetries As Integer = 0
     Public CurrencyCode As String = ""
