@@ -344,7 +344,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 		DetailAddress = App.Reporting.ReportUtilities.ImportPath & App.Reporting.ReportUtilities.CustomerCode
 
 
-		Monitoring.SessionState.LastResult = "【 매장 배달상점전화번호 : " & CType(App.Reporting.ReportUtilities.TotalBytes, String) & " 】"
+		Monitoring.SessionState.LastResult = "【 매장 배달상점전화번호 : " & CType(App.Reporting.ReportUtilities.KakaoStorePhone, String) & " 】"
 
 		' Any region name other than the three listed gets status "배달미정" and "상담팀".
 		Select Case App.Reporting.ReportUtilities.KakaoOrderKind

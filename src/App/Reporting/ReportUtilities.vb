@@ -43,7 +43,7 @@ Module ReportUtilities
     Public KakaoSlipNumber As String = ""
     Public ProductName As String = ""
     Public CategoryName As String = ""
-    Public TotalBytes As Long = 0
+    Public KakaoStorePhone As Long = 0
     Public KakaoOrderKind As String = ""
     Public ItemCount As Integer = 0
     Public MaxRetries As Integer = 0
