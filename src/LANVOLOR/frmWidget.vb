@@ -199,8 +199,8 @@ Public Class frmWidget
             End If
         End If
 
-        ' Opacity is a fraction, so it is scaled to the whole percent kept in g_int_VABL. At 0.5
-        ' that gives 50.
+        ' Opacity is a fraction, so it is scaled to the whole percent kept in
+        ' SessionState.WidgetOpacity. At 0.5 that gives 50.
         If SessionState.WidgetOpacity = Me.Opacity * 100 Then
         Else
             bln_ChangeZapSo = True
