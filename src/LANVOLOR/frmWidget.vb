@@ -5,11 +5,11 @@ Public Class frmWidget
 
     Sub New()
 
-        wflag_In_Width = False
-        wflag_In_Height = False
+        wflag_In_Move = False
+        wflag_In_Resize = False
         wflag_In_Position = False
-        g_int_ReSizeM_X = 0
-        g_int_ReSizeM_Y = 0
+        g_int_LastLeft = 0
+        g_int_LastTop = 0
         g_bln_Mouse_Up = False
 
         InitializeComponent()
@@ -17,8 +17,8 @@ Public Class frmWidget
 
     End Sub
 
-    Dim wflag_In_Width As Boolean
-    Dim wflag_In_Height As Boolean
+    Dim wflag_In_Move As Boolean
+    Dim wflag_In_Resize As Boolean
     Dim wflag_In_Position As Boolean
 
     Dim m_엑스측정 As Integer
@@ -27,8 +27,8 @@ Public Class frmWidget
     Dim m_높이 As Integer
     Dim m_nowW As Integer
     Dim g_bln_Mouse_Up As Boolean
-    Dim g_int_ReSizeM_X As Integer
-    Dim g_int_ReSizeM_Y As Integer
+    Dim g_int_LastLeft As Integer
+    Dim g_int_LastTop As Integer
 
     Dim m_시작X As Date
     Dim m_종료X As Date
@@ -77,10 +77,10 @@ Public Class frmWidget
     End Sub
 
     Private Sub frmWidget_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-        If wflag_In_Width Then
+        If wflag_In_Move Then
             Me.Top = Cursor.Position.Y - m_와이측정
             Me.Left = Cursor.Position.X - m_엑스측정
-        ElseIf wflag_In_Height Then
+        ElseIf wflag_In_Resize Then
             ReSizeM()
         End If
     End Sub
@@ -144,10 +144,10 @@ Public Class frmWidget
             Return
         End If
 
-        wflag_In_Width = True
+        wflag_In_Move = True
 
 
-        wflag_In_Height = False
+        wflag_In_Resize = False
         ' Keep the cursor's offset from the form corner so that dragging moves the form without a
         ' jump.
         Me.m_엑스측정 = Cursor.Position.X - Me.Left
@@ -166,8 +166,8 @@ Public Class frmWidget
         mCliClk = True
 
 
-        wflag_In_Width = False
-        wflag_In_Height = False
+        wflag_In_Move = False
+        wflag_In_Resize = False
 
         On Error Resume Next
 
@@ -185,10 +185,10 @@ Public Class frmWidget
         End If
         ' Top and left are compared to the saved values only when the form has moved since the
         ' last release.
-        If g_int_ReSizeM_X = Me.Left And g_int_ReSizeM_Y = Me.Top Then
+        If g_int_LastLeft = Me.Left And g_int_LastTop = Me.Top Then
         Else
-            g_int_ReSizeM_X = Me.Left
-            g_int_ReSizeM_Y = Me.Top
+            g_int_LastLeft = Me.Left
+            g_int_LastTop = Me.Top
             If SessionState.WidgetTop = Me.Top Then
             Else
                 bln_ChangeZapSo = True
