@@ -172,16 +172,16 @@ Public Class frmWidget
         On Error Resume Next
 
 
-        Dim bln_ChangeZapSo As Boolean = False
+        Dim bln_WidgetChanged As Boolean = False
 
 
         If SessionState.WidgetWidth = Me.Width Then
         Else
-            bln_ChangeZapSo = True
+            bln_WidgetChanged = True
         End If
         If SessionState.WidgetHeight = Me.Height Then
         Else
-            bln_ChangeZapSo = True
+            bln_WidgetChanged = True
         End If
         ' Top and left are compared to the saved values only when the form has moved since the
         ' last release.
@@ -191,11 +191,11 @@ Public Class frmWidget
             g_int_LastTop = Me.Top
             If SessionState.WidgetTop = Me.Top Then
             Else
-                bln_ChangeZapSo = True
+                bln_WidgetChanged = True
             End If
             If SessionState.WidgetLeft = Me.Left Then
             Else
-                bln_ChangeZapSo = True
+                bln_WidgetChanged = True
             End If
         End If
 
@@ -203,23 +203,23 @@ Public Class frmWidget
         ' SessionState.WidgetOpacity. At 0.5 that gives 50.
         If SessionState.WidgetOpacity = Me.Opacity * 100 Then
         Else
-            bln_ChangeZapSo = True
+            bln_WidgetChanged = True
         End If
 
         m_종료X = Now
 
         Dim m_time As Long = DateDiff("s", m_시작X, m_종료X)
-        Dim lngVal As Integer
-        lngVal = CInt(Math.Min((Now.Subtract(m_시작X)).TotalMilliseconds, Integer.MaxValue))
+        Dim pressMilliseconds As Integer
+        pressMilliseconds = CInt(Math.Min((Now.Subtract(m_시작X)).TotalMilliseconds, Integer.MaxValue))
 
 
         ' A press shorter than 300 ms counts as a click and never saves, even if the form moved
         ' slightly. Any press with no change in size, position or opacity also falls through to
         ' the window toggle below.
-        If lngVal < 300 Then bln_ChangeZapSo = False
+        If pressMilliseconds < 300 Then bln_WidgetChanged = False
 
 
-        If bln_ChangeZapSo Then
+        If bln_WidgetChanged Then
             SessionState.WidgetWidth = Me.Width
             SessionState.WidgetHeight = Me.Height
             SessionState.WidgetTop = Me.Top
