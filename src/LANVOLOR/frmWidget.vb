@@ -208,7 +208,6 @@ Public Class frmWidget
 
         m_종료X = Now
 
-        Dim m_time As Long = DateDiff("s", m_시작X, m_종료X)
         Dim pressMilliseconds As Integer
         pressMilliseconds = CInt(Math.Min((Now.Subtract(m_시작X)).TotalMilliseconds, Integer.MaxValue))
 
