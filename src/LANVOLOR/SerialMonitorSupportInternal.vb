@@ -149,41 +149,41 @@ Partial Public Class SerialMonitorSupportInternal
     ''' earlier removal can still be matched later.
     ''' </summary>
     Private Function RemoveNoiseTokens(ByVal input As String) As String
-        Dim strContentCleaner5 As String = input
+        Dim text As String = input
 
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11548), "").Trim
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11612), "").Trim
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11626), "").Trim
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11642), "").Trim
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11662), "").Trim
-        strContentCleaner5 = strContentCleaner5.Replace(StringTable.StringTable.GetString(11686), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11548), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11612), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11626), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11642), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11662), "").Trim
+        text = text.Replace(StringTable.StringTable.GetString(11686), "").Trim
 
-        Return strContentCleaner5
+        Return text
     End Function
 
     Private Function TrimUnwantedEdges(ByVal input As String) As String
-        Dim strContentCleaner5 As String = FilterChars(input, StringTable.StringTable.GetString(11698))
+        Dim text As String = FilterChars(input, StringTable.StringTable.GetString(11698))
 
         ' Leading characters are stripped until the first one is allowed, then trailing ones until
         ' the last is allowed. An empty result ends the loop.
         While True
-            If Not strContentCleaner5.Length > 0 Then Exit While
-            Dim s9 As String
-            s9 = strContentCleaner5.Substring(0, 1)
+            If Not text.Length > 0 Then Exit While
+            Dim edgeChar As String
+            edgeChar = text.Substring(0, 1)
             ' A single character equals its filtered form only when it is in the allowed set.
-            If Not s9.Equals(FilterChars(s9, StringTable.StringTable.GetString(11728))) Then
-                strContentCleaner5 = strContentCleaner5.Substring(1)
+            If Not edgeChar.Equals(FilterChars(edgeChar, StringTable.StringTable.GetString(11728))) Then
+                text = text.Substring(1)
             Else
-                s9 = strContentCleaner5.Substring(strContentCleaner5.Length - 1)
-                If Not s9.Equals(FilterChars(s9, StringTable.StringTable.GetString(11752))) Then
-                    strContentCleaner5 = strContentCleaner5.Substring(0, strContentCleaner5.Length - 1)
+                edgeChar = text.Substring(text.Length - 1)
+                If Not edgeChar.Equals(FilterChars(edgeChar, StringTable.StringTable.GetString(11752))) Then
+                    text = text.Substring(0, text.Length - 1)
                 Else
                     Exit While
                 End If
             End If
         End While
 
-        Return strContentCleaner5
+        Return text
     End Function
 
     ''' <summary>
@@ -455,52 +455,52 @@ Partial Public Class SerialMonitorSupportInternal
     End Function
 
     Private Function CleanXmlText(ByVal input As String) As String
-        Dim Start8 As Integer
-        Dim End8 As Integer
+        Dim startIndex As Integer
+        Dim endIndex As Integer
         Dim sPart2Rem As String
-        Dim StrAntwort1 As String
-        Dim strReturn As String
+        Dim text As String
+        Dim originalText As String
 
-        StrAntwort1 = input
-        strReturn = StrAntwort1
+        text = input
+        originalText = text
 
         While (True)
-            Start8 = StrAntwort1.IndexOf(StringTable.StringTable.GetString(12078))
+            startIndex = text.IndexOf(StringTable.StringTable.GetString(12078))
             ' The loop also stops when the start marker sits at position 0.
-            If Start8 <= 0 Then
+            If startIndex <= 0 Then
                 Exit While
             End If
 
             ' Only start markers within the first 40000 characters are removed.
-            If Start8 > 40000 Then
+            If startIndex > 40000 Then
                 Exit While
             End If
 
-            End8 = StrAntwort1.IndexOf(StringTable.StringTable.GetString(12092), Start8)
-            If End8 < 0 Then
+            endIndex = text.IndexOf(StringTable.StringTable.GetString(12092), startIndex)
+            If endIndex < 0 Then
                 Exit While
             End If
 
-            ' Cuts from Start8 through End8 + 4 when the end marker begins fewer than 30
-            ' characters after the start. Example: Start8 = 10 and End8 = 20 keep characters 0 to
-            ' 9 and 25 onward. The first longer span ends the loop.
-            If End8 - Start8 < 30 Then
-                sPart2Rem = StrAntwort1.Substring(0, Start8) & StrAntwort1.Substring(End8 + 5)
-                StrAntwort1 = sPart2Rem
+            ' Cuts from startIndex through endIndex + 4 when the end marker begins fewer than 30
+            ' characters after the start. Example: startIndex = 10 and endIndex = 20 keep characters
+            ' 0 to 9 and 25 onward. The first longer span ends the loop.
+            If endIndex - startIndex < 30 Then
+                sPart2Rem = text.Substring(0, startIndex) & text.Substring(endIndex + 5)
+                text = sPart2Rem
             Else
                 Exit While
             End If
         End While
 
-        StrAntwort1 = StrAntwort1.Replace(StringTable.StringTable.GetString(12108), StringTable.StringTable.GetString(12120))
+        text = text.Replace(StringTable.StringTable.GetString(12108), StringTable.StringTable.GetString(12120))
 
         ' If the expected text is absent after cleanup, the input is returned unchanged, undoing
         ' both the removals and the replacement.
-        If StrAntwort1.IndexOf(StringTable.StringTable.GetString(12136)) < 0 Then
-            StrAntwort1 = strReturn
+        If text.IndexOf(StringTable.StringTable.GetString(12136)) < 0 Then
+            text = originalText
         End If
 
-        Return StrAntwort1
+        Return text
     End Function
 
 End Class
