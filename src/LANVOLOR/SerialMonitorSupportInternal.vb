@@ -320,8 +320,8 @@ Partial Public Class SerialMonitorSupportInternal
             ' The block counter only advances when the combined text contains the marker built
             ' from the current number; otherwise the next block reuses that number.
             iCnt = 1
-            For Each BfL As Byte() In lstBytesDataBuf
-                returnStr = returnStr & GetStrToLineUpAndCleanup(iCnt, BfL, "")
+            For Each chunk As Byte() In lstBytesDataBuf
+                returnStr = returnStr & GetStrToLineUpAndCleanup(iCnt, chunk, "")
 
                 If returnStr.IndexOf(StringTable.StringTable.GetString(11836)) >= 0 Then
 
@@ -374,20 +374,20 @@ Partial Public Class SerialMonitorSupportInternal
 
         Else
 
-            Dim lstBytemy As List(Of Byte())
+            Dim chunks As List(Of Byte())
 
-            lstBytemy = New List(Of Byte())
+            chunks = New List(Of Byte())
 
             If _bufferedChunks.Count > 0 Then
 
                 Dim BuffTend As Byte()
                 BuffTend = _bufferedChunks(0)
-                lstBytemy = New List(Of Byte())
-                lstBytemy.Add(BuffTend)
+                chunks = New List(Of Byte())
+                chunks.Add(BuffTend)
 
                 _bufferedChunks.RemoveAt(0)
 
-                strou = BuildOutput(lstBytemy, "")
+                strou = BuildOutput(chunks, "")
 
                 Return strou
 
@@ -403,23 +403,23 @@ Partial Public Class SerialMonitorSupportInternal
                 ' or 3 polls nothing.
                 If _activeChannel = 1 Then
 
-                    For Each cls_S As SerialMonitorSupportSubEltima In _eltimaChannels
-                        lstBytemy = cls_S.GetListOfBytesBufAndClear()
-                        _bufferedChunks.AddRange(lstBytemy)
+                    For Each channel As SerialMonitorSupportSubEltima In _eltimaChannels
+                        chunks = channel.GetListOfBytesBufAndClear()
+                        _bufferedChunks.AddRange(chunks)
                     Next
 
                 ElseIf _activeChannel = 2 Then
 
-                    For Each cls_S As SerialMonitorSupportSubHhd2 In _channelsTwo
-                        lstBytemy = cls_S.GetListOfBytesBufAndClear()
-                        _bufferedChunks.AddRange(lstBytemy)
+                    For Each channel As SerialMonitorSupportSubHhd2 In _channelsTwo
+                        chunks = channel.GetListOfBytesBufAndClear()
+                        _bufferedChunks.AddRange(chunks)
                     Next
 
                 ElseIf _activeChannel = 3 Then
 
-                    For Each cls_S As SerialMonitorSupportSubHhd3 In _channelsThree
-                        lstBytemy = cls_S.GetListOfBytesBufAndClear()
-                        _bufferedChunks.AddRange(lstBytemy)
+                    For Each channel As SerialMonitorSupportSubHhd3 In _channelsThree
+                        chunks = channel.GetListOfBytesBufAndClear()
+                        _bufferedChunks.AddRange(chunks)
                     Next
 
                 End If
@@ -436,12 +436,12 @@ Partial Public Class SerialMonitorSupportInternal
 
                 Dim BuffTend As Byte()
                 BuffTend = _bufferedChunks(0)
-                lstBytemy = New List(Of Byte())
-                lstBytemy.Add(BuffTend)
+                chunks = New List(Of Byte())
+                chunks.Add(BuffTend)
 
                 _bufferedChunks.RemoveAt(0)
 
-                strou = BuildOutput(lstBytemy, "")
+                strou = BuildOutput(chunks, "")
                 Return strou
 
             Else
