@@ -358,18 +358,13 @@ Partial Public Class SerialMonitorSupportInternal
     ''' queued.
     ''' </summary>
     Public Function GetDataXml() As String
-        Dim strou As String
         Dim sLastDataXml As String
-
-        strou = ""
 
         If Not _buffer.Equals("") Then
             sLastDataXml = _buffer
             _buffer = ""
 
-            strou = BuildOutput(Nothing, sLastDataXml)
-
-            Return strou
+            Return BuildOutput(Nothing, sLastDataXml)
 
 
         Else
@@ -380,16 +375,12 @@ Partial Public Class SerialMonitorSupportInternal
 
             If _bufferedChunks.Count > 0 Then
 
-                Dim BuffTend As Byte()
-                BuffTend = _bufferedChunks(0)
                 chunks = New List(Of Byte())
-                chunks.Add(BuffTend)
+                chunks.Add(_bufferedChunks(0))
 
                 _bufferedChunks.RemoveAt(0)
 
-                strou = BuildOutput(chunks, "")
-
-                Return strou
+                Return BuildOutput(chunks, "")
 
             End If
 
@@ -427,27 +418,21 @@ Partial Public Class SerialMonitorSupportInternal
             Catch ex As Exception
                 ' Blocks already queued from channels polled before the error stay in the queue
                 ' for later calls.
-                strou = StringTable.StringTable.GetString(12016) & ex.Message & StringTable.StringTable.GetString(12046)
-
-                Return strou
+                Return StringTable.StringTable.GetString(12016) & ex.Message & StringTable.StringTable.GetString(12046)
             End Try
 
             If _bufferedChunks.Count > 0 Then
 
-                Dim BuffTend As Byte()
-                BuffTend = _bufferedChunks(0)
                 chunks = New List(Of Byte())
-                chunks.Add(BuffTend)
+                chunks.Add(_bufferedChunks(0))
 
                 _bufferedChunks.RemoveAt(0)
 
-                strou = BuildOutput(chunks, "")
-                Return strou
+                Return BuildOutput(chunks, "")
 
             Else
                 ' The queue is empty here, so BuildOutput produces its no-data text.
-                strou = BuildOutput(_bufferedChunks, "")
-                Return strou
+                Return BuildOutput(_bufferedChunks, "")
 
             End If
 
@@ -457,7 +442,6 @@ Partial Public Class SerialMonitorSupportInternal
     Private Function CleanXmlText(ByVal input As String) As String
         Dim startIndex As Integer
         Dim endIndex As Integer
-        Dim sPart2Rem As String
         Dim text As String
         Dim originalText As String
 
@@ -485,8 +469,7 @@ Partial Public Class SerialMonitorSupportInternal
             ' characters after the start. Example: startIndex = 10 and endIndex = 20 keep characters
             ' 0 to 9 and 25 onward. The first longer span ends the loop.
             If endIndex - startIndex < 30 Then
-                sPart2Rem = text.Substring(0, startIndex) & text.Substring(endIndex + 5)
-                text = sPart2Rem
+                text = text.Substring(0, startIndex) & text.Substring(endIndex + 5)
             Else
                 Exit While
             End If
