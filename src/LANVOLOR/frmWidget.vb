@@ -64,9 +64,9 @@ Public Class frmWidget
             Me.SetOpacity(CInt(100 * m_높이 + psx / 5))
             Return
         End If
-        Dim i4 As Integer
-        i4 = m_폭 + psy
-        Me.SetSize(i4, i4)
+        Dim side As Integer
+        side = m_폭 + psy
+        Me.SetSize(side, side)
     End Sub
     Private Sub frmWidget_MouseEnter(sender As Object, e As System.EventArgs) Handles Me.MouseEnter
         Me.Cursor = Cursors.Hand
