@@ -211,7 +211,6 @@ Namespace LANVOLOR
         End Sub
 
         Private Sub AxSerialPortMonitorAx1_OnWrite(ByVal sender As Object, ByVal e As AxspsnifferLib._ISerialPortMonitorAxEvents_OnWriteEvent) Handles AxSerialPortMonitorAx1.OnWrite
-            Dim str As String = ""
             Dim bs() As Byte = CType(e.data, Byte())
             ' This flushes before appending, so bytes that follow a pause start a new chunk.
             Call FlushBuffer()
@@ -228,11 +227,7 @@ Namespace LANVOLOR
                 m_RecvBuffer(m_iBufferLength) = bs(n)
                 m_iBufferLength += 1
 
-                str += bs(n).ToString("x2") & " "
-
             Next
-
-            Dim strstr As String = System.Text.Encoding.ASCII.GetString(e.data)
 
             ' This is skipped when the overflow branch returns early.
             PortRecvEvtCnt += e.data.GetLength(0)
