@@ -86,7 +86,7 @@ Namespace LANVOLOR
             PortRecvEvtCnt = 0
 
             If Not AxSerialPortMonitorAx1.Start(sPortName) Then
-                Dim iret As Boolean = False
+                Dim restarted As Boolean = False
 
                 ' After a failed start, this stops and retries up to twice. DoEvents lets the
                 ' control process pending messages between attempts.
@@ -95,12 +95,12 @@ Namespace LANVOLOR
                     Application.DoEvents()
 
                     If AxSerialPortMonitorAx1.Start(sPortName) Then
-                        iret = True
+                        restarted = True
                         Exit For
                     End If
                 Next
 
-                If Not iret Then
+                If Not restarted Then
                     Return False
                 End If
             End If
