@@ -54,13 +54,6 @@ Public Class SerialMonitorSupport
 
         Try
             Const OPERATIONSUCCESS As UInteger = 0
-            Const URLDOWNLOADOPERATIONCANCELED As UInteger = &H800C0008UI
-            Const INETE_SECURITY_PROBLEM As UInteger = &H800C0014UI
-            Const INETE_OUT_OF_MEMORY As UInteger = &H800C0002UI
-            Const INETE_INVALID_URL As UInteger = &H80040D0EUI
-            Const INETE_INVALID_PATH As UInteger = &H800704DDUI
-            Const INETE_CONNECTION_RESET As UInteger = &H800C000EUI
-            Const INETE_CANNOT_CONNECT As UInteger = &H800C0004UI
             Dim ret As UInteger
             ret = URLDownloadToFileA(0, url, fileName, 0, 0)
             If ret = OPERATIONSUCCESS Then
