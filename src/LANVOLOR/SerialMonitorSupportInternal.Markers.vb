@@ -119,7 +119,7 @@ Partial Public Class SerialMonitorSupportInternal
 
     ' Device stream reports: numbered tags <An>, <NAMEn>, <BANCn>, <IDn>, <FUNCTn>, and the record end.
     Private Const JOINER As String = ">"
-    Private Const K As String = "<A"
+    Private Const AddrKey As String = "<A"
     Private Const AddrSep As String = "</A"
     Private Const NameKey As String = "<NAME"
     Private Const NameSep As String = "</NAME"

@@ -60,8 +60,8 @@ Partial Public Class SerialMonitorSupportInternal
 
         Dim aux As String = ""
         ' Each field is written as key, IDX, JOINER, value, separator, IDX, JOINER. With IDX=3 the
-        ' address reads K3, JOINER, addr, AddrSep3, JOINER.
-        aux = aux & K & IDX & JOINER & addr & AddrSep & IDX & JOINER
+        ' address reads AddrKey3, JOINER, addr, AddrSep3, JOINER.
+        aux = aux & AddrKey & IDX & JOINER & addr & AddrSep & IDX & JOINER
         aux = aux & NameKey & IDX & JOINER & nameOut & NameSep & IDX & JOINER
         aux = aux & BancKey & IDX & JOINER & bancadaOut & BancSep & IDX & JOINER
         aux = aux & IdKey & IDX & JOINER & idApparato & IdSep & IDX & JOINER
@@ -118,7 +118,7 @@ Partial Public Class SerialMonitorSupportInternal
         bancadaOut = CollapseRepeats(bancadaOut)
 
         Dim aux As String = ""
-        aux = aux & K & IDX & JOINER & addr & AddrSep & IDX & JOINER
+        aux = aux & AddrKey & IDX & JOINER & addr & AddrSep & IDX & JOINER
         ' This function writes the bank before the name, unlike ParseFirmwareInfo.
         aux = aux & BancKey & IDX & JOINER & bancadaOut & BancSep & IDX & JOINER
         aux = aux & NameKey & IDX & JOINER & nameOut & NameSep & IDX & JOINER
