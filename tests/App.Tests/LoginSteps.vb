@@ -36,13 +36,16 @@ Public Module LoginSteps
 
     ''' <summary>
     ''' Inserts the store (once per id) and logs in with it; returns the main screen the login made
-    ''' (a new one: an earlier default instance is disposed first).
+    ''' (a new one: an earlier default instance is disposed first). The screen's one-second timer
+    ''' (RefreshTimer5) is stopped: from 08:10 on, each of its first ticks shows the settings write's
+    ''' error box (see the README), which would stand among the boxes a test lists at that hour.
     ''' </summary>
     Public Function LogIn(title As String, id As String, password As String) As frm_E상점주문지도포함_POS
         If Not Inserted.Contains(id) Then InsertStore(title, id, password)
         Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
         Dim screen = OpenLogin()
         Answered(Sub() Confirm(screen, id, password))
+        Global.My.MyProject.Forms.frm_E상점주문지도포함_POS.RefreshTimer5.Stop()
         Return Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
     End Function
 

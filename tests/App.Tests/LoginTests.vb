@@ -7,6 +7,15 @@ Imports Monitoring
 ''' </summary>
 <Collection("program")>
 Public Class LoginTests
+    Implements IDisposable
+
+    ''' <summary>
+    ''' The main screen a login leaves is disposed, so that its timers, whose ticks show boxes from
+    ''' 08:10 on (see the README), stand in no later test's list of boxes.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        UiThread.Run(Sub() Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing)
+    End Sub
 
     <Fact>
     Public Sub RightPasswordShowsTheMainScreenOfTheStore()
