@@ -89,6 +89,7 @@ Public Class MoneyStatsNoticeControlTests
             DeliveryConfig.ConnectionConfig.RetryCount = 0
             SessionState.내아이디 = "1"
             LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {EventArgs.Empty}))
+            main.RefreshTimer5.Stop()
             LoginSteps.Answered(Sub() OrderScreen.Pump(Function() main.OrderGrid4.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow), 3))
 
             Assert.Equal("open at noon", CStr(main.OrderGrid4.Rows(0).Cells("u_message").Value))

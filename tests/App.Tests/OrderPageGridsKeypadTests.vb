@@ -54,6 +54,7 @@ Public Class OrderPageGridsKeypadTests
             Dim f = LoginSteps.LogIn("1103", "11031", "11031pw")
             ' Activated runs the screen's start, as a desktop raises it.
             LoginSteps.Answered(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+            f.RefreshTimer5.Stop()
             LoginSteps.Execute("INSERT INTO customer_PHONE (phone_Date, phone_number_Index, CUSTOMER_INDEX, phone_number_virtual, shop_code, shop_name, line_gubun) VALUES (@p0, '010-1103-0001', '0', '0', @p1, @p2, '1')",
                                Now.ToString("yyyy-MM-dd HH:mm:ss"), SessionState.StoreCode, SessionState.Title)
             ' The customer tab's start fills the call list's date boxes; the user comes back to the orders.

@@ -41,6 +41,9 @@ Friend NotInheritable Class OrderScreen
         ' Xvfb has no window manager, so nothing activates the window: raise Activated as a
         ' desktop would.
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {EventArgs.Empty})
+        ' Its start starts the one-second timer again, whose ticks from 08:10 on write the settings
+        ' (see the README); no test here is of that tick.
+        Form.RefreshTimer5.Stop()
         Pump(Function() Not Form.loadWorker.IsBusy AndAlso Not Form.saveWorker.IsBusy)
     End Sub
 
