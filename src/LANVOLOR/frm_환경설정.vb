@@ -119,7 +119,8 @@ Public Class frm_환경설정
     Public Sub 배달운영시간설정하기()
         On Error Resume Next
         SessionState.queryText = ""
-        SessionState.queryText = "Update O2O_Mobil_Call_Config set OoReYOd='" & "' where HHAN2='" & Replace(SessionState.Title, "'", "''") & "'"
+        Dim asdf As String = "Update O2O_Mobil_Call_Config set OoReYOd='"
+        SessionState.queryText = asdf & "' where HHAN2='" & Replace(SessionState.Title, "'", "''") & "'"
         If SqlConnections.DbConnection1.ExecuteSQL(SessionState.queryText) = -1 Then MsgBox("Ri글", MsgBoxStyle.Critical)
         If Km1 = 1 Then  '배달시간 체크 = 사용
             If Km_AN2 <> 0 Then 배달운영시간변경하기() Else 배달운영시간신규입력()
