@@ -172,8 +172,8 @@ Partial Public Class SerialMonitorSupportInternal
             str = File.ReadAllText(_serverAddress)
 
             ' Every copy of the file text is removed, then it is appended once at the end. An
-            ' empty file makes Replace throw.
-            _collectedOutput = _collectedOutput.Replace(str, "") + str
+            ' empty file adds nothing, so the output is left as it is.
+            If str <> "" Then _collectedOutput = _collectedOutput.Replace(str, "") + str
         End If
     End Sub
 
