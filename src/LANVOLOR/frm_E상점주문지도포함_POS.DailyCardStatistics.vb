@@ -40,7 +40,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Stepping one month past the 1st and then one day back lands on the month's last day, so
         ' month lengths and leap Februaries need no table.
         ds_다음일자 = Format((DateAdd("m", 1, ds_시작일자)), "yyyy-MM-dd")
-        ds_종료일자 = Format((DateAdd("d", -1, ds_다음일자)), "dd")
+        ds_종료일자 = Format((DateAdd("d", -1, ds_다음일자)), "yyyy-MM-dd")
         st_시작일시 = Format(ds_시작일자, "yyyy-MM-dd") + " 00:00:00"
         st_종료일시 = Format(ds_종료일자, "yyyy-MM-dd") + " 23:59:59"
         row_num = 1

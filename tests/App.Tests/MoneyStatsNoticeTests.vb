@@ -177,6 +177,25 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CardDailyStatisticsOfAPastMonthGetARowForEachOfItsDaysUnderTheTotal()
+        UiThread.Run(Sub()
+            ' The month's text takes the "01" of its first day. The card month step that a change of
+            ' the box starts stops at its own date text, so the daily list is built here as its
+            ' button does next.
+            Try
+                _main.CategoryBox.Text = "2025-02-"
+            Catch ex As InvalidCastException
+            End Try
+
+            _main.일자별_카드사용_통계리스트()
+
+            ' The 28 days of February 2025 below the total row.
+            Assert.Equal(29, _main.SummaryGrid2.RowCount)
+            Assert.Equal("전체", _main.SummaryGrid2.Rows(0).Cells(0).Value)
+        End Sub)
+    End Sub
+
     ' ---- notices ----
 
     <Fact>
