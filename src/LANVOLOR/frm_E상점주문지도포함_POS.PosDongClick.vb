@@ -323,26 +323,26 @@ Partial Public Class frm_E상점주문지도포함_POS
         _orderStage = 0
         _orderMode = 0
         If GetOperatorCheck().Checked = True Then
-            If _searchConditions <> "" Then _searchConditions = _searchConditions + GS_QUOTATION_MARK & " Or  "
+            If _searchConditions <> "" Then _searchConditions = _searchConditions + " Or  "
             _searchConditions = _searchConditions + " V.c_regi2016 = " & GS_QUOTATION_MARK & GSTR_OPERATOR & GS_QUOTATION_MARK
             ' _orderMode is 1 when any source box is checked, and 0 otherwise.
             _orderMode = 1
         End If
 
         If GetCallCenterCheck().Checked = True Then
-            If _searchConditions <> "" Then _searchConditions = _searchConditions + GS_QUOTATION_MARK & " Or  "
+            If _searchConditions <> "" Then _searchConditions = _searchConditions + " Or  "
             _searchConditions = _searchConditions + " V.c_regi2016 = " & GS_QUOTATION_MARK & g_ONLY_CALLCENTER & GS_QUOTATION_MARK
             _orderMode = 1
         End If
 
         If GetPosOrderCheck().Checked = True Then
-            If _searchConditions <> "" Then _searchConditions = _searchConditions + GS_QUOTATION_MARK & " Or  "
+            If _searchConditions <> "" Then _searchConditions = _searchConditions + " Or  "
             _searchConditions = _searchConditions + " V.c_regi2016 = " & GS_QUOTATION_MARK & GSTR_POS_ORDER & GS_QUOTATION_MARK
             _orderMode = 1
         End If
 
         If GetEmergencyCheck().Checked = True Then
-            If _searchConditions <> "" Then _searchConditions = _searchConditions + GS_QUOTATION_MARK & " Or  "
+            If _searchConditions <> "" Then _searchConditions = _searchConditions + " Or  "
             _searchConditions = _searchConditions + " V.c_regi2016 = " & GS_QUOTATION_MARK & GSTR_EMERGENCY & GS_QUOTATION_MARK
             _orderMode = 1
         End If

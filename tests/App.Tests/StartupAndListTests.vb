@@ -149,6 +149,21 @@ Public Class OrderListTests
         End Sub)
     End Sub
 
+    ' Two source boxes checked give both conditions, joined by Or.
+    <Fact>
+    Public Sub TwoSearchCheckBoxesJoinTheirConditionsWithOr()
+        UiThread.Run(Sub()
+            Using screen As New OrderScreen()
+                screen.Form.Main_CheckBox01.Checked = True
+                screen.Form.Main_CheckBox02.Checked = False
+                screen.Form.Main_CheckBox03.Checked = False
+                screen.Form.Main_CheckBox04.Checked = False
+                GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(screen.Form.Main_CheckBox02, {EventArgs.Empty})
+                Assert.Equal(" V.c_regi2016 = 'OPERATOR' Or   V.c_regi2016 = 'CALLCENTER'", screen.Field(Of String)("_searchConditions"))
+            End Using
+        End Sub)
+    End Sub
+
     ' The widths of today's list are written to the file that the next start reads them from.
     <Fact>
     Public Sub WidenedColumnIsReadBackAtTheNextStart()
