@@ -292,12 +292,11 @@ Partial Public Class SerialMonitorSupportInternal
         sMonitorData = sMonitorData.Substring(nIndex + 1)
         sSection1 = SanitizeResponse(sSection1)
         sSection2 = SanitizeResponse(sSection2)
-        sSection2 = ""
         If (sSection2.IndexOf("REV") >= 0) Then
             sSection2 = ""
         End If
         If (sSection2.IndexOf("RAISE") >= 0) Then
-            sSection2 = sSection1.Substring(0, sSection2.IndexOf("RAISE"))
+            sSection2 = sSection2.Substring(0, sSection2.IndexOf("RAISE"))
         End If
         sSection2 = sSection2.Replace("REV", "")
         sSection2 = sSection2.Replace("LAKE", "")
