@@ -235,8 +235,8 @@ Partial Module SettingsLoader
 
         query = StringTable.StringTable.GetString(738480)
         query = query & StringTable.StringTable.GetString(738614)
-        query = query & StringTable.StringTable.GetString(738652) & Well
-        query = query & StringTable.StringTable.GetString(738690) & filterValue
+        query = query & StringTable.StringTable.GetString(738652) & Replace(Well, "'", "''")
+        query = query & StringTable.StringTable.GetString(738690) & Replace(filterValue, "'", "''")
         query = query & StringTable.StringTable.GetString(738720) & recordId
         query = query & StringTable.StringTable.GetString(738754)
 
