@@ -60,7 +60,7 @@ Public Class Frm_송금확인_임시_20250912
             insSql = insSql & "	'" & Replace(HolderTextBox.Text, "'", "''") & "',  "
             insSql = insSql & "	'" & sYYMMDD & "',  "
             insSql = insSql & "	'" & Replace(MemoTextBox.Text, "'", "''") & "',  "
-            insSql = insSql + "	 '', 0, '')  "
+            insSql = insSql + "	 '')  "
 
 
             If SqlConnections.DbConnection1.ExecuteSQL(insSql) = -1 Then

@@ -121,6 +121,21 @@ Public Class MoneyStatsNoticeTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RemittanceCheckIsStoredWithTheBankAmountAndNote()
+        UiThread.Run(Sub()
+            Dim box = Global.My.MyProject.Forms.Frm_송금확인_임시_20250912
+            box.Show()
+            box.HolderTextBox.Text = "국민은행"
+            box.AmountInput.Text = "30000"
+            box.MemoTextBox.Text = "월말 송금"
+            box.PhoneTextBox.Text = "1234"
+
+            Assert.Equal({"확인 완료"}, LoginSteps.Answered(Sub() box.SubmitButton.PerformClick()))
+            Assert.Equal("30000 국민은행 월말 송금", Scalar("SELECT msg_subject || ' ' || msg_context || ' ' || user_info FROM SMS_TR WHERE msg_to = @p0", Title))
+        End Sub)
+    End Sub
+
     ' ---- payment statistics ----
 
     <Fact>
