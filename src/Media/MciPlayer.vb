@@ -264,7 +264,7 @@ Namespace Media
         End Sub
 
         Public Sub PlayFileDefault(url As String)
-            PlayIfNotBlocked(url, 0)
+            PlayIfNotBlocked(url, Path.GetFileName(url))
         End Sub
 
         Public Sub PlayIfNotBlocked(url As String, fileName As String)

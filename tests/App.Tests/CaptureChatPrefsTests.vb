@@ -273,6 +273,42 @@ Public Class CaptureChatPrefsTests
     End Sub
 
     <Fact>
+    Public Sub EachSoundPlayedByUrlIsFetchedInItsOwnRight()
+        UiThread.Run(Sub()
+            Dim port As Integer
+            Dim probe As New TcpListener(Net.IPAddress.Loopback, 0)
+            probe.Start()
+            port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+            probe.Stop()
+            Dim asked As New List(Of String)
+            Using web As New Net.HttpListener()
+                web.Prefixes.Add("http://127.0.0.1:" & port & "/")
+                web.Start()
+                Dim answering = Threading.Tasks.Task.Run(Sub()
+                                                             For i = 1 To 2
+                                                                 Dim exchange = web.GetContext()
+                                                                 asked.Add(exchange.Request.Url.AbsolutePath)
+                                                                 Dim body = Text.Encoding.ASCII.GetBytes(exchange.Request.Url.AbsolutePath)
+                                                                 exchange.Response.OutputStream.Write(body, 0, body.Length)
+                                                                 exchange.Response.Close()
+                                                             Next
+                                                         End Sub)
+                SessionState.MuteMode = 0
+                For Each name In {"bell-one.wav", "bell-two.wav", "0"}
+                    File.Delete(name)
+                Next
+
+                Media.MciPlayer.PlayFileDefault("http://127.0.0.1:" & port & "/sounds/bell-one.wav")
+                Media.MciPlayer.PlayFileDefault("http://127.0.0.1:" & port & "/sounds/bell-two.wav")
+
+                ' The second sound is fetched, not found under the first one's file name and played again.
+                answering.Wait(2000)
+                Assert.Equal({"/sounds/bell-one.wav", "/sounds/bell-two.wav"}, asked)
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DistrictOrderMenuOpensTheDialog()
         UiThread.Run(Sub()
             ' The dialog lists the screen's districts and closes at once when there are none; no
