@@ -55,12 +55,13 @@ Partial Public Class Frm_25_상점카드충전_페이링_신청작성
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(Monitoring.SessionState.UserName) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(StoreName) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(OwnerName) & "', " & vbCrLf
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(ResidentNumber) & "', " & vbCrLf
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(Strings.Left(ResidentNumber, 6)) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(AccountHolder) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(BusinessType) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(BusinessItem) & "', " & vbCrLf
-        ' Only the card number is trimmed; every other field is saved as it stands.
-        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(CardNumber.Trim()) & "', " & vbCrLf
+        ' Of the card number only its last four digits are kept, as of the resident number above
+        ' only its first six (the birth date); every other field is saved as it stands.
+        Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(Strings.Right(CardNumber.Trim(), 4)) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(ExpiryYear) & "', " & vbCrLf
         Monitoring.SessionState.queryText = Monitoring.SessionState.queryText & " '" & SqlQuote(ExpiryMonth) & "', " & vbCrLf
         ' The numeric fields go through CStr rather than SqlQuote, since digits cannot hold a
