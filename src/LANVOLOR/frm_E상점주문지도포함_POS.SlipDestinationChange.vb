@@ -404,7 +404,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         W_sqlstr2 = W_sqlstr2 & "'" & SqlText(SessionState.NewPlaceName) & "', "
 
         ' A changed contact or address keeps the adjusted amount. Otherwise only a branch note is
-        ' added, and the amount goes back to column 23, which undoes the reservation discount.
+        ' added (empty when the branch is unchanged), and the amount goes back to column 23, which
+        ' undoes the reservation discount.
         If SessionState.NewContact1 <> SessionState.OrigContact1 Or SessionState.NewContact2 <> SessionState.OrigContact2 Or SessionState.NewAddress1 <> SessionState.OrigAddress1 Or SessionState.NewAddress2 <> SessionState.OrigAddress2 Then
             If SessionState.ConvertType = 0 Then
                 W_sqlstr2 = W_sqlstr2 & "'(주소변경) " & SqlText(주소메모) & SqlText(기본요금표시) & "', "
@@ -419,6 +420,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 Else
                     W_sqlstr2 = W_sqlstr2 & "'(지점입력)' + convert(nvarchar, getdate()) + '" & SqlText(ori_dest_name) & " " & SqlText(SessionState.NewBranchName) & "', "
                 End If
+            Else
+                W_sqlstr2 = W_sqlstr2 & "'', "
             End If
             SessionState.OrderAmount = SessionState.OriginalAmount
         End If
