@@ -9,8 +9,8 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' Codes above 100 are reduced by 100, so 105 selects group 5, but the initialisation call
         ' below still receives the unreduced value.
         If I_가나다_코드변환 > 100 Then 변환코드 = I_가나다_코드변환 - 100
-        ' No error leaves this method. A failing statement, such as a null cell or an empty name
-        ' in Substring, is skipped and the next statement runs.
+        ' No error leaves this method. A failing statement is skipped and the next statement runs;
+        ' in the fare loop a row whose read fails or whose name is empty is left out.
         On Error Resume Next
         If IsLoadingLocked = True Then Exit Sub
         ' While deferred, the request is only recorded in HasPendingRefresh and nothing is
@@ -98,6 +98,7 @@ NEXT_STEP:
             GridRowHeight = 27 '상점에서 배차된 콜을 그리드에 보여주기..
         End If
         For hg = 0 To Math.Min(_favoriteAddressCount, GetSummaryGrid().RowCount) - 1 '전체자료 불러오기.
+            Err.Clear()
             Mok_NAME = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509354)).Value) '00시-00분
             TEMP_SRARI = CLng(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509362)).Value) '콜금액
             If Accounting.PayCalculator.PriceMode = 2 Then
@@ -115,6 +116,7 @@ NEXT_STEP:
             Accounting.PayCalculator.ApplySurcharge(Accounting.PayCalculator.PriceMode, TEMP_IPRICE, ADD_PRICE)
             TEMP_ADD = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509402)).Value).Trim() '캄보디아대학교 302(getOLDpointID(getTelnumber)+첨가지명)
             지점코드 = Convert.ToString(GetSummaryGrid().Rows(hg).Cells(StringTable.StringTable.GetString(509422)).Value).Trim() '지점코드(1)+절취전화번호
+            If Err.Number <> 0 Or Mok_NAME = "" Then Continue For
 
             If 변환코드 = 16 Then
                 ' Group 16 is the catch-all: it keeps names whose first character falls outside
