@@ -135,6 +135,9 @@ Public Class OrderSlipPrintTests
                 Sql("insert into 상점정보 (지사, 상호, 결제방식_선불후불) values (@p0, @p1, '후불')", SessionState.Title, SessionState.ContractType)
 
                 For Each confirmed As Boolean In {False, True}
+                    ' The screen's start and its reset after a save start its one-second timer; from
+                    ' 08:10 on, a tick inside the amount dialog shows a box that no answer reaches.
+                    f.RefreshTimer5.Stop()
                     d.Messages.Clear()
                     f.GetSearchBox2().Text = "12000"
                     Dim cutBackEnabled As Boolean = True
