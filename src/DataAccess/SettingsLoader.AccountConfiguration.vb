@@ -59,7 +59,7 @@ Partial Module SettingsLoader
         query = query + filter
 
         DataAccess.Connections.SqlConnections.Database.GetReader(connection, query, reader)
-        If reader.Read Then
+        If reader IsNot Nothing AndAlso reader.Read Then
 
             Monitoring.SessionState.UserLevel = Val(StringTable.StringTable.GetString(737824) & reader.Item(StringTable.StringTable.GetString(737830)))
             Monitoring.SessionState.AccountName = "" & reader.Item(StringTable.StringTable.GetString(737840))
