@@ -21,9 +21,9 @@ Namespace Media
             Return Winmm.mciSendString(command, returnString, returnLength, callback)
         End Function
 
-        Private Declare Auto Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal deviceId As Long, ByVal message As Long, ByVal flags As Long, ByRef params As MciCommandParams) As Long
+        Private Declare Auto Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal deviceId As Integer, ByVal message As Integer, ByVal flags As Integer, ByRef params As MciCommandParams) As Integer
 
-        Private Declare Function mciGetDeviceID Lib "winmm.dll" Alias "mciGetDeviceIDA" (ByVal deviceName As String) As Long
+        Private Declare Function mciGetDeviceID Lib "winmm.dll" Alias "mciGetDeviceIDA" (ByVal deviceName As String) As Integer
 
         Private Function DownloadFile(url As String, fileName As String) As Boolean
             Try
