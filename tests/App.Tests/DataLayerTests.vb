@@ -106,6 +106,16 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub FailedAccountReadLeavesTheCallersValues()
+        Database()
+        SessionState.DisplayName = "" : SessionState.AccountName = "" : SessionState.CanEdit = False
+        Dim token As String = "token-1", store As String = "store-1", first As Integer = 3, second As Integer = 4
+        SettingsLoader.LoadConfiguration("no such account", "x", token, store, first, second)
+        Assert.Equal({"token-1", "store-1"}, {token, store})
+        Assert.False(SessionState.CanEdit)
+    End Sub
+
+    <Fact>
     Public Sub TokenFormsAndTheDefault()
         Assert.Equal("MAIN ST", SettingsLoader.ExtractTokenValue("<r><STREET>MAIN ST</STREET><DIR_STRIP>N</DIR_STRIP></r>", "STREET", "-"))
         Assert.Equal("N", SettingsLoader.ExtractTokenValue("<a0:DIR_STRIP>N</a0:DIR_STRIP>", "DIR_STRIP", "-"))
