@@ -171,6 +171,9 @@ Namespace LANVOLOR
                     Return """RSLT_CD"":""" & s_RSLT_CD
                 End If
 
+                ' Any other answer written for the token is the processor's success.
+                If s_response <> "" Then Return ""
+
                 pollCount = pollCount + 1
             Loop While pollCount <= 30
 
