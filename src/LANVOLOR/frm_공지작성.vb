@@ -240,14 +240,14 @@ Public Class frm_공지작성
         For loopi = 0 To maxrow - 1
             If (StoreGrid.Rows(loopi).Selected = True) Then
                 If (SessionState.AccessLevel = "대리점") Then
-                    s쿼리 = StoreGrid.Rows(loopi).Cells("상점명").Value.ToString
-                    lngSN = Me.StoreGrid.Rows(loopi).Cells("상점ID").Value
-                    ' Title is overwritten with each selected store name and written as the second
+                    s쿼리 = StoreGrid.Rows(loopi).Cells("대리점명").Value.ToString
+                    lngSN = Me.StoreGrid.Rows(loopi).Cells("소속대리점ID").Value
+                    ' Title is overwritten with each selected dealer name and written as the second
                     ' value of the insert.
                     SessionState.Title = s쿼리
                     lng공지SN = 0
                     ' With mode 1 no notice row is inserted; only the notice and alert records are
-                    ' queued for the store ID.
+                    ' queued for the dealer ID.
                     If (SessionState.g공지보내기시작번호 = 1) Then
                         lng공지SN = lngSN
                         SettingsLoader.WaitAndWriteLog(gcurDate, lngSN)
@@ -258,7 +258,7 @@ Public Class frm_공지작성
                     Else
                         If (Trim(s쿼리) <> "") Then
                             공지신규전송(s쿼리)
-                            ' Notification follows the insert, so it is sent only for stores with
+                            ' Notification follows the insert, so it is sent only for dealers with
                             ' a non-blank name.
                             SettingsLoader.WaitAndWriteLog(gcurDate, lngSN)
                         End If
