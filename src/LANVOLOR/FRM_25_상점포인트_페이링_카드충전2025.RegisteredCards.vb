@@ -58,8 +58,8 @@ Partial Public Class FRM_25_상점포인트_페이링_카드충전2025
                 Case 4
                     GetCardButton1().Visible = True
                     GetCardButton2().Visible = True
-                    GetCardButton3().Visible = False '이 그림에서 문제가 있음 : 실제 값이 3보다 크면 로딩을 안함 2024.12.10
-                    GetCardButton4().Visible = False
+                    GetCardButton3().Visible = True
+                    GetCardButton4().Visible = True
             End Select
             ' The first card is selected by default. SelectedCardRow holds its 1-based row position,
             ' the same number passed to 카드내역표시하기, and SelectedCardSequence holds that row's iSequence.
