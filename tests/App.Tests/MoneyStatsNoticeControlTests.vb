@@ -115,4 +115,44 @@ Public Class MoneyStatsNoticeControlTests
             Assert.False(main.ReportRadio.Checked)
         End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CardChargeThatTheProcessorApprovedEndsAsASuccess()
+        UiThread.Run(Sub()
+            LoginSteps.LogIn("5125", "e5125", "e5125pw")
+            LoginSteps.Execute("INSERT INTO tbl_Token_Key (TOKEN_KEY, 대리점ID, 직원ID, 요청상점ID, 발생건수) VALUES ('1', '0000', '0000', 'e5125', 0)")
+            ' The token is the row number the charge's own insert into tbl_처리중내역 gets.
+            LoginSteps.Execute("INSERT INTO 동기_결제응답 (응답메세지, 토큰) SELECT '승인', COUNT(*) + 1 FROM tbl_처리중내역")
+
+            Using top As New FRM_25_상점포인트_페이링_카드충전2025()
+                Assert.Equal("", top.Payring카드충전("e5125", 10000, "1234567812345678", "2812", False, "", 0, ""))
+            End Using
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NoticeWriterOfADealerSendsTheNoticeToTheSelectedDealer()
+        UiThread.Run(Sub()
+            LoginSteps.LogIn("5126", "e5126", "e5126pw")
+            SessionState.AccessLevel = "대리점"
+            LoginSteps.Execute("INSERT INTO T_Admin_B2BCompany (대리점명, 소속대리점ID, 대리점종류) VALUES ('dealer 5126', '5126', 1)")
+            Using writer As New frm_공지작성()
+                LoginSteps.Answered(Sub() writer.Show())
+                writer.StoreGrid.ClearSelection()
+                writer.StoreGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = "dealer 5126").Selected = True
+                writer.NoticeText.Text = "closed on Monday"
+                Dim notices = Function()
+                                  Using cn As New SqlClient.SqlConnection(LoginSteps.ConnectionString)
+                                      cn.Open()
+                                      Return CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM T_PMS_EventScript", cn).ExecuteScalar())
+                                  End Using
+                              End Function
+                Dim before = notices()
+
+                LoginSteps.Answered(Sub() Click(writer.SendButton))
+
+                Assert.Equal(before + 1, notices())
+            End Using
+        End Sub)
+    End Sub
 End Class
