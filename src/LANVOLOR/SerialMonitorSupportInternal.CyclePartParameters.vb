@@ -54,7 +54,7 @@ Partial Public Class SerialMonitorSupportInternal
         ' The later checks below can override rt, and the last match wins.
         If reply.IndexOf("F2_GEN_PRO_CONST") >= 0 Or reply.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
             rt = "C"
-        Else
+        ElseIf reply.IndexOf("MANUAL") < 0 Then
             rt = "0"
         End If
 
