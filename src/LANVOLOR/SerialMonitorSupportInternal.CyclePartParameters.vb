@@ -202,7 +202,7 @@ Partial Public Class SerialMonitorSupportInternal
 
         If reply.IndexOf("F2_GEN_PRO_CONST") >= 0 Or reply.IndexOf("F2_GEN_PRO_SUA_CONST") >= 0 Then
             rt = "C"
-        Else
+        ElseIf reply.IndexOf("MANUAL") < 0 Then
             rt = "0"
         End If
 
