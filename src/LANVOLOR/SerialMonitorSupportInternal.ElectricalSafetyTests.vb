@@ -70,7 +70,7 @@ Partial Public Class SerialMonitorSupportInternal
         TryExtractBetween(report, "L3 <-> PE     ", "500 VDC", insulationResult)
 
 
-        earthResult = earthResult.Replace("+", "").Replace("-", "").Replace(" ", "").Replace(".", "").Replace("A", "").Replace("MOhm", "").Replace("=", "").Replace("<", "").Replace(",", "").Replace(ChrW(194), "")
+        earthResult = earthResult.Replace("+", "").Replace("-", "").Replace(" ", "").Replace("A", "").Replace("MOhm", "").Replace("=", "").Replace("<", "").Replace(",", "").Replace(ChrW(194), "")
         earthResult = earthResult.Replace(ChrW(13), "").Replace(ChrW(10), "").Trim()
         earthResult = SanitizeResponse(earthResult)
         earthResult = CollapseRepeats(earthResult).Trim()
