@@ -54,7 +54,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' their earlier values.
         On Error Resume Next
 
-        s현주소_도로명 = ""
+        s현주소_도로명 = GetCustomerComboBox().Text
         s현주소_지번 = ""
 
         DetailAddress2 = ""
