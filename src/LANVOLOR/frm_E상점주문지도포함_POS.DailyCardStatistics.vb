@@ -104,7 +104,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                 ROW상태구분 = HistoryGrid().Rows(i).Cells("col_pay_state").Value
 
                 ' Only states 1, 10 and 11 count; a positive amount adds a payment, while a zero
-                ' or negative amount takes one off the day and month counts.
+                ' or negative amount takes one off the day and month counts and lowers their
+                ' amounts by its size.
                 If (ROW상태구분 = 1) Or (ROW상태구분 = 10) Or (ROW상태구분 = 11) Then
                     If ROW금액 > 0 Then
                         di_건수건수 = di_건수건수 + 1
@@ -115,8 +116,8 @@ Partial Public Class frm_E상점주문지도포함_POS
                         di_건수감소 = di_건수감소 + 1
                         di_건수건수 = di_건수건수 - 1
                         di_전체건수 = di_전체건수 - 1
-                        di_전체금액건수 = di_전체금액건수 - ROW금액
-                        di_전체금액 = di_전체금액 - ROW금액
+                        di_전체금액건수 = di_전체금액건수 + ROW금액
+                        di_전체금액 = di_전체금액 + ROW금액
                         i_업체건수 = i_업체건수 + 1
                     End If
                 Else
