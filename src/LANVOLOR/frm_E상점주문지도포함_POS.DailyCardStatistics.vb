@@ -85,10 +85,10 @@ Partial Public Class frm_E상점주문지도포함_POS
                 행번호 = Val(Mid(HistoryGrid().Rows(i).Cells("col_date").Value.ToString, 9, 2))
 
                 ' Day d is written to row di_리턴행수-d, the same row the reverse fill gave it.
-                ' Counters are reset only when a day was written, so a day whose count is not
-                ' positive carries its counters into the next day.
+                ' A day with a count or an amount other than zero, negative too when its
+                ' cancellations outweigh its payments, is written and its counters are reset.
                 If 행번호 <> 검색행번호 Then
-                    If di_건수건수 > 0 Then
+                    If di_건수건수 <> 0 Or di_전체금액건수 <> 0 Then
                         SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
                         SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
 
@@ -129,7 +129,7 @@ Partial Public Class frm_E상점주문지도포함_POS
 
             ' The last day has no following day change, so it is flushed here; the index check
             ' stops a day past the last listed row from giving a negative row index.
-            If (di_건수건수 > 0) And (di_리턴행수 - 검색행번호) >= 0 Then
+            If (di_건수건수 <> 0 Or di_전체금액건수 <> 0) And (di_리턴행수 - 검색행번호) >= 0 Then
                 SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(1).Value = di_건수건수
                 SummaryGrid2().Rows(di_리턴행수 - 검색행번호).Cells(2).Value = di_전체금액건수
 
