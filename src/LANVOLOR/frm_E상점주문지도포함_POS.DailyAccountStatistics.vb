@@ -114,11 +114,14 @@ Namespace LANVOLOR
                 GetAccountDetailGrid().DataSource = _secondaryDataTable
             End If
 
-            ' These widths assume the bound table has at least four columns.
-            GetAccountDetailGrid().Columns(0).Width = 80
-            GetAccountDetailGrid().Columns(1).Width = 80
-            GetAccountDetailGrid().Columns(2).Width = 560
-            GetAccountDetailGrid().Columns(3).Width = 80
+            ' The widths are set only once a load has given the grid its columns; a failed first
+            ' load leaves it with none.
+            If GetAccountDetailGrid().ColumnCount >= 4 Then
+                GetAccountDetailGrid().Columns(0).Width = 80
+                GetAccountDetailGrid().Columns(1).Width = 80
+                GetAccountDetailGrid().Columns(2).Width = 560
+                GetAccountDetailGrid().Columns(3).Width = 80
+            End If
 
             If GetAccountDetailGrid().SelectedCells.Count > 0 Then
                 GetAccountDetailGrid().ClearSelection()
