@@ -136,19 +136,22 @@ Partial Public Class frm_E상점주문지도포함_POS
             GetPaymentGrid2.DataSource = _primaryDataTable
         End If
         _rowCount2 = GetPaymentGrid2.RowCount
-        ' Columns looked up by name must match the SQL aliases. A renamed alias makes the lookup
-        ' return Nothing and the format line throw.
-        GetPaymentGrid2.Columns("기본weight").DefaultCellStyle.Format = "0"
-        GetPaymentGrid2.Columns("목적지구churn").DefaultCellStyle.Format = "#,##0"
-        GetPaymentGrid2.Columns("신규churn").DefaultCellStyle.Format = "#,##0"
-        GetPaymentGrid2.Columns("배달량").DefaultCellStyle.Format = "#,##0"
-        GetPaymentGrid2.Columns("배달량최대").DefaultCellStyle.Format = "#,##0"
-        ' Column indexes follow the order of the SELECT list.
-        GetPaymentGrid2.Columns(0).Width = 80
-        GetPaymentGrid2.Columns(1).Width = 80
-        GetPaymentGrid2.Columns(2).Width = 80
-        GetPaymentGrid2.Columns(3).Width = 80
-        GetPaymentGrid2.Columns(4).Width = 250
+        ' Columns looked up by name must match the SQL aliases. The formats and widths are set
+        ' only once a load has given the grid its columns, and 기본weight, which the first SELECT
+        ' list does not name, only when the result holds it.
+        If GetPaymentGrid2.ColumnCount > 0 Then
+            If GetPaymentGrid2.Columns.Contains("기본weight") Then GetPaymentGrid2.Columns("기본weight").DefaultCellStyle.Format = "0"
+            GetPaymentGrid2.Columns("목적지구churn").DefaultCellStyle.Format = "#,##0"
+            GetPaymentGrid2.Columns("신규churn").DefaultCellStyle.Format = "#,##0"
+            GetPaymentGrid2.Columns("배달량").DefaultCellStyle.Format = "#,##0"
+            GetPaymentGrid2.Columns("배달량최대").DefaultCellStyle.Format = "#,##0"
+            ' Column indexes follow the order of the SELECT list.
+            GetPaymentGrid2.Columns(0).Width = 80
+            GetPaymentGrid2.Columns(1).Width = 80
+            GetPaymentGrid2.Columns(2).Width = 80
+            GetPaymentGrid2.Columns(3).Width = 80
+            GetPaymentGrid2.Columns(4).Width = 250
+        End If
 
         If GetPaymentGrid2.SelectedCells.Count > 0 Then GetPaymentGrid2.ClearSelection()
         If GetPaymentGrid2.RowCount > 0 Then
