@@ -60,9 +60,9 @@ Partial Public Class frm_E상점주문지도포함_POS
             start_count = Format(endate, "yyyyMMdd")
         End If
 
-        ' Only text whose first character is "2" selects the deposit query (types 31 and 41). Any
-        ' other text, including empty text, builds the withdrawal query (types 51 and 61).
-        If (Strings.Left(Me.GetCustomerComboBox2().Text.Trim, 1)) = "2" Then  '/// 입금 조회
+        ' Kind 0, which every charge-history caller passes, selects the deposit query (types 31
+        ' and 41). Any other kind builds the withdrawal query (types 51 and 61).
+        If I_입출종류 = 0 Then  '/// 입금 조회
 
             '//최고매니져 역할
             If Bootstrap.Initializer.SecondCount = 1 Then
