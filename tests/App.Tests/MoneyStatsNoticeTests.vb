@@ -180,10 +180,10 @@ Public Class MoneyStatsNoticeTests
     Public Sub PastMonthPickedForTheDailyStatisticsGetsARowForEachOfItsDays()
         UiThread.Run(Sub()
             Dim month = Now.AddMonths(-1)
-            ' The account detail read after the day rows finds no columns to size and stops the step there.
+            ' The settlement read after the day rows cannot turn its month text into a date and stops the step there.
             Try
                 _main.ProductComboBox.Text = month.ToString("yyyy-MM", CultureInfo.InvariantCulture)
-            Catch ex As ArgumentOutOfRangeException
+            Catch ex As InvalidCastException
             End Try
 
             Dim days = Date.DaysInMonth(month.Year, month.Month)
@@ -208,6 +208,31 @@ Public Class MoneyStatsNoticeTests
             ' The 28 days of February 2025 below the total row.
             Assert.Equal(29, _main.SummaryGrid2.RowCount)
             Assert.Equal("전체", _main.SummaryGrid2.Rows(0).Cells(0).Value)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DayPickedInTheMonthlyStatisticsOpensThoughItsSummaryReadFails()
+        UiThread.Run(Sub()
+            ' The summary read fails here, so its grid is left without columns to format.
+            _main.T일별월별통계내역화면보기("2025-02-15")
+
+            Assert.Equal(0, _main.GetPaymentGrid2.ColumnCount)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChargeHistoryOfAnotherKindThanDepositsReadsWithdrawalsAndFees()
+        UiThread.Run(Sub()
+            ' The card month step that a change of the box starts stops at its own date text.
+            Try
+                _main.customerComboBox2.Text = "2025년2"
+            Catch ex As InvalidCastException
+            End Try
+
+            _main.상점_충전내역_보기_20180502(1)
+
+            Assert.Equal({"STORE_ID", "출금금", "지웅관리비"}, _main.GetPaymentGrid().Columns.Cast(Of DataGridViewColumn)().Take(3).Select(Function(c) c.Name))
         End Sub)
     End Sub
 
