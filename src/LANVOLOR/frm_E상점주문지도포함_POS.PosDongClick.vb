@@ -110,7 +110,6 @@ Partial Public Class frm_E상점주문지도포함_POS
                 s_address_check = GetItemGrid3().CurrentRow.Cells("v_Address1").Value.ToString
                 i_대표동개수 = 0
                 i_len = 0
-                i_len = Len(Trim(s_address_check))
 
                 ' Strips digits, hyphens, 가 to 마, every 동 and 지번 so only the bare area name is
                 ' left, e.g. "역삼1동" becomes "역삼". This is then looked up in the customer combo.
@@ -132,8 +131,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 s_address_check = s_address_check.Replace("마", "")
                 s_address_check = s_address_check.Replace("동", "")
                 s_address_check = s_address_check.Replace("지번", "")
+                i_len = Len(Trim(s_address_check))
 
-                If Mid(s_address_check, i_len, 1) = "A" Or Mid(s_address_check, i_len, 1) = "B" Or Mid(s_address_check, i_len, 1) = "C" Or Mid(s_address_check, i_len, 1) = "D" Or Mid(s_address_check, i_len, 1) = "E" Or Mid(s_address_check, i_len, 1) = "F" Or Mid(s_address_check, i_len, 1) = "G" Or Mid(s_address_check, i_len, 1) = "H" Then
+                If i_len > 0 AndAlso (Mid(s_address_check, i_len, 1) = "A" Or Mid(s_address_check, i_len, 1) = "B" Or Mid(s_address_check, i_len, 1) = "C" Or Mid(s_address_check, i_len, 1) = "D" Or Mid(s_address_check, i_len, 1) = "E" Or Mid(s_address_check, i_len, 1) = "F" Or Mid(s_address_check, i_len, 1) = "G" Or Mid(s_address_check, i_len, 1) = "H") Then
                     i_대표동개수 = i_len - 1
                     s_address_check = Mid(s_address_check, 1, i_대표동개수)
                 End If
