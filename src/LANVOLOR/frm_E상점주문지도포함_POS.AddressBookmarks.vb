@@ -210,7 +210,10 @@ NEXT_STEP:
         CurrentGroup = i_가나다_코드
         GetItemGrid3().RowCount = 0
         For ff = 0 To _rowCount - 1
+            Err.Clear()
             OLD_MOK = (SummaryGrid.Rows(ff).Cells(StringTable.StringTable.GetString(509548)).Value.ToString())
+            ' A row whose name cannot be read or is empty is left out, as in the fare loop above.
+            If Err.Number <> 0 Or OLD_MOK = "" Then Continue For
             If i_가나다_코드 = 16 Then
                 If OLD_MOK.Substring(0, 1) > StringTable.StringTable.GetString(509556) Or OLD_MOK.Substring(0, 1) < StringTable.StringTable.GetString(509562) Then
                     ' The grid grows one row at a time, and tt is always the next free row.
