@@ -63,7 +63,7 @@ Partial Public Class frm_E상점주문지도포함_POS
             Exit Sub
         End If
 
-        ' This flag is cleared only on the cancelled-dialog path and after the final screen reset.
+        ' This flag is cleared on every way out below, with the screen reset once the dialog has run.
         _isReceiving = True
         WishRow = 0
         WishRow = CInt(GetSelectedOrderGrid().CurrentRow.Cells(9).Value)
@@ -196,6 +196,7 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' The database destination must still match the grid row. Otherwise the grid is out of
         ' date and the method leaves without writing anything.
         If ori_dest_name.Trim <> dSql2.Trim Then
+            _isReceiving = False
             Exit Sub
         End If
 
@@ -233,6 +234,11 @@ Partial Public Class frm_E상점주문지도포함_POS
         ' before the first write. For example, column 9 = 2 with two rows found continues.
         If CDbl(DownCash_Count) <> WishRow Then
             MsgBox("이벤트 취소금액이 변경되었는데 LS로 취소못했습니다. 관리자에게 문의바랍니다. ", MsgBoxStyle.Critical)
+            If GetContentPanel3().Visible = True Then
+                화면_가장기본적으로_초기화_20170620()
+            End If
+            초기화면버턴누른효과(0, 1)
+            _isReceiving = False
             Exit Sub
         End If
 
@@ -245,6 +251,11 @@ Partial Public Class frm_E상점주문지도포함_POS
                 If samlast2 > 0 Then
                     If samlast2 > _eventPointBalance Then
                         MsgBox("이벤트 잔여포인트(" & Format(_eventPointBalance, "#,##0") & ")보다 이벤트 사용금액(" & Format(samlast2, "#,##0") & ")이 큽니다. 관리자에게 문의바랍니다.", MsgBoxStyle.Critical)
+                        If GetContentPanel3().Visible = True Then
+                            화면_가장기본적으로_초기화_20170620()
+                        End If
+                        초기화면버턴누른효과(0, 1)
+                        _isReceiving = False
                         Exit Sub
                     End If
                 End If
