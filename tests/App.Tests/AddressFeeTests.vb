@@ -44,6 +44,44 @@ Public Class AddressFeeTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PlacePickedInANumberedBlockFindsItsDistrict()
+        UiThread.Run(Sub()
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            LoadDistricts("논현동", "역삼동")
+            Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+            ' The place list as the place search leaves it (its loader names the columns with hidden strings).
+            f.GetType().GetField("_searchStage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 1)
+            For Each name In {"지명", "v_Dong", "v_Address1", "v_Address3"}
+                f.GetItemGrid3().Columns.Add(name, name)
+            Next
+            Dim row = f.GetItemGrid3().Rows(f.GetItemGrid3().Rows.Add())
+            row.Cells("지명").Value = "역삼빌딩" : row.Cells("v_Dong").Value = "" : row.Cells("v_Address1").Value = "역삼1동A" : row.Cells("v_Address3").Value = ""
+            f.GetItemGrid3().CurrentCell = row.Cells("지명")
+            Monitoring.SessionState.MapDisplayMode = 2 : Monitoring.SessionState.PosConfirmMode = 2
+            Dim doubleClick As New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
+            LoginSteps.Answered(Sub() GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.GetItemGrid3(), {doubleClick}))
+            Assert.Equal("역삼동", f.GetCustomerComboBox().Text)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BookmarkRowWithoutANameIsLeftOut()
+        UiThread.Run(Sub()
+            Global.My.MyProject.Forms.frm_E상점주문지도포함_POS = Nothing
+            Dim f = Global.My.MyProject.Forms.frm_E상점주문지도포함_POS
+            ' The bookmark summary as its loader leaves it: its name column (a hidden string) and two
+            ' rows, the second with no name.
+            f.SummaryGrid.AllowUserToAddRows = False
+            f.SummaryGrid.Columns.Add("", "")
+            f.SummaryGrid.Rows.Add("가게")
+            f.SummaryGrid.Rows.Add()
+            f.GetType().GetField("_rowCount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 2)
+            LoginSteps.Answered(Sub() f.동선택후_아파트즐겨찾기_DATA배치를_가나다로_변경하기_201805(16))
+            Assert.Equal(1, f.GetItemGrid3().RowCount)
+        End Sub)
+    End Sub
+
     Private Shared Sub ResetSurcharges()
         PayCalculator.NightRate = 0 : PayCalculator.FixedRate = 0 : PayCalculator.WeekendActive = 0 : PayCalculator.Total = 0
         PayCalculator.SurchargeActive = 0 : PayCalculator.SurchargeAmount = 0 : PayCalculator.CalculationMode = 0
