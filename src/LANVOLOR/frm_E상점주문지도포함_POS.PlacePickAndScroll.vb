@@ -120,10 +120,6 @@ Partial Public Class frm_E상점주문지도포함_POS
                 str_출발지위치원본 = GetItemGrid3().CurrentRow.Cells("도로명주소읍면동").Value.ToString
                 Dim n_기호위치 As Integer = 0
                 Dim n_문자열길이 As Integer = 0
-                ' The length is taken before the replacements. If a replacement shortens the text,
-                ' Mid past the end returns "" and no trailing character is cut.
-                n_문자열길이 = Len(Trim(str_출발지위치원본))
-
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535504), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535512), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535520), "")
@@ -143,6 +139,9 @@ Partial Public Class frm_E상점주문지도포함_POS
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535632), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535640), "")
                 str_출발지위치원본 = str_출발지위치원본.Replace(StringTable.StringTable.GetString(535648), "")
+                ' The length is taken after the replacements, so the trailing character is read at the
+                ' end of what is left.
+                n_문자열길이 = Len(Trim(str_출발지위치원본))
                 If n_문자열길이 > 0 AndAlso (Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535654) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535660) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535666) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535672) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535678) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535684) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535690) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535696) Or Mid(str_출발지위치원본, n_문자열길이, 1) = StringTable.StringTable.GetString(535702)) Then
                     ' Example: a length of 5 with a matching 5th character keeps characters 1 to
                     ' 4, and n_기호위치 becomes 4.
