@@ -186,9 +186,12 @@ Public Class CaptureTests
         Return New Byte() {&H1B, &H40}.Concat(Encoding.GetEncoding(949).GetBytes(text & vbLf)).Concat(New Byte() {&H1D, &H56, &H42, 0}).ToArray()
     End Function
 
-    ''' <summary>The bytes sent to the printer on the port, then a pause of pauseMs.</summary>
+    ''' <summary>
+    ''' The bytes sent to the printer on the port, then a pause of pauseMs. The port is shared for
+    ''' writing: Mono keeps the first open's share mode while the sniffer holds the file.
+    ''' </summary>
     Private Shared Sub Print(bytes As Byte(), Optional pauseMs As Integer = 1200)
-        Using f As New FileStream(PortFile, FileMode.Append)
+        Using f As New FileStream(PortFile, FileMode.Append, FileAccess.Write, FileShare.ReadWrite)
             f.Write(bytes, 0, bytes.Length)
         End Using
         Pump(pauseMs)
